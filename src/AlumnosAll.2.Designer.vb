@@ -1,0 +1,61 @@
+Partial Class AlumnosAll
+    Inherits System.Windows.Forms.Form
+
+    Friend WithEvents ToolTip1 As System.Windows.Forms.ToolTip
+    Friend WithEvents btnDadrepresenta As System.Windows.Forms.Button
+    Friend WithEvents bt1 As System.Windows.Forms.Button
+    Friend WithEvents BTNSEARCH As System.Windows.Forms.Button
+    Friend WithEvents Panel2 As System.Windows.Forms.Panel
+    Friend WithEvents lblabuscar As System.Windows.Forms.Label
+    Friend WithEvents LblIdcl As System.Windows.Forms.Label
+    Friend WithEvents lf1 As System.Windows.Forms.Label
+    Friend WithEvents lf11 As System.Windows.Forms.Label
+    Friend WithEvents lblcomof As System.Windows.Forms.Label
+    Friend WithEvents RadioButton3 As System.Windows.Forms.RadioButton
+    Friend WithEvents RadioButton2 As System.Windows.Forms.RadioButton
+    Friend WithEvents RadioButton1 As System.Windows.Forms.RadioButton
+    Friend WithEvents Label18 As System.Windows.Forms.Label
+    Friend WithEvents txtAlurif As System.Windows.Forms.TextBox
+    Friend WithEvents txtAluNombre As System.Windows.Forms.TextBox
+    Friend WithEvents Label6 As System.Windows.Forms.Label
+    Friend WithEvents txtDademail As System.Windows.Forms.TextBox
+    Friend WithEvents txtDadNombre As System.Windows.Forms.TextBox
+    Friend WithEvents txtDadtel As System.Windows.Forms.TextBox
+    Friend WithEvents txtDaddir As System.Windows.Forms.TextBox
+    Friend WithEvents txtDadobserva As System.Windows.Forms.TextBox
+    Friend WithEvents txtAlutel As System.Windows.Forms.TextBox
+    Friend WithEvents mneliminafila As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnpagarf As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mc1 As System.Windows.Forms.ContextMenuStrip
+    Friend WithEvents ToolStripSeparator1 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents SalirToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents MenuStrip1 As System.Windows.Forms.MenuStrip
+    Friend WithEvents ArchivoToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents NuevoClienteToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents EditarClienteToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents EliminarClienteToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ToolStrip1 As System.Windows.Forms.ToolStrip
+    Friend WithEvents btnnuevo As System.Windows.Forms.ToolStripButton
+    Friend WithEvents btneditar As System.Windows.Forms.ToolStripButton
+    Friend WithEvents btneliminar As System.Windows.Forms.ToolStripButton
+    Friend WithEvents ToolStripSeparator5 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents tlcancel As System.Windows.Forms.ToolStripButton
+    Friend WithEvents TlSave As System.Windows.Forms.ToolStripButton
+    Friend WithEvents ToolStripSeparator3 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents ToolStripButton6 As System.Windows.Forms.ToolStripButton
+    Friend WithEvents ToolStripSeparator6 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents TableLayoutPanel2 As System.Windows.Forms.TableLayoutPanel
+    Friend WithEvents Label13 As System.Windows.Forms.Label
+    Friend WithEvents txtsearch As System.Windows.Forms.TextBox
+    Friend WithEvents pbpicture As System.Windows.Forms.PictureBox
+    Friend WithEvents Label1 As System.Windows.Forms.Label
+    Friend WithEvents txtAludatenac As System.Windows.Forms.DateTimePicker
+    Friend WithEvents txtAludir As System.Windows.Forms.TextBox
+    Friend WithEvents Label3 As System.Windows.Forms.Label
+    Friend WithEvents Label4 As System.Windows.Forms.Label
+    Friend WithEvents Label5 As System.Windows.Forms.Label
+    Friend WithEvents txtAluemail As System.Windows.Forms.TextBox
+    Friend WithEvents btnfoto As System.Windows.Forms.Button
+    Friend WithEvents txtDadci As System.Windows.Forms.TextBox
+
+End Class

@@ -1,0 +1,52 @@
+Partial Class Main
+    Inherits System.Windows.Forms.Form
+
+    Friend WithEvents EquiposYMobiliarioToolStripMenuItem As ToolStripMenuItem
+    Friend WithEvents BalanceAdministrativoToolStripMenuItem As ToolStripMenuItem
+    Friend WithEvents mnuotrasintegrad As ToolStripMenuItem
+    Friend WithEvents mnuvpos As ToolStripMenuItem
+    Friend WithEvents NotificacionesYAlertasToolStripMenuItem As ToolStripMenuItem
+    Public WithEvents mnuinfo As ToolStripMenuItem
+    Friend WithEvents CajaChicaValoresAcumuladosToolStripMenuItem As ToolStripMenuItem
+    Friend WithEvents mnugrados As ToolStripMenuItem
+    Friend WithEvents mnumensycostos As ToolStripMenuItem
+    Friend WithEvents mnumatricula As ToolStripMenuItem
+    Friend WithEvents mnuseccionesyaulas As ToolStripMenuItem
+    Friend WithEvents mnuequiposymov As ToolStripMenuItem
+    Friend WithEvents InventarioDeOtrosConceptosToolStripMenuItem As ToolStripMenuItem
+    Friend WithEvents mnufichacursos As ToolStripMenuItem
+    Friend WithEvents ToolStripSeparator13 As ToolStripSeparator
+    Friend WithEvents ToolStripSeparator14 As ToolStripSeparator
+    Friend WithEvents DefinirTasaDeCambioDeMonedasToolStripMenuItem As ToolStripMenuItem
+    Friend WithEvents PrtDisplay As IO.Ports.SerialPort
+    Friend WithEvents pblogomain As PictureBox
+    Friend WithEvents mnuauxilio As ToolStripMenuItem
+    Friend WithEvents RepresentantesToolStripMenuItem As ToolStripMenuItem
+    Friend WithEvents ToolStripSeparator15 As ToolStripSeparator
+    Friend WithEvents ToolStripButton2 As ToolStripButton
+    Friend WithEvents LblVtasades As ToolStripLabel
+    Friend WithEvents LblTasaMain As ToolStripLabel
+    Friend WithEvents MnuInsumos As ToolStripMenuItem
+    Friend WithEvents ReporteDeDocumentosToolStripMenuItem As ToolStripMenuItem
+    Friend WithEvents ReporteFinancieroToolStripMenuItem As ToolStripMenuItem
+    Friend WithEvents MnuRepEgresos As ToolStripMenuItem
+    Friend WithEvents AuditoriaSeniatToolStripMenuItem As ToolStripMenuItem
+    Friend WithEvents RetenMnuItem As ToolStripMenuItem
+    Friend WithEvents RetencionesIVAToolStripMenuItem As ToolStripMenuItem
+    Friend WithEvents mnuRetIvaEmite As ToolStripMenuItem
+    Friend WithEvents mnuRetIvaRecibe As ToolStripMenuItem
+    Friend WithEvents RetencionesISLRToolStripMenuItem As ToolStripMenuItem
+    Friend WithEvents mnuRetISLREmite As ToolStripMenuItem
+    Friend WithEvents mnuRetISLRRecibe As ToolStripMenuItem
+    Friend WithEvents ToolStripSeparator16 As ToolStripSeparator
+    Friend WithEvents mnuCososFijos As ToolStripMenuItem
+    Friend WithEvents RetencionesMunicipalesToolStripMenuItem As ToolStripMenuItem
+    Friend WithEvents EmisiónToolStripMenuItem As ToolStripMenuItem
+    Friend WithEvents ToolStripMenuItem1 As ToolStripMenuItem
+    Friend WithEvents EnviarSMSMasivoToolStripMenuItem As ToolStripMenuItem
+    Friend WithEvents RetencionesPorRecibirDelClienteToolStripMenuItem As ToolStripMenuItem
+    Public WithEvents mnuprovee As ToolStripMenuItem
+    Friend WithEvents ProveedoresToolStripMenuItem As ToolStripMenuItem
+    Friend WithEvents PagoAProveedoresToolStripMenuItem As ToolStripMenuItem
+    Friend WithEvents LibroResumenDeIvaToolStripMenuItem As ToolStripMenuItem
+End Class

@@ -1,0 +1,33 @@
+Public Class PeriodoChangeSet
+    Private Sub PeriodoChangeSet_Load(sender As Object, e As EventArgs) Handles MyBase.Load
+        Dim napex As String = Now_periodo.ToString
+        Dim nap_px As Integer
+        ' Now_periodo is read as "start-end": the first four characters give the start year and
+        ' the last four the end year, e.g. 2021-2022 gives 2021 and 2022.
+        Dim nap_inicioI As String = Left(Now_periodo.ToString, 4)
+        Dim nap_inicioa As String = Right(Now_periodo.ToString, 4)
+        Dim nezizixiix As Integer = Val(nap_inicioI)
+        Dim nezizixiixx As Integer = Val(nap_inicioa)
+        Cmbperiodos.Items.Clear()
+        ' Ten entries, newest first: 2021-2022 down to 2012-2013.
+        For nap_px = 1 To 10
+            Dim nepados As String = nezizixiix.ToString + "-" + nezizixiixx.ToString
+            Cmbperiodos.Items.Add(nepados)
+            nezizixiix = nezizixiix - 1
+            nezizixiixx = nezizixiixx - 1
+        Next
+        Cmbperiodos.Text = Now_periodo.ToString
+        lblelperiodo1.Text = Cmbperiodos.Text
+    End Sub
+
+    Private Sub Cmbperiodos_SelectedIndexChanged(sender As Object, e As EventArgs) Handles Cmbperiodos.SelectedIndexChanged
+        lblelperiodo1.Text = Cmbperiodos.Text
+    End Sub
+
+    Private Sub Button1_Click(sender As Object, e As EventArgs) Handles Button1.Click
+        ' The label, not the combo, supplies the chosen period.
+        Reportes.Yumanyitemp = lblelperiodo1.Text
+        Me.Close()
+        Me.Dispose()
+    End Sub
+End Class
