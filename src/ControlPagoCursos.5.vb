@@ -41,7 +41,7 @@ Partial Public Class ControlPagoCursos
         If R = vbNo Then Exit Sub
         HRespA = False : Seguro(60, "")
         If Not HRespA Then Exit Sub
-        Dim eInst As New Colegios.instituto
+        Dim eInst As New Global.Colegios.instituto
         ' Exactly one installment is voided, at the current installment cost, and the note records
         ' the currency.
         If eInst.Des_PagoPlan(lblidcl.Text, lblcodecurso.Text, 1, lblcostocuota.Text, "Anulada 1 Cuota por " & Mone.ToString & " " & lblcostocuota.Text) Then
@@ -123,7 +123,7 @@ Partial Public Class ControlPagoCursos
     End Sub
 
     Sub UN_Inscribir()
-        Dim eInst As New Colegios.instituto
+        Dim eInst As New Global.Colegios.instituto
         If eInst.Des_Inscribe(lblidcl.Text, lblcodecurso.Text) Then
             MsgBox("¡Fue anulada Satisfactoriamente la Inscripción del Curso!", MsgBoxStyle.Information + MsgBoxStyle.OkOnly, "Alumnos en Cursos")
             ' Once the enrollment is cancelled, the form has no plan left to show, so it closes.
@@ -154,7 +154,7 @@ Partial Public Class ControlPagoCursos
         If (Val(lbltotalc.Text) + 1) >= Val(lblcuotascurso.Text + 8) Then MsgBox("¡Ha sobrepasado el maximo de Periodos Extras a Extender!", MsgBoxStyle.OkOnly + MsgBoxStyle.Exclamation, "Maximos periodos a Extender (8) ") : Exit Sub
         HRespA = False : Seguro(49, "Aumentando 1 Periodo Adicional al Alumno: " & lblidcl.Text & lblgalumno.Text)
         If Not HRespA Then MsgBox("Operación Prohibida", MsgBoxStyle.Exclamation + MsgBoxStyle.OkOnly, "Aumento de Periodo") : Exit Sub
-        Dim Einst As New Colegios.instituto
+        Dim Einst As New Global.Colegios.instituto
         If Einst.ModificarPeriodoCurso(lblidcl.Text, lblcodecurso.Text, 1) Then
             MsgBox("¡Se ha Aumentado un (1) Periodo Adicional a este alumno en el Curso Actual de manera Satisfactoria!", MsgBoxStyle.Information + MsgBoxStyle.OkOnly, "Proceso Satisfactorio")
         End If
@@ -173,7 +173,7 @@ Partial Public Class ControlPagoCursos
         If Val(lbltotalc.Text) <= Val(lblcuotascurso.Text) Then MsgBox("¡Ha sobrepasado el maximo de Periodos a Disminuir!", MsgBoxStyle.OkOnly + MsgBoxStyle.Exclamation, "Maximos periodos a Disminuir alcanzado") : Exit Sub
         HRespA = False : Seguro(64, "Disminución de 1 Periodo al Alumno: " & lblidcl.Text & lblgalumno.Text)
         If Not HRespA Then MsgBox("Operación Prohibida", MsgBoxStyle.Exclamation + MsgBoxStyle.OkOnly, "Disminución de Periodo") : Exit Sub
-        Dim Einst As New Colegios.instituto
+        Dim Einst As New Global.Colegios.instituto
         ' The third argument picks the direction: 1 adds a period and 0 removes one.
         If Einst.ModificarPeriodoCurso(lblidcl.Text, lblcodecurso.Text, 0) Then
             MsgBox("¡Se ha Disminuido un (1) Periodo a este alumno en el Curso Actual de manera Satisfactoria!", MsgBoxStyle.Information + MsgBoxStyle.OkOnly, "Proceso Satisfactorio")

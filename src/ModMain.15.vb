@@ -2,7 +2,6 @@ Imports System.Text
 Imports MySql.Data.MySqlClient
 
 Partial Module ModMain
-    Friend Const Lomasnuevo As String = "http://www.dordabex.example/ve/productos/colegios_/last_modified.php"
 
     Public Function Inst_AddEdit_PagosNew(ntrans As Boolean, sidpayme As Integer, sidped As Integer, stipoDocumento As Byte, sidvinccpay As Byte, stipopago As Byte, smoneda As Byte, smontoa As Double, smontob As Double, stcambio As Double, sambito As Boolean, sdatepayme As String, sdatepay As String, sstatuspayme As Boolean, sdebehaber As Boolean, siIgtf As Byte, sref As String, stime_reg As String, sidbank As Byte, sidbankget As Byte, sdeta As String, sdetb As String, sphone As String, socupado As Byte, sPagoCertificado As Boolean, sidcomplent As Integer, sidrelation As Integer, susurio As String, sidequipo As Integer) As Boolean
         ' An invalid payment date falls back to the cashier date shown on the main form, while an

@@ -3,9 +3,7 @@ Imports MySql.Data.MySqlClient
 
 Partial Module ModMain
 
-    Friend MdescU As Boolean, EnvMail As Boolean, EnvMail1 As Boolean, EnvMail2 As Boolean, Max_ReC As Boolean,
-        NoBiometricHere As Boolean, claveendday As Boolean, PagoProfxCurso As Boolean, WhitOutSafe As Boolean, PeriodosSimultaneos As Boolean,
-        PvpEnOtraMOneda As Boolean, KeyVueltoCambio As Boolean, PermiteSMS As Boolean, ExigirRefrenciaINDocs As Boolean
+    Friend MdescU As Boolean
     Friend UserD3xDRoot As String
     Friend PassD3xDRoot As String
 

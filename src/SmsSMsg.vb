@@ -10,8 +10,8 @@ Imports System.Xml.Serialization
 ''' </summary>
 Public Class SmsSMsg
 
-    Private esther As New Colegios.Prod_listados
-    Dim ns As New Colegios.Correo
+    Private esther As New Global.Colegios.Prod_listados
+    Dim ns As New Global.Colegios.Correo
 
 
     Friend Function EnviarSMSDone(ElMensajeToSend As String, NpServiceName As String, NuserSms As String, UrlLinkSms As String,

@@ -125,8 +125,8 @@ Namespace ServiceDemoAdjuntos
     <System.Diagnostics.DebuggerStepThroughAttribute(),  _
      System.CodeDom.Compiler.GeneratedCodeAttribute("System.ServiceModel", "4.0.0.0")>  _
     Public Class ServiceClient
-        Inherits System.ServiceModel.ClientBase(Of Colegios.ServiceDemoAdjuntos.IService)
-        Implements Colegios.ServiceDemoAdjuntos.IService
+        Inherits System.ServiceModel.ClientBase(Of Global.Colegios.ServiceDemoAdjuntos.IService)
+        Implements Global.Colegios.ServiceDemoAdjuntos.IService
         
         Public Sub New()
             MyBase.New
@@ -152,7 +152,7 @@ Namespace ServiceDemoAdjuntos
         ''' This call is synchronous. A fault or timeout throws and can leave the client Faulted,
         ''' and then a new instance is needed.
         ''' </summary>
-        Public Function CargarAdjuntos(ByVal tokenEmpresa As String, ByVal tokenPassword As String, ByVal adjunto As Colegios.ServiceDemoAdjuntos.CargarAdjuntos) As Colegios.ServiceDemoAdjuntos.UploadAttachmentResponse Implements Colegios.ServiceDemoAdjuntos.IService.CargarAdjuntos
+        Public Function CargarAdjuntos(ByVal tokenEmpresa As String, ByVal tokenPassword As String, ByVal adjunto As Global.Colegios.ServiceDemoAdjuntos.CargarAdjuntos) As Global.Colegios.ServiceDemoAdjuntos.UploadAttachmentResponse Implements Global.Colegios.ServiceDemoAdjuntos.IService.CargarAdjuntos
             Return MyBase.Channel.CargarAdjuntos(tokenEmpresa, tokenPassword, adjunto)
         End Function
     End Class

@@ -30,16 +30,16 @@ Namespace ServiceDemoEnviarArchivo
         ''' Nothing. All fields below carry the same attribute.
         ''' </summary>
         <System.Runtime.Serialization.OptionalFieldAttribute()>  _
-        Private detallesTributariosField() As Colegios.ServiceDemoEnviarArchivo.Tributos
+        Private detallesTributariosField() As Global.Colegios.ServiceDemoEnviarArchivo.Tributos
         
         <System.Runtime.Serialization.OptionalFieldAttribute()>  _
-        Private direccionResponsableEntregaField As Colegios.ServiceDemoEnviarArchivo.Direccion
+        Private direccionResponsableEntregaField As Global.Colegios.ServiceDemoEnviarArchivo.Direccion
         
         <System.Runtime.Serialization.OptionalFieldAttribute()>  _
         Private emailField As String
         
         <System.Runtime.Serialization.OptionalFieldAttribute()>  _
-        Private extrasField() As Colegios.ServiceDemoEnviarArchivo.Extensible
+        Private extrasField() As Global.Colegios.ServiceDemoEnviarArchivo.Extensible
         
         <System.Runtime.Serialization.OptionalFieldAttribute()>  _
         Private indicadordeAtencionField As String
@@ -69,7 +69,7 @@ Namespace ServiceDemoEnviarArchivo
         Private prefijoFacturacionField As String
         
         <System.Runtime.Serialization.OptionalFieldAttribute()>  _
-        Private responsabilidadesRutField() As Colegios.ServiceDemoEnviarArchivo.Obligaciones
+        Private responsabilidadesRutField() As Global.Colegios.ServiceDemoEnviarArchivo.Obligaciones
         
         <System.Runtime.Serialization.OptionalFieldAttribute()>  _
         Private telefaxField As String
@@ -81,7 +81,7 @@ Namespace ServiceDemoEnviarArchivo
         Private tipoIdentificacionField As String
         
         <System.Runtime.Serialization.OptionalFieldAttribute()>  _
-        Private transportadorDireccionField As Colegios.ServiceDemoEnviarArchivo.Direccion
+        Private transportadorDireccionField As Global.Colegios.ServiceDemoEnviarArchivo.Direccion
         
         <System.Runtime.Serialization.OptionalFieldAttribute()>  _
         Private transportadorNombreField As String
@@ -119,7 +119,7 @@ Namespace ServiceDemoEnviarArchivo
         ''' deserializing also runs the change checks.
         ''' </summary>
         <System.Runtime.Serialization.DataMemberAttribute()>  _
-        Public Property detallesTributarios() As Colegios.ServiceDemoEnviarArchivo.Tributos()
+        Public Property detallesTributarios() As Global.Colegios.ServiceDemoEnviarArchivo.Tributos()
             Get
                 Return Me.detallesTributariosField
             End Get
@@ -138,7 +138,7 @@ Namespace ServiceDemoEnviarArchivo
         End Property
         
         <System.Runtime.Serialization.DataMemberAttribute()>  _
-        Public Property direccionResponsableEntrega() As Colegios.ServiceDemoEnviarArchivo.Direccion
+        Public Property direccionResponsableEntrega() As Global.Colegios.ServiceDemoEnviarArchivo.Direccion
             Get
                 Return Me.direccionResponsableEntregaField
             End Get
@@ -168,7 +168,7 @@ Namespace ServiceDemoEnviarArchivo
         End Property
         
         <System.Runtime.Serialization.DataMemberAttribute()>  _
-        Public Property extras() As Colegios.ServiceDemoEnviarArchivo.Extensible()
+        Public Property extras() As Global.Colegios.ServiceDemoEnviarArchivo.Extensible()
             Get
                 Return Me.extrasField
             End Get
@@ -298,7 +298,7 @@ Namespace ServiceDemoEnviarArchivo
         End Property
         
         <System.Runtime.Serialization.DataMemberAttribute()>  _
-        Public Property responsabilidadesRut() As Colegios.ServiceDemoEnviarArchivo.Obligaciones()
+        Public Property responsabilidadesRut() As Global.Colegios.ServiceDemoEnviarArchivo.Obligaciones()
             Get
                 Return Me.responsabilidadesRutField
             End Get
@@ -350,7 +350,7 @@ Namespace ServiceDemoEnviarArchivo
         End Property
         
         <System.Runtime.Serialization.DataMemberAttribute()>  _
-        Public Property transportadorDireccion() As Colegios.ServiceDemoEnviarArchivo.Direccion
+        Public Property transportadorDireccion() As Global.Colegios.ServiceDemoEnviarArchivo.Direccion
             Get
                 Return Me.transportadorDireccionField
             End Get

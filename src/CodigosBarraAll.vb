@@ -1,0 +1,3 @@
+Public Class CodigosBarraAll
+
+End Class

@@ -1,0 +1,3 @@
+Public Class Correo
+
+End Class

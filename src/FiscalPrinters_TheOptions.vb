@@ -1,0 +1,3 @@
+Public Class FiscalPrinters_TheOptions
+
+End Class

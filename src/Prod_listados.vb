@@ -1,0 +1,3 @@
+Public Class Prod_listados
+
+End Class
