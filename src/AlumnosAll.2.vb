@@ -10,7 +10,7 @@ Partial Public Class AlumnosAll
     ''' TlSave stays enabled for the whole time a record is being edited. While it is enabled,
     ''' closing is refused, so unsaved changes are never dropped silently.
     ''' </summary>
-    Private Sub AlumnosAll_FormClosing(sender As Object, e As FormClosingEventArgs)
+    Private Sub AlumnosAll_FormClosing(sender As Object, e As FormClosingEventArgs) Handles Me.FormClosing
         If TlSave.Enabled = False Then
             e.Cancel = False
         Else
@@ -18,7 +18,7 @@ Partial Public Class AlumnosAll
             e.Cancel = True
         End If
     End Sub
-    Private Sub AlumnosAll_Load(sender As Object, e As EventArgs)
+    Private Sub AlumnosAll_Load(sender As Object, e As EventArgs) Handles MyBase.Load
         Panel2.BackColor = MyColorD3xD
 
         ' A ModoColegio of 0 hides the course control and 2 hides the period control. Any other

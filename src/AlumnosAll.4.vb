@@ -154,13 +154,13 @@ Partial Public Class AlumnosAll
                 End If
             End If
 
-            ' Representative code: 1 stores the father's cédula, 2 the student's, and any other
-            ' value the mother's.
+            ' Representative code: 1 stores the student's cédula, 2 the father's, and any other
+            ' value the mother's (as llenarRepresentaX).
             Dim hc As Integer = DevRepresentaINT(cmbrepresenta.Text)
             If hc = 1 Then
-                lblrifrep.Text = txtDadci.Text
-            ElseIf hc = 2 Then
                 lblrifrep.Text = txtAlurif.Text
+            ElseIf hc = 2 Then
+                lblrifrep.Text = txtDadci.Text
             Else
                 lblrifrep.Text = txtMomCi.Text
             End If
@@ -214,7 +214,7 @@ Partial Public Class AlumnosAll
 
             ' The allergy text keeps its quotes as "´" instead of losing them, and is cut to its
             ' first 50 characters before escaping.
-            If CrearVarios("Update alumnos Set arif ='" & TextoSql(Replace(Replace(txtAlurif.Text, "-", ""), ".", "")) & "',anombre ='" & TextoSql(txtAluNombre.Text) & "',aoberva ='" & TextoSql(txtAluobserva.Text) & "',adir ='" & TextoSql(txtAludir.Text) & "',atel='" & TextoSql(txtAlutel.Text) & "',aemail ='" & TextoSql(txtAluemail.Text) & "',afac1='" & fac & "',apr1=" & Val(lblMomID.Text) & ",apr2=" & Val(lblDadid.Text) & ",aprnombre1 ='" & TextoSql(lf11.Text.ToUpper) & "',aprnombre2 ='',aprc1 ='" & TextoSql(lf1.Text.ToUpper) & "',aprc2 ='',atime=" & DevRepresentaINT(cmbrepresenta.Text) & ",arrif ='" & TextoSql(txtDadci.Text) & "',afechanac='" & FechaFormatedYMD(txtAludatenac.Text) & "',aalergic='" & MySql.Data.MySqlClient.MySqlHelper.EscapeString(Strings.Left(Replace(txtAlumalergic.Text, "'", "´"), 50)) & "',ablood=" & DevBloodINT(cmbalumblod.Text) & ",asexo=" & DevSexoINT(cmbsexalum.Text) & ",anacionalidad='" & TextoSql(txtalumnacionali.Text) & "',alugarnac='" & TextoSql(txtalulugarnac.Text) & "' where aid=" & Val(LblIdcl.Text) & ";", 0) = True Then
+            If CrearVarios("Update alumnos Set arif ='" & TextoSql(Replace(Replace(txtAlurif.Text, "-", ""), ".", "")) & "',anombre ='" & TextoSql(txtAluNombre.Text) & "',aoberva ='" & TextoSql(txtAluobserva.Text) & "',adir ='" & TextoSql(txtAludir.Text) & "',atel='" & TextoSql(txtAlutel.Text) & "',aemail ='" & TextoSql(txtAluemail.Text) & "',afac1='" & fac & "',apr1=" & Val(lblMomID.Text) & ",apr2=" & Val(lblDadid.Text) & ",aprnombre1 ='" & TextoSql(lf11.Text.ToUpper) & "',aprnombre2 ='',aprc1 ='" & TextoSql(lf1.Text.ToUpper) & "',aprc2 ='',atime=" & DevRepresentaINT(cmbrepresenta.Text) & ",arrif ='" & TextoSql(Choose(DevRepresentaINT(cmbrepresenta.Text) + 1, txtMomCi.Text, txtAlurif.Text, txtDadci.Text)) & "',afechanac='" & FechaFormatedYMD(txtAludatenac.Text) & "',aalergic='" & MySql.Data.MySqlClient.MySqlHelper.EscapeString(Strings.Left(Replace(txtAlumalergic.Text, "'", "´"), 50)) & "',ablood=" & DevBloodINT(cmbalumblod.Text) & ",asexo=" & DevSexoINT(cmbsexalum.Text) & ",anacionalidad='" & TextoSql(txtalumnacionali.Text) & "',alugarnac='" & TextoSql(txtalulugarnac.Text) & "' where aid=" & Val(LblIdcl.Text) & ";", 0) = True Then
                 ' Reloads the saved student by id with mode 0 before confirming.
                 FindAlumnos(LblIdcl.Text, 0)
                 MsgBox("¡Alumnos Modificado satisfactoriamente!", vbInformation, "Alumnos")

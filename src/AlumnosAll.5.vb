@@ -454,12 +454,12 @@ Partial Public Class AlumnosAll
         HRespA = False
         Seguro(47, "")
         If HRespA Then
-            ' The photo, pdeuda periods and curso_deuda plans are removed only after this delete
+            ' The photo, pdeuda_per periods and curso_deuda plans are removed only after this delete
             ' reports success. A failed delete leaves all of them in place.
             If CrearVarios("DELETE FROM alumnos where aid=" & Val(LblIdcl.Text), 0) Then
                 MsgBox("¡Alumno Eliminado Satisfactoriamente!", vbInformation, "Eliminación de Alumnos")
                 EliminarImagen()
-                CrearVarios("delete from pdeuda WHERE pid=" & Val(LblIdcl.Text), 1) 'eliminares sus pagos de periodos en esta empresa
+                CrearVarios("delete from pdeuda_per WHERE pid=" & Val(LblIdcl.Text), 1) 'eliminares sus pagos de periodos en esta empresa
                 CrearVarios("delete from curso_deuda WHERE oid=" & Val(LblIdcl.Text), 1) 'eliminares sus cursoas del plan de cursos programados en esta empresa
                 Mi_cargaAlumnos(False)
             Else
@@ -507,8 +507,9 @@ Partial Public Class AlumnosAll
 
     Private Sub cmdcontrolcursos_Click(sender As Object, e As EventArgs) Handles cmdcontrolcursos.Click
         If Val(LblIdcl.Text) = 0 Then Exit Sub
-        ' BUSCAR_Cursos gives 0 when plans exist, 1 when courses exist with nothing scheduled, and
-        ' any other value when no courses are saved.
+        ' BUSCAR_Cursos gives the number of open courses of the student: none opens the control
+        ' with the student loaded (to enrol), one opens its plan (FindPlanCurso loads the
+        ' student), several are listed to choose from.
         Dim elim As Short = BUSCAR_Cursos(LblIdcl.Text)
         If elim = 0 Then
             'si existen cursos asignados

@@ -11,7 +11,7 @@ Partial Public Class AlumnosAll
     ''' mapping in mind when adding a document type.
     ''' </summary>
     Private Sub SumarHistoricos()
-        Me.lf1.Text = "T. Compras Contado " & Me.LblMoneda.Text
+        Me.Label66.Text = "T. Compras Contado " & Me.LblMoneda.Text
         Me.lg1.Text = 0
         Me.lf2.Text = "T. Compras Crédito " & Me.LblMoneda.Text
         Me.lg2.Text = 0
@@ -279,7 +279,7 @@ Partial Public Class AlumnosAll
 
             ev.Graphics.DrawString("Totales " & Mone.ToString, New Font("Arial", 8, FontStyle.Bold), Brushes.Black, 20, y)
 
-            ev.Graphics.DrawString(Me.lf1.Text, New Font("Arial", 7, FontStyle.Regular), Brushes.Black, 350, y, formatoDerecha)
+            ev.Graphics.DrawString(Me.Label66.Text, New Font("Arial", 7, FontStyle.Regular), Brushes.Black, 350, y, formatoDerecha)
             ev.Graphics.DrawString(Me.lg1.Text, New Font("Arial", 8, FontStyle.Bold), Brushes.Black, 370, y)
 
             ev.Graphics.DrawString(Me.lf2.Text, New Font("Arial", 7, FontStyle.Regular), Brushes.Black, 630, y, formatoDerecha)

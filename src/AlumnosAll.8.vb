@@ -15,9 +15,9 @@ Partial Public Class AlumnosAll
         Try
             If SaveFileDialog1.ShowDialog() = System.Windows.Forms.DialogResult.OK Then
                 ' Five leading tabs shift the totals right so they line up under later grid
-                ' columns; lf1..lf5 form one footer row and lg1..lg5 the next. Tab is the
+                ' columns; Label66 and lf2..lf5 form one footer row and lg1..lg5 the next. Tab is the
                 ' delimiter for either file extension.
-                If ExportarReporteS(Me.dbg1, "Historico de Documentos del alumno (" & Me.txtAluNombre.Text & ", " & Me.txtAlurif.Text & ")", SaveFileDialog1.FileName, vbNewLine & vbTab & vbTab & vbTab & vbTab & vbTab & Me.lf1.Text & vbTab & Me.lf2.Text & vbTab & Me.lf3.Text & vbTab & Me.lf4.Text & vbTab & Me.lf5.Text & vbNewLine & vbTab & vbTab & vbTab & vbTab & vbTab & Me.lg1.Text & vbTab & Me.lg2.Text & vbTab & Me.lg3.Text & vbTab & Me.lg4.Text & vbTab & Me.lg5.Text, vbTab, False) = True Then
+                If ExportarReporteS(Me.dbg1, "Historico de Documentos del alumno (" & Me.txtAluNombre.Text & ", " & Me.txtAlurif.Text & ")", SaveFileDialog1.FileName, vbNewLine & vbTab & vbTab & vbTab & vbTab & vbTab & Me.Label66.Text & vbTab & Me.lf2.Text & vbTab & Me.lf3.Text & vbTab & Me.lf4.Text & vbTab & Me.lf5.Text & vbNewLine & vbTab & vbTab & vbTab & vbTab & vbTab & Me.lg1.Text & vbTab & Me.lg2.Text & vbTab & Me.lg3.Text & vbTab & Me.lg4.Text & vbTab & Me.lg5.Text, vbTab, False) = True Then
                     MsgBox("¡Exportado satisfactoriamente!", MsgBoxStyle.Information, "Exportar")
                 Else
                     MsgBox("¡Imposible exportar información!", MsgBoxStyle.Exclamation, "Exportar")

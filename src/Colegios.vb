@@ -125,9 +125,9 @@ Public Class Colegios
                 G_pag(laIdenti, laperioda, IDGrado, CodigoMes, 0, idetpago, 0)
                 Return True
             Else
-                ' Runs only when the month update fails. It uses the same compensating statement
-                ' as Set_PagoMes.
-                If CrearVarios("UPDATE alumnos SET aulpagof='1999-01-01',adetpago ='Pago Anulado',apagado = apagado - " & Replace(Totalexonerado, ",", ".") & ",atotald = atotald + " & Replace(Totalexonerado, ",", ".") & "  WHERE aid ='" & EscaparTexto(laIdenti) & "';") Then
+                ' Runs only when the month update fails. It gives back to atotald what the first
+                ' update took, the only total that update changed.
+                If CrearVarios("UPDATE alumnos SET atotald = atotald + " & Replace(Totalexonerado, ",", ".") & "  WHERE aid ='" & EscaparTexto(laIdenti) & "';") Then
                     MsgBox("¡No se realizo ninguna acción!", MsgBoxStyle.Critical, "Error de Data")
                 End If
                 Return False
@@ -582,9 +582,30 @@ Public Class Colegios
 
     End Function
     ' Guarda el Aula de las Cursos
-    Public Function Set_Matricular(ByVal laIdenti As String, ByVal idaulad As Integer) As Boolean
+    Public Function Set_Matricular(ByVal laIdenti As String, ByVal idaulad As Integer, Optional ByVal periodo As String = "", Optional ByVal idgrado As Integer = 0) As Boolean
 
-        ' Matches every pdeuda_per row of the student, across all periods and grades.
+        ' Matricular gives the period and grade it works on: only that row gets the classroom.
+        If periodo <> "" Then
+            If Not ConectaLe(Ser_localHost, UserD3xDRoot, PassD3xDRoot, DBGlobal) Then Return False
+            Try
+                MyCommand.Connection = CoN
+                MyCommand.Parameters.Clear()
+                MyCommand.CommandText = "Update pdeuda_per set psecc=@psecc WHERE pid=@pid and pperiodo=@pperiodo and pidgrado=@pidgrado;"
+                MyCommand.Parameters.AddWithValue("@psecc", idaulad)
+                MyCommand.Parameters.AddWithValue("@pid", CInt(Val(laIdenti)))
+                MyCommand.Parameters.AddWithValue("@pperiodo", periodo)
+                MyCommand.Parameters.AddWithValue("@pidgrado", idgrado)
+                MyCommand.ExecuteNonQuery()
+                MyCommand.Parameters.Clear()
+                CN_Close(CoN)
+                Return True
+            Catch ex As Exception
+                MyCommand.Parameters.Clear()
+                CN_Close(CoN)
+                Return False
+            End Try
+        End If
+        ' Without them it matches every pdeuda_per row of the student, across all periods and grades.
         If CrearVarios("Update pdeuda_per set psecc=" & idaulad & " WHERE pid ='" & EscaparTexto(laIdenti) & "';") Then
             Return True
         Else

@@ -36,7 +36,7 @@ Partial Public Class ControlPagoCursos
         lblpagosel.Text = ncont & " Mensualidades Seleccionadas por un Total " & Mone.ToString & " " & lbltotf.Text
     End Sub
 
-    Private Sub ControlPagoCursos_Load(sender As Object, e As EventArgs)
+    Private Sub ControlPagoCursos_Load(sender As Object, e As EventArgs) Handles MyBase.Load
         ' Exchange rates are reloaded on every load, so this screen's conversions use the latest
         ' stored rates.
         ReCargarTasasdeCambio()
@@ -71,12 +71,12 @@ Partial Public Class ControlPagoCursos
         If buscaBy = 0 Then
             MyCommand.CommandText = "select aid,anombre,arif,adir,atel,aemail,agrado,aidaula,aseccion,aprofesor," _
                 & "aperiodo,aoberva,aulpagof,adetpago,adeudainicial,apagado,atotald,amensual," _
-                & "aabono,avacio,afac1,apr1,apr2,aotro,aeni,aprnombre1,aprc1,aprnombre2,aprc2,acurso,atime,arrif,afechanac " _
+                & "aabono,avacio,afac1,apr1,apr2,aotro,aeni,aprnombre1,aprc1,aprnombre2,aprc2,acurso,atime,arrif,afechanac,aastatus " _
                 & "FROM alumnos where aid = @bfind;"
         Else
             MyCommand.CommandText = "select aid,anombre,arif,adir,atel,aemail,agrado,aidaula,aseccion,aprofesor," _
                 & "aperiodo,aoberva,aulpagof,adetpago,adeudainicial,apagado,atotald,amensual," _
-                & "aabono,avacio,afac1,apr1,apr2,aotro,aeni,aprnombre1,aprc1,aprnombre2,aprc2,acurso,atime,arrif,afechanac " _
+                & "aabono,avacio,afac1,apr1,apr2,aotro,aeni,aprnombre1,aprc1,aprnombre2,aprc2,acurso,atime,arrif,afechanac,aastatus " _
                 & "FROM alumnos where arif = @bfind;"
         End If
         ' MyCommand is shared, so parameters left from an earlier query are cleared first. Adding

@@ -42,9 +42,9 @@ Partial Public Class ControlPagoCursos
         HRespA = False : Seguro(60, "")
         If Not HRespA Then Exit Sub
         Dim eInst As New Global.Colegios.instituto
-        ' Exactly one installment is voided, at the current installment cost, and the note records
-        ' the currency.
-        If eInst.Des_PagoPlan(lblidcl.Text, lblcodecurso.Text, 1, lblcostocuota.Text, "Anulada 1 Cuota por " & Mone.ToString & " " & lblcostocuota.Text) Then
+        ' Exactly one installment is voided, at the current installment cost converted down as
+        ' ListoPlan stores payments, and the note records the currency.
+        If eInst.Des_PagoPlan(lblidcl.Text, lblcodecurso.Text, 1, My_Formati(PriceInDifMoneyDownS(lblcostocuota.Text, DevMonedaValorcambioInternaDBL(DevMonedaSTR(MonedaProcesos))), DecTot, 0), "Anulada 1 Cuota por " & Mone.ToString & " " & lblcostocuota.Text) Then
             MsgBox("Cuota Anulada Satisfactoriamente", MsgBoxStyle.Information + MsgBoxStyle.OkOnly, "Proceso Satisfactorio")
         End If
         ' Reload whether or not the void succeeded, so the screen matches the stored plan.
@@ -138,7 +138,7 @@ Partial Public Class ControlPagoCursos
         Showhelp1("col_plancurso", "")
     End Sub
 
-    Private Sub ControlPagoCursos_Shown(sender As Object, e As EventArgs)
+    Private Sub ControlPagoCursos_Shown(sender As Object, e As EventArgs) Handles Me.Shown
         TabPage1.Focus()
     End Sub
 

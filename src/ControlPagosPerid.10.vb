@@ -255,7 +255,7 @@ Partial Public Class ControlPagosPerid
             ' Moves the shown period (Lgperiodo) to the current period, keeping the grade.
             If setG.Set_Redefinir_AñoCurso(Val(Lblidcl.Text), Val(lblIDgrado.Text), Lgperiodo.Text, LblPeriodoActual.Text) = True Then
                 BuscarAlumno(Val(Lblidcl.Text), 0)
-                MostrarPeriodos(Val(Lblidcl.Text), Lgperiodo.Text, Val(lblIDgrado.Tag))
+                MostrarPeriodos(Val(Lblidcl.Text), Lgperiodo.Text, Val(lblIDgrado.Text))
                 MsgBox("¡Año Cambiado Satisfactoriamente!", vbInformation + vbOKOnly, "Año Cambiado")
             Else
                 MsgBox("¡No se realizó el cambio solicitado!", vbExclamation + vbOKOnly, "Cambiar Año")

@@ -9,6 +9,7 @@ Partial Public Class ControlPagosPerid
     ''' </summary>
     Friend Function BuscarAlumno(ByVal bfind As String, ByVal buscaBy As Short) As Boolean
         If bfind = "" Then Exit Function
+        CrearBotonesdeDeuda()
         If Not ConectaLe(Ser_localHost, UserD3xDRoot, PassD3xDRoot, DBGlobal) Then Exit Function
         MyData = New DataTable
         MyCommand.Connection = CoN
@@ -51,7 +52,7 @@ Partial Public Class ControlPagosPerid
                 ' row before this call.
                 Buscar_Representantes(lblci.Text)
                 BuscarTodosPeriodos(Val(Lblidcl.Text))
-                If Panhide.Visible Then 'llego acá carga la pantalla
+                If Not Panhide.Visible Then 'llego acá carga la pantalla
                     Try
                         ' A missing or unreadable photo only hides the picture box and does not
                         ' fail the search.

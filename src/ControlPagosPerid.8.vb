@@ -75,7 +75,7 @@ Partial Public Class ControlPagosPerid
             ' enrolment reservations, and every other row is ignored here.
             For i As Integer = 0 To Pago.Db1.Rows.Count - 1
                 If Pago.Db1.Item(1, i).Value = "RES" Then
-                    MiObjeTo.Set_ReservaInscribe(Lblidcl.Text, Val(Lblgrado.Text), My_Formati(PriceInDifMoneyDownS(Pago.Db1.Item(4, i).Value, DevMonedaValorcambioInternaDBL(DevMonedaSTR(MonedaProcesos))), DecTot, 0), Pago.lblpgo.Text, Lblgrado.Tag, lblgalumno.Text)
+                    MiObjeTo.Set_ReservaInscribe(Lblidcl.Text, Val(Split(GetGradoDataByName(Lblgrado.Tag), "|")(0)), My_Formati(PriceInDifMoneyDownS(Pago.Db1.Item(4, i).Value, DevMonedaValorcambioInternaDBL(DevMonedaSTR(MonedaProcesos))), DecTot, 0), Pago.lblpgo.Text, Lblgrado.Tag, lblgalumno.Text)
                 End If
             Next
 

@@ -103,6 +103,8 @@ Partial Public Class ControlPagosPerid
 
     Sub CrearBotonesdeDeuda()
         'Crea 12 botones y lo pone en el Tlpanel con Estilo con el evento click y su nombre
+        ' Solo una vez: BuscarAlumno puede llegar antes que Load (AlumnosAll lo llama antes de Show).
+        If Nupud(1) IsNot Nothing Then Exit Sub
         Dim Nperiodo = PeriodoIniciaEn
         For actions = 1 To 12
             Nupp = New Button
@@ -147,7 +149,8 @@ Partial Public Class ControlPagosPerid
                 Add_sumtf(sender.Text, Datoprecio)
                 Nupud(val1).Enabled = False
             Else
-                Ncompl = A_pag(Lblidcl.Text, LblPeriodoActual.Text, Format(Ival, "00"), 0)
+                ' G_pag writes the log as Ip<id><periodo><grado>.asx for the period shown.
+                Ncompl = A_pag(Lblidcl.Text, Lgperiodo.Text & lblIDgrado.Text, Format(Ival, "00"), 0)
                 MsgBox("Costo Mensualidad " + ModMain.Mone.ToString + " " + My_Formati(PriceInDifMoneyUPS(Datainterna(Ival, 0), DevMonedaValorcambioInternaDBL(DevMonedaSTR(MonedaProcesos))), DecTot, 0) + vbNewLine + "Total Pagado " + ModMain.Mone.ToString + " " +
            My_Formati(PriceInDifMoneyUPS(Datainterna(Ival, 1), DevMonedaValorcambioInternaDBL(DevMonedaSTR(MonedaProcesos))), DecTot, 0) + vbNewLine + "Status: MES PAGADO" + vbNewLine + Ncompl, MsgBoxStyle.Information, "Mes " + Dev_Mes(Ival))
             End If

@@ -58,7 +58,7 @@ Partial Public Class Cursos
         Me.Dispose()
     End Sub
 
-    Private Sub Cursos_Load(ByVal s As Object, ByVal e As System.EventArgs)
+    Private Sub Cursos_Load(ByVal s As Object, ByVal e As System.EventArgs) Handles MyBase.Load
         Me.lp1.BackColor = MyColorDordaBex : Me.Label1.BackColor = MyColorDordaBex : Me.Label10.BackColor = MyColorDordaBex : Me.Label18.BackColor = MyColorDordaBex
 
         ' Clearing first keeps the lists from doubling if the form loads again.
@@ -112,7 +112,7 @@ Partial Public Class Cursos
         End Try
     End Sub
 
-    Private Sub Matricula_FormClosing(ByVal s As Object, ByVal e As System.Windows.Forms.FormClosingEventArgs)
+    Private Sub Matricula_FormClosing(ByVal s As Object, ByVal e As System.Windows.Forms.FormClosingEventArgs) Handles Me.FormClosing
         ' Widths are saved before Dispose, while the grid still exists.
         Local_Cierra()
         Me.Dispose()

@@ -412,7 +412,7 @@ Public Class Espreports
                 texto.Append("<tr><td align=" & "'right'" & ">" & RventasNew.LblTit21.Text & " " & RventasNew.Lblmoneda.Text & "</td><td align=" & "'right'" & ">" & RventasNew.LblCampo21.Text & "</td></tr>")
                 texto.Append("<tr><td align=" & "'right'" & ">" & RventasNew.LblTit22.Text & " " & RventasNew.Lblmoneda.Text & "</td><td align=" & "'right'" & ">" & RventasNew.LblCampo22.Text & "</td></tr>")
                 texto.Append("<tr><td align=" & "'right'" & ">" & RventasNew.LblTit23.Text & " " & RventasNew.Lblmoneda.Text & "</td><td align=" & "'right'" & ">" & RventasNew.LblCampo23.Text & "</td></tr>")
-                texto.Append("<tr><td align=" & "'right'" & ">" & RventasNew.LblTit23.Text & " " & RventasNew.Lblmoneda.Text & "</td><td align=" & "'right'" & ">" & RventasNew.LblCampo24.Text & "</td></tr>")
+                texto.Append("<tr><td align=" & "'right'" & ">" & RventasNew.LblTit24.Text & " " & RventasNew.Lblmoneda.Text & "</td><td align=" & "'right'" & ">" & RventasNew.LblCampo24.Text & "</td></tr>")
                 texto.Append("</table>")
                 texto.Append(vbCrLf)
 
@@ -561,21 +561,14 @@ Public Class Espreports
         texs.Append("<table width=" & "auto" & " border=" & "'1'" & ">" & "<tr>" & "<th class='ftit4' scope='col'>" & "#" & "</th>" & "<th bgcolor= '" & "#CCCCCC" & "' class='ftit4' scope='col'>" & "Fecha" & "</th>" & "<th bgcolor= '" & "#CCCCCC" & "' class='ftit4' scope='col'>" & "Hora" & "</th>" & "<th scope='col' class='ftit4'>" & "Usuario" & "</th>" & "<th scope='col' class='ftit4'>" & "Equipo" & "</th>" & "<th scope='col' class='ftit4'>" & "Descripci&oacute;n" & "</th>" & "</tr>")
         Dim colorear As String = ""
         For x = 0 To Lreports.Dbh.Rows.Count - 1
-            Dim status As String = ""
-            If Val(Lreports.Dbh.Item(7, x).Value) = 1 Then
-                status = "Vencido"
-                colorear = "bgcolor='#F76759'"
-            Else
-                status = "Por Vencer"
-                colorear = "bgcolor='#F7A659'"
-            End If
             texs.Append(
                     "<tr><td class='ftit5'>" & x + 1 & "</td> " &
                       "<td class='ftit5'>" & HtmTexto(Lreports.Dbh.Item(0, x).Value) & "</td>" &
                                "<td class='ftit5'>" & HtmTexto(Lreports.Dbh.Item(1, x).Value) & "</td>" &
                                "<td class='ftit5'>" & HtmTexto(Lreports.Dbh.Item(2, x).Value) & "</td>" & "</td>" &
-                               "<td class='ftit5'>" & HtmTexto(Lreports.Dbh.Item(3, x).Value) & "</td>" & "</td>" &
-                               "<td class='ftit5'>" & HtmTexto(Lreports.Dbh.Item(4, x).Value) & "</td>")
+                               "<td class='ftit5'>" & HtmTexto(Lreports.Dbh.Item(4, x).Value) & "</td>" & "</td>" &
+                               "<td class='ftit5'>" & HtmTexto(Lreports.Dbh.Item(5, x).Value) & "</td>")
+
             texs.Append("</tr>")
         Next
         texs.Append("</table>")

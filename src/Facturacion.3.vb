@@ -366,7 +366,7 @@ Partial Public Class Facturacion
                         NCreditoGeneral = Val(nrft)
                     End If
                     Dim pdfVer As New dPdf
-                    If pdfVer.PDFDocFiscal(RutaMain.ToString & EmpFolder & "Clientes\NCD" & NFacturaGeneral & ".pdf", NFacturaGeneral, NControlft, 0, Obji, montoSub, _
+                    If pdfVer.PDFDocFiscal(RutaMain.ToString & EmpFolder & "Clientes\NCD" & NCreditoGeneral & ".pdf", NCreditoGeneral, NControlft, 1, Obji, montoSub, _
                                      montoApagar1, MontoApagaraTerceros, prdes1,
                                        Tot_Desc, prRec1,
                                         Tot_Recargo1, Cond_pago1.ToString, clinti1.ToString, cii1.ToString, diri1.ToString, tili1.ToString,

@@ -88,7 +88,7 @@ Partial Public Class Facturacion
         If Plt_Opciones(8) = 1 Then ev.Graphics.DrawString(Ntipodoc + NumeroDoc, fnd, Brushes.Black, Plt_Opciones(23), Cory, stringFormat)
 
         Cory += Inteli + 5
-        fnd = New Font("Arial", Val(Plt_Opciones(47)), FontStyle.Regular)
+        fnd = New Font("Arial", CInt(Val(Plt_Opciones(47))), FontStyle.Regular)
         ev.Graphics.DrawString("Fecha: " + FechaEmite1.ToString(), fnd, Brushes.Black, Plt_Opciones(23), Cory, stringFormat)
         Cory += Inteli
 
@@ -105,48 +105,48 @@ Partial Public Class Facturacion
         End If
 
         Cory += Inteli
-        fnd = New Font("Arial", Val(Plt_Opciones(47)), FontStyle.Regular)
+        fnd = New Font("Arial", CInt(Val(Plt_Opciones(47))), FontStyle.Regular)
         ev.Graphics.DrawString(ClienteSTR.ToString(), fnd, Brushes.Black, Plt_Opciones(22) + 80, Cory, stringFormat)
-        fnd = New Font("Arial", Val(Plt_Opciones(47)), FontStyle.Bold)
+        fnd = New Font("Arial", CInt(Val(Plt_Opciones(47))), FontStyle.Bold)
         ev.Graphics.DrawString(clinti1.ToString(), fnd, Brushes.Black, Plt_Opciones(22) + 85, Cory)
 
         Cory += Inteli
-        fnd = New Font("Arial", Val(Plt_Opciones(47)), FontStyle.Regular)
+        fnd = New Font("Arial", CInt(Val(Plt_Opciones(47))), FontStyle.Regular)
         ev.Graphics.DrawString(idpais.ToString() + ":", fnd, Brushes.Black, Plt_Opciones(22) + 80, Cory, stringFormat)
-        fnd = New Font("Arial", Val(Plt_Opciones(47)), FontStyle.Bold)
+        fnd = New Font("Arial", CInt(Val(Plt_Opciones(47))), FontStyle.Bold)
         ev.Graphics.DrawString(cii1.ToString(), fnd, Brushes.Black, Plt_Opciones(22) + 85, Cory)
         ' In VB, comparing a string with Nothing treats Nothing as an empty string, so an empty
         ' phone skips this block.
         If tili1.ToString() <> Nothing Then
-            ev.Graphics.DrawString("Telefono:", New Font("Arial", Val(Plt_Opciones(47)), FontStyle.Regular), Brushes.Black, Plt_Opciones(22) + 250, Cory)
-            ev.Graphics.DrawString(tili1.ToString(), New Font("Arial", Val(Plt_Opciones(47)), FontStyle.Bold), Brushes.Black, Plt_Opciones(22) + 330, Cory)
+            ev.Graphics.DrawString("Telefono:", New Font("Arial", CInt(Val(Plt_Opciones(47))), FontStyle.Regular), Brushes.Black, Plt_Opciones(22) + 250, Cory)
+            ev.Graphics.DrawString(tili1.ToString(), New Font("Arial", CInt(Val(Plt_Opciones(47))), FontStyle.Bold), Brushes.Black, Plt_Opciones(22) + 330, Cory)
 
         End If
 
         Cory += Inteli
-        ev.Graphics.DrawString("Dirección:", New Font("Arial", Val(Plt_Opciones(47)), FontStyle.Regular), Brushes.Black, Plt_Opciones(22) + 80, Cory, stringFormat)
+        ev.Graphics.DrawString("Dirección:", New Font("Arial", CInt(Val(Plt_Opciones(47))), FontStyle.Regular), Brushes.Black, Plt_Opciones(22) + 80, Cory, stringFormat)
         ' The address wraps within the width between the value column and Plt_Opciones(23).
         Dim coord As Rectangle = New Rectangle(Plt_Opciones(22) + 90, Cory, Val(Plt_Opciones(23)) - Val(Plt_Opciones(22) + 90), Val(Plt_Opciones(47)) * 2)
-        ev.Graphics.DrawString(diri1.ToString(), New Font("Arial", Val(Plt_Opciones(47))), Brushes.Black, coord, alltext)
+        ev.Graphics.DrawString(diri1.ToString(), New Font("Arial", CInt(Val(Plt_Opciones(47)))), Brushes.Black, coord, alltext)
 
         Cory += Inteli
         ' On grouped invoices the student and grade lines are replaced by two notes. Each item row
         ' then carries its student ID and names.
         If OGrupo1 = False Then
-            ev.Graphics.DrawString("Alumno:", New Font("Arial", Val(Plt_Opciones(47)), FontStyle.Regular), Brushes.Black, Plt_Opciones(22) + 80, Cory, stringFormat)
+            ev.Graphics.DrawString("Alumno:", New Font("Arial", CInt(Val(Plt_Opciones(47))), FontStyle.Regular), Brushes.Black, Plt_Opciones(22) + 80, Cory, stringFormat)
             ' Student name and grade are cut to 150 characters.
-            ev.Graphics.DrawString(Microsoft.VisualBasic.Left(Alumno1.ToString(), 150), New Font("Arial", Val(Plt_Opciones(47)), FontStyle.Bold), Brushes.Black, Plt_Opciones(22) + 90, Cory)
+            ev.Graphics.DrawString(Microsoft.VisualBasic.Left(Alumno1.ToString(), 150), New Font("Arial", CInt(Val(Plt_Opciones(47))), FontStyle.Bold), Brushes.Black, Plt_Opciones(22) + 90, Cory)
 
             Cory += Inteli
 
-            ev.Graphics.DrawString("Grado / Sección:", New Font("Arial", Val(Plt_Opciones(47)), FontStyle.Regular), Brushes.Black, Plt_Opciones(22) + 80, Cory, stringFormat)
-            ev.Graphics.DrawString(Microsoft.VisualBasic.Left(GradoSecc1.ToString(), 150), New Font("Arial", Val(Plt_Opciones(47)), FontStyle.Bold), Brushes.Black, Plt_Opciones(22) + 90, Cory)
+            ev.Graphics.DrawString("Grado / Sección:", New Font("Arial", CInt(Val(Plt_Opciones(47))), FontStyle.Regular), Brushes.Black, Plt_Opciones(22) + 80, Cory, stringFormat)
+            ev.Graphics.DrawString(Microsoft.VisualBasic.Left(GradoSecc1.ToString(), 150), New Font("Arial", CInt(Val(Plt_Opciones(47))), FontStyle.Bold), Brushes.Black, Plt_Opciones(22) + 90, Cory)
         Else
-            ev.Graphics.DrawString("OBSERVACION:", New Font("Arial", Val(Plt_Opciones(47)), FontStyle.Regular), Brushes.Black, Plt_Opciones(22) + 80, Cory, stringFormat)
-            ev.Graphics.DrawString("Varios alumnos agrupados en Factura. ", New Font("Arial", Val(Plt_Opciones(47)), FontStyle.Regular), Brushes.Black, Plt_Opciones(22) + 90, Cory)
+            ev.Graphics.DrawString("OBSERVACION:", New Font("Arial", CInt(Val(Plt_Opciones(47))), FontStyle.Regular), Brushes.Black, Plt_Opciones(22) + 80, Cory, stringFormat)
+            ev.Graphics.DrawString("Varios alumnos agrupados en Factura. ", New Font("Arial", CInt(Val(Plt_Opciones(47))), FontStyle.Regular), Brushes.Black, Plt_Opciones(22) + 90, Cory)
             Cory += Inteli
-            ev.Graphics.DrawString("OBSERVACION:", New Font("Arial", Val(Plt_Opciones(47)), FontStyle.Regular), Brushes.Black, Plt_Opciones(22) + 80, Cory, stringFormat)
-            ev.Graphics.DrawString("ID de alumno especificado al lado del detalle ", New Font("Arial", Val(Plt_Opciones(47)), FontStyle.Regular), Brushes.Black, Plt_Opciones(22) + 90, Cory)
+            ev.Graphics.DrawString("OBSERVACION:", New Font("Arial", CInt(Val(Plt_Opciones(47))), FontStyle.Regular), Brushes.Black, Plt_Opciones(22) + 80, Cory, stringFormat)
+            ev.Graphics.DrawString("ID de alumno especificado al lado del detalle ", New Font("Arial", CInt(Val(Plt_Opciones(47))), FontStyle.Regular), Brushes.Black, Plt_Opciones(22) + 90, Cory)
 
         End If
         ' The gap before the item table is one font size plus Plt_Opciones(18) blank header rows.
@@ -154,18 +154,18 @@ Partial Public Class Facturacion
         Cory += Inteli * Plt_Opciones(18)
         ' Column headings print only when Plt_Opciones(69) is 0. Item rows print either way.
         If Plt_Opciones(69) = 0 Then
-            ev.Graphics.DrawString("Cantidad", New Font("Arial", Val(Plt_Opciones(48)), FontStyle.Bold), Brushes.Black, Plt_Opciones(33), Cory, stringFormat)
-            If Plantillado.chk2.CheckState = CheckState.Checked Then ev.Graphics.DrawString("Código", New Font("Arial", Val(Plt_Opciones(48)), FontStyle.Bold), Brushes.Black, Plt_Opciones(34), Cory)
-            ev.Graphics.DrawString("Descripción", New Font("Arial", Val(Plt_Opciones(48)), FontStyle.Bold), Brushes.Black, Plt_Opciones(35), Cory)
+            ev.Graphics.DrawString("Cantidad", New Font("Arial", CInt(Val(Plt_Opciones(48))), FontStyle.Bold), Brushes.Black, Plt_Opciones(33), Cory, stringFormat)
+            If Plantillado.chk2.CheckState = CheckState.Checked Then ev.Graphics.DrawString("Código", New Font("Arial", CInt(Val(Plt_Opciones(48))), FontStyle.Bold), Brushes.Black, Plt_Opciones(34), Cory)
+            ev.Graphics.DrawString("Descripción", New Font("Arial", CInt(Val(Plt_Opciones(48))), FontStyle.Bold), Brushes.Black, Plt_Opciones(35), Cory)
             If Plt_Opciones(29) = 1 Then
-                ev.Graphics.DrawString("Garantía", New Font("Arial", Val(Plt_Opciones(48)), FontStyle.Bold), Brushes.Black, Plt_Opciones(36), Cory)
+                ev.Graphics.DrawString("Garantía", New Font("Arial", CInt(Val(Plt_Opciones(48))), FontStyle.Bold), Brushes.Black, Plt_Opciones(36), Cory)
             End If
-            ev.Graphics.DrawString("Precio " + MonedaSe.ToString(), New Font("Arial", Val(Plt_Opciones(48)), FontStyle.Bold), Brushes.Black, Plt_Opciones(37), Cory, stringFormat)
-            ev.Graphics.DrawString("Sub Total " + MonedaSe.ToString(), New Font("Arial", Val(Plt_Opciones(48)), FontStyle.Bold), Brushes.Black, Plt_Opciones(38), Cory, stringFormat)
+            ev.Graphics.DrawString("Precio " + MonedaSe.ToString(), New Font("Arial", CInt(Val(Plt_Opciones(48))), FontStyle.Bold), Brushes.Black, Plt_Opciones(37), Cory, stringFormat)
+            ev.Graphics.DrawString("Sub Total " + MonedaSe.ToString(), New Font("Arial", CInt(Val(Plt_Opciones(48))), FontStyle.Bold), Brushes.Black, Plt_Opciones(38), Cory, stringFormat)
             If Plt_Opciones(50) = 1 Then
-                ev.Graphics.DrawString("Dcto", New Font("Arial", Val(Plt_Opciones(48)), FontStyle.Bold), Brushes.Black, Plt_Opciones(51) + 0, Cory)
+                ev.Graphics.DrawString("Dcto", New Font("Arial", CInt(Val(Plt_Opciones(48))), FontStyle.Bold), Brushes.Black, Plt_Opciones(51) + 0, Cory)
             End If
-            If Plt_Opciones(32) = 1 Then ev.Graphics.DrawString(IVApais.ToString, New Font("Arial", Val(Plt_Opciones(48)), FontStyle.Bold), Brushes.Black, Plt_Opciones(39), Cory, stringFormat)
+            If Plt_Opciones(32) = 1 Then ev.Graphics.DrawString(IVApais.ToString, New Font("Arial", CInt(Val(Plt_Opciones(48))), FontStyle.Bold), Brushes.Black, Plt_Opciones(39), Cory, stringFormat)
             Cory += Inteli1
         End If
 
@@ -184,10 +184,10 @@ Partial Public Class Facturacion
                     Larde = "  " & Objtt(6, ItemsImpresos).Value
                 End If
 
-                ev.Graphics.DrawString(Objtt(0, ItemsImpresos).Value & Larde, New Font("Arial", Val(Plt_Opciones(48)), FontStyle.Regular), Brushes.Black, Plt_Opciones(33), Cory, stringFormat)
+                ev.Graphics.DrawString(Objtt(0, ItemsImpresos).Value & Larde, New Font("Arial", CInt(Val(Plt_Opciones(48))), FontStyle.Regular), Brushes.Black, Plt_Opciones(33), Cory, stringFormat)
 
             End If
-            If Plantillado.chk2.CheckState = CheckState.Checked Then ev.Graphics.DrawString(Microsoft.VisualBasic.Left(Objtt(1, ItemsImpresos).Value, Plt_Opciones(34)), New Font("Arial", Val(Plt_Opciones(48)), FontStyle.Regular), Brushes.Black, Plt_Opciones(34), Cory)
+            If Plantillado.chk2.CheckState = CheckState.Checked Then ev.Graphics.DrawString(Microsoft.VisualBasic.Left(Objtt(1, ItemsImpresos).Value, Plt_Opciones(34)), New Font("Arial", CInt(Val(Plt_Opciones(48))), FontStyle.Regular), Brushes.Black, Plt_Opciones(34), Cory)
 
             Dim Cade As String = Objtt(2, ItemsImpresos).Value
 
@@ -196,7 +196,7 @@ Partial Public Class Facturacion
                 alumID = " ID (" & Objtt(14, ItemsImpresos).Value & ") " & Objtt(16, ItemsImpresos).Value & " " & Objtt(17, ItemsImpresos).Value
             End If
 
-            ev.Graphics.DrawString(Microsoft.VisualBasic.Left(Cade & alumID, Plt_Opciones(42)), New Font("Arial", Val(Plt_Opciones(48)), FontStyle.Regular), Brushes.Black, Plt_Opciones(35), Cory)
+            ev.Graphics.DrawString(Microsoft.VisualBasic.Left(Cade & alumID, Plt_Opciones(42)), New Font("Arial", CInt(Val(Plt_Opciones(48))), FontStyle.Regular), Brushes.Black, Plt_Opciones(35), Cory)
 
             ' Only the plain description length decides wrapping; the appended student ID does not
             ' count. The extra ItemsActuales step makes the second line use a page row. Only one
@@ -205,11 +205,11 @@ Partial Public Class Facturacion
             If Len(Objtt(2, ItemsImpresos).Value) > Plt_Opciones(42) Then
                 ItemsActuales += 1
                 Cory += Inteli1
-                ev.Graphics.DrawString(Mid(Cade, Plt_Opciones(42) + 1, Plt_Opciones(42)), New Font("Arial", Val(Plt_Opciones(48)), FontStyle.Regular), Brushes.Black, Plt_Opciones(35), Cory)
+                ev.Graphics.DrawString(Mid(Cade, Plt_Opciones(42) + 1, Plt_Opciones(42)), New Font("Arial", CInt(Val(Plt_Opciones(48))), FontStyle.Regular), Brushes.Black, Plt_Opciones(35), Cory)
             End If
             If Objtt(0, ItemsImpresos).Value > 0 Then
-                ev.Graphics.DrawString(Format(LTmonedaCH(LocalVmoneda1, Objtt(3, ItemsImpresos).Value, MonedaSe.ToString), "#,##0.00"), New Font("Arial", Val(Plt_Opciones(48)), FontStyle.Regular), Brushes.Black, Plt_Opciones(37), Cory, stringFormat)
-                ev.Graphics.DrawString(Format(LTmonedaCH(LocalVmoneda1, Objtt(4, ItemsImpresos).Value, MonedaSe.ToString), "#,##0.00"), New Font("Arial", Val(Plt_Opciones(48)), FontStyle.Regular), Brushes.Black, Plt_Opciones(38), Cory, stringFormat)
+                ev.Graphics.DrawString(Format(LTmonedaCH(LocalVmoneda1, Objtt(3, ItemsImpresos).Value, MonedaSe.ToString), "#,##0.00"), New Font("Arial", CInt(Val(Plt_Opciones(48))), FontStyle.Regular), Brushes.Black, Plt_Opciones(37), Cory, stringFormat)
+                ev.Graphics.DrawString(Format(LTmonedaCH(LocalVmoneda1, Objtt(4, ItemsImpresos).Value, MonedaSe.ToString), "#,##0.00"), New Font("Arial", CInt(Val(Plt_Opciones(48))), FontStyle.Regular), Brushes.Black, Plt_Opciones(38), Cory, stringFormat)
 
             End If
 
@@ -219,13 +219,13 @@ Partial Public Class Facturacion
                     ' Only the codes IVA1 to IVA3 show a rate. Any other tax code on a priced row
                     ' prints "(E)".
                     If Objtt(5, ItemsImpresos).Value = "IVA1" Then
-                        ev.Graphics.DrawString(Iva1, New Font("Arial", Val(Plt_Opciones(48)), FontStyle.Regular), Brushes.Black, Plt_Opciones(39), Cory, stringFormat)
+                        ev.Graphics.DrawString(Iva1, New Font("Arial", CInt(Val(Plt_Opciones(48))), FontStyle.Regular), Brushes.Black, Plt_Opciones(39), Cory, stringFormat)
                     ElseIf Objtt(5, ItemsImpresos).Value = "IVA2" Then
-                        ev.Graphics.DrawString(Iva2, New Font("Arial", Val(Plt_Opciones(48)), FontStyle.Regular), Brushes.Black, Plt_Opciones(39), Cory, stringFormat)
+                        ev.Graphics.DrawString(Iva2, New Font("Arial", CInt(Val(Plt_Opciones(48))), FontStyle.Regular), Brushes.Black, Plt_Opciones(39), Cory, stringFormat)
                     ElseIf Objtt(5, ItemsImpresos).Value = "IVA3" Then
-                        ev.Graphics.DrawString(Iva3, New Font("Arial", Val(Plt_Opciones(48)), FontStyle.Regular), Brushes.Black, Plt_Opciones(39), Cory, stringFormat)
+                        ev.Graphics.DrawString(Iva3, New Font("Arial", CInt(Val(Plt_Opciones(48))), FontStyle.Regular), Brushes.Black, Plt_Opciones(39), Cory, stringFormat)
                     Else
-                        ev.Graphics.DrawString("(E)", New Font("Arial", Val(Plt_Opciones(48)), FontStyle.Regular), Brushes.Black, Plt_Opciones(39), Cory, stringFormat)
+                        ev.Graphics.DrawString("(E)", New Font("Arial", CInt(Val(Plt_Opciones(48))), FontStyle.Regular), Brushes.Black, Plt_Opciones(39), Cory, stringFormat)
                     End If
 
                 End If

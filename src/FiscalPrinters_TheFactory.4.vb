@@ -164,7 +164,7 @@ Partial Public Class FiscalPrinters_TheFactory
 
             Dim se_item, Importe As Double
 
-            For x = 0 To GV.Rows.Count - 1
+            For x As Integer = 0 To GV.Rows.Count - 1
                 Dim vls_iva As String
                 Dim igv As Double
                 ' Column 5 holds the tax name. Index 0 and any unknown name print as exempt, and

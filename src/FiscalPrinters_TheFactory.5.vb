@@ -188,7 +188,7 @@ Partial Public Class FiscalPrinters_TheFactory
                     Loop Until t Or j = 15
 
 
-                    If j = 3 And t = False Then
+                    If j = 15 And t = False Then
                         TotalWorkBs = tot_Lin
                         BIO_GetReadStatus()
                         BIO_CancelTR()
@@ -416,7 +416,7 @@ Partial Public Class FiscalPrinters_TheFactory
                         j = j + 1
                     Loop Until t Or j = 15
 
-                    If j = 3 And t = False Then
+                    If j = 15 And t = False Then
                         TotalWorkBs = tot_Lin
                         BIO_GetReadStatus()
                         BIO_CancelTR()

@@ -154,7 +154,7 @@ Partial Public Class FiscalPrinters_TheFactory
                         IRec += 1
                     Loop Until bw = True Or IRec = 15
 
-                    If IRec = 3 And bw = False Then
+                    If IRec = 15 And bw = False Then
                         TotalWorkBs = montoItem
                         Call BIO_GetReadStatus()
                         Call BIO_CancelTR()
@@ -349,7 +349,7 @@ Partial Public Class FiscalPrinters_TheFactory
                         IRec += 1
                     Loop Until bw = True Or IRec = 15
 
-                    If IRec = 3 And bw = False Then
+                    If IRec = 15 And bw = False Then
                         TotalWorkBs = montoItem
                         Call BIO_GetReadStatus()
                         Call BIO_CancelTR()

@@ -189,7 +189,7 @@ Partial Public Class FiscalPrinters_TheFactory
                         vez = vez + 1
                     Loop Until Respuesta = True Or vez = 15
 
-                    If vez = 3 And Respuesta = False Then
+                    If vez = 15 And Respuesta = False Then
                         TotalWorkBs = TotalLinea
                         BIO_GetReadStatus()
                         BIO_CancelTR()
@@ -422,7 +422,7 @@ Partial Public Class FiscalPrinters_TheFactory
                         vez = vez + 1
                     Loop Until Respuesta = True Or vez = 15
 
-                    If vez = 3 And Respuesta = False Then
+                    If vez = 15 And Respuesta = False Then
                         TotalWorkBs = TotalLinea
                         BIO_GetReadStatus()
                         BIO_CancelTR()

@@ -160,7 +160,7 @@ Partial Public Class FiscalPrinters_TheFactory
                         System.Threading.Thread.Sleep(60)
                         qq += 1
                     Loop Until (u = True Or qq = 15)
-                    If qq = 3 And u = False Then
+                    If qq = 15 And u = False Then
                         TotalWorkBs = iprec2
                         BIO_GetReadStatus()
                         BIO_CancelTR()
@@ -369,7 +369,7 @@ Partial Public Class FiscalPrinters_TheFactory
                         System.Threading.Thread.Sleep(60)
                         qq += 1
                     Loop Until (u = True Or qq = 15)
-                    If qq = 3 And u = False Then
+                    If qq = 15 And u = False Then
                         TotalWorkBs = iprec2
                         BIO_GetReadStatus()
                         BIO_CancelTR()

@@ -153,7 +153,7 @@ Partial Public Class FiscalPrinters_TheFactory
                         Threading.Thread.Sleep(60)
                         contt += 1
                     Loop Until marca Or contt = 15
-                    If contt = 3 And Not marca Then
+                    If contt = 15 And Not marca Then
                         TotalWorkBs = montoimpU
                         BIO_GetReadStatus()
                         BIO_CancelTR()
@@ -368,7 +368,7 @@ Partial Public Class FiscalPrinters_TheFactory
                         Threading.Thread.Sleep(60)
                         contt += 1
                     Loop Until marca Or contt = 15
-                    If contt = 3 And Not marca Then
+                    If contt = 15 And Not marca Then
                         TotalWorkBs = montoimpU
                         BIO_GetReadStatus()
                         BIO_CancelTR()

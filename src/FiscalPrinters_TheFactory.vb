@@ -515,7 +515,7 @@ Partial Public Class FiscalPrinters_TheFactory
             ' A second line is sent only for messages over 40 characters. Its result does not
             ' change the returned True.
             If elMensajel.Length > 40 Then
-                str = SendCmdToLast("PH93" + Mid(MensajeEnFacturayNotas.ToString, 41, 40), 50)
+                str = SendCmdToLast("PH93" + Mid(elMensajel, 41, 40), 50)
             End If
             BIO_Closeport()
             Return True

@@ -191,10 +191,10 @@ Partial Public Class FiscalPrinters_TorroBex
                         End If
                         '***Fin de Impuesto por linea
                         micant = Obj.Item(3, c).Value
-                        ' Column 3 is reduced by prRec percent before sending: 100 with prRec 10
-                        ' goes out as 90.
+                        ' Column 3 is raised by the prRec percent surcharge before sending: 100
+                        ' with prRec 10 goes out as 110.
                         Dim rrec As Double = micant * prRec / 100
-                        micant = micant - rrec
+                        micant = micant + rrec
                         Dim mopc2 As String = ""
                         If Ogrupo Then
                             mopc2 = " ID (" & Obj.Item(14, c).Value & ") " & Obj.Item(16, c).Value & " " & Obj.Item(17, c).Value
@@ -324,8 +324,7 @@ Partial Public Class FiscalPrinters_TorroBex
                         RIG_LineaEXFiscal(Left(ColetillaTasaCambioFiscal(MontoApagar, 0), 40))
                     End If
 
-                    ' Success of the total close is judged from PFNerror, not from a return value.
-                    RIG_CierreTotal()
+                    If Not RIG_CierreTotal() Then PFNerror = True
                     If Not PFNerror Then
                         ' The serial sheet is printed only after a successful close and only when
                         ' the buffer holds more than one character.
@@ -399,7 +398,7 @@ Partial Public Class FiscalPrinters_TorroBex
                         '***Fin de Impuesto por linea
                         micant = Obj.Item(3, c).Value
                         Dim rrec As Double = micant * prRec / 100
-                        micant = micant - rrec
+                        micant = micant + rrec
 
                         Dim midesc As String = Obj.Item(2, c).Value
                         If Fis1 = True Then
@@ -472,7 +471,7 @@ Partial Public Class FiscalPrinters_TorroBex
 
                     If Not IsContribuyente Then Call RIG_LineaEXFiscal(ElTipo_Contribuyente(MyContribuyentE, MyCodeCountry))
 
-                    RIG_CierreTotal()
+                    If Not RIG_CierreTotal() Then PFNerror = True
                     If Not PFNerror Then
                         ' A missing number is asked from the user, cut to 20 characters and also
                         ' stored in NControlft. If nothing is entered, neither value changes and

@@ -394,8 +394,8 @@ Public Class InscribirCurso
             PFNerror = False
             Dim nfct As New Fiscales
 
-            nfct.Get_FuncionesPF(ImpFact, 0)
-            If nfct.Get_fechayhoraPF(ImpFact) = False Then
+            nfct.Get_FuncionesPF(ImpFact.ToString, 0)
+            If nfct.Get_fechayhoraPF(ImpFact.ToString) = False Then
                 MsgBox("¡No coinciden las fecha de la impresora y del día actual!", MsgBoxStyle.Exclamation, "Datos incorrectos")
                 Exit Sub
             End If
@@ -653,8 +653,8 @@ Public Class InscribirCurso
             FileOpen(1, HH2, OpenMode.Output, OpenAccess.Default, OpenShare.Default)
 
             ' The line order here must match the indexes read in Local_inicia. It writes five
-            ' check states, then three more lines, then the three amounts and four blank lines,
-            ' fifteen in all.
+            ' check states, then three more lines, then the three amounts, the "Otro" description
+            ' (slot 11) and three blank lines, fifteen in all.
             PrintLine(1, "$" & chkcosto.CheckState)
             PrintLine(1, "$" & Me.chksegescolar.CheckState)
             PrintLine(1, "$" & Me.chkkit.CheckState)
@@ -667,7 +667,7 @@ Public Class InscribirCurso
             PrintLine(1, "$" & Me.TxtSeguro.Text)
             PrintLine(1, "$" & Me.TxtKit.Text)
             PrintLine(1, "$" & Me.txtotro.Text)
-            PrintLine(1, "$")
+            PrintLine(1, "$" & Me.txtdescribe.Text)
             PrintLine(1, "$")
             PrintLine(1, "$")
             PrintLine(1, "$")
@@ -689,13 +689,15 @@ Public Class InscribirCurso
                 Dim PagoCuota As New instituto()
                 Dim acuo As String = ""
                 Dim conten As Boolean = False
-                If PagoCuota.Set_Inscribe(lblidcl.Text, lblcursoid.Text, lblcurito.Text, 0, CDbl(TxtCostoIns.Text), date1.Text, Val(lblcuotastotal.Text), 0, 0, 0, 0, Pago.lblpgo.Text, CDbl(lbltotal.Text), 0, 0, 0) = False Then
-
-                    If chkcuota.Checked Then
-                        If PagoCuota.Set_PagoPlan(lblidcl.Text, lblcursoid.Text, 1, CDbl(My_Formati(PriceInDifMoneyDownS(CDbl(TxtCuota.Text), DevMonedaValorcambioInternaDBL(DevMonedaSTR(MonedaProcesos))), DecTot, 0)), Main.LblFecaja.Text, Pago.lblpgo.Text) = True Then acuo = vbCrLf & "¡Cuota # 1 de " & Me.lblcuotastotal.Text & " Pagada!"
-
-                    End If
+                ' The regime chosen here ("Regimen" = the special instalment price) is stored in oregimen.
+                If PagoCuota.Set_Inscribe(lblidcl.Text, lblcursoid.Text, lblcurito.Text, 0, CDbl(TxtCostoIns.Text), date1.Text, Val(lblcuotastotal.Text), 0, 0, 0, 0, Pago.lblpgo.Text, CDbl(lbltotal.Text), 0, 0, 0, If(cmbregimen.Text = "Regimen", 1, 0)) = False Then
                     Return False
+                End If
+
+                ' Instalment 1 was invoiced with the enrolment (line "PL1"), so it is recorded once the
+                ' enrolment exists.
+                If chkcuota.Checked Then
+                    If PagoCuota.Set_PagoPlan(lblidcl.Text, lblcursoid.Text, 1, CDbl(My_Formati(PriceInDifMoneyDownS(CDbl(TxtCuota.Text), DevMonedaValorcambioInternaDBL(DevMonedaSTR(MonedaProcesos))), DecTot, 0)), Main.LblFecaja.Text, Pago.lblpgo.Text) = True Then acuo = vbCrLf & "¡Cuota # 1 de " & Me.lblcuotastotal.Text & " Pagada!"
 
                 End If
 

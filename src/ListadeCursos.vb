@@ -155,7 +155,7 @@ Public Class ListadeCursos
         If ControlPagoCursos.FindPlanCurso(lblidcl.Text, lblcodigocurso.Text, 0, False) = True Then
             Me.Close()
             Me.Dispose()
-            ControlPagosPerid.MdiParent = Main
+            ControlPagoCursos.MdiParent = Main
             ControlPagoCursos.Show()
         End If
     End Sub

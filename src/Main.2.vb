@@ -65,7 +65,7 @@ Partial Public Class Main
         ' A path ending in "\MySQL\" (7 characters) gets the version folder appended. The backup
         ' check joins "mysqldump.exe" directly to this path, so it must end in a backslash.
         If Strings.Right(RutaMysqlS.ToString, 7) = "\MySQL\" Then
-            RutaMysqlS.Append(ApropiateMysqlVersions(RutaMysqlS.ToString))
+            RutaMysqlS.Append(Mid(ApropiateMysqlVersions(RutaMysqlS.ToString), RutaMysqlS.Length + 1))
         End If
 
         ' The splash stays visible until the database state and colors are loaded.
@@ -219,9 +219,9 @@ Partial Public Class Main
         lblhora.Text = Format(TimeOfDay, "hh:mm tt")
         Lblfecat.Text = Today.Date
         actuakli += 1
-        ' The refresh is attempted on the ninth tick only, and the counter is reset only when one
-        ' of the listed times matches.
-        If actuakli = 9 Then
+        ' From the ninth tick on, each tick checks the listed times; a match refreshes and starts
+        ' the count again, so one listed minute refreshes once.
+        If actuakli >= 9 Then
             ' Only the first five characters ("hh:mm") are compared, and the clock is 12-hour, so
             ' "01:01" matches both 1:01 AM and 1:01 PM.
             If Strings.Left(lblhora.Text, 5) = "09:27" Or

@@ -184,7 +184,7 @@ Partial Public Class Main
     End Sub
 
     Private Sub CToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles CToolStripMenuItem.Click
-        Seguro(20, "Cuentas por cobrar a clientes")
+        Seguro(75, "Cuentas por cobrar a clientes")
         If HRespA = False Then Exit Sub
         Cuenta.PreparaEntornodeCuentas(0, 0, "", 0, 0)
         Cuenta.MdiParent = Me
@@ -192,7 +192,7 @@ Partial Public Class Main
     End Sub
 
     Private Sub PorPagarToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles PorPagarToolStripMenuItem.Click
-        Seguro(20, "Cuentas por Pagar a clientes")
+        Seguro(75, "Cuentas por Pagar a clientes")
         If HRespA = False Then Exit Sub
         Cuenta.PreparaEntornodeCuentas(1, 0, "", 0, 0)
         Cuenta.MdiParent = Me

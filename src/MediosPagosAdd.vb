@@ -140,7 +140,11 @@ Public Class MediosPagosAdd
             whereplc = " where mpemiteorecibe<>1"
         End If
         If IsAutoPagoDone Then
-            whereplc &= " and mautopago=true"
+            If whereplc = "" Then
+                whereplc = " where mautopago=true"
+            Else
+                whereplc &= " and mautopago=true"
+            End If
         End If
         MyCommand.CommandText = "select * from fmediospagos" & whereplc & " order by mpposicion asc"
         MyAdapter.SelectCommand = MyCommand

@@ -203,7 +203,7 @@ Partial Module ModMain
                                 If MyCodeCountry = 170 Then
                                     enviarlocal = True
                                 End If
-                                nrft = NCreditoGeneral
+                                nrft = NDebitogeneral
                                 Elresp = True
                                 modelodeimpresionDOCVar = LTipoFactuRemoto.ToString()
                             End If

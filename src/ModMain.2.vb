@@ -143,7 +143,7 @@ Partial Module ModMain
     ''' apply it after Left, so the escape characters do not count against the column width.
     ''' </summary>
     Private Function TextoSql(ByVal valor As String) As String
-        Return MySqlHelper.EscapeString(valor)
+        Return MySqlHelper.EscapeString(If(valor, ""))
     End Function
 
 
@@ -262,7 +262,7 @@ Partial Module ModMain
         ' The comparison is case-sensitive. Only a path ending exactly in "\MySQL\" (7 characters)
         ' gets the version folder appended. A path already pointing deeper is kept.
         If Strings.Right(RutaMysqlS.ToString(), 7) = "\MySQL\" Then
-            RutaMysqlS.Append(ApropiateMysqlVersions(RutaMysqlS.ToString()))
+            RutaMysqlS.Append(Mid(ApropiateMysqlVersions(RutaMysqlS.ToString()), RutaMysqlS.Length + 1))
         End If
         'Visualizar todos los menús TOP al 100%
         HideLMenus(False)

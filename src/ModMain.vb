@@ -372,6 +372,7 @@ Partial Module ModMain
             UserDordaBexRoot = Nusermain
             PassDordaBexRoot = NpassMain
         End If
+        UserD3xDRoot = UserDordaBexRoot : PassD3xDRoot = PassDordaBexRoot
     End Sub
 
     Friend Function A_pag(ByVal laIdenti As String, ByVal laperioda As String, ByVal CodigoMes As String, ByVal dedonde As Integer) As String

@@ -195,4 +195,122 @@ lopkSS:
         End If
     End Function
 
+    ''' <summary>
+    ''' Opens the shared CoN and creates MyCommand and MyAdapter bound to it. A CoN already open on
+    ''' the same database is reused, as ConectaLeVirtualStore does with CoNsus. No port: the
+    ''' server's default 3306.
+    ''' </summary>
+    Friend Function ConectaLe(ByVal cServer As String, ByVal cuser As String, ByVal cpassword As String, ByVal cDataBase As String) As Boolean
+        If CoN Is Nothing OrElse CoN.State <> ConnectionState.Open OrElse String.Compare(CoN.Database, cDataBase, True) <> 0 Then
+            Dim cadena As New MySqlConnectionStringBuilder
+            With cadena
+                .Server = cServer
+                .Database = cDataBase
+                .UserID = cuser
+                .Password = cpassword
+                If WhereIam Then .ConnectionTimeout = TimeOutMainSqlRemote
+            End With
+            CN_Close(CoN)
+            CoN = New MySqlConnection(cadena.ToString)
+            Try
+                CoN.Open()
+            Catch ex As Exception
+                CN_Close(CoN)
+                Return False
+            End Try
+        End If
+        MyCommand = New MySqlCommand
+        MyCommand.Connection = CoN
+        MyAdapter = New MySqlDataAdapter
+        Return True
+    End Function
+
+    Friend Sub CN_Close(ByVal cn As MySqlConnection)
+        Try
+            If cn IsNot Nothing AndAlso cn.State <> ConnectionState.Closed Then cn.Close()
+        Catch ex As Exception
+        End Try
+    End Sub
+
+    ''' <summary>
+    ''' Runs one statement on its own connection to the main database and returns True when it
+    ''' ran. modo is passed by the callers (0 or 1) and does not change the work done.
+    ''' </summary>
+    Friend Function CrearVarios(ByVal sqlsen As String, Optional ByVal modo As Integer = 0) As Boolean
+        Dim cadena As New MySqlConnectionStringBuilder
+        With cadena
+            .Server = Ser_localHost
+            .Database = DBGlobal
+            .UserID = UserD3xDRoot
+            .Password = PassD3xDRoot
+            If WhereIam Then .ConnectionTimeout = TimeOutMainSqlRemote
+        End With
+        Try
+            Using connection As New MySqlConnection(cadena.ToString)
+                connection.Open()
+                Dim command As New MySqlCommand(sqlsen, connection)
+                command.ExecuteNonQuery()
+                connection.Close()
+            End Using
+            Return True
+        Catch ex As Exception
+            Errores_locales("CrearVarios", ex.Message, Strings.Left(sqlsen, 200))
+            Return False
+        End Try
+    End Function
+
+    ''' <summary>
+    ''' Creates one table of the shipped schema (Database\Colegios.sql beside the program) in the
+    ''' main database. Returns 1 when the statement ran, 0 when the table is not in the schema or
+    ''' the statement failed.
+    ''' </summary>
+    Friend Function MakeTableDataBaseAll(ByVal nombretabla As String) As Integer
+        Dim crear As String = SchemaCreateTable(nombretabla)
+        If crear = "" Then Return 0
+        If CrearVarios(crear, 0) Then Return 1
+        Return 0
+    End Function
+
+    ''' <summary>
+    ''' The CREATE TABLE statement of one table of the shipped schema, "" when the file or the
+    ''' table is missing. Table names compare without case.
+    ''' </summary>
+    Friend Function SchemaCreateTable(ByVal nombretabla As String) As String
+        For Each bloque As String In SchemaCreateTables()
+            If String.Compare(SchemaTableName(bloque), Trim(nombretabla), True) = 0 Then Return bloque
+        Next
+        Return ""
+    End Function
+
+    ''' <summary>
+    ''' Every CREATE TABLE statement of the shipped schema, in file order.
+    ''' </summary>
+    Friend Function SchemaCreateTables() As List(Of String)
+        Dim lista As New List(Of String)
+        Dim archivo As String = RutaLocal.ToString & "Database\Colegios.sql"
+        If Not My.Computer.FileSystem.FileExists(archivo) Then Return lista
+        Dim bloque As New System.Text.StringBuilder
+        For Each linea As String In IO.File.ReadAllLines(archivo)
+            If bloque.Length > 0 OrElse linea.TrimStart.StartsWith("CREATE TABLE", StringComparison.OrdinalIgnoreCase) Then
+                bloque.AppendLine(linea)
+                If linea.TrimEnd.EndsWith(";") Then
+                    lista.Add(bloque.ToString.Trim)
+                    bloque.Length = 0
+                End If
+            End If
+        Next
+        Return lista
+    End Function
+
+    ''' <summary>
+    ''' Table name of a CREATE TABLE statement: the first name between backquotes.
+    ''' </summary>
+    Friend Function SchemaTableName(ByVal crear As String) As String
+        Dim a As Integer = crear.IndexOf("`")
+        If a < 0 Then Return ""
+        Dim b As Integer = crear.IndexOf("`", a + 1)
+        If b < 0 Then Return ""
+        Return crear.Substring(a + 1, b - a - 1)
+    End Function
+
 End Module

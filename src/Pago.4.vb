@@ -29,7 +29,7 @@ Partial Public Class Pago
                     Dim sref As String = MyData.Rows(I)("sref").ToString
                     Dim stipopago As Byte = MyData.Rows(I)("stipopago").ToString
                     Dim sdatepayme As String = FechaFormatedCustomFromYMD(MyData.Rows(I)("sdatepayme").ToString)
-                    Dim stime_reg As String = FechaFormatedCustomFromYMD(MyData.Rows(I)("stime_reg").ToString)
+                    Dim stime_reg As String = MyData.Rows(I)("stime_reg").ToString
                     Dim sdatepay As String = FechaFormatedCustomFromYMD(MyData.Rows(I)("sdatepay").ToString)
                     Dim scontar As Byte = Val(MyData.Rows(I)("scontar").ToString)
                     Dim sdebehaber As Boolean = MyData.Rows(I)("sdebehaber").ToString
@@ -185,7 +185,7 @@ Partial Public Class Pago
         ' A full payment blocks closing until the user confirms and passes the Seguro(42) check,
         ' because leaving here leaves the payment unlinked. PlugDoneExit is set only after that,
         ' so a later close skips the prompts.
-        If CDbl(LblPagado.Text) >= CDbl(LblFinal.Text) And PlugDoneExit = False Then
+        If CDbl(LblPagado.Text) >= CDbl(LblFinal.Text) And CDbl(LblPagado.Text) > 0 And PlugDoneExit = False Then
 
             MsgBox("Hey, No debería regresar a Ventas si ya recibió la totalidad del pago y esta listo para procesar,esto dejará el pago sin vinculación y se pudiese notar como un posible fraude!", MsgBoxStyle.Critical + MsgBoxStyle.OkOnly, "Salir luego de procesado el Pago")
             Dim ByeOnTotalTrue As Object = MsgBox("¿Desea de igual forma salir luego de haber realizado la totalidad del pago?", MsgBoxStyle.YesNo + MsgBoxStyle.Question, "Salir de Pagos de todos modos")

@@ -37,7 +37,7 @@ Partial Public Class Pago
                 DofMN = DevMonedaValorcambioDeCobroDBL(Monex1.ToString)
             End If
             Dim BF As New Facturacion
-            BF.FCTMake(1, ImpFact.ToString, tipoFact.ToString, lblpgo.Text, "", Db1, CDbl(lblSubTotal.Text), CDbl(LblFinal.Text), CDbl(lblTotalTerceros.Text), CDbl(lblprd.Text), CDbl(lbldesc1.Text), 0, 0, deContadoOaCRedito, LblNcliente.Text.ToUpper, TxtRif.Text.ToUpper, TxtDirv.Text.ToUpper, TxtTelV.Text.ToUpper, LblEmail.Text.ToLower, LblNombreTerceros.Text, LblRifTerceros.Text, DevContribuyeSTR(Val(LblContribuyente.Text)), DevJuridicoSTR(Val(LblJuridico.Text)), DevIdentificaSTR(Val(LblIdentifica.Text)), lblfechae.Text, lblfechavence.Text, "(" & LblIDalumno.Text & ") " & LBLNAME.Text, "", lblgrado.Text & " - " & lblseccion.Text, ElValorMontosDBL, ElValorPagoDetallesSTR, CDbl(LblPagado.Text), "", Val(LblPedidoE.Tag), ValorMontosDBL, ValorIvaDBL, ValorMontosFDBL, ValorIvaFDBL, Mone.ToString, DofMN, 0, 0, "", lGi, "", CDbl(lblcaligtf.Text), "", False)
+            BF.FCTMake(1, ImpFact.ToString, tipoFact.ToString, lblpgo.Text, "", Db1, CDbl(lblSubTotal.Text), CDbl(LblFinal.Text), CDbl(lblTotalTerceros.Text), CDbl(lblprd.Text), CDbl(lbldesc1.Text), 0, 0, deContadoOaCRedito, LblNcliente.Text.ToUpper, TxtRif.Text.ToUpper, TxtDirv.Text.ToUpper, TxtTelV.Text.ToUpper, LblEmail.Text.ToLower, LblNombreTerceros.Text, LblRifTerceros.Text, DevContribuyeSTR(Val(LblContribuyente.Text)), DevJuridicoSTR(Val(LblJuridico.Text)), DevIdentificaSTR(Val(LblIdentifica.Text)), lblfechae.Text, lblfechavence.Text, "(" & LblIDalumno.Text & ") " & LBLNAME.Text, "", lblgrado.Text & " - " & lblseccion.Text, ElValorMontosDBL, ElValorPagoDetallesSTR, CDbl(LblPagado.Text), "", Val(LblPedidoE.Tag), ValorMontosDBL, ValorIvaDBL, ValorMontosFDBL, ValorIvaFDBL, Mone.ToString, DofMN, 0, 0, "", lGi, "", CDbl(lblcaligtf.Text), "", True)
         End If
     End Sub
 
@@ -508,7 +508,7 @@ Partial Public Class Pago
     Friend Sub AdjudicarCredito(nifo As Short, siigtf As Byte)
         LblDaysCredit.Text = nifo
         ' Due date is the cashier date plus nifo days.
-        lblfechavence.Text = DateAdd(DateInterval.Day, nifo, eformatTime(Main.LblFecaja.Text))
+        lblfechavence.Text = DateAdd(DateInterval.Day, nifo, CDate(eformatTime(Main.LblFecaja.Text)))
         Dim LFinaL As Double = LblFinal.Text
 
         ' Forces IGTF on the credit line when any payment already carries it.

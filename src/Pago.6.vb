@@ -94,8 +94,8 @@ Partial Public Class Pago
             Exit Sub
         End If
         CerrarTeclado()
-        ' A client is required unless the billing target is 1.
-        If Val(lblidcl.Text) = 0 And Val(lblaquienfacturo.Text) <> 1 Then
+        ' Credit needs a client id, and the billing target must be 1 (Cliente).
+        If Val(lblidcl.Text) = 0 Or Val(lblaquienfacturo.Text) <> 1 Then
             MsgBox("¡Debe existir un cliente con un limite de credito asignado!", vbExclamation, "Clientes")
             Exit Sub
         End If
@@ -106,9 +106,11 @@ Partial Public Class Pago
     Private Sub TlAgruparfct_Click(sender As Object, e As EventArgs) Handles TlAgruparfct.Click
         If Val(LblFinal.Text) <= 0 Then
             MsgBox("¡No hay valores para agrupar!", vbExclamation + vbOKOnly, "Datos incompletos")
+            Exit Sub
         End If
         If Val(LblIDalumno.Text) = 0 Then
             MsgBox("¡No hay ningun alumno vinculado para realizar la factura agrupada!", vbExclamation + vbOKOnly, "Datos incompletos")
+            Exit Sub
         End If
         MsgBox("¡Al ejecutar esta opción no quedarán pagadas las mensualidades o Cuotas hasta que Facture el grupo completo!", vbInformation + vbOKOnly, "Factura Global")
         Dim Resp1 As Short = MsgBox("¿Desea guardar esta Factura para agrupar?", vbQuestion + vbYesNo, "Agrupar para Facturar")
@@ -218,7 +220,7 @@ Partial Public Class Pago
                 If Val(DbPagos.Rows(slrow).Cells(13).Value) > 0 Then
                     Dim avisocontabilidad = True
                     If DbPagos.Rows(slrow).Cells(14).Value Then avisocontabilidad = False
-                    Set_Bancos_FeedLine(Val(DbPagos.Rows(slrow).Cells(13).Value), avisocontabilidad, DbPagos.Rows(slrow).Cells(3).Value, DbPagos.Rows(slrow).Cells(17).Value, DbPagos.Rows(slrow).Cells(5).Value, "Anulación " & DbPagos.Rows(slrow).Cells(20).Value, True, Val(DbPagos.Rows(slrow).Cells(7).Value), "")
+                    Set_Bancos_FeedLine(Val(DbPagos.Rows(slrow).Cells(13).Value), avisocontabilidad, DbPagos.Rows(slrow).Cells(3).Value, DbPagos.Rows(slrow).Cells(17).Value, DbPagos.Rows(slrow).Cells(5).Value, "Anulación " & DbPagos.Rows(slrow).Cells(20).Value, True, Val(LblPedidoE.Tag), "")
                 End If
             Else
                 MsgBox("¡No se pudo eliminar el medio de pago seleccionado!", vbExclamation, "Error al eliminar el medio de pago")

@@ -352,9 +352,9 @@ Partial Public Class Pago
                     Me.TxtTelV.Text = MyData.Rows(0).Item("ctelefono").ToString
                     Me.LblEmail.Text = MyData.Rows(0).Item("ccorreo").ToString
 
-                    Me.LblJuridico.Text = Val(MyData.Rows(0).Item("ccontribuy").ToString)
+                    Me.LblJuridico.Text = Val(MyData.Rows(0).Item("cjuridic").ToString)
                     Me.LblIdentifica.Text = Val(MyData.Rows(0).Item("cidentifica").ToString)
-                    Me.LblContribuyente.Text = Val(MyData.Rows(0).Item("cjuridic").ToString)
+                    Me.LblContribuyente.Text = Val(MyData.Rows(0).Item("ccontribuy").ToString)
 
                 ElseIf donde = "Alumno" Then
                     Me.LblNcliente.Text = MyData.Rows(0).Item("anombre").ToString.ToUpper
@@ -471,7 +471,7 @@ Partial Public Class Pago
         FctTercerosAdd.ShowDialog()
     End Sub
     ''' <summary>
-    ''' Sets or clears third-party billing. It also rewrites column 27 of every line already in the
+    ''' Sets or clears third-party billing. It also rewrites column 21 of every line already in the
     ''' order so they follow the new setting.
     ''' </summary>
     Friend Sub ImplementarMarcasTerceros(ByVal isTerceros As Boolean _
@@ -498,9 +498,9 @@ Partial Public Class Pago
         Dim qy As Short
         For qy = 0 To Db1.Rows.Count - 1
             If isTerceros = True Then
-                Db1.Item(27, qy).Value = 1
+                Db1.Item(21, qy).Value = 1
             Else
-                Db1.Item(27, qy).Value = 0
+                Db1.Item(21, qy).Value = 0
             End If
         Next
 
@@ -508,7 +508,7 @@ Partial Public Class Pago
     End Sub
 
     Private Sub btncloseFctThirds_Click(sender As Object, e As EventArgs) Handles btncloseFctThirds.Click
-        ' Only the flag is reset here. Lines already in Db1 keep their column 27 value.
+        ' Only the flag is reset here. Lines already in Db1 keep their column 21 value.
         lblFacturacaTercerosPro.Text = 0
         Me.PnlTerceros.Visible = False
 

@@ -12,7 +12,7 @@ Public Class PartnerKey
         If txtUser.Text = "" Then
             Exit Sub
         End If
-        Dim paramonly As ParamOnlyD3xD = New ParamOnlyD3xD()
+        Dim paramonly As ParamOnlyDordaBex = New ParamOnlyDordaBex()
 
         ' The partner code is sent lower-cased; the password is sent exactly as typed.
         If paramonly.CheckValidatePartnerKey(txtUser.Text.ToLower(), txtpasword.Text) = True Then

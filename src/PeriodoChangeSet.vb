@@ -4,8 +4,8 @@ Public Class PeriodoChangeSet
         Dim nap_px As Integer
         ' Now_periodo is read as "start-end": the first four characters give the start year and
         ' the last four the end year, e.g. 2021-2022 gives 2021 and 2022.
-        Dim nap_inicioI As String = Left(Now_periodo.ToString, 4)
-        Dim nap_inicioa As String = Right(Now_periodo.ToString, 4)
+        Dim nap_inicioI As String = Strings.Left(Now_periodo.ToString, 4)
+        Dim nap_inicioa As String = Strings.Right(Now_periodo.ToString, 4)
         Dim nezizixiix As Integer = Val(nap_inicioI)
         Dim nezizixiixx As Integer = Val(nap_inicioa)
         Cmbperiodos.Items.Clear()

@@ -878,7 +878,7 @@ Public Class Reportes
             Lreports.Label1.Text = 32
             Lreports.Show()
             Return True
-        ElseIf key1 = 87 Then ' Informe de Descuentos Generales
+        ElseIf key1 = 103 Then ' Informe de Descuentos Generales
             Dim fecha1or = Format(fecha1.Day, "00") & "/" & Format(fecha1.Month, "00") & "/" & fecha1.Year
             Dim fecha2or = Format(fecha2.Day, "00") & "/" & Format(fecha2.Month, "00") & "/" & fecha2.Year
             If Not Aloma.Inf_ReporteDescuentosGral(fecha1or, fecha2or, 0) Then Return False
@@ -1454,7 +1454,7 @@ Public Class Reportes
 
             iongMayor += 1
             LvReportes.Items.Add("Reporte de Descuentos Generales", privi)
-            LvReportes.Items.Item(iongMayor).SubItems.Add(88)
+            LvReportes.Items.Item(iongMayor).SubItems.Add(103)
             LvReportes.Items.Item(iongMayor).SubItems.Add("Muestra un Reporte de todos los descuentos otorgados al total del documento")
             LvReportes.Items.Item(iongMayor).SubItems.Add("0")
             iongMayor += 1
@@ -1476,7 +1476,7 @@ Public Class Reportes
             LvReportes.Items.Item(iongMayor).SubItems.Add("0")
             iongMayor += 1
             LvReportes.Items.Add("Reporte de Descuentos Generales", privi)
-            LvReportes.Items.Item(iongMayor).SubItems.Add(88)
+            LvReportes.Items.Item(iongMayor).SubItems.Add(103)
             LvReportes.Items.Item(iongMayor).SubItems.Add("Muestra un Reporte de todos los descuentos otorgados al total del documento")
             LvReportes.Items.Item(iongMayor).SubItems.Add("0")
             iongMayor += 1
@@ -1511,7 +1511,7 @@ Public Class Reportes
             LvReportes.Items.Item(iongMayor).SubItems.Add("0")
             iongMayor += 1
             LvReportes.Items.Add("Reporte de Descuentos Generales", privi)
-            LvReportes.Items.Item(iongMayor).SubItems.Add(88)
+            LvReportes.Items.Item(iongMayor).SubItems.Add(103)
             LvReportes.Items.Item(iongMayor).SubItems.Add("Muestra un Reporte de todos los descuentos otorgados al total del documento")
             LvReportes.Items.Item(iongMayor).SubItems.Add("0")
             iongMayor += 1

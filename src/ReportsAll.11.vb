@@ -41,7 +41,7 @@ Partial Public Class ReportsAll
                 End If
             End If
             Dim idAula As Integer = CInt(Val(Lreports.Dbh.Item(6, i).Value))
-            If idgrado > 0 Then
+            If idAula > 0 Then
                 Dim dataA As String = GetAulaDatosbyID(idAula)
                 If dataA <> "" Then
                     Dim datanA() As String

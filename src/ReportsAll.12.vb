@@ -20,7 +20,7 @@ Partial Public Class ReportsAll
             If IsNumeric(Lreports.Dbh(8, I).Value) Then r = Lreports.Dbh(8, I).Value
             ' NCD rows always subtract from both totals, whatever sign they are stored with. For
             ' example, an NCD of 200 after a document of 1000 gives 800.
-            If Lreports.Dbh(5, I).Value = "NCD" Then
+            If Lreports.Dbh(2, I).Value = "NCD" Then
                 If s > 0 Then s = -s
                 If r > 0 Then r = -r
             End If

@@ -121,8 +121,8 @@ Partial Public Class ReportsAll
         Lreports.lbl21.Text = "Pago Movil " & Monex1.ToString
         Lreports.lbl22.Text = "Pago Movil " & Monex2.ToString
 
-        ' lblpN shows sum(N - 1) and sits beside caption lblN. Keep the two numbering schemes in
-        ' step if a bucket is added.
+        ' lblp1 to lblp19 show sum(N - 1) beside caption lblN. sum(19) ("No definido") has no
+        ' caption, so the Pago Movil labels lblp20 to lblp22 show sum(20) to sum(22).
         Lreports.lblp1.Text = My_Formati(sum(0), DecTot, 1)
         Lreports.lblp2.Text = My_Formati(sum(1), DecTot, 1)
         Lreports.lblp3.Text = My_Formati(sum(2), DecTot, 1)
@@ -142,9 +142,10 @@ Partial Public Class ReportsAll
         Lreports.lblp17.Text = My_Formati(sum(16), DecTot, 1)
         Lreports.lblp18.Text = My_Formati(sum(17), DecTot, 1)
         Lreports.lblp19.Text = My_Formati(sum(18), DecTot, 1)
-        Lreports.lblp20.Text = My_Formati(sum(19), DecTot, 1)
-        Lreports.lblp21.Text = My_Formati(sum(20), DecTot, 1)
-        Lreports.lblp22.Text = My_Formati(sum(21), DecTot, 1)
+        Lreports.lblp20.Text = My_Formati(sum(20), DecTot, 1)
+        Lreports.lblp21.Text = My_Formati(sum(21), DecTot, 1)
+        Lreports.lblp22.Text = My_Formati(sum(22), DecTot, 1)
+
     End Sub
 #End Region
 

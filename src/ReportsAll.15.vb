@@ -235,8 +235,8 @@ Partial Public Class ReportsAll
     End Sub
 
     ''' <summary>
-    ''' Sums client balance (column 5), amount paid (column 6) and debt (column 7) in the main
-    ''' currency, then shows each one converted into the secondary currencies.
+    ''' Sums client balance (column 5) and debt (column 6) in the main currency, then shows each
+    ''' one converted into the secondary currencies.
     ''' </summary>
     Private Sub SumaRepClientesAll()
         If Lreports.Dbh.RowCount = 0 Then Exit Sub
@@ -253,11 +253,7 @@ Partial Public Class ReportsAll
 
 
             If IsNumeric(Lreports.Dbh.Item(6, Num).Value) Then
-                SumArray(1) += Lreports.Dbh.Item(6, Num).Value
-            End If
-
-            If IsNumeric(Lreports.Dbh.Item(7, Num).Value) Then
-                SumArray(2) += Lreports.Dbh.Item(7, Num).Value
+                SumArray(2) += Lreports.Dbh.Item(6, Num).Value
             End If
 
         Next
@@ -266,9 +262,6 @@ Partial Public Class ReportsAll
         If Monex1.ToString <> "" Then Lreports.lbl2.Text = "Total Saldo a Favor " & Monex1.ToString
         If Monex2.ToString <> "" Then Lreports.lbl3.Text = "Total Saldo a Favor " & Monex2.ToString
 
-        Lreports.lbl4.Text = "Total Pagado " & Mone.ToString
-        If Monex1.ToString <> "" Then Lreports.lbl5.Text = "Total Pagado " & Monex1.ToString
-        If Monex2.ToString <> "" Then Lreports.lbl6.Text = "Total Pagado " & Monex2.ToString
 
         Lreports.lbl7.Text = "Total Deuda " & Mone.ToString
         If Monex1.ToString <> "" Then Lreports.lbl8.Text = "Total Deuda " & Monex1.ToString
@@ -280,9 +273,6 @@ Partial Public Class ReportsAll
         If Monex1.ToString <> "" Then Lreports.lblp2.Text = My_Formati(PriceInDifMoneyDownS(SumArray(0), DevMonedaValorcambioDeCobroDBL(Monex1.ToString)), DecTot, 1)
         If Monex2.ToString <> "" Then Lreports.lblp3.Text = My_Formati(PriceInDifMoneyDownS(SumArray(0), DevMonedaValorcambioDeCobroDBL(Monex2.ToString)), DecTot, 1)
 
-        Lreports.lblp4.Text = My_Formati(SumArray(1), DecTot, 1)
-        If Monex1.ToString <> "" Then Lreports.lblp5.Text = My_Formati(PriceInDifMoneyDownS(SumArray(1), DevMonedaValorcambioDeCobroDBL(Monex1.ToString)), DecTot, 1)
-        If Monex2.ToString <> "" Then Lreports.lblp6.Text = My_Formati(PriceInDifMoneyDownS(SumArray(1), DevMonedaValorcambioDeCobroDBL(Monex2.ToString)), DecTot, 1)
 
         Lreports.lblp7.Text = My_Formati(SumArray(2), DecTot, 1)
         If Monex1.ToString <> "" Then Lreports.lblp8.Text = My_Formati(PriceInDifMoneyDownS(SumArray(2), DevMonedaValorcambioDeCobroDBL(Monex1.ToString)), DecTot, 1)

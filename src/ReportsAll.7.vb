@@ -209,8 +209,9 @@ Partial Public Class ReportsAll
                 ' when intlo is not 1. Otherwise CDbl throws and the method returns False.
                 If intlo = 1 And CDbl(periodo(1)) = 2 Then
                     Lreports.Dbh.Rows.Add(periodo(0), periodo(2), periodo(3), (My_Formati(CDbl(periodo(4)), DecTot, 1)), (periodo(5)), (periodo(6)))
-                Else
+                ElseIf intlo <> 1 And CDbl(periodo(1)) <> 2 Then
                     Lreports.Dbh.Rows.Add(periodo(0), periodo(2), periodo(3), (My_Formati(CDbl(periodo(4)), DecTot, 1)), (periodo(5)), (periodo(6)))
+
                 End If
             Loop
             If Lreports.Dbh.RowCount > 0 Then

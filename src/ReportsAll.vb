@@ -250,13 +250,13 @@ Partial Public Class ReportsAll
             NcodeCliente = " and replace(replace(fclienterif,'-',''),'.','') = @rifcliente"
             MyCommand.Parameters.AddWithValue("@rifcliente", Trim(Replace(Replace(NIDCliente, "-", ""), ".", "")))
         End If
-        MyCommand.CommandText = "select fpedid, fdate, ftipo, fpdesc,fche,fameri from ventas where " & DateRank1 & NcodeCliente & " and fclienten<>'Anulado'" & " Order By fdate Desc;"
+        MyCommand.CommandText = "select fpedid, fdate, ftipo, fpdesc,fche,fameri,fclienten,fclienterif,fvende from ventas where " & DateRank1 & NcodeCliente & " and fclienten<>'Anulado'" & " Order By fdate Desc;"
         Try
             MyAdapter.SelectCommand = MyCommand
             MyAdapter.Fill(MyData)
             If MyData.Rows.Count > 0 Then
                 For i = 0 To MyData.Rows.Count - 1
-                    slectList1.Rows.Add(CDate(FechaFormatedCustomFromYMD(MyData.Rows(i).Item("fdate").ToString)), MyData.Rows(i).Item("ftipo").ToString, MyData.Rows(i).Item("fpedid").ToString, CDbl(Reemplazardecimales(MyData.Rows(i).Item("fpdesc").ToString)), CDbl(Reemplazardecimales(MyData.Rows(i).Item("fche").ToString)), CDbl(Reemplazardecimales(MyData.Rows(i).Item("fameri").ToString)))
+                    slectList1.Rows.Add(CDate(FechaFormatedCustomFromYMD(MyData.Rows(i).Item("fdate").ToString)), MyData.Rows(i).Item("ftipo").ToString, MyData.Rows(i).Item("fpedid").ToString, CDbl(Reemplazardecimales(MyData.Rows(i).Item("fpdesc").ToString)), CDbl(Reemplazardecimales(MyData.Rows(i).Item("fche").ToString)), CDbl(Reemplazardecimales(MyData.Rows(i).Item("fameri").ToString)), MyData.Rows(i).Item("fclienten").ToString, MyData.Rows(i).Item("fclienterif").ToString, MyData.Rows(i).Item("fvende").ToString)
                 Next
             End If
             CN_Close(CoN)
@@ -275,9 +275,9 @@ Partial Public Class ReportsAll
                 Dim GlobalDescuento As Double = slectList1.Item(3, i).Value
                 Dim NtasaA As Double = slectList1.Item(4, i).Value
                 Dim NtasaB As Double = slectList1.Item(5, i).Value
-                Dim nCliente As String = slectList1.Item(5, i).Value
-                Dim nRifcliente As String = slectList1.Item(6, i).Value
-                Dim nVendedorx As String = slectList1.Item(25, i).Value
+                Dim nCliente As String = slectList1.Item(6, i).Value
+                Dim nRifcliente As String = slectList1.Item(7, i).Value
+                Dim nVendedorx As String = slectList1.Item(8, i).Value
                 ' Sums line counts, so the total is above zero exactly when some document produced
                 ' a row.
                 returnvalsum += Inf_ProductosAndServiciosVendidosInDoc(orden, GlobalDescuento, NtasaA, NtasaB, Nmoneda, Ndate, nCliente, nVendedorx, nRifcliente)

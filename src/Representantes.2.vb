@@ -1,7 +1,7 @@
 Partial Public Class Representantes
     Inherits System.Windows.Forms.Form
 
-    Private Sub Representantes_FormClosing(sender As Object, e As FormClosingEventArgs)
+    Private Sub Representantes_FormClosing(sender As Object, e As FormClosingEventArgs) Handles Me.FormClosing
         If Me.TlSave.Enabled = False Then
             e.Cancel = False
         Else
@@ -9,7 +9,7 @@ Partial Public Class Representantes
             e.Cancel = True
         End If
     End Sub
-    Private Sub Representantes_Load(sender As Object, e As EventArgs)
+    Private Sub Representantes_Load(sender As Object, e As EventArgs) Handles MyBase.Load
         Panel2.BackColor = MyColorD3xD
         Location = New Point(2, 3)
         CmbManorLady.Items.Clear()

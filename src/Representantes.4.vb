@@ -258,7 +258,7 @@ Partial Public Class Representantes
         AlumnosAll.LblIdcl.Text = Val(Db1.Item(2, Slrow).Value)
         ' LblIdcl is set even when AlumnosAll is already open; the form is shown as an MDI child
         ' only on first open.
-        If FormIsOpenYet("AlumnosAll") = False Then AlumnosAll.MdiParent = Me : AlumnosAll.Show()
+        If FormIsOpenYet("AlumnosAll") = False Then AlumnosAll.MdiParent = Main : AlumnosAll.Show()
     End Sub
     ''' <summary>
     ''' Every typed key except Enter is suppressed, so the text can only come from the list entries
@@ -280,7 +280,7 @@ Partial Public Class Representantes
             date1.Text = Main.LblFecaja.Text
             date2.Text = date1.Text
         ElseIf cmbmoving.Text = "AYER" Then
-            date1.Text = DateAdd(DateInterval.Day, -1, Main.LblFecaja.Text).ToString
+            date1.Text = DateAdd(DateInterval.Day, -1, CDate(Main.LblFecaja.Text)).ToString
             date2.Text = date1.Text
         ElseIf cmbmoving.Text = "MES ACTUAL" Then
             date1.Text = Main.LblFecaja.Text
@@ -288,7 +288,7 @@ Partial Public Class Representantes
         ElseIf cmbmoving.Text = "MES ANTERIOR" Then
             ' DateAdd clamps to the end of the shorter month: from 31 March this gives the last
             ' day of February.
-            date1.Text = DateAdd(DateInterval.Month, -1, Main.LblFecaja.Text).ToString
+            date1.Text = DateAdd(DateInterval.Month, -1, CDate(Main.LblFecaja.Text)).ToString
             date2.Text = date1.Text
         End If
     End Sub

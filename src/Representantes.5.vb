@@ -41,9 +41,9 @@ Partial Public Class Representantes
         dbg1.Columns(4).DefaultCellStyle.Alignment = DataGridViewContentAlignment.MiddleRight
         dbg1.Columns(5).DefaultCellStyle.Alignment = DataGridViewContentAlignment.MiddleRight
         dbg1.Columns(6).DefaultCellStyle.Alignment = DataGridViewContentAlignment.MiddleRight
-        Db1.Columns(11).DefaultCellStyle.Alignment = DataGridViewContentAlignment.MiddleRight
-        Db1.Columns(12).DefaultCellStyle.Alignment = DataGridViewContentAlignment.MiddleRight
-        Db1.Columns(13).DefaultCellStyle.Alignment = DataGridViewContentAlignment.MiddleRight
+        dbg1.Columns(11).DefaultCellStyle.Alignment = DataGridViewContentAlignment.MiddleRight
+        dbg1.Columns(12).DefaultCellStyle.Alignment = DataGridViewContentAlignment.MiddleRight
+        dbg1.Columns(13).DefaultCellStyle.Alignment = DataGridViewContentAlignment.MiddleRight
         CmdExport.Enabled = False
         MyData = New DataTable
         MyCommand.Connection = CoN

@@ -143,7 +143,7 @@ Partial Public Class setup
         txtdebfn.Text = 0
         TxtNotadeentrega.Text = 0
         txtformafn.Text = 0
-        txtnotafn.Text = 0
+        TxtNumcompras.Text = 0
         txtrecibefn.Text = 0
         txtpresfn.Text = 0
         txtpedidos.Text = 0
@@ -278,8 +278,7 @@ Partial Public Class setup
     End Sub
     Private Sub butsavec_LinkClicked(sender As System.Object, e As System.Windows.Forms.LinkLabelLinkClickedEventArgs) Handles butsavec.LinkClicked
         ' The KeyPress filters do not stop pasted text, so each box is checked again here.
-        ' TxtNumcompras and the TxtSecuencia boxes are not checked and reach the UPDATE through
-        ' Val.
+        ' The TxtSecuencia boxes are not checked and reach the UPDATE through Val.
         If IsNumeric(txtfacn.Text) = False Then
             MsgBox("Existe un valor numerico incorrecto" & vbNewLine & "¡Solo numeros enteros!", MsgBoxStyle.Exclamation, "Numero invalido")
             Exit Sub
@@ -300,7 +299,7 @@ Partial Public Class setup
             MsgBox("Existe un valor numerico incorrecto" & vbNewLine & "¡Solo numeros enteros!", MsgBoxStyle.Exclamation, "Numero invalido")
             Exit Sub
         End If
-        If IsNumeric(txtnotafn.Text) = False Then
+        If IsNumeric(TxtNumcompras.Text) = False Then
             MsgBox("Existe un valor numerico incorrecto" & vbNewLine & "¡Solo numeros enteros!", MsgBoxStyle.Exclamation, "Numero invalido")
             Exit Sub
         End If

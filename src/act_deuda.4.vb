@@ -26,7 +26,7 @@ Partial Public Class act_deuda
         ' three characters of the time with colons removed. If TimeOfDay prints as "14:35:20" the
         ' suffix is "143", so backups made within the same ten minutes get the same name. The time
         ' text follows the current culture's format.
-        If MakeAccionBackup(My.Computer.FileSystem.SpecialDirectories.Desktop & "\Respaldo Antes Migrar " & Replace(Main.LblFecaja.Text, "/", "-") & "\", DBGlobal, RifEmpresa & "ANTES-Migrar-time-" & Microsoft.VisualBasic.Left(Replace(TimeOfDay, ":", ""), 3)) Then
+        If MakeAccionBackup(My.Computer.FileSystem.SpecialDirectories.Desktop & "\Respaldo Antes Migrar " & Replace(Main.LblFecaja.Text, "/", "-") & "\", DBGlobal, RifEmpresa.ToString & "ANTES-Migrar-time-" & Microsoft.VisualBasic.Left(Replace(TimeOfDay, ":", ""), 3)) Then
             System.Threading.Thread.Sleep(2000)
             MsgBox("¡Creada Copia de seguridad Satisfactoriamente en el Escritorio!", vbInformation, "Respaldo de Data")
         End If
@@ -414,6 +414,129 @@ Partial Public Class act_deuda
 
     Private Sub ta12_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ta12.TextChanged
         If ta12.Focused = True Then modifi = True
+    End Sub
+
+    Private Sub CHKtodos_CheckedChanged(sender As Object, e As EventArgs) Handles CHKtodos.CheckedChanged
+        ' Igual que ListarGrados: sin grados listados no hay pasos que calcular.
+        If ListBox1.Items.Count = 0 Then Exit Sub
+        CalcularPasos()
+    End Sub
+
+    Private Sub cmddel_Click(sender As Object, e As EventArgs) Handles cmddel.Click
+        Me.Close()
+    End Sub
+
+    ''' <summary>
+    ''' Aplica el paso actual: el grado de Label11, o todos los grados listados cuando CHKtodos está
+    ''' marcado, toma el costo de inscripción y los 12 meses de cada régimen (tc = 0, ta = 1,
+    ''' tb = 2) en pdeuda_per del periodo actual. Al terminar el último paso se borran las cuentas
+    ''' anteriores de pdeuda del periodo.
+    ''' </summary>
+    Private Sub cmdfact_Click(sender As Object, e As EventArgs) Handles cmdfact.Click
+        If ListBox1.Items.Count = 0 Then Exit Sub
+        Dim Prg As String = MsgBox("¿Desea aplicar los costos definidos a: " & Label11.Text & "?", MsgBoxStyle.YesNo + MsgBoxStyle.Question, "Migrar deuda")
+        If Prg = vbNo Then Exit Sub
+        Dim Losgrados As New List(Of String)
+        If CHKtodos.CheckState = CheckState.Checked Then
+            For Each g In ListBox1.Items
+                Losgrados.Add(g.ToString)
+            Next
+        Else
+            Losgrados.Add(Label11.Text)
+        End If
+        pb1.Maximum = Losgrados.Count : pb1.Value = 0
+        For Each g In Losgrados
+            If Not AplicarPreciosGrado(g) Then MsgBox("¡No se pudo aplicar los costos al grado " & g & "!", MsgBoxStyle.Exclamation, "Migrar deuda")
+            pb1.Value += 1
+        Next
+        pb2.Maximum = pasos : pb2.Value = Math.Min(pasoshechos, pasos)
+        pasoshechos += 1
+        If pasoshechos > pasos Then
+            If BorrarDeudaAnterior() Then
+                MsgBox("¡Migración realizada satisfactoriamente!", MsgBoxStyle.Information, "Migrar deuda")
+                Me.Close()
+            End If
+            Exit Sub
+        End If
+        Label11.Text = ListBox1.Items(pasoshechos - 1)
+        Label10.Text = "Paso " & pasoshechos & " de " & pasos
+        FindpreciosMensuales(Label11.Text)
+    End Sub
+
+    Private Function AplicarPreciosGrado(ByVal ngrado As String) As Boolean
+        Dim datosg() As String = Split(GetGradoDataByName(ngrado), "|")
+        Dim idgrado As Integer = CInt(Val(datosg(0)))
+        If idgrado = 0 Then Return False
+        Dim Costoins As Double = 0
+        If IsNumeric(txtcostoinscribe.Text) Then Costoins = CDbl(txtcostoinscribe.Text)
+        If Not ConectaLe(Ser_localHost, UserD3xDRoot, PassD3xDRoot, DBGlobal) Then Return False
+        Try
+            MyCommand.Connection = CoN
+            MyCommand.Parameters.Clear()
+            MyCommand.Parameters.AddWithValue("@per", Now_periodo.ToString)
+            MyCommand.Parameters.AddWithValue("@gid", idgrado)
+            MyCommand.Parameters.AddWithValue("@grado", ngrado)
+            MyCommand.Parameters.AddWithValue("@ins", Costoins)
+            MyCommand.Parameters.AddWithValue("@fecha", FechaFormatedYMD(Main.LblFecaja.Text))
+            ' Los alumnos del grado con cuenta anterior pasan al nuevo esquema como inscritos.
+            MyCommand.CommandText = "insert ignore into pdeuda_per(pid,pperiodo,pidgrado,ins1,ins,mfechains) select distinct p.pid,p.pperiodo,@gid,@ins,@ins,@fecha from pdeuda p inner join alumnos a on a.aid=p.pid where p.pperiodo=@per and a.agrado=@grado;"
+            MyCommand.ExecuteNonQuery()
+            Dim letras() As String = {"a", "b", "c"}
+            For regimen As Integer = 0 To 2
+                Dim campos As String = "ins1=@ins"
+                MyCommand.Parameters.Clear()
+                MyCommand.Parameters.AddWithValue("@per", Now_periodo.ToString)
+                MyCommand.Parameters.AddWithValue("@gid", idgrado)
+                MyCommand.Parameters.AddWithValue("@ins", Costoins)
+                MyCommand.Parameters.AddWithValue("@reg", regimen)
+                For Each ctl As Control In grp1.Controls
+                    If TypeOf ctl Is TextBox AndAlso Strings.Left(CStr(ctl.Tag), 1) = letras(regimen) Then
+                        Dim nmes As Integer = CInt(Val(Mid(CStr(ctl.Tag), 2)))
+                        Dim valor As Double = 0
+                        If IsNumeric(ctl.Text) Then valor = CDbl(ctl.Text)
+                        campos = campos & ",im" & nmes & "=@im" & nmes
+                        MyCommand.Parameters.AddWithValue("@im" & nmes, valor)
+                    End If
+                Next
+                MyCommand.CommandText = "update pdeuda_per set " & campos & " where pperiodo=@per and pidgrado=@gid and mregimen=@reg;"
+                MyCommand.ExecuteNonQuery()
+            Next
+            MyCommand.Parameters.Clear()
+            CN_Close(CoN)
+            Return True
+        Catch ex As Exception
+            MyCommand.Parameters.Clear()
+            CN_Close(CoN)
+            Return False
+        End Try
+    End Function
+
+    Private Function BorrarDeudaAnterior() As Boolean
+        If Not ConectaLe(Ser_localHost, UserD3xDRoot, PassD3xDRoot, DBGlobal) Then Return False
+        Try
+            MyCommand.Connection = CoN
+            MyCommand.Parameters.Clear()
+            MyCommand.Parameters.AddWithValue("@per", Now_periodo.ToString)
+            MyCommand.CommandText = "delete from pdeuda where pperiodo=@per;"
+            MyCommand.ExecuteNonQuery()
+            MyCommand.Parameters.Clear()
+            CN_Close(CoN)
+            Return True
+        Catch ex As Exception
+            MyCommand.Parameters.Clear()
+            CN_Close(CoN)
+            Return False
+        End Try
+    End Function
+
+    ''' <summary>
+    ''' Sin precios para el grado, el costo de inscripción y los 36 meses vuelven a 0.
+    ''' </summary>
+    Private Sub clearBut()
+        txtcostoinscribe.Text = 0
+        For Each ctl As Control In grp1.Controls
+            If TypeOf ctl Is TextBox Then ctl.Text = 0
+        Next
     End Sub
 
 End Class

@@ -11,6 +11,9 @@ Imports MySql.Data.MySqlClient
 ''' </summary>
 Public Class dPdf
     Private maxItems As Integer
+    ' The iTextSharp port closes only its own wrapper on Document.Close, not the file stream, so
+    ' each PDF closes it here; otherwise the file stays locked for this process.
+    Private fsPdf As FileStream
     ''' <summary>
     ''' These texts print verbatim on the withholding vouchers. Law_ret_IVA is split at 208
     ''' characters, and the other two print on a single line.
@@ -63,7 +66,8 @@ Public Class dPdf
         Try
             ' FileMode.Create overwrites an existing file of the same name. FileShare.None keeps
             ' every other reader out until the document is closed.
-            pw = PdfWriter.GetInstance(doc, New FileStream(NombreArchivo, FileMode.Create, FileAccess.Write, FileShare.None))
+            fsPdf = New FileStream(NombreArchivo, FileMode.Create, FileAccess.Write, FileShare.None)
+            pw = PdfWriter.GetInstance(doc, fsPdf)
             doc.Open()
             cb = pw.DirectContent
             doc.NewPage()
@@ -768,6 +772,8 @@ Public Class dPdf
             End If
             PDFDocFiscal = False
         Finally
+            If fsPdf IsNot Nothing Then fsPdf.Dispose()
+            fsPdf = Nothing
             cb = Nothing
             pw = Nothing
             doc = Nothing
@@ -823,7 +829,8 @@ Public Class dPdf
         ' The cast happens outside the Try, so a non-grid Obji throws to the caller.
         gr = Obji
         Try
-            pw = PdfWriter.GetInstance(doc, New FileStream(NombreArchivo, FileMode.Create, FileAccess.Write, FileShare.None))
+            fsPdf = New FileStream(NombreArchivo, FileMode.Create, FileAccess.Write, FileShare.None)
+            pw = PdfWriter.GetInstance(doc, fsPdf)
             doc.Open()
             cb = pw.DirectContent
             doc.NewPage()
@@ -997,6 +1004,8 @@ Public Class dPdf
             End If
             ListadosFiles = False
         Finally
+            If fsPdf IsNot Nothing Then fsPdf.Dispose()
+            fsPdf = Nothing
             cb = Nothing
             pw = Nothing
             doc = Nothing
@@ -1034,7 +1043,8 @@ Public Class dPdf
         gr = Obji
         Try
 
-            pw = PdfWriter.GetInstance(doc, New FileStream(NombreArchivo, FileMode.Create, FileAccess.Write, FileShare.None))
+            fsPdf = New FileStream(NombreArchivo, FileMode.Create, FileAccess.Write, FileShare.None)
+            pw = PdfWriter.GetInstance(doc, fsPdf)
             doc.Open()
             cb = pw.DirectContent
             doc.NewPage()
@@ -1173,9 +1183,9 @@ Public Class dPdf
                     Nps = (Nps - 30)
 
                     cb.SetFontAndSize(baseFont, 8)
-                    cb.ShowTextAligned(PdfContentByte.ALIGN_LEFT, "Continua en la siguiente pagina ... ", TextPos, Nps, 0)
+                    cb.ShowTextAligned(PdfContentByte.ALIGN_LEFT, "Continua en la siguiente pagina ... ", 15, Nps, 0)
                     Nps = (Nps - 10)
-                    cb.ShowTextAligned(PdfContentByte.ALIGN_LEFT, "Sistemas DordaBex - Colegios 1.0.58, Impreso el " & Today.Date, TextPos, Nps, 0)
+                    cb.ShowTextAligned(PdfContentByte.ALIGN_LEFT, "Sistemas DordaBex - Colegios 1.0.58, Impreso el " & Today.Date, 15, Nps, 0)
                     cb.EndText()
                     doc.NewPage()
                     cb.BeginText()
@@ -1202,7 +1212,7 @@ Public Class dPdf
                     cb.SetColorFill(iTextSharp.text.BaseColor.BLACK)
                     cb.SetFontAndSize(baseFont, 8)
                     Nps = (Nps - 10)
-                    cb.ShowTextAligned(PdfContentByte.ALIGN_LEFT, idpais.ToString & ": " & cii & " - " & clinti, TextPos, Nps, 0)
+                    cb.ShowTextAligned(PdfContentByte.ALIGN_LEFT, idpais.ToString & " " & RifEmpresa.ToString & "", TextPos, Nps, 0)
                     Nps = (Nps - 8)
                     cb.SetFontAndSize(baseFont, 6)
                     cb.ShowTextAligned(PdfContentByte.ALIGN_LEFT, DirEmpresa.ToString(), TextPos, Nps, 0)
@@ -1270,7 +1280,7 @@ Public Class dPdf
                     cb.SetFontAndSize(baseFont, 8)
                 End If
 
-                Nps = (Nps - (10 + Nps12))
+                Nps = (Nps - (10 + If(Nps12 > 0, 10, 0)))
             Next
             TextPos = 15
 
@@ -1414,6 +1424,8 @@ Public Class dPdf
             PDFOrdenCompra = False
 
         Finally
+            If fsPdf IsNot Nothing Then fsPdf.Dispose()
+            fsPdf = Nothing
             cb = Nothing
             pw = Nothing
             doc = Nothing
@@ -1442,7 +1454,8 @@ Public Class dPdf
         Dim rpts As Integer = 1
         Dim k_Opciones As New Facturacion
         Try
-            pw = PdfWriter.GetInstance(doc, New FileStream(NombreArchivo, FileMode.Create, FileAccess.Write, FileShare.None))
+            fsPdf = New FileStream(NombreArchivo, FileMode.Create, FileAccess.Write, FileShare.None)
+            pw = PdfWriter.GetInstance(doc, fsPdf)
             doc.Open()
             cb = pw.DirectContent
 
@@ -1503,9 +1516,9 @@ Public Class dPdf
             cb.ShowTextAligned(PdfContentByte.ALIGN_RIGHT, "Fecha: " & Main.LblFecaja.Text, WidthPage - 30, Nps, 0)
             Nps = (Nps - 10)
             cb.SetFontAndSize(baseFont_bold, 12)
-            ' The number comes from NreciboX and is padded to six digits, so 42 prints as 000042.
+            ' The number comes from NroRecibo and is padded to six digits, so 42 prints as 000042.
             ' Val turns a non-numeric value into 0.
-            cb.ShowTextAligned(PdfContentByte.ALIGN_LEFT, "Recibo  # " & Format(Val(NreciboX), "000000"), TextPos, Nps, 0)
+            cb.ShowTextAligned(PdfContentByte.ALIGN_LEFT, "Recibo  # " & Format(Val(NroRecibo), "000000"), TextPos, Nps, 0)
 
             Nps = (Nps - 40)
 
@@ -1602,6 +1615,8 @@ Public Class dPdf
             PDFReciboPago = False
 
         Finally
+            If fsPdf IsNot Nothing Then fsPdf.Dispose()
+            fsPdf = Nothing
             cb = Nothing
             pw = Nothing
             doc = Nothing
@@ -1614,7 +1629,7 @@ Public Class dPdf
     ''' RetencionMCPal_PDF.
     ''' </summary>
     Friend Function RetencionIVA_PDF(ByVal NombreArchivo As String, ByVal T_titulo As String, ByVal T_Totales() As Double, ByVal Obji As Object)
-        Dim doc As iTextSharp.text.Document = New iTextSharp.text.Document(PageSize.A4_LANDSCAPE.Rotate, 0.0F, 0.0F, 0.0F, 0.0F)
+        Dim doc As iTextSharp.text.Document = New iTextSharp.text.Document(PageSize.A4.Rotate(), 0.0F, 0.0F, 0.0F, 0.0F)
         Dim pw As iTextSharp.text.pdf.PdfWriter
         Dim cb As PdfContentByte
         Dim baseFont As iTextSharp.text.pdf.BaseFont
@@ -1624,7 +1639,8 @@ Public Class dPdf
         Dim rpts As Integer = 1
 
         Try
-            pw = PdfWriter.GetInstance(doc, New FileStream(NombreArchivo, FileMode.Create, FileAccess.Write, FileShare.None))
+            fsPdf = New FileStream(NombreArchivo, FileMode.Create, FileAccess.Write, FileShare.None)
+            pw = PdfWriter.GetInstance(doc, fsPdf)
             doc.Open()
             cb = pw.DirectContent
             doc.NewPage()
@@ -1633,7 +1649,7 @@ Public Class dPdf
             'Nos posicionamos en el tope del eje Y
             Dim rowX As Integer
             CurrentX = 0
-            TextPos = PageSize.A4_LANDSCAPE.Rotate.Height
+            TextPos = PageSize.A4.Rotate().Height
             Dim maxI As Integer
             Dim CI As Integer = 0
 
@@ -1868,7 +1884,7 @@ Public Class dPdf
                     doc.NewPage()
                     cb.BeginText()
                     CurrentX = 0
-                    TextPos = PageSize.A4_LANDSCAPE.Rotate.Height
+                    TextPos = PageSize.A4.Rotate().Height
                     cb.SetColorFill(iTextSharp.text.BaseColor.BLACK)
                     TextPos = TextPos - 12
                 End If
@@ -1938,6 +1954,8 @@ Public Class dPdf
             End If
             RetencionIVA_PDF = False
         Finally
+            If fsPdf IsNot Nothing Then fsPdf.Dispose()
+            fsPdf = Nothing
             cb = Nothing
             pw = Nothing
             doc = Nothing
@@ -1949,7 +1967,7 @@ Public Class dPdf
     ''' in Obji. Rows that do not fit continue on new pages, which carry no repeated header.
     ''' </summary>
     Friend Function RetencionISLR_PDF(ByVal NombreArchivo As String, ByVal T_titulo As String, ByVal T_Totales() As Double, ByVal Obji As Object)
-        Dim doc As iTextSharp.text.Document = New iTextSharp.text.Document(PageSize.A4_LANDSCAPE.Rotate, 0.0F, 0.0F, 0.0F, 0.0F)
+        Dim doc As iTextSharp.text.Document = New iTextSharp.text.Document(PageSize.A4.Rotate(), 0.0F, 0.0F, 0.0F, 0.0F)
         Dim pw As iTextSharp.text.pdf.PdfWriter
         Dim cb As PdfContentByte
         Dim baseFont As iTextSharp.text.pdf.BaseFont
@@ -1959,7 +1977,8 @@ Public Class dPdf
         Dim rpts As Integer = 1
 
         Try
-            pw = PdfWriter.GetInstance(doc, New FileStream(NombreArchivo, FileMode.Create, FileAccess.Write, FileShare.None))
+            fsPdf = New FileStream(NombreArchivo, FileMode.Create, FileAccess.Write, FileShare.None)
+            pw = PdfWriter.GetInstance(doc, fsPdf)
             doc.Open()
             cb = pw.DirectContent
             doc.NewPage()
@@ -1968,7 +1987,7 @@ Public Class dPdf
             'Nos posicionamos en el tope del eje Y
             Dim rowX As Integer
             CurrentX = 0
-            TextPos = PageSize.A4_LANDSCAPE.Rotate.Height
+            TextPos = PageSize.A4.Rotate().Height
             Dim maxI As Integer
             Dim CI As Integer = 0
 
@@ -2139,7 +2158,7 @@ Public Class dPdf
                     doc.NewPage()
                     cb.BeginText()
                     CurrentX = 0
-                    TextPos = PageSize.A4_LANDSCAPE.Rotate.Height
+                    TextPos = PageSize.A4.Rotate().Height
                     cb.SetColorFill(iTextSharp.text.BaseColor.BLACK)
                     TextPos = TextPos - 12
                 End If
@@ -2196,6 +2215,8 @@ Public Class dPdf
             RetencionISLR_PDF = False
 
         Finally
+            If fsPdf IsNot Nothing Then fsPdf.Dispose()
+            fsPdf = Nothing
             cb = Nothing
             pw = Nothing
             doc = Nothing
@@ -2206,7 +2227,7 @@ Public Class dPdf
     ''' T_titulo, with no grid.
     ''' </summary>
     Friend Function RetencionMCPal_PDF(ByVal NombreArchivo As String, ByVal T_titulo As String)
-        Dim doc As iTextSharp.text.Document = New iTextSharp.text.Document(PageSize.A4_LANDSCAPE.Rotate, 0.0F, 0.0F, 0.0F, 0.0F)
+        Dim doc As iTextSharp.text.Document = New iTextSharp.text.Document(PageSize.A4.Rotate(), 0.0F, 0.0F, 0.0F, 0.0F)
         Dim pw As iTextSharp.text.pdf.PdfWriter
         Dim cb As PdfContentByte
         Dim baseFont As iTextSharp.text.pdf.BaseFont
@@ -2216,7 +2237,8 @@ Public Class dPdf
         Dim rpts As Integer = 1
 
         Try
-            pw = PdfWriter.GetInstance(doc, New FileStream(NombreArchivo, FileMode.Create, FileAccess.Write, FileShare.None))
+            fsPdf = New FileStream(NombreArchivo, FileMode.Create, FileAccess.Write, FileShare.None)
+            pw = PdfWriter.GetInstance(doc, fsPdf)
             doc.Open()
             cb = pw.DirectContent
             doc.NewPage()
@@ -2224,7 +2246,7 @@ Public Class dPdf
             'Nos posicionamos en el tope del eje Y
             Dim rowX As Integer
             CurrentX = 0
-            TextPos = PageSize.A4_LANDSCAPE.Rotate.Height
+            TextPos = PageSize.A4.Rotate().Height
             Dim maxI As Integer = 1
             Dim CI As Integer = 0
 
@@ -2398,6 +2420,8 @@ Public Class dPdf
             RetencionMCPal_PDF = False
 
         Finally
+            If fsPdf IsNot Nothing Then fsPdf.Dispose()
+            fsPdf = Nothing
             cb = Nothing
             pw = Nothing
             doc = Nothing

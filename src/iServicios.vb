@@ -186,7 +186,7 @@ Public Class iServicios
             txtprecio1.Text = 0
             txtpr1.Text = 0
             txtsalidas.Text = 0
-            txtcostosalida.Text = 0
+            txtcostosalidas.Text = 0
             cmbiva.Text = DevTaxNameSTR(0)
             ModificarYAgregarToolStripMenuItem.Enabled = False
             CalcularVmonedas()
@@ -465,6 +465,15 @@ Public Class iServicios
 
     Private Sub btnrevisar_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnrevisar.Click
         ModificarYAgregarToolStripMenuItem.PerformClick()
+    End Sub
+
+    Private Sub ToolStripButton9_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ToolStripButton9.Click
+        EliminarProductoToolStripMenuItem.PerformClick()
+    End Sub
+
+    Private Sub ToolStripButton8_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ToolStripButton8.Click
+        If tlsalvar.Enabled = True Then Exit Sub
+        FindServicio(txtcode.Text)
     End Sub
 
     Private Sub tlsalvar_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles tlsalvar.Click

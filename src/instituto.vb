@@ -12,12 +12,12 @@ Public Class instituto
         If valor Is Nothing Then Return ""
         Return MySqlHelper.EscapeString(valor)
     End Function
-    Public Function Set_Inscribe(ByVal laIdenti As String, ByVal codcurso As String, ByVal titucurso As String, ByVal ostado As Short, ByVal TotalInscribe As Double, ByVal fechains As String, ByVal totcuotas As Short, ByVal cuotaspagada As Short, ByVal pagadaprof As Short, ByVal Totbscuotapag As Double, ByVal Totbspagprof As Double, ByVal detallepag As String, ByVal Totalpagadobs As Double, ByVal elock As Short, ByVal enuevo As Short, ByVal Totvacio As Double) As Boolean
+    Public Function Set_Inscribe(ByVal laIdenti As String, ByVal codcurso As String, ByVal titucurso As String, ByVal ostado As Short, ByVal TotalInscribe As Double, ByVal fechains As String, ByVal totcuotas As Short, ByVal cuotaspagada As Short, ByVal pagadaprof As Short, ByVal Totbscuotapag As Double, ByVal Totbspagprof As Double, ByVal detallepag As String, ByVal Totalpagadobs As Double, ByVal elock As Short, ByVal enuevo As Short, ByVal Totvacio As Double, Optional ByVal elregimen As Short = 0) As Boolean
         ' Only the enrolment cost and the paid-instalment total are converted at the
         ' MonedaProcesos rate and rounded to DecTot places. Totbspagprof and Totvacio are stored
         ' as given. Replace turns a culture comma decimal into a dot for SQL. ofechapago keeps
         ' this fixed date until Set_PagoPlan writes a real payment date.
-        If CrearVarios("insert into curso_deuda (oid,ocurso,otitulo,ostatus,ocostoinscribe,ofechainscribe,ofechapago,ocuotas,opagadas,opagprof,ototpagado,otopagprof,oulpago,olock,onew,oregimen,ovacio,opausados,ostatusdel) values('" & SqlTexto(laIdenti) & "','" & SqlTexto(codcurso) & "','" & SqlTexto(titucurso) & "','" & ostado & "'," & PrepararMontosDBLparaDB(My_Formati(PriceInDifMoneyDownS(TotalInscribe, DevMonedaValorcambioInternaDBL(DevMonedaSTR(MonedaProcesos))), DecTot, 0)) & ",'" & FechaFormatedYMD(fechains) & "','1999-01-01'," & totcuotas & "," & cuotaspagada & "," & pagadaprof & "," & PrepararMontosDBLparaDB(My_Formati(PriceInDifMoneyDownS(Totbscuotapag, DevMonedaValorcambioInternaDBL(DevMonedaSTR(MonedaProcesos))), DecTot, 0)) & "," & Replace(Totbspagprof, ",", ".") & ",'" & SqlTexto(Left(Replace(detallepag, "'", ""), 100)) & "'," & elock & "," & enuevo & ",0," & Replace(Totvacio, ",", ".") & ",0,0);", 0) = True Then
+        If CrearVarios("insert into curso_deuda (oid,ocurso,otitulo,ostatus,ocostoinscribe,ofechainscribe,ofechapago,ocuotas,opagadas,opagprof,ototpagado,otopagprof,oulpago,olock,onew,oregimen,ovacio,opausados,ostatusdel) values('" & SqlTexto(laIdenti) & "','" & SqlTexto(codcurso) & "','" & SqlTexto(titucurso) & "','" & ostado & "'," & PrepararMontosDBLparaDB(My_Formati(PriceInDifMoneyDownS(TotalInscribe, DevMonedaValorcambioInternaDBL(DevMonedaSTR(MonedaProcesos))), DecTot, 0)) & ",'" & FechaFormatedYMD(fechains) & "','1999-01-01'," & totcuotas & "," & cuotaspagada & "," & pagadaprof & "," & PrepararMontosDBLparaDB(My_Formati(PriceInDifMoneyDownS(Totbscuotapag, DevMonedaValorcambioInternaDBL(DevMonedaSTR(MonedaProcesos))), DecTot, 0)) & "," & Replace(Totbspagprof, ",", ".") & ",'" & SqlTexto(Left(Replace(detallepag, "'", ""), 100)) & "'," & elock & "," & enuevo & "," & elregimen & "," & Replace(Totvacio, ",", ".") & ",0,0);", 0) = True Then
             Return True
         Else
             Return False
@@ -99,5 +99,29 @@ Public Class instituto
         Else
             Return False
         End If
+    End Function
+    ''' <summary>
+    ''' Moves the student's enrolment row to another course, keeping its instalments and payments.
+    ''' False when nothing moved (for example the student already has a row in that course).
+    ''' </summary>
+    Public Function Set_CambiarCurso(ByVal laIdenti As String, ByVal codcurso As String, ByVal nuevocurso As String, ByVal nuevotitulo As String) As Boolean
+        If Not ConectaLe(Ser_localHost, UserD3xDRoot, PassD3xDRoot, DBGlobal) Then Return False
+        Try
+            MyCommand.Connection = CoN
+            MyCommand.Parameters.Clear()
+            MyCommand.CommandText = "UPDATE curso_deuda SET ocurso=@nuevo,otitulo=@titulo WHERE oid=@oid and ocurso=@curso;"
+            MyCommand.Parameters.AddWithValue("@nuevo", nuevocurso)
+            MyCommand.Parameters.AddWithValue("@titulo", nuevotitulo)
+            MyCommand.Parameters.AddWithValue("@oid", laIdenti)
+            MyCommand.Parameters.AddWithValue("@curso", codcurso)
+            Dim movidas As Integer = MyCommand.ExecuteNonQuery()
+            MyCommand.Parameters.Clear()
+            CN_Close(CoN)
+            Return movidas > 0
+        Catch ex As Exception
+            MyCommand.Parameters.Clear()
+            CN_Close(CoN)
+            Return False
+        End Try
     End Function
 End Class

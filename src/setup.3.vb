@@ -58,10 +58,10 @@ Partial Public Class setup
         If Not okFind Then Exit Sub
         MyData = New DataTable
         MyCommand.Connection = CoN
-        MyCommand.CommandText = "select * FROM FIJOS"
+        MyCommand.CommandText = "select * FROM fijos"
         MyAdapter.SelectCommand = MyCommand
-        MyAdapter.Fill(MyData)
         Try
+            MyAdapter.Fill(MyData)
             ' Only row 0 is ever read; any further rows are ignored.
             If MyData.Rows.Count = 0 Then
                 MsgBox("No se encuentra la Base de Datos", MsgBoxStyle.Critical, "No existe Base de datos")
@@ -97,6 +97,9 @@ Partial Public Class setup
                 cmbtiporecibos.Items.Add("Ticket SF 30")
                 cmbtiporecibos.Items.Add("Carta I")
                 cmbtiporecibos.Items.Add("No Aplica")
+                CmbOrdenCompra.Items.Clear()
+                CmbOrdenCompra.Items.Add("Estandar")
+                CmbOrdenCompra.Items.Add("Ticket")
                 cmbinicia.Items.Clear()
                 ' Months are added from 1 to 12, so each item's index is its month number minus
                 ' one.

@@ -350,7 +350,7 @@ Partial Public Class setup
                 AbrirCF_CorreoLocal()
                 ' The HTML template is generated only when Resources\1.php is not found, so an
                 ' existing file is not rewritten with later company changes.
-                If My.Computer.FileSystem.FileExists(RutaMain.ToString & "Resources\1.php") = False Then das.Made_php_Conf(RutaMain.ToString & EmpFolder & "Resources\", 1, edatahere())
+                If My.Computer.FileSystem.FileExists(RutaMain.ToString & EmpFolder & "Resources\1.php") = False Then das.Made_php_Conf(RutaMain.ToString & EmpFolder & "Resources\", 1, edatahere())
             Else
                 MsgBox("¡No se puede almacenar la configuración!", MsgBoxStyle.Exclamation, "Configuración de Correo")
             End If
@@ -443,6 +443,7 @@ Partial Public Class setup
         lblmonesimbol1.Text = dataRedonded.monedaSimboloLargoPaisSTR & " " & dataRedonded.monedaSimboloCortoPaisSTR
 
         cmbcountry.Text = dataRedonded.nombrPaisSTR
+        lblidcountry.Text = piasss
         cmbuseriva.Items.Clear()
         ' This tries contributor types 0 to 6 for the country in lblidcountry and skips empty
         ' names, so the list holds only types that exist for that country.
@@ -555,6 +556,7 @@ Partial Public Class setup
         If Pfiscal Then
             Dim aca As New Fiscales
             aca.Set_CerrarPuertos(ImpFact.ToString)
+            PuertoFiscalCerrado = True
         End If
     End Sub
 End Class

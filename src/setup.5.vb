@@ -18,10 +18,17 @@ Partial Public Class setup
             End If
 
         End If
+        GuardarConfiguracion()
+    End Sub
 
-        ' A visible correlatives button means the correlatives edit is still open, so the screen
-        ' cannot be saved yet.
-        If butsavec.Visible = True Then
+    ''' <summary>
+    ''' The checks and the save that follow the licence check of tlsave_Click.
+    ''' </summary>
+    Friend Sub GuardarConfiguracion()
+
+        ' An enabled correlatives save link means the correlatives edit is still open, so the
+        ' screen cannot be saved yet.
+        If butsavec.Enabled = True Then
             MsgBox("¡No puede salir hasta que termine con los correlativos!", MsgBoxStyle.Exclamation, "Funcion no permitida")
             Exit Sub
         End If
@@ -179,16 +186,16 @@ Partial Public Class setup
         ' Only the text is rewritten. The stored contributor type comes from lblidcontribuye.
         If cmbuseriva.Text = "CONTRIBUYENTE ESPECIAL" Then cmbuseriva.Text = "CONTRIBUYENTE ORDINARIO Y AGT. DE RETENCION"
 
-        ' The boxes are concatenated in a fixed order in which send7 comes before send6 and send5.
-        ' Anything reading hmil must use these same positions. Each CheckState adds one digit
-        ' (0-2), so the value is exactly 10 characters.
+        ' The boxes are concatenated in order, send1 to send10; EspReports reads position 7 as the
+        ' security report (chksend7). Each CheckState adds one digit (0-2), so the value is exactly
+        ' 10 characters.
         lbldatosenviasend.Text = CStr(chksend1.CheckState) &
                                     CStr(chksend2.CheckState) &
                                     CStr(chksend3.CheckState) &
                                     CStr(chksend4.CheckState) &
-                                    CStr(chksend7.CheckState) &
-                                    CStr(chksend6.CheckState) &
                                     CStr(chksend5.CheckState) &
+                                    CStr(chksend6.CheckState) &
+                                    CStr(chksend7.CheckState) &
                                     CStr(chksend8.CheckState) &
                                     CStr(chksend9.CheckState) &
                                     CStr(chksend10.CheckState)
@@ -260,6 +267,7 @@ Partial Public Class setup
             Conf_Opt_local_Save()
 
             ModMain.ReinicioEmpresa()
+            PuertoFiscalCerrado = False
 
             ' LdemoX 1 is the 30-day demo and 2 is the Emprendedor licence. Any other value shows
             ' no notice.

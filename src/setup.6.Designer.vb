@@ -106,6 +106,7 @@ Partial Class setup
         Me.Gpp2.TabStop = False
         Me.Gpp2.Text = "Funciones de Uso"
         Me.Gpp2.UseCompatibleTextRendering = True
+        Me.Gpp2.Visible = False
         Me.BtnNewEmpresa.Location = New System.Drawing.Point(16, 248)
         Me.BtnNewEmpresa.Name = "BtnNewEmpresa"
         Me.BtnNewEmpresa.Size = New System.Drawing.Size(198, 30)
@@ -150,6 +151,7 @@ Partial Class setup
         Me.Gpp1.TabStop = False
         Me.Gpp1.Text = "Funciones de Seguridad"
         Me.Gpp1.UseCompatibleTextRendering = True
+        Me.Gpp1.Visible = False
         Me.cmdStrasarTodoDB.Location = New System.Drawing.Point(16, 204)
         Me.cmdStrasarTodoDB.Name = "cmdStrasarTodoDB"
         Me.cmdStrasarTodoDB.Size = New System.Drawing.Size(198, 66)

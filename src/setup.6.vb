@@ -35,7 +35,7 @@ Partial Public Class setup
             PrintLine(1, "Ü" & TxtSerieNumberA.Text) '15
             PrintLine(1, "Ü" & cmfacturaaqui.Text)
             PrintLine(1, "Ü" & txtimpresorafact.Text)
-            PrintLine(1, "Ü")
+            PrintLine(1, "Ü" & TxtfiscalIP.Text) '18
             PrintLine(1, "Ü" & txtImpresoraRemota.Text)
             PrintLine(1, "Ü")
             PrintLine(1, "Ü")
@@ -134,6 +134,7 @@ Partial Public Class setup
 
             cmfacturaaqui.Text = vline(16)
             txtimpresorafact.Text = vline(17)
+            TxtfiscalIP.Text = vline(18)
 
             txtImpresoraRemota.Text = vline(19)
             chkexigectrl.CheckState = vline(24)
@@ -183,8 +184,8 @@ Partial Public Class setup
             TxtpuertoprinterAlterna.Text = vline(45)
             TxtfiscalIPAlterna.Text = vline(46)
 
-            ' Any value that does not begin with "Estand" loads as "Estandar".
-            If Strings.Left(vline(47), 6) <> "Estand" Or Strings.Left(vline(47), 6) = "Ticket" Then vline(47) = "Estandar"
+            ' Any value that begins with neither "Estand" nor "Ticket" loads as "Estandar".
+            If Strings.Left(vline(47), 6) <> "Estand" And Strings.Left(vline(47), 6) <> "Ticket" Then vline(47) = "Estandar"
             CmbOrdenCompra.Text = vline(47)
             cmbEquipoDefault.Text = vline(48)
             TxtSerieNumberB.Text = vline(49)
@@ -235,12 +236,12 @@ Partial Public Class setup
         chksend2.CheckState = DevuelveParametroEmailstoSend(2, a1o)
         chksend3.CheckState = DevuelveParametroEmailstoSend(3, a1o)
         chksend4.CheckState = DevuelveParametroEmailstoSend(4, a1o)
-        chksend7.CheckState = DevuelveParametroEmailstoSend(5, a1o)
+        chksend5.CheckState = DevuelveParametroEmailstoSend(5, a1o)
         chksend6.CheckState = DevuelveParametroEmailstoSend(6, a1o)
-        chksend5.CheckState = DevuelveParametroEmailstoSend(7, a1o)
-        chksend8.CheckState = DevuelveParametroEmailstoSend(1, a1o)
-        chksend9.CheckState = DevuelveParametroEmailstoSend(1, a1o)
-        chksend10.CheckState = DevuelveParametroEmailstoSend(1, a1o)
+        chksend7.CheckState = DevuelveParametroEmailstoSend(7, a1o)
+        chksend8.CheckState = DevuelveParametroEmailstoSend(8, a1o)
+        chksend9.CheckState = DevuelveParametroEmailstoSend(9, a1o)
+        chksend10.CheckState = DevuelveParametroEmailstoSend(10, a1o)
     End Sub
 
     Private Sub cmbrecip_SelectedIndexChanged(sender As Object, e As EventArgs) Handles cmbrecip.SelectedIndexChanged

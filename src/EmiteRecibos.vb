@@ -1,0 +1,85 @@
+Imports MySql.Data.MySqlClient
+
+''' <summary>
+''' Muestra un recibo COB/ADM guardado en ventas (MostrarReciboHistorico llena las etiquetas) y lo imprime
+''' con Facturacion.RecibosAll.
+''' </summary>
+Public Class EmiteRecibos
+    Private ReadOnly Esther As New Prod_listados
+
+    Private Sub EmiteRecibos_Load(sender As Object, e As EventArgs) Handles MyBase.Load
+        lblconcepto.Text = CStr(lblconcepto.Tag)
+        cmbformato.Items.Clear()
+        cmbformato.Items.Add("Ticket")
+        cmbformato.Items.Add("Ticket Mini")
+        cmbformato.Items.Add("Ticket SF 40")
+        cmbformato.Items.Add("Ticket SF 30")
+        cmbformato.Items.Add("Carta I")
+        ' Formato de recibos de la configuración de este equipo (tipoRecibo); los demás se imprimen en carta.
+        If cmbformato.Items.Contains(tipoRecibo.ToString) Then
+            cmbformato.Text = tipoRecibo.ToString
+        Else
+            cmbformato.Text = "Carta I"
+        End If
+        DbPagos.Columns.Clear()
+        DbPagos.Columns.Add("0", "Medio")
+        DbPagos.Columns.Add("1", "Moneda")
+        DbPagos.Columns.Add("2", "Monto")
+        DbPagos.Columns.Add("3", "Referencia")
+        DbPagos.Columns(0).Width = 230
+        DbPagos.Columns(2).Width = 130
+        DbPagos.Columns(3).Width = 150
+        DbPagos.Columns(2).DefaultCellStyle.Alignment = DataGridViewContentAlignment.MiddleRight
+        CargarPagos()
+    End Sub
+
+    Private Sub CargarPagos()
+        DbPagos.Rows.Clear()
+        If Not ConectaLe(Ser_localHost, UserD3xDRoot, PassD3xDRoot, DBGlobal) Then Exit Sub
+        MyData = New DataTable
+        MyCommand.Connection = CoN
+        MyCommand.Parameters.Clear()
+        MyCommand.CommandText = "select * from ispagos where sidped=@p and stipodoc=@t"
+        MyCommand.Parameters.AddWithValue("@p", CInt(Val(lblPedidoInterno.Text)))
+        MyCommand.Parameters.AddWithValue("@t", DevTipoDocumentoSoloPagosByte(Lbltiporecibo.Text))
+        MyAdapter.SelectCommand = MyCommand
+        Try
+            MyAdapter.Fill(MyData)
+            MyCommand.Parameters.Clear()
+            For I As Integer = 0 To MyData.Rows.Count - 1
+                DbPagos.Rows.Add(MyData.Rows(I)("sdeta").ToString, DevMonedaSTR(CInt(Val(MyData.Rows(I)("smoneda").ToString))), My_Formati(Val(MyData.Rows(I)("smontob").ToString), DecTot, 1), MyData.Rows(I)("sref").ToString)
+            Next
+            CN_Close(CoN)
+        Catch ex As Exception
+            MyCommand.Parameters.Clear()
+            CN_Close(CoN)
+        End Try
+    End Sub
+
+    ''' <summary>
+    ''' Datos del recibo en el formato de ReciboDatosInlude; los medios de pago van como filas
+    ''' separadas por " -!>" con columnas separadas por "|" (la primera fila es el título).
+    ''' </summary>
+    Friend Function DatosRecibo() As ReciboDatosInlude
+        Dim listado As String = "Medio|Moneda|Monto|Referencia"
+        For i As Integer = 0 To DbPagos.RowCount - 1
+            listado &= " -!>" & DbPagos.Item(0, i).Value & "|" & DbPagos.Item(1, i).Value & "|" & DbPagos.Item(2, i).Value & "|" & DbPagos.Item(3, i).Value
+        Next
+        Return New ReciboDatosInlude(LblNroDoc.Text, lblconcepto.Text, LblNClientes.Text, LblRifCliente.Text, LblIdCliente.Text, LblFechaEmite.Text, "", LblHora.Text, lblPedidoInterno.Text, LblEquipo.Text, LblUsuario.Text, "", "", "", LblTasaCambio.Text, LblMoneda.Text, LblTotalRecibo.Text, Lbltiporecibo.Text, "", listado)
+    End Function
+
+    Private Sub BtnImprimir_Click(sender As Object, e As EventArgs) Handles BtnImprimir.Click
+        Dim imp As New Facturacion
+        If imp.RecibosAll(cmbformato.Text, CInt(Val(LblNroDoc.Text)), DatosRecibo()) = False Then
+            MsgBox("¡No se pudo imprimir el recibo!", MsgBoxStyle.Exclamation, "Recibo")
+        End If
+    End Sub
+
+    Private Sub BtnCerrar_Click(sender As Object, e As EventArgs) Handles BtnCerrar.Click
+        Me.Close()
+    End Sub
+
+    Private Sub EmiteRecibos_FormClosing(sender As Object, e As FormClosingEventArgs) Handles Me.FormClosing
+        Me.Dispose()
+    End Sub
+End Class

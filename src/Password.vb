@@ -1,0 +1,65 @@
+''' <summary>
+''' Password dialog that Seguro opens for a protected action: Tag holds the action code and
+''' lblpasw.Tag its description. The right password sets the user and hands the action to
+''' Seguridad, which sets HRespA or opens the action's window; a wrong or empty one refuses.
+''' </summary>
+Public Class Password
+
+    ''' <summary>
+    ''' Looks the password up in usuarios, where it is stored as SHA2 hex. On a match Quien_es is
+    ''' the role (logsg) followed by the permission flags, as ValidarPrivilegios reads them, and
+    ''' UsuarioEnMemoriaTemporal the user name. An empty or unknown password returns False.
+    ''' </summary>
+    Friend Function ValidarClave(ByVal clave As String) As Boolean
+        If clave = "" Then Return False
+        If ConectaLe(Ser_localHost, UserD3xDRoot, PassD3xDRoot, DBGlobal) = False Then Return False
+        Try
+            Dim Lcifra As New Correo
+            MyData = New DataTable
+            MyCommand.Connection = CoN
+            MyCommand.CommandText = "select usuario,logsg,permisos from usuarios where password=@clave limit 1"
+            MyCommand.Parameters.Clear()
+            MyCommand.Parameters.AddWithValue("@clave", Lcifra.ObtenerHashSHA256(clave))
+            MyAdapter.SelectCommand = MyCommand
+            MyAdapter.Fill(MyData)
+            MyCommand.Parameters.Clear()
+            CN_Close(CoN)
+            If MyData.Rows.Count = 0 Then Return False
+            Quien_es = MyData.Rows(0).Item("logsg").ToString & MyData.Rows(0).Item("permisos").ToString
+            UsuarioEnMemoriaTemporal = MyData.Rows(0).Item("usuario").ToString
+            Return True
+        Catch ex As Exception
+            MyCommand.Parameters.Clear()
+            CN_Close(CoN)
+            Return False
+        End Try
+    End Function
+
+    Private Sub Button1_Click(sender As Object, e As EventArgs) Handles Button1.Click
+        If txtpasword.Text = "" Then
+            MsgBox("¡Debe escribir su contraseña!", MsgBoxStyle.Exclamation, "Contraseña")
+            txtpasword.Focus()
+            Exit Sub
+        End If
+        If ValidarClave(txtpasword.Text) = False Then
+            txtpasword.Text = ""
+            lblpasw.Text = "Contraseña inválida"
+            MsgBox("¡Contraseña incorrecta, acceso denegado!", MsgBoxStyle.Critical, "Usuario no Autorizado")
+            txtpasword.Focus()
+            Exit Sub
+        End If
+        txtpasword.Text = ""
+        Me.Hide()
+        Seguridad(CShort(Me.Tag), Convert.ToString(lblpasw.Tag))
+        Me.Close()
+    End Sub
+
+    Private Sub Password_VisibleChanged(sender As Object, e As EventArgs) Handles MyBase.VisibleChanged
+        If Me.Visible Then
+            txtpasword.Text = ""
+            lblpasw.Text = Convert.ToString(lblpasw.Tag)
+            txtpasword.Focus()
+        End If
+    End Sub
+
+End Class

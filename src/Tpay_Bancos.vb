@@ -1,0 +1,64 @@
+Public Class Tpay_Bancos
+    Dim Aceptado As Boolean = False
+    Dim MonedaLocal As String = ""
+    Dim IdBancoLocal As Integer = 0
+    Dim SicobraIgtfLocal As Byte = 0
+
+    Friend Sub SetInfoData(ByVal ntitulo As String, ByVal nlblmonto As String, ByVal nlblref As String, ByVal nmoneda As String, ByVal nmonto As Double, ByVal nreferencia As String, ByVal nCajaAbierta As Boolean, ByVal nflag As Boolean, ByVal nidbanco As Integer, ByVal nsicobraIgtf As Byte)
+        Aceptado = False
+        Me.Text = ntitulo
+        lbltitulo.Text = ntitulo
+        lblmonto.Text = nlblmonto
+        lblref.Text = nlblref
+        MonedaLocal = nmoneda
+        IdBancoLocal = nidbanco
+        lblmoneda.Text = "Moneda: " & nmoneda
+        If nidbanco > 0 Then lblmoneda.Text &= "   Banco Nro. " & nidbanco
+        txtmonto.Text = My_Formati(nmonto, DecTot, 0)
+        txtmonto.ReadOnly = nCajaAbierta
+        txtref.Text = nreferencia
+        If IsDate(Main.LblFecaja.Text) Then dtfecha.Value = CDate(Main.LblFecaja.Text)
+        SicobraIgtfLocal = nsicobraIgtf
+        lbligtf.Visible = (nsicobraIgtf = 1)
+    End Sub
+
+    Private Sub Tpay_Bancos_Shown(sender As Object, e As EventArgs) Handles Me.Shown
+        txtmonto.Focus()
+        txtmonto.SelectAll()
+    End Sub
+
+    Private Sub txtmonto_KeyPress(sender As Object, e As KeyPressEventArgs) Handles txtmonto.KeyPress
+        If e.KeyChar = "." Or e.KeyChar = "," Then e.KeyChar = Chr(Cambiadecimales(e.KeyChar))
+        Select Case e.KeyChar
+            Case "0"c To "9"c, ChrW(Keys.Back), ChrW(Keys.Enter), ","c, "."c
+            Case Else
+                e.KeyChar = ChrW(0)
+        End Select
+        If e.KeyChar = ChrW(Keys.Enter) Then txtref.Focus()
+    End Sub
+
+    Private Sub btnaceptar_Click(sender As Object, e As EventArgs) Handles btnaceptar.Click
+        If IsNumeric(txtmonto.Text) = False Then
+            MsgBox("¡Monto incorrecto!", MsgBoxStyle.Exclamation, "Monto del pago")
+            Exit Sub
+        End If
+        Dim nmonto As Double = My_Formati(CDbl(txtmonto.Text), DecTot, 0)
+        If nmonto <= 0 Then
+            MsgBox("¡Monto incorrecto!", MsgBoxStyle.Exclamation, "Monto del pago")
+            Exit Sub
+        End If
+        Aceptado = True
+        MediosPagosAdd.GetRecibeValoresFrom(nmonto, nmonto, MonedaLocal, 0, Trim(txtref.Text), "", IdBancoLocal, SicobraIgtfLocal, dtfecha.Value.ToString("dd/MM/yyyy"))
+        Me.Close()
+    End Sub
+
+    Private Sub btncancelar_Click(sender As Object, e As EventArgs) Handles btncancelar.Click
+        Me.Close()
+    End Sub
+
+    Private Sub Tpay_Bancos_FormClosing(sender As Object, e As FormClosingEventArgs) Handles Me.FormClosing
+        If Aceptado = False Then
+            MediosPagosAdd.GetRecibeValoresFrom(0, 0, MonedaLocal, 0, "", "", 0, 0, Main.LblFecaja.Text)
+        End If
+    End Sub
+End Class
