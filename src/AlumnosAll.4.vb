@@ -243,10 +243,10 @@ Partial Public Class AlumnosAll
 
     ''' <summary>
     ''' Single quotes are dropped, not escaped, before MySqlHelper escapes what is left, so "O'Neil"
-    ''' is stored as "ONeil".
+    ''' is stored as "ONeil". Replace gives Nothing for an empty field, hence the &amp; "".
     ''' </summary>
     Private Shared Function TextoSql(valor As String) As String
-        Return MySql.Data.MySqlClient.MySqlHelper.EscapeString(Replace(valor, "'", ""))
+        Return MySql.Data.MySqlClient.MySqlHelper.EscapeString(Replace(valor, "'", "") & "")
     End Function
 
 End Class

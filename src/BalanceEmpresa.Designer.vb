@@ -126,7 +126,7 @@ Partial Class BalanceEmpresa
         '
         Me.AutoScaleDimensions = New System.Drawing.SizeF(6.0!, 13.0!)
         Me.AutoScaleMode = System.Windows.Forms.AutoScaleMode.Font
-        Me.ClientSize = New System.Drawing.Size(760, 520)
+        Me.ClientSize = New System.Drawing.Size(760, 420)
         Me.Controls.Add(Me.db1)
         Me.Controls.Add(Me.PanelBottom)
         Me.Controls.Add(Me.PanelTop)

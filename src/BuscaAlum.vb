@@ -59,10 +59,9 @@ Public Class BuscaAlum
         If db1.CurrentRow Is Nothing Then Exit Sub
         Dim Elalumno As Integer = CInt(Val(db1.CurrentRow.Cells(0).Value))
         If Elalumno = 0 Then Exit Sub
-        Dim Destino As String = CStr(Me.Tag)
+        If CStr(Me.Tag) = "Cursos" Then AbrirCursos(Elalumno)
         Me.Close()
         Me.Dispose()
-        If Destino = "Cursos" Then AbrirCursos(Elalumno)
     End Sub
 
     ''' <summary>

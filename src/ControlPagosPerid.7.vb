@@ -239,7 +239,7 @@ Partial Public Class ControlPagosPerid
             cmdfacturar.Image = My.Resources.printer
             cmdfacturar.Text = "Facturar Selección"
             BuscarAlumno(Lblidcl.Text, 0)
-            MostrarPeriodos(Val(Lblidcl.Text), Lblgrado.Text, Val(lblIDgrado.Text))
+            MostrarPeriodos(Val(Lblidcl.Text), Lgperiodo.Text, Val(lblIDgrado.Text))
         End If
 
     End Sub
@@ -437,7 +437,7 @@ Partial Public Class ControlPagosPerid
                 Dim res As Boolean = zx.Set_UpdateAjuste(Lblidcl.Text, CDbl(lbldif.Text) + CDbl(lblajuste.Text))
                 If res = True Then
                     BuscarAlumno(Lblidcl.Text, 0)
-                    MostrarPeriodos(Val(Lblidcl.Text), Lblgrado.Text, Val(lblIDgrado.Text))
+                    MostrarPeriodos(Val(Lblidcl.Text), Lgperiodo.Text, Val(lblIDgrado.Text))
                 End If
             End If
         End If

@@ -54,7 +54,7 @@ Partial Public Class ControlPagosPerid
                 Label16.Text = 0
                 lblpagosel.Text = "Ningún pago seleccionado"
                 BuscarAlumno(Val(Lblidcl.Text), 0)
-                MostrarPeriodos(Val(Lblidcl.Text), Lblgrado.Text, Val(lblIDgrado.Text))
+                MostrarPeriodos(Val(Lblidcl.Text), Lgperiodo.Text, Val(lblIDgrado.Text))
                 AbonoHecho = True
                 lblPedido.Text = 0
             End If
@@ -116,7 +116,7 @@ Partial Public Class ControlPagosPerid
         If MiObjeTo.Des_Inscribir(Lblidcl.Text, Lgperiodo.Text, Val(lblIDgrado.Text)) Then
             MsgBox("¡Fue anulada Satisfactoriamente la Inscripción Previa ", MsgBoxStyle.Information, "Alumnos")
             BuscarAlumno(Lblidcl.Text, 0)
-            MostrarPeriodos(Val(Lblidcl.Text), Lblgrado.Text, Val(lblIDgrado.Text))
+            MostrarPeriodos(Val(Lblidcl.Text), Lgperiodo.Text, Val(lblIDgrado.Text))
         Else
             MsgBox("¡Imposible Anular inscripción!", MsgBoxStyle.Exclamation, "Alumnos")
         End If
@@ -158,7 +158,7 @@ Partial Public Class ControlPagosPerid
         Label16.Text = 0
         lblpagosel.Text = "Ningún pago seleccionado"
         BuscarAlumno(Lblidcl.Text, 0)
-        MostrarPeriodos(Val(Lblidcl.Text), Lblgrado.Text, Val(lblIDgrado.Text))
+        MostrarPeriodos(Val(Lblidcl.Text), Lgperiodo.Text, Val(lblIDgrado.Text))
     End Sub
 
     Private Sub Button1_Click(sender As Object, e As EventArgs) Handles btnabonar.Click

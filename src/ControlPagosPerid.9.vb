@@ -315,7 +315,7 @@ Partial Public Class ControlPagosPerid
             ' Reloading the student and the periods redraws the buttons with their post-annulment
             ' state.
             BuscarAlumno(Me.Lblidcl.Text, 0)
-            MostrarPeriodos(Val(Me.Lblidcl.Text), Me.Lblgrado.Text, Val(Me.lblIDgrado.Text))
+            MostrarPeriodos(Val(Me.Lblidcl.Text), Me.Lgperiodo.Text, Val(Me.lblIDgrado.Text))
         End If
     End Function
 
@@ -413,7 +413,7 @@ Partial Public Class ControlPagosPerid
         Dim Coles As New Colegios
         If Coles.Set_RestarPagosRealizados(CStr(Val(Me.Lblidcl.Text)), Montoneg) Then
             BuscarAlumno(Me.Lblidcl.Text, 0)
-            MostrarPeriodos(Val(Me.Lblidcl.Text), Me.Lblgrado.Text, Val(Me.lblIDgrado.Text))
+            MostrarPeriodos(Val(Me.Lblidcl.Text), Me.Lgperiodo.Text, Val(Me.lblIDgrado.Text))
             MsgBox("¡Ajuste realizado satisfactoriamente!", MsgBoxStyle.Information, "Se corrigió el monto pagado")
         End If
         ' The menu item is hidden whether or not the adjustment succeeded.

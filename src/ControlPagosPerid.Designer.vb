@@ -223,9 +223,9 @@ Partial Class ControlPagosPerid
         Me.Panhide.Controls.Add(Me.lblanswer)
         Me.Panhide.BackColor = System.Drawing.Color.WhiteSmoke
         Me.Panhide.Visible = False
-        Me.Panhide.Location = New System.Drawing.Point(0, 160)
+        Me.Panhide.Location = New System.Drawing.Point(0, 150)
         Me.Panhide.Name = "Panhide"
-        Me.Panhide.Size = New System.Drawing.Size(1000, 440)
+        Me.Panhide.Size = New System.Drawing.Size(900, 408)
         Me.Panhide.TabIndex = 0
         '
         'lblanswer
@@ -243,9 +243,9 @@ Partial Class ControlPagosPerid
         Me.tabcon.Controls.Add(Me.TabPage1)
         Me.tabcon.Controls.Add(Me.TabPage2)
         Me.tabcon.Dock = System.Windows.Forms.DockStyle.Fill
-        Me.tabcon.Location = New System.Drawing.Point(0, 160)
+        Me.tabcon.Location = New System.Drawing.Point(0, 150)
         Me.tabcon.Name = "tabcon"
-        Me.tabcon.Size = New System.Drawing.Size(1000, 458)
+        Me.tabcon.Size = New System.Drawing.Size(900, 408)
         Me.tabcon.TabIndex = 2
         '
         'TabPage1
@@ -259,7 +259,7 @@ Partial Class ControlPagosPerid
         Me.TabPage1.UseVisualStyleBackColor = True
         Me.TabPage1.Location = New System.Drawing.Point(4, 22)
         Me.TabPage1.Name = "TabPage1"
-        Me.TabPage1.Size = New System.Drawing.Size(992, 432)
+        Me.TabPage1.Size = New System.Drawing.Size(892, 382)
         Me.TabPage1.TabIndex = 3
         Me.TabPage1.Text = "Periodos Escolares"
         '
@@ -269,7 +269,7 @@ Partial Class ControlPagosPerid
         Me.TabPage2.UseVisualStyleBackColor = True
         Me.TabPage2.Location = New System.Drawing.Point(4, 22)
         Me.TabPage2.Name = "TabPage2"
-        Me.TabPage2.Size = New System.Drawing.Size(992, 432)
+        Me.TabPage2.Size = New System.Drawing.Size(892, 382)
         Me.TabPage2.TabIndex = 4
         Me.TabPage2.Text = "Control de Pago"
         '
@@ -284,7 +284,7 @@ Partial Class ControlPagosPerid
         Me.LVw1.UseCompatibleStateImageBehavior = False
         Me.LVw1.Location = New System.Drawing.Point(3, 26)
         Me.LVw1.Name = "LVw1"
-        Me.LVw1.Size = New System.Drawing.Size(986, 374)
+        Me.LVw1.Size = New System.Drawing.Size(886, 326)
         Me.LVw1.TabIndex = 5
         '
         'lblquepaso
@@ -303,7 +303,7 @@ Partial Class ControlPagosPerid
         Me.Label32.AutoSize = True
         Me.Label32.TextAlign = System.Drawing.ContentAlignment.MiddleLeft
         Me.Label32.Anchor = CType((System.Windows.Forms.AnchorStyles.Bottom Or System.Windows.Forms.AnchorStyles.Left), System.Windows.Forms.AnchorStyles)
-        Me.Label32.Location = New System.Drawing.Point(6, 408)
+        Me.Label32.Location = New System.Drawing.Point(6, 360)
         Me.Label32.Name = "Label32"
         Me.Label32.TabIndex = 7
         Me.Label32.Text = "Periodos Registrados:"
@@ -314,7 +314,7 @@ Partial Class ControlPagosPerid
         Me.Label17.TextAlign = System.Drawing.ContentAlignment.MiddleLeft
         Me.Label17.Font = New System.Drawing.Font("Segoe UI", 9.0!, System.Drawing.FontStyle.Bold)
         Me.Label17.Anchor = CType((System.Windows.Forms.AnchorStyles.Bottom Or System.Windows.Forms.AnchorStyles.Left), System.Windows.Forms.AnchorStyles)
-        Me.Label17.Location = New System.Drawing.Point(130, 406)
+        Me.Label17.Location = New System.Drawing.Point(130, 358)
         Me.Label17.Name = "Label17"
         Me.Label17.Size = New System.Drawing.Size(50, 18)
         Me.Label17.TabIndex = 8
@@ -325,7 +325,7 @@ Partial Class ControlPagosPerid
         Me.Label33.AutoSize = True
         Me.Label33.TextAlign = System.Drawing.ContentAlignment.MiddleLeft
         Me.Label33.Anchor = CType((System.Windows.Forms.AnchorStyles.Bottom Or System.Windows.Forms.AnchorStyles.Left), System.Windows.Forms.AnchorStyles)
-        Me.Label33.Location = New System.Drawing.Point(200, 408)
+        Me.Label33.Location = New System.Drawing.Point(200, 360)
         Me.Label33.Name = "Label33"
         Me.Label33.TabIndex = 9
         Me.Label33.Text = "Periodos con Deuda:"
@@ -336,7 +336,7 @@ Partial Class ControlPagosPerid
         Me.Label25.TextAlign = System.Drawing.ContentAlignment.MiddleLeft
         Me.Label25.Font = New System.Drawing.Font("Segoe UI", 9.0!, System.Drawing.FontStyle.Bold)
         Me.Label25.Anchor = CType((System.Windows.Forms.AnchorStyles.Bottom Or System.Windows.Forms.AnchorStyles.Left), System.Windows.Forms.AnchorStyles)
-        Me.Label25.Location = New System.Drawing.Point(320, 406)
+        Me.Label25.Location = New System.Drawing.Point(320, 358)
         Me.Label25.Name = "Label25"
         Me.Label25.Size = New System.Drawing.Size(50, 18)
         Me.Label25.TabIndex = 10
@@ -349,12 +349,12 @@ Partial Class ControlPagosPerid
         Me.tabctrlpagos.Dock = System.Windows.Forms.DockStyle.Fill
         Me.tabctrlpagos.ColumnCount = 2
         Me.tabctrlpagos.RowCount = 1
-        Me.tabctrlpagos.ColumnStyles.Add(New System.Windows.Forms.ColumnStyle(System.Windows.Forms.SizeType.Percent, 52.0!))
-        Me.tabctrlpagos.ColumnStyles.Add(New System.Windows.Forms.ColumnStyle(System.Windows.Forms.SizeType.Percent, 48.0!))
+        Me.tabctrlpagos.ColumnStyles.Add(New System.Windows.Forms.ColumnStyle(System.Windows.Forms.SizeType.Percent, 44.0!))
+        Me.tabctrlpagos.ColumnStyles.Add(New System.Windows.Forms.ColumnStyle(System.Windows.Forms.SizeType.Percent, 56.0!))
         Me.tabctrlpagos.RowStyles.Add(New System.Windows.Forms.RowStyle(System.Windows.Forms.SizeType.Percent, 100.0!))
         Me.tabctrlpagos.Location = New System.Drawing.Point(0, 0)
         Me.tabctrlpagos.Name = "tabctrlpagos"
-        Me.tabctrlpagos.Size = New System.Drawing.Size(992, 432)
+        Me.tabctrlpagos.Size = New System.Drawing.Size(892, 382)
         Me.tabctrlpagos.TabIndex = 11
         '
         'tl1
@@ -372,7 +372,7 @@ Partial Class ControlPagosPerid
         Me.tl1.Visible = False
         Me.tl1.Location = New System.Drawing.Point(3, 3)
         Me.tl1.Name = "tl1"
-        Me.tl1.Size = New System.Drawing.Size(509, 426)
+        Me.tl1.Size = New System.Drawing.Size(386, 376)
         Me.tl1.TabIndex = 12
         '
         'panelcuenta
@@ -404,9 +404,9 @@ Partial Class ControlPagosPerid
         Me.panelcuenta.Dock = System.Windows.Forms.DockStyle.Fill
         Me.panelcuenta.AutoScroll = True
         Me.panelcuenta.Visible = False
-        Me.panelcuenta.Location = New System.Drawing.Point(518, 3)
+        Me.panelcuenta.Location = New System.Drawing.Point(395, 3)
         Me.panelcuenta.Name = "panelcuenta"
-        Me.panelcuenta.Size = New System.Drawing.Size(471, 426)
+        Me.panelcuenta.Size = New System.Drawing.Size(494, 376)
         Me.panelcuenta.TabIndex = 13
         '
         'Label21
@@ -416,7 +416,7 @@ Partial Class ControlPagosPerid
         Me.Label21.Font = New System.Drawing.Font("Segoe UI", 9.0!, System.Drawing.FontStyle.Bold)
         Me.Label21.TextAlign = System.Drawing.ContentAlignment.MiddleCenter
         Me.Label21.Name = "Label21"
-        Me.Label21.Size = New System.Drawing.Size(471, 20)
+        Me.Label21.Size = New System.Drawing.Size(500, 20)
         Me.Label21.TabIndex = 14
         Me.Label21.Text = "Control de Pago del Periodo"
         '
@@ -446,7 +446,7 @@ Partial Class ControlPagosPerid
         '
         Me.Label9.AutoSize = True
         Me.Label9.TextAlign = System.Drawing.ContentAlignment.MiddleLeft
-        Me.Label9.Location = New System.Drawing.Point(6, 52)
+        Me.Label9.Location = New System.Drawing.Point(6, 46)
         Me.Label9.Name = "Label9"
         Me.Label9.TabIndex = 17
         Me.Label9.Text = "Periodo"
@@ -456,7 +456,7 @@ Partial Class ControlPagosPerid
         Me.Lgperiodo.AutoSize = False
         Me.Lgperiodo.TextAlign = System.Drawing.ContentAlignment.MiddleLeft
         Me.Lgperiodo.Font = New System.Drawing.Font("Segoe UI", 9.0!, System.Drawing.FontStyle.Bold)
-        Me.Lgperiodo.Location = New System.Drawing.Point(80, 50)
+        Me.Lgperiodo.Location = New System.Drawing.Point(80, 44)
         Me.Lgperiodo.Name = "Lgperiodo"
         Me.Lgperiodo.Size = New System.Drawing.Size(150, 18)
         Me.Lgperiodo.TabIndex = 18
@@ -466,7 +466,7 @@ Partial Class ControlPagosPerid
         '
         Me.Label8.AutoSize = True
         Me.Label8.TextAlign = System.Drawing.ContentAlignment.MiddleLeft
-        Me.Label8.Location = New System.Drawing.Point(6, 72)
+        Me.Label8.Location = New System.Drawing.Point(6, 66)
         Me.Label8.Name = "Label8"
         Me.Label8.TabIndex = 19
         Me.Label8.Text = "Grado"
@@ -476,7 +476,7 @@ Partial Class ControlPagosPerid
         Me.Lblgrado.AutoSize = False
         Me.Lblgrado.TextAlign = System.Drawing.ContentAlignment.MiddleLeft
         Me.Lblgrado.Font = New System.Drawing.Font("Segoe UI", 9.0!, System.Drawing.FontStyle.Bold)
-        Me.Lblgrado.Location = New System.Drawing.Point(80, 70)
+        Me.Lblgrado.Location = New System.Drawing.Point(80, 64)
         Me.Lblgrado.Name = "Lblgrado"
         Me.Lblgrado.Size = New System.Drawing.Size(150, 18)
         Me.Lblgrado.TabIndex = 20
@@ -486,7 +486,7 @@ Partial Class ControlPagosPerid
         '
         Me.Label26.AutoSize = True
         Me.Label26.TextAlign = System.Drawing.ContentAlignment.MiddleLeft
-        Me.Label26.Location = New System.Drawing.Point(240, 52)
+        Me.Label26.Location = New System.Drawing.Point(240, 46)
         Me.Label26.Name = "Label26"
         Me.Label26.TabIndex = 21
         Me.Label26.Text = "Sección"
@@ -496,9 +496,9 @@ Partial Class ControlPagosPerid
         Me.lblsecc.AutoSize = False
         Me.lblsecc.TextAlign = System.Drawing.ContentAlignment.MiddleLeft
         Me.lblsecc.Font = New System.Drawing.Font("Segoe UI", 9.0!, System.Drawing.FontStyle.Bold)
-        Me.lblsecc.Location = New System.Drawing.Point(320, 50)
+        Me.lblsecc.Location = New System.Drawing.Point(320, 44)
         Me.lblsecc.Name = "lblsecc"
-        Me.lblsecc.Size = New System.Drawing.Size(140, 18)
+        Me.lblsecc.Size = New System.Drawing.Size(170, 18)
         Me.lblsecc.TabIndex = 22
         Me.lblsecc.Text = ""
         '
@@ -506,7 +506,7 @@ Partial Class ControlPagosPerid
         '
         Me.Label30.AutoSize = True
         Me.Label30.TextAlign = System.Drawing.ContentAlignment.MiddleLeft
-        Me.Label30.Location = New System.Drawing.Point(240, 72)
+        Me.Label30.Location = New System.Drawing.Point(240, 66)
         Me.Label30.Name = "Label30"
         Me.Label30.TabIndex = 23
         Me.Label30.Text = "Profesor"
@@ -516,9 +516,9 @@ Partial Class ControlPagosPerid
         Me.lblprofesor.AutoSize = False
         Me.lblprofesor.TextAlign = System.Drawing.ContentAlignment.MiddleLeft
         Me.lblprofesor.Font = New System.Drawing.Font("Segoe UI", 9.0!, System.Drawing.FontStyle.Bold)
-        Me.lblprofesor.Location = New System.Drawing.Point(320, 70)
+        Me.lblprofesor.Location = New System.Drawing.Point(320, 64)
         Me.lblprofesor.Name = "lblprofesor"
-        Me.lblprofesor.Size = New System.Drawing.Size(140, 18)
+        Me.lblprofesor.Size = New System.Drawing.Size(170, 18)
         Me.lblprofesor.TabIndex = 24
         Me.lblprofesor.Text = ""
         '
@@ -526,7 +526,7 @@ Partial Class ControlPagosPerid
         '
         Me.Label31.AutoSize = True
         Me.Label31.TextAlign = System.Drawing.ContentAlignment.MiddleLeft
-        Me.Label31.Location = New System.Drawing.Point(240, 32)
+        Me.Label31.Location = New System.Drawing.Point(240, 26)
         Me.Label31.Name = "Label31"
         Me.Label31.TabIndex = 25
         Me.Label31.Text = "Inscrito el"
@@ -536,9 +536,9 @@ Partial Class ControlPagosPerid
         Me.lbldesdef.AutoSize = False
         Me.lbldesdef.TextAlign = System.Drawing.ContentAlignment.MiddleLeft
         Me.lbldesdef.Font = New System.Drawing.Font("Segoe UI", 9.0!, System.Drawing.FontStyle.Bold)
-        Me.lbldesdef.Location = New System.Drawing.Point(320, 30)
+        Me.lbldesdef.Location = New System.Drawing.Point(320, 24)
         Me.lbldesdef.Name = "lbldesdef"
-        Me.lbldesdef.Size = New System.Drawing.Size(140, 18)
+        Me.lbldesdef.Size = New System.Drawing.Size(170, 18)
         Me.lbldesdef.TabIndex = 26
         Me.lbldesdef.Text = ""
         '
@@ -548,9 +548,9 @@ Partial Class ControlPagosPerid
         Me.lblIDgrado.TextAlign = System.Drawing.ContentAlignment.MiddleLeft
         Me.lblIDgrado.Font = New System.Drawing.Font("Segoe UI", 9.0!, System.Drawing.FontStyle.Bold)
         Me.lblIDgrado.Visible = False
-        Me.lblIDgrado.Location = New System.Drawing.Point(400, 92)
+        Me.lblIDgrado.Location = New System.Drawing.Point(440, 86)
         Me.lblIDgrado.Name = "lblIDgrado"
-        Me.lblIDgrado.Size = New System.Drawing.Size(30, 18)
+        Me.lblIDgrado.Size = New System.Drawing.Size(20, 18)
         Me.lblIDgrado.TabIndex = 27
         Me.lblIDgrado.Text = "0"
         '
@@ -560,9 +560,9 @@ Partial Class ControlPagosPerid
         Me.lblaula.TextAlign = System.Drawing.ContentAlignment.MiddleLeft
         Me.lblaula.Font = New System.Drawing.Font("Segoe UI", 9.0!, System.Drawing.FontStyle.Bold)
         Me.lblaula.Visible = False
-        Me.lblaula.Location = New System.Drawing.Point(430, 92)
+        Me.lblaula.Location = New System.Drawing.Point(460, 86)
         Me.lblaula.Name = "lblaula"
-        Me.lblaula.Size = New System.Drawing.Size(30, 18)
+        Me.lblaula.Size = New System.Drawing.Size(20, 18)
         Me.lblaula.TabIndex = 28
         Me.lblaula.Text = "0"
         '
@@ -572,9 +572,9 @@ Partial Class ControlPagosPerid
         Me.lblPedido.TextAlign = System.Drawing.ContentAlignment.MiddleLeft
         Me.lblPedido.Font = New System.Drawing.Font("Segoe UI", 9.0!, System.Drawing.FontStyle.Bold)
         Me.lblPedido.Visible = False
-        Me.lblPedido.Location = New System.Drawing.Point(370, 92)
+        Me.lblPedido.Location = New System.Drawing.Point(420, 86)
         Me.lblPedido.Name = "lblPedido"
-        Me.lblPedido.Size = New System.Drawing.Size(30, 18)
+        Me.lblPedido.Size = New System.Drawing.Size(20, 18)
         Me.lblPedido.TabIndex = 29
         Me.lblPedido.Text = "0"
         '
@@ -608,9 +608,9 @@ Partial Class ControlPagosPerid
         Me.TableLayoutPanel2.RowStyles.Add(New System.Windows.Forms.RowStyle(System.Windows.Forms.SizeType.Absolute, 21.0!))
         Me.TableLayoutPanel2.RowStyles.Add(New System.Windows.Forms.RowStyle(System.Windows.Forms.SizeType.Absolute, 21.0!))
         Me.TableLayoutPanel2.RowStyles.Add(New System.Windows.Forms.RowStyle(System.Windows.Forms.SizeType.Absolute, 21.0!))
-        Me.TableLayoutPanel2.Location = New System.Drawing.Point(6, 94)
+        Me.TableLayoutPanel2.Location = New System.Drawing.Point(4, 86)
         Me.TableLayoutPanel2.Name = "TableLayoutPanel2"
-        Me.TableLayoutPanel2.Size = New System.Drawing.Size(360, 150)
+        Me.TableLayoutPanel2.Size = New System.Drawing.Size(300, 150)
         Me.TableLayoutPanel2.TabIndex = 30
         '
         'Label11
@@ -767,9 +767,9 @@ Partial Class ControlPagosPerid
         Me.dbpl1.SelectionMode = System.Windows.Forms.DataGridViewSelectionMode.FullRowSelect
         Me.dbpl1.AutoSizeColumnsMode = System.Windows.Forms.DataGridViewAutoSizeColumnsMode.Fill
         Me.dbpl1.ColumnHeadersHeightSizeMode = System.Windows.Forms.DataGridViewColumnHeadersHeightSizeMode.AutoSize
-        Me.dbpl1.Location = New System.Drawing.Point(6, 250)
+        Me.dbpl1.Location = New System.Drawing.Point(4, 240)
         Me.dbpl1.Name = "dbpl1"
-        Me.dbpl1.Size = New System.Drawing.Size(455, 96)
+        Me.dbpl1.Size = New System.Drawing.Size(490, 98)
         Me.dbpl1.TabIndex = 47
         '
         'Column6
@@ -782,7 +782,7 @@ Partial Class ControlPagosPerid
         '
         Me.Label44.AutoSize = True
         Me.Label44.TextAlign = System.Drawing.ContentAlignment.MiddleLeft
-        Me.Label44.Location = New System.Drawing.Point(6, 352)
+        Me.Label44.Location = New System.Drawing.Point(310, 110)
         Me.Label44.Name = "Label44"
         Me.Label44.TabIndex = 48
         Me.Label44.Text = "Total selección a pagar"
@@ -793,9 +793,9 @@ Partial Class ControlPagosPerid
         Me.Lbltotf.TextAlign = System.Drawing.ContentAlignment.MiddleLeft
         Me.Lbltotf.Font = New System.Drawing.Font("Segoe UI", 9.0!, System.Drawing.FontStyle.Bold)
         Me.Lbltotf.TextAlign = System.Drawing.ContentAlignment.MiddleRight
-        Me.Lbltotf.Location = New System.Drawing.Point(170, 350)
+        Me.Lbltotf.Location = New System.Drawing.Point(310, 130)
         Me.Lbltotf.Name = "Lbltotf"
-        Me.Lbltotf.Size = New System.Drawing.Size(110, 18)
+        Me.Lbltotf.Size = New System.Drawing.Size(130, 18)
         Me.Lbltotf.TabIndex = 49
         Me.Lbltotf.Text = "0"
         '
@@ -803,7 +803,7 @@ Partial Class ControlPagosPerid
         '
         Me.Label28.AutoSize = True
         Me.Label28.TextAlign = System.Drawing.ContentAlignment.MiddleLeft
-        Me.Label28.Location = New System.Drawing.Point(285, 352)
+        Me.Label28.Location = New System.Drawing.Point(445, 132)
         Me.Label28.Name = "Label28"
         Me.Label28.TabIndex = 50
         Me.Label28.Text = ""
@@ -814,9 +814,9 @@ Partial Class ControlPagosPerid
         Me.Label16.TextAlign = System.Drawing.ContentAlignment.MiddleLeft
         Me.Label16.Font = New System.Drawing.Font("Segoe UI", 9.0!, System.Drawing.FontStyle.Bold)
         Me.Label16.TextAlign = System.Drawing.ContentAlignment.MiddleRight
-        Me.Label16.Location = New System.Drawing.Point(170, 370)
+        Me.Label16.Location = New System.Drawing.Point(310, 152)
         Me.Label16.Name = "Label16"
-        Me.Label16.Size = New System.Drawing.Size(110, 18)
+        Me.Label16.Size = New System.Drawing.Size(130, 18)
         Me.Label16.TabIndex = 51
         Me.Label16.Text = "0"
         '
@@ -824,7 +824,7 @@ Partial Class ControlPagosPerid
         '
         Me.Label23.AutoSize = True
         Me.Label23.TextAlign = System.Drawing.ContentAlignment.MiddleLeft
-        Me.Label23.Location = New System.Drawing.Point(285, 372)
+        Me.Label23.Location = New System.Drawing.Point(445, 154)
         Me.Label23.Name = "Label23"
         Me.Label23.TabIndex = 52
         Me.Label23.Text = ""
@@ -835,9 +835,9 @@ Partial Class ControlPagosPerid
         Me.Panel1.Controls.Add(Me.btnabonar)
         Me.Panel1.Controls.Add(Me.cmdAjust)
         Me.Panel1.Controls.Add(Me.cmddel)
-        Me.Panel1.Location = New System.Drawing.Point(6, 392)
+        Me.Panel1.Location = New System.Drawing.Point(4, 342)
         Me.Panel1.Name = "Panel1"
-        Me.Panel1.Size = New System.Drawing.Size(455, 32)
+        Me.Panel1.Size = New System.Drawing.Size(490, 32)
         Me.Panel1.TabIndex = 53
         '
         'cmdfacturar
@@ -847,7 +847,7 @@ Partial Class ControlPagosPerid
         Me.cmdfacturar.Image = My.Resources.printer
         Me.cmdfacturar.ImageAlign = System.Drawing.ContentAlignment.MiddleLeft
         Me.cmdfacturar.TextAlign = System.Drawing.ContentAlignment.MiddleRight
-        Me.cmdfacturar.Location = New System.Drawing.Point(0, 2)
+        Me.cmdfacturar.Location = New System.Drawing.Point(30, 2)
         Me.cmdfacturar.Name = "cmdfacturar"
         Me.cmdfacturar.Size = New System.Drawing.Size(140, 28)
         Me.cmdfacturar.TabIndex = 54
@@ -857,7 +857,7 @@ Partial Class ControlPagosPerid
         '
         Me.btnabonar.Enabled = False
         Me.btnabonar.UseVisualStyleBackColor = True
-        Me.btnabonar.Location = New System.Drawing.Point(144, 2)
+        Me.btnabonar.Location = New System.Drawing.Point(174, 2)
         Me.btnabonar.Name = "btnabonar"
         Me.btnabonar.Size = New System.Drawing.Size(90, 28)
         Me.btnabonar.TabIndex = 55
@@ -867,7 +867,7 @@ Partial Class ControlPagosPerid
         '
         Me.cmdAjust.Enabled = False
         Me.cmdAjust.UseVisualStyleBackColor = True
-        Me.cmdAjust.Location = New System.Drawing.Point(238, 2)
+        Me.cmdAjust.Location = New System.Drawing.Point(268, 2)
         Me.cmdAjust.Name = "cmdAjust"
         Me.cmdAjust.Size = New System.Drawing.Size(110, 28)
         Me.cmdAjust.TabIndex = 56
@@ -877,7 +877,7 @@ Partial Class ControlPagosPerid
         '
         Me.cmddel.Enabled = False
         Me.cmddel.UseVisualStyleBackColor = True
-        Me.cmddel.Location = New System.Drawing.Point(352, 2)
+        Me.cmddel.Location = New System.Drawing.Point(382, 2)
         Me.cmddel.Name = "cmddel"
         Me.cmddel.Size = New System.Drawing.Size(90, 28)
         Me.cmddel.TabIndex = 57
@@ -891,7 +891,7 @@ Partial Class ControlPagosPerid
         Me.Panel3.Dock = System.Windows.Forms.DockStyle.Top
         Me.Panel3.Location = New System.Drawing.Point(0, 25)
         Me.Panel3.Name = "Panel3"
-        Me.Panel3.Size = New System.Drawing.Size(1000, 135)
+        Me.Panel3.Size = New System.Drawing.Size(900, 125)
         Me.Panel3.TabIndex = 58
         '
         'Label4
@@ -901,7 +901,7 @@ Partial Class ControlPagosPerid
         Me.Label4.Font = New System.Drawing.Font("Segoe UI", 9.0!, System.Drawing.FontStyle.Bold)
         Me.Label4.TextAlign = System.Drawing.ContentAlignment.MiddleCenter
         Me.Label4.Name = "Label4"
-        Me.Label4.Size = New System.Drawing.Size(1000, 20)
+        Me.Label4.Size = New System.Drawing.Size(900, 20)
         Me.Label4.TabIndex = 59
         Me.Label4.Text = "Datos del Alumno"
         '
@@ -911,9 +911,9 @@ Partial Class ControlPagosPerid
         Me.pbpicture.SizeMode = System.Windows.Forms.PictureBoxSizeMode.Zoom
         Me.pbpicture.TabStop = False
         Me.pbpicture.Visible = False
-        Me.pbpicture.Location = New System.Drawing.Point(4, 24)
+        Me.pbpicture.Location = New System.Drawing.Point(4, 23)
         Me.pbpicture.Name = "pbpicture"
-        Me.pbpicture.Size = New System.Drawing.Size(100, 105)
+        Me.pbpicture.Size = New System.Drawing.Size(96, 98)
         Me.pbpicture.TabIndex = 60
         '
         'tablay1
@@ -955,9 +955,9 @@ Partial Class ControlPagosPerid
         Me.tablay1.RowStyles.Add(New System.Windows.Forms.RowStyle(System.Windows.Forms.SizeType.Percent, 25.0!))
         Me.tablay1.RowStyles.Add(New System.Windows.Forms.RowStyle(System.Windows.Forms.SizeType.Percent, 25.0!))
         Me.tablay1.RowStyles.Add(New System.Windows.Forms.RowStyle(System.Windows.Forms.SizeType.Percent, 25.0!))
-        Me.tablay1.Location = New System.Drawing.Point(110, 24)
+        Me.tablay1.Location = New System.Drawing.Point(104, 23)
         Me.tablay1.Name = "tablay1"
-        Me.tablay1.Size = New System.Drawing.Size(884, 106)
+        Me.tablay1.Size = New System.Drawing.Size(792, 98)
         Me.tablay1.TabIndex = 61
         '
         'Label19
@@ -1171,9 +1171,9 @@ Partial Class ControlPagosPerid
         'StatusStrip1
         '
         Me.StatusStrip1.Items.AddRange(New System.Windows.Forms.ToolStripItem() {Me.lblpagosel, Me.ToolStripStatusLabel1, Me.lbldetpago})
-        Me.StatusStrip1.Location = New System.Drawing.Point(0, 618)
+        Me.StatusStrip1.Location = New System.Drawing.Point(0, 558)
         Me.StatusStrip1.Name = "StatusStrip1"
-        Me.StatusStrip1.Size = New System.Drawing.Size(1000, 22)
+        Me.StatusStrip1.Size = New System.Drawing.Size(900, 22)
         Me.StatusStrip1.TabIndex = 86
         '
         'lblpagosel
@@ -1201,7 +1201,7 @@ Partial Class ControlPagosPerid
         Me.ToolStrip1.Items.AddRange(New System.Windows.Forms.ToolStripItem() {Me.tllistado, Me.ToolStripLabel1, Me.txtsearch, Me.ToolStripSeparator1, Me.tlinscribir, Me.TlReserva, Me.ToolStripSeparator4, Me.tleditar, Me.tleliminar, Me.ToolStripSeparator5, Me.tlexonerar, Me.tlenviar, Me.ToolStripSeparator3, Me.tlimprimit, Me.ToolStripSeparator2, Me.tlhelp, Me.ToolStripSeparator6, Me.tlexit})
         Me.ToolStrip1.Location = New System.Drawing.Point(0, 0)
         Me.ToolStrip1.Name = "ToolStrip1"
-        Me.ToolStrip1.Size = New System.Drawing.Size(1000, 25)
+        Me.ToolStrip1.Size = New System.Drawing.Size(900, 25)
         Me.ToolStrip1.TabIndex = 87
         '
         'tllistado
@@ -1219,8 +1219,9 @@ Partial Class ControlPagosPerid
         '
         'txtsearch
         '
+        Me.txtsearch.TextBox.MinimumSize = New System.Drawing.Size(100, 0)
         Me.txtsearch.Name = "txtsearch"
-        Me.txtsearch.Size = New System.Drawing.Size(80, 25)
+        Me.txtsearch.Size = New System.Drawing.Size(100, 25)
         '
         'ToolStripSeparator1
         '
@@ -1416,7 +1417,7 @@ Partial Class ControlPagosPerid
         '
         Me.AutoScaleDimensions = New System.Drawing.SizeF(6.0!, 13.0!)
         Me.AutoScaleMode = System.Windows.Forms.AutoScaleMode.Font
-        Me.ClientSize = New System.Drawing.Size(1000, 640)
+        Me.ClientSize = New System.Drawing.Size(900, 580)
         Me.StartPosition = System.Windows.Forms.FormStartPosition.Manual
         Me.Text = "Control de Pago (Periodo Escolar)"
         Me.Controls.Add(Me.Panhide)

@@ -464,6 +464,7 @@ Partial Public Class Cursos
         bloqCtrl(False)
         txtcod.Text = ""
         Ctrlclear()
+        TabControl1.SelectTab(1)
         txtcod.Focus()
     End Sub
 

@@ -241,7 +241,7 @@ Partial Class Emisiones
         Me.Panel1.Controls.Add(Me.Label1)
         Me.Panel1.Dock = System.Windows.Forms.DockStyle.Top
         Me.Panel1.Name = "Panel1"
-        Me.Panel1.Size = New System.Drawing.Size(900, 150)
+        Me.Panel1.Size = New System.Drawing.Size(900, 168)
         Me.Panel1.TabIndex = 1
         '
         'Label1

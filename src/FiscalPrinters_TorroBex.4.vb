@@ -222,7 +222,9 @@ Partial Public Class FiscalPrinters_TorroBex
                 ' At most 30 polls of 60 ms each, so the caller waits about 1.8 seconds or more
                 ' when no complete reply arrives.
                 Thread.Sleep(60)
-                Entrada = PuertoFiscalPrinter.ReadExisting()
+                ' Only what has arrived is read: under Mono, ReadExisting on an empty buffer waits
+                ' ReadTimeout and throws TimeoutException instead of returning "".
+                Entrada = If(PuertoFiscalPrinter.BytesToRead > 0, PuertoFiscalPrinter.ReadExisting(), "")
                 Dim POSICIONINICIO As Int16
                 Dim POSICIONFINAL As Int16
 

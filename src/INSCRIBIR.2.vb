@@ -253,8 +253,10 @@ Partial Public Class inscribir
                 ControlPagosPerid.BuscarAlumno(Me.lblidcl.Text, 0)
                 ' The order number is reset so the next enrollment gets a fresh one.
                 Me.lblPedido.Text = 0
-                Me.Close()
-                Dispose()
+                ' Pago, the dialog opened from this one, is still on screen: the close waits until
+                ' it returns (under Mono an outer dialog closed or disposed from inside the inner one
+                ' never gives its ShowDialog back).
+                Me.BeginInvoke(New MethodInvoker(AddressOf Me.Close))
             End If
             ' This runs whether or not the payment step succeeded.
             Call Main.UpdateHeres()

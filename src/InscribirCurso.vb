@@ -708,8 +708,10 @@ Public Class InscribirCurso
                     conten = True
                     ' Resetting the pedido number makes the next enrolment draw a fresh one.
                     Me.lblPedido.Text = 0
-                    Me.Close()
-                    Me.Dispose()
+                    ' Pago, the dialog opened from this one, is still on screen: the close waits
+                    ' until it returns (under Mono an outer dialog closed or disposed from inside the
+                    ' inner one never gives its ShowDialog back).
+                    Me.BeginInvoke(New MethodInvoker(AddressOf Me.Close))
 
                 End If
 

@@ -657,7 +657,7 @@ Partial Class Libros
         '
         Me.AutoScaleDimensions = New System.Drawing.SizeF(6.0!, 13.0!)
         Me.AutoScaleMode = System.Windows.Forms.AutoScaleMode.Font
-        Me.ClientSize = New System.Drawing.Size(1000, 620)
+        Me.ClientSize = New System.Drawing.Size(840, 430)
         Me.Controls.Add(Me.TabLibros)
         Me.Controls.Add(Me.PanelTop)
         Me.Name = "Libros"

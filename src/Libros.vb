@@ -38,6 +38,7 @@ Public Class Libros
         If modo = "Mes" Then
             fDesde = New Date(date1.Value.Year, date1.Value.Month, 1)
             fHasta = fDesde.AddMonths(1).AddDays(-1)
+            date2.Value = fHasta
             lbldondeE.Text = Dev_Mes(fDesde.Month) & "-" & fDesde.Year
         Else
             fDesde = date1.Value.Date

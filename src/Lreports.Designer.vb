@@ -257,7 +257,7 @@ Partial Class Lreports
         Me.FlowTotales.Dock = System.Windows.Forms.DockStyle.Bottom
         Me.FlowTotales.Location = New System.Drawing.Point(0, 430)
         Me.FlowTotales.Name = "FlowTotales"
-        Me.FlowTotales.Size = New System.Drawing.Size(900, 90)
+        Me.FlowTotales.Size = New System.Drawing.Size(840, 80)
         Me.FlowTotales.TabIndex = 3
         '
         'lbl1
@@ -638,7 +638,7 @@ Partial Class Lreports
         '
         Me.AutoScaleDimensions = New System.Drawing.SizeF(6.0!, 13.0!)
         Me.AutoScaleMode = System.Windows.Forms.AutoScaleMode.Font
-        Me.ClientSize = New System.Drawing.Size(900, 520)
+        Me.ClientSize = New System.Drawing.Size(840, 430)
         Me.Controls.Add(Me.Dbh)
         Me.Controls.Add(Me.FlowTotales)
         Me.Controls.Add(Me.Panel1)

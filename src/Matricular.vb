@@ -234,7 +234,7 @@ Public Class Matricular
         Dim s_cn As New Colegios
         For rx = 0 To db2.Rows.Count - 1
             ' A non-numeric aula ID becomes 0 through Val.
-            If s_cn.Set_Matricular(CStr(db2(0, rx).Value), CInt(Val(txtidaula.Text))) Then
+            If s_cn.Set_Matricular(CStr(db2(0, rx).Value), CInt(Val(txtidaula.Text)), txtperiodo.Text, CInt(Val(txtidgradito.Text))) Then
                 cont1 = cont1 + 1
             End If
         Next

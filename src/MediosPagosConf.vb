@@ -11,6 +11,8 @@ Public Class MediosPagosConf
     ''' <summary>Editable categories, in the order the setup tab lists them.</summary>
     Private ReadOnly CategoriasEditables() As Integer = {1, 4, 2, 3, 6, 7, 9, 8}
     Dim DatosMedios As New DataTable
+    ''' <summary>Currency id (DevMonedaSTR index) of each item of cmbmoneda.</summary>
+    Dim IdMonedas As New List(Of Integer)
 
     Private Sub MediosPagosConf_Load(sender As Object, e As EventArgs) Handles MyBase.Load
         Db1.Columns.Clear()
@@ -29,8 +31,12 @@ Public Class MediosPagosConf
             cmbcategoria.Items.Add(Esther.DevCategoriaMedioPagoSTR(k))
         Next
         cmbmoneda.Items.Clear()
+        IdMonedas.Clear()
         For k As Integer = 0 To 5
-            If DevMonedaSTR(k) <> "" Then cmbmoneda.Items.Add(DevMonedaSTR(k))
+            If k = 0 Or DevMonedaSTR(k) <> "" Then
+                cmbmoneda.Items.Add(If(DevMonedaSTR(k) = "", "Moneda Principal", DevMonedaSTR(k)))
+                IdMonedas.Add(k)
+            End If
         Next
         cmbemite.Items.Clear()
         cmbemite.Items.Add("Cobro y Pago")
@@ -69,7 +75,7 @@ Public Class MediosPagosConf
         lblid.Text = 0
         txtnombre.Text = ""
         cmbcategoria.SelectedIndex = 0
-        If cmbmoneda.Items.Count > 0 Then cmbmoneda.SelectedIndex = 0
+        cmbmoneda.SelectedIndex = 0
         cmbemite.SelectedIndex = 0
         cmbretencion.SelectedIndex = 0
         nuposicion.Value = Db1.Rows.Count + 1
@@ -94,7 +100,7 @@ Public Class MediosPagosConf
                 lblid.Text = nid
                 txtnombre.Text = fila("mpnombre").ToString
                 cmbcategoria.Text = Esther.DevCategoriaMedioPagoSTR(Val(fila("mptipo").ToString))
-                cmbmoneda.Text = DevMonedaSTR(Val(fila("mpmoneda").ToString))
+                cmbmoneda.SelectedIndex = Math.Max(0, IdMonedas.IndexOf(CInt(Val(fila("mpmoneda").ToString))))
                 cmbemite.SelectedIndex = Math.Min(2, Math.Max(0, CInt(Val(fila("mpemiteorecibe").ToString))))
                 cmbretencion.SelectedIndex = Math.Min(3, Math.Max(0, CInt(Val(fila("mpsobreretntipo").ToString))))
                 nuposicion.Value = Math.Min(nuposicion.Maximum, CDec(Val(fila("mpposicion").ToString)))
@@ -129,7 +135,7 @@ Public Class MediosPagosConf
             Dim Cmd As New MySqlCommand(nsql, CoN)
             Cmd.Parameters.AddWithValue("@nombre", Trim(txtnombre.Text))
             Cmd.Parameters.AddWithValue("@tipo", CInt(Esther.DevCategoriaMedioPagoBYTE(cmbcategoria.Text)))
-            Cmd.Parameters.AddWithValue("@moneda", DevMonedaID(cmbmoneda.Text))
+            Cmd.Parameters.AddWithValue("@moneda", IdMonedas(Math.Max(0, cmbmoneda.SelectedIndex)))
             Cmd.Parameters.AddWithValue("@emite", cmbemite.SelectedIndex)
             Cmd.Parameters.AddWithValue("@posicion", CInt(nuposicion.Value))
             Cmd.Parameters.AddWithValue("@decimales", CInt(nudecimales.Value))

@@ -105,8 +105,8 @@ Partial Module ModMain
 
     ''' <summary>
     ''' Brings a database of version 20 to 92 up to the shipped schema (Database\Colegios.sql):
-    ''' missing tables are created, missing columns added, the data migrations queued in
-    ''' fijos.holddbname (run by RePararCositas) and the version set to 93.
+    ''' missing tables are created with the rows the schema gives them, missing columns added, the
+    ''' data migrations queued in fijos.holddbname (run by RePararCositas) and the version set to 93.
     ''' </summary>
     Friend Function ActualizarBasedeDatos(ByVal nversion As Integer) As Boolean
         Dim tablas As List(Of String) = SchemaCreateTables()
@@ -115,6 +115,7 @@ Partial Module ModMain
             Return False
         End If
         MsgBox("¡La Base de Datos versión " & nversion & " se actualizará a la versión " & MyDBersion & "!", MsgBoxStyle.Information, "Actualización de Base de Datos")
+        Dim creadas As New List(Of String)
         Try
             Using connection As New MySqlConnection(CadenaPrincipal())
                 connection.Open()
@@ -131,6 +132,7 @@ Partial Module ModMain
                     If existentes.Count = 0 Then
                         Dim cmdc As New MySqlCommand(crear, connection)
                         cmdc.ExecuteNonQuery()
+                        creadas.Add(tabla.ToLower)
                         Continue For
                     End If
                     For Each linea As String In crear.Split(ControlChars.Lf)
@@ -143,6 +145,12 @@ Partial Module ModMain
                         Dim cmda As New MySqlCommand(alter, connection)
                         cmda.ExecuteNonQuery()
                     Next
+                Next
+                For Each linea As String In File.ReadAllLines(RutaLocal.ToString & "Database\Colegios.sql")
+                    If linea.StartsWith("INSERT", StringComparison.OrdinalIgnoreCase) AndAlso creadas.Contains(SchemaTableName(linea).ToLower) Then
+                        Dim cmdi As New MySqlCommand(linea, connection)
+                        cmdi.ExecuteNonQuery()
+                    End If
                 Next
                 Dim cmdv As New MySqlCommand("UPDATE fijos SET hdbmysqlversion=@v, holddbname=@m WHERE hdecov=10", connection)
                 cmdv.Parameters.AddWithValue("@v", CInt(MyDBersion))

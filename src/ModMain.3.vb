@@ -332,11 +332,11 @@ Retry:
                 ' they must be set before ShowDialog.
                 HuellaReader.Tag = CodEA
                 HuellaReader.LblAccion.Tag = edescribe
-                HuellaReader.ShowDialog()
+                If HuellaReader.ShowDialog() = DialogResult.OK Then Seguridad(CodEA, edescribe)
             Else
                 Password.Tag = CodEA
                 Password.lblpasw.Tag = edescribe
-                Password.ShowDialog()
+                If Password.ShowDialog() = DialogResult.OK Then Seguridad(CodEA, edescribe)
             End If
         Else
             Seguridad(CodEA, edescribe)

@@ -237,16 +237,8 @@ lopkSS:
     ''' ran. modo is passed by the callers (0 or 1) and does not change the work done.
     ''' </summary>
     Friend Function CrearVarios(ByVal sqlsen As String, Optional ByVal modo As Integer = 0) As Boolean
-        Dim cadena As New MySqlConnectionStringBuilder
-        With cadena
-            .Server = Ser_localHost
-            .Database = DBGlobal
-            .UserID = UserD3xDRoot
-            .Password = PassD3xDRoot
-            If WhereIam Then .ConnectionTimeout = TimeOutMainSqlRemote
-        End With
         Try
-            Using connection As New MySqlConnection(cadena.ToString)
+            Using connection As New MySqlConnection(CadenaPrincipal())
                 connection.Open()
                 Dim command As New MySqlCommand(sqlsen, connection)
                 command.ExecuteNonQuery()

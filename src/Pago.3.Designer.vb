@@ -832,6 +832,7 @@ Partial Class Pago
         Me.Button5.Text = "Buscar Cliente"
         Me.Button5.UseVisualStyleBackColor = True
         Me.Button5.Font = New System.Drawing.Font("Segoe UI", 9.75!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.Button5.Dock = System.Windows.Forms.DockStyle.Fill
         Me.Button5.Name = "Button5"
         Me.Button5.TabIndex = 59
         '

@@ -1,7 +1,8 @@
 ''' <summary>
 ''' Password dialog that Seguro opens for a protected action: Tag holds the action code and
-''' lblpasw.Tag its description. The right password sets the user and hands the action to
-''' Seguridad, which sets HRespA or opens the action's window; a wrong or empty one refuses.
+''' lblpasw.Tag its description. The right password sets the user and closes with OK, and Seguro
+''' then hands the action to Seguridad, which sets HRespA or opens the action's window; a wrong or
+''' empty password refuses (the dialog closes with Cancel).
 ''' </summary>
 Public Class Password
 
@@ -49,9 +50,12 @@ Public Class Password
             Exit Sub
         End If
         txtpasword.Text = ""
-        Me.Hide()
-        Seguridad(CShort(Me.Tag), Convert.ToString(lblpasw.Tag))
+        Me.DialogResult = DialogResult.OK
         Me.Close()
+    End Sub
+
+    Private Sub Password_FormClosed(sender As Object, e As FormClosedEventArgs) Handles MyBase.FormClosed
+        Me.Dispose()
     End Sub
 
     Private Sub Password_VisibleChanged(sender As Object, e As EventArgs) Handles MyBase.VisibleChanged

@@ -178,6 +178,7 @@ Partial Class Reportes
         'date2
         '
         Me.date2.Font = New System.Drawing.Font("Segoe UI", 9.75!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.date2.CustomFormat = "dd/MM/yyyy"
         Me.date2.Format = System.Windows.Forms.DateTimePickerFormat.Custom
         Me.date2.ImeMode = System.Windows.Forms.ImeMode.NoControl
         Me.date2.Location = New System.Drawing.Point(551, 0)
@@ -201,6 +202,7 @@ Partial Class Reportes
         'date1
         '
         Me.date1.Font = New System.Drawing.Font("Segoe UI", 9.75!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.date1.CustomFormat = "dd/MM/yyyy"
         Me.date1.Format = System.Windows.Forms.DateTimePickerFormat.Custom
         Me.date1.ImeMode = System.Windows.Forms.ImeMode.NoControl
         Me.date1.Location = New System.Drawing.Point(374, 0)

@@ -49,7 +49,7 @@ Partial Class Rfinanciero
         Me.PanelTop.Controls.Add(Me.LblExplicaMedioFiltro)
         Me.PanelTop.Dock = System.Windows.Forms.DockStyle.Top
         Me.PanelTop.Name = "PanelTop"
-        Me.PanelTop.Size = New System.Drawing.Size(1000, 36)
+        Me.PanelTop.Size = New System.Drawing.Size(840, 56)
         '
         'Label2
         '
@@ -123,7 +123,7 @@ Partial Class Rfinanciero
         '
         Me.LblExplicaMedioFiltro.AutoSize = True
         Me.LblExplicaMedioFiltro.Font = New System.Drawing.Font("Segoe UI", 9.0!, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
-        Me.LblExplicaMedioFiltro.Location = New System.Drawing.Point(726, 10)
+        Me.LblExplicaMedioFiltro.Location = New System.Drawing.Point(48, 36)
         Me.LblExplicaMedioFiltro.Name = "LblExplicaMedioFiltro"
         Me.LblExplicaMedioFiltro.Text = "Todos los medios"
         '
@@ -149,19 +149,19 @@ Partial Class Rfinanciero
         Me.DbTotalMedios.BackgroundColor = System.Drawing.Color.White
         Me.DbTotalMedios.ColumnHeadersHeightSizeMode = System.Windows.Forms.DataGridViewColumnHeadersHeightSizeMode.AutoSize
         Me.DbTotalMedios.Dock = System.Windows.Forms.DockStyle.Bottom
-        Me.DbTotalMedios.Location = New System.Drawing.Point(0, 420)
+        Me.DbTotalMedios.Location = New System.Drawing.Point(0, 300)
         Me.DbTotalMedios.Name = "DbTotalMedios"
         Me.DbTotalMedios.ReadOnly = True
         Me.DbTotalMedios.RowHeadersVisible = False
         Me.DbTotalMedios.SelectionMode = System.Windows.Forms.DataGridViewSelectionMode.FullRowSelect
-        Me.DbTotalMedios.Size = New System.Drawing.Size(1000, 180)
+        Me.DbTotalMedios.Size = New System.Drawing.Size(840, 130)
         Me.DbTotalMedios.TabIndex = 2
         '
         'Rfinanciero
         '
         Me.AutoScaleDimensions = New System.Drawing.SizeF(6.0!, 13.0!)
         Me.AutoScaleMode = System.Windows.Forms.AutoScaleMode.Font
-        Me.ClientSize = New System.Drawing.Size(1000, 600)
+        Me.ClientSize = New System.Drawing.Size(840, 430)
         Me.Controls.Add(Me.Dbcaja)
         Me.Controls.Add(Me.DbTotalMedios)
         Me.Controls.Add(Me.PanelTop)

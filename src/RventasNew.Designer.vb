@@ -251,11 +251,11 @@ Partial Class RventasNew
         '
         Me.TxtCriterio.Location = New System.Drawing.Point(600, 6)
         Me.TxtCriterio.Name = "TxtCriterio"
-        Me.TxtCriterio.Size = New System.Drawing.Size(150, 20)
+        Me.TxtCriterio.Size = New System.Drawing.Size(120, 20)
         '
         'BtnBuscar
         '
-        Me.BtnBuscar.Location = New System.Drawing.Point(758, 5)
+        Me.BtnBuscar.Location = New System.Drawing.Point(726, 5)
         Me.BtnBuscar.Name = "BtnBuscar"
         Me.BtnBuscar.Size = New System.Drawing.Size(75, 23)
         Me.BtnBuscar.Text = "Buscar"
@@ -265,7 +265,7 @@ Partial Class RventasNew
         '
         Me.Lblmoneda.AutoSize = True
         Me.Lblmoneda.Font = New System.Drawing.Font("Segoe UI", 9.0!, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
-        Me.Lblmoneda.Location = New System.Drawing.Point(850, 10)
+        Me.Lblmoneda.Location = New System.Drawing.Point(806, 10)
         Me.Lblmoneda.Name = "Lblmoneda"
         Me.Lblmoneda.Text = ""
         '
@@ -292,7 +292,7 @@ Partial Class RventasNew
         Me.TabTotales.Location = New System.Drawing.Point(0, 460)
         Me.TabTotales.Name = "TabTotales"
         Me.TabTotales.SelectedIndex = 0
-        Me.TabTotales.Size = New System.Drawing.Size(980, 160)
+        Me.TabTotales.Size = New System.Drawing.Size(840, 130)
         Me.TabTotales.TabIndex = 3
         '
         'TabPage1
@@ -1053,7 +1053,7 @@ Partial Class RventasNew
         '
         Me.AutoScaleDimensions = New System.Drawing.SizeF(6.0!, 13.0!)
         Me.AutoScaleMode = System.Windows.Forms.AutoScaleMode.Font
-        Me.ClientSize = New System.Drawing.Size(980, 620)
+        Me.ClientSize = New System.Drawing.Size(840, 430)
         Me.Controls.Add(Me.Db1)
         Me.Controls.Add(Me.TabTotales)
         Me.Controls.Add(Me.PanelTop)

@@ -250,6 +250,7 @@ Public Class RventasNew
         Lreports.Label1.Text = "45"
         Lreports.MdiParent = Main
         Lreports.Show()
+        Lreports.BringToFront()
     End Sub
 
     Private Sub SorteoToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles SorteoToolStripMenuItem.Click

@@ -14,11 +14,17 @@ Public Class aulas
 
     Private Sub aulas_Load(sender As Object, e As EventArgs) Handles MyBase.Load
         lp1.BackColor = MyColorDordaBex
-        btnseleccionar.Visible = ModoSeleccion()
-        If ModoSeleccion() Then lp1.Text = "Seleccionar Aula"
         ListarProfesoresCombo()
         LimpiarAula()
         ListarAulas()
+    End Sub
+
+    ''' <summary>
+    ''' Matricular may set the mode while the list is already open from Main.
+    ''' </summary>
+    Private Sub lblaccion_TextChanged(sender As Object, e As EventArgs) Handles lblaccion.TextChanged
+        btnseleccionar.Visible = ModoSeleccion()
+        If ModoSeleccion() Then lp1.Text = "Seleccionar Aula" Else lp1.Text = "Secciones y Aulas"
     End Sub
 
     Private Sub aulas_FormClosed(sender As Object, e As FormClosedEventArgs) Handles Me.FormClosed

@@ -20,7 +20,7 @@ Public Class listasimple
         Else
             Me.Text = "Seleccionar Usuario"
             lblTitulo.Text = "Usuarios registrados"
-            sql = "select distinct onombre from operadores where onombre<>'' order by onombre asc"
+            sql = "select distinct usuario from usuarios where usuario<>'' order by usuario asc"
         End If
         If Not ConectaLe(Ser_localHost, UserDordaBexRoot, PassDordaBexRoot, DBGlobal) Then Return False
         Try

@@ -200,14 +200,16 @@ Partial Public Class setup
                                     CStr(chksend9.CheckState) &
                                     CStr(chksend10.CheckState)
 
+        ' VB's Replace gives Nothing for an empty text and MySqlHelper.EscapeString refuses Nothing,
+        ' hence the & "" after each Replace.
         ' There is no WHERE clause, so every row of fijos is overwritten. Success is judged only
         ' by the Boolean that CrearVarios returns.
         Dim ColaActualizer = CrearVarios("UPDATE fijos SET " &
-            "hempresaf='" & MySqlHelper.EscapeString(Replace(UCase(txtnameenpresa.Text), "'", "")) & "'," &
-            "hregistro='%" & MySqlHelper.EscapeString(Garso4_Coreo.EncriptarCadena(Replace(txtrifempresa.Text.ToUpper, "'", ""))) & "'," &
-            "hdireccion='" & MySqlHelper.EscapeString(Replace(txtdireccione.Text, "'", "")) & "'," &
-            "htelefono='" & MySqlHelper.EscapeString(Replace(txttelefonoe.Text, "'", "")) & "'," &
-            "hotros='" & MySqlHelper.EscapeString(Replace(txtotrose.Text, "'", "")) & "'," &
+            "hempresaf='" & MySqlHelper.EscapeString(Replace(UCase(txtnameenpresa.Text), "'", "") & "") & "'," &
+            "hregistro='%" & MySqlHelper.EscapeString(Garso4_Coreo.EncriptarCadena(Replace(txtrifempresa.Text.ToUpper, "'", "") & "")) & "'," &
+            "hdireccion='" & MySqlHelper.EscapeString(Replace(txtdireccione.Text, "'", "") & "") & "'," &
+            "htelefono='" & MySqlHelper.EscapeString(Replace(txttelefonoe.Text, "'", "") & "") & "'," &
+            "hotros='" & MySqlHelper.EscapeString(Replace(txtotrose.Text, "'", "") & "") & "'," &
             "hmensaje1='" & MySqlHelper.EscapeString(TxtmensajeFacturayNotas.Text) & "'," &
             "hmensaje2='" & "" & "'," &
             "hamensaje3='" & MySqlHelper.EscapeString(txtperiodo.Text) & "'," &

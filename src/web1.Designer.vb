@@ -39,11 +39,11 @@ Partial Class web1
         Me.Tlt1.Anchor = CType(((System.Windows.Forms.AnchorStyles.Top Or System.Windows.Forms.AnchorStyles.Left) Or System.Windows.Forms.AnchorStyles.Right), System.Windows.Forms.AnchorStyles)
         Me.Tlt1.Location = New System.Drawing.Point(6, 6)
         Me.Tlt1.Name = "Tlt1"
-        Me.Tlt1.Size = New System.Drawing.Size(740, 20)
+        Me.Tlt1.Size = New System.Drawing.Size(660, 20)
         '
         'BtnIr
         '
-        Me.BtnIr.Location = New System.Drawing.Point(752, 4)
+        Me.BtnIr.Location = New System.Drawing.Point(672, 4)
         Me.BtnIr.Name = "BtnIr"
         Me.BtnIr.Size = New System.Drawing.Size(60, 23)
         Me.BtnIr.Text = "Ir"
@@ -51,7 +51,7 @@ Partial Class web1
         '
         'BtnSalir
         '
-        Me.BtnSalir.Location = New System.Drawing.Point(818, 4)
+        Me.BtnSalir.Location = New System.Drawing.Point(738, 4)
         Me.BtnSalir.Name = "BtnSalir"
         Me.BtnSalir.Size = New System.Drawing.Size(70, 23)
         Me.BtnSalir.Text = "Salir"
@@ -79,7 +79,7 @@ Partial Class web1
         '
         Me.AutoScaleDimensions = New System.Drawing.SizeF(6.0!, 13.0!)
         Me.AutoScaleMode = System.Windows.Forms.AutoScaleMode.Font
-        Me.ClientSize = New System.Drawing.Size(900, 600)
+        Me.ClientSize = New System.Drawing.Size(820, 420)
         Me.Controls.Add(Me.wbro1)
         Me.Controls.Add(Me.PanelBarra)
         Me.Name = "web1"

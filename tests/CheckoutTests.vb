@@ -2,12 +2,16 @@ Imports System.IO
 Imports M = Colegios.ModMain
 
 ''' <summary>
-''' Checkout (Pago), the payment media (MediosPagosAdd and the Tpay dialogs), invoicing to PDF and the
-''' rows it leaves in ventas, docventas, ispagos and deudacustomerlist.
+''' Checkout (Pago), the payment media (MediosPagosAdd and the Tpay dialogs), invoicing to the
+''' "Documento Virtual en PDF" model and the rows it leaves in ventas, docventas, ispagos and
+''' deudacustomerlist; credit notes (Devolucion), receipts (PagoCtrlNew/EmiteRecibos), services.
+''' Main's "Facturar Otros Conceptos" is behind Legaliza, which refuses in the running program: the
+''' tests open Pago the way that menu does after its check.
 ''' </summary>
 Public Class CheckoutTests
 
-    ''' <summary>Runs the action later on the UI thread (so a modal dialog it opens does not block the test).</summary>
+#Region "Ayudas"
+    ''' <summary>Runs the action later on the UI thread, so a modal dialog it opens does not block the test.</summary>
     Private Shared Sub Post(action As Action)
         Ui.Run(Sub() Ui.F.Main.BeginInvoke(New MethodInvoker(Sub() action())))
     End Sub
@@ -29,9 +33,28 @@ Public Class CheckoutTests
         End If
     End Sub
 
-    ''' <summary>Station settings as setup writes them: invoicing allowed, invoices as PDF.</summary>
-    Private Shared Sub ConfigurarEquipo()
+    Private Shared Function Mensajes() As String
+        Return String.Join(" / ", Ui.Messages)
+    End Function
+
+    ''' <summary>The program started, this station set to invoice to PDF, payment media and services defined.</summary>
+    Private Shared Sub Preparar()
+        Programa.Iniciar()
+        ' A failed test may leave its dialogs open: they are closed (innermost first) before the next one.
+        For vuelta = 1 To 10
+            Dim quedan = Ui.Run(Function()
+                                    Dim abiertos = Application.OpenForms.OfType(Of Form).Where(Function(x) x.Visible AndAlso x.Modal).ToList()
+                                    If abiertos.Count = 0 Then Return False
+                                    abiertos.Last().Dispose()
+                                    Return True
+                                End Function)
+            If Not quedan Then Exit For
+            Threading.Thread.Sleep(300)
+        Next
+        Ui.Reset()
         Ui.Run(Sub()
+                   ' Station settings as setup writes them (Data\<equipo>_con.ini): invoicing allowed,
+                   ' model "Documento Virtual en PDF", receipts on letter paper.
                    Dim lineas(65) As String
                    For k = 0 To 65 : lineas(k) = "Ü" : Next
                    lineas(1) = "Ü1"
@@ -41,22 +64,21 @@ Public Class CheckoutTests
                    Directory.CreateDirectory(Path.GetDirectoryName(archivo))
                    File.WriteAllLines(archivo, lineas)
                    M.Conf_Local_OPEN()
+                   M.max_des = 10
+                   M.MdescU = False
                End Sub)
-    End Sub
-
-    Private Shared Sub MediosyServicios()
         TestDb.Exec("delete from fmediospagos")
         TestDb.Exec("insert into fmediospagos(mpidcode,mpnombre,mptipo,mpmoneda,mpvisible,mpemiteorecibe,mpposicion) values(1,'Efectivo',1,0,0,0,1),(2,'Transferencia',4,0,0,0,2),(3,'Tarjeta Debito',2,0,0,0,3)")
-        TestDb.Exec("delete from servicios")
-        TestDb.Exec("insert into servicios(scode,sdescribe,scosto,sventa1,siva) values('MAT01','MATERIAL DIDACTICO',50,100,0),('UNI01','UNIFORME',80,150,0)")
+        If CInt(TestDb.Scalar("select count(*) from servicios")) = 0 Then
+            TestDb.Exec("insert into servicios(scode,sdescribe,scosto,sventa1,siva) values('MAT01','MATERIAL DIDACTICO',50,100,0),('UNI01','UNIFORME',80,150,0)")
+        End If
+        If CInt(TestDb.Scalar("select count(*) from clientes where crif='J-30000001-0'")) = 0 Then
+            TestDb.Exec("insert into clientes(crif,cnombre,cdireccion,ctelefono,ccorreo) values('J-30000001-0','COMERCIAL LOS ANDES','AV. PRINCIPAL','0212-5550000','andes@correo.com')")
+        End If
     End Sub
 
-    <Fact>
-    Public Sub OtrosConceptosEnEfectivoAFacturaPDF()
-        Programa.Iniciar()
-        ConfigurarEquipo()
-        MediosyServicios()
-        ' Main > Procesos > Facturar Otros Conceptos, after its licence check (Legaliza refuses in the running program).
+    ''' <summary>Main > Procesos > Facturar Otros Conceptos after Legaliza: Pago opened for other concepts.</summary>
+    Private Shared Function AbrirOtrosConceptos() As Global.Colegios.Pago
         Post(Sub()
                  Dim p = Ui.F.Pago
                  p.LblFinal.Text = 0
@@ -70,33 +92,337 @@ Public Class CheckoutTests
                  p.LBLNAME.Text = ""
                  p.ShowDialog()
              End Sub)
-        Esperar(Of Global.Colegios.Pago)()
-        Post(Sub() Ui.F.Pago.TlAddOtros.PerformClick())
+        Return Esperar(Of Global.Colegios.Pago)()
+    End Function
+
+    ''' <summary>Adds a service through Listados (the "Agregar Concepto" button).</summary>
+    Private Shared Sub AgregarConcepto(p As Global.Colegios.Pago, codigo As String, cantidad As Decimal)
+        Post(Sub() p.TlAddOtros.PerformClick())
         Dim l = Esperar(Of Global.Colegios.Listados)()
         Ui.Run(Sub()
-                   l.Db1.CurrentCell = l.Db1(0, 0)
-                   l.nucant.Value = 2
+                   For i = 0 To l.Db1.RowCount - 1
+                       If CStr(l.Db1(0, i).Value) = codigo Then l.Db1.CurrentCell = l.Db1(0, i)
+                   Next
+                   l.nucant.Value = cantidad
                End Sub)
         Post(Sub() l.btnseleccionar.PerformClick())
         EsperarCierre(Of Global.Colegios.Listados)()
-        Dim total = Ui.Run(Function() Ui.F.Pago.LblFinal.Text)
-        Console.WriteLine("Total: " & total & " msgs: " & String.Join(" / ", Ui.Messages))
+    End Sub
+
+    Private Shared Sub ClienteDeContado(p As Global.Colegios.Pago)
         Ui.Run(Sub()
-                   Ui.F.Pago.LblNcliente.Text = "CLIENTE DE CONTADO"
-                   Ui.F.Pago.TxtRif.Text = "V12345678"
+                   p.LblNcliente.Text = "CLIENTE DE CONTADO"
+                   p.TxtRif.Text = "V12345678"
                End Sub)
-        Post(Sub() Ui.F.Pago.Button7.PerformClick())
+    End Sub
+
+    ''' <summary>"Agregar Pago": picks the medium by name in MediosPagosAdd and enters the amount in its dialog.</summary>
+    Private Shared Sub Pagar(p As Global.Colegios.Pago, medio As String, monto As Double, Optional referencia As String = "")
+        Post(Sub() p.Button7.PerformClick())
+        RegistrarMedio(medio, monto, referencia)
+    End Sub
+
+    Private Shared Sub RegistrarMedio(medio As String, monto As Double, referencia As String)
         Dim mp = Esperar(Of Global.Colegios.MediosPagosAdd)()
-        Ui.Run(Sub() mp.Db1.CurrentCell = mp.Db1(1, 0))
-        Post(Sub() mp.Selecc())
-        Dim tc = Esperar(Of Global.Colegios.Tpay_Cash)()
-        Post(Sub() tc.btnaceptar.PerformClick())
+        Ui.Run(Sub()
+                   For i = 0 To mp.Db1.RowCount - 1
+                       If CStr(mp.Db1(1, i).Value) = medio Then mp.Db1.CurrentCell = mp.Db1(1, i)
+                   Next
+               End Sub)
+        Post(Sub()
+                 Try
+                     mp.Selecc()
+                 Catch ex As Exception
+                     Console.WriteLine("SELECC: " & ex.ToString())
+                 End Try
+             End Sub)
+        If Not Ui.WaitFor(Function() Application.OpenForms.OfType(Of Form).Any(Function(x) x.Visible AndAlso x.GetType().Name.StartsWith("Tpay_")), 60) Then
+            Throw New Exception("No se abrió el diálogo del medio: " & Mensajes())
+        End If
+        Ui.Run(Sub()
+                   Dim d = Application.OpenForms.OfType(Of Form).First(Function(x) x.Visible AndAlso x.GetType().Name.StartsWith("Tpay_"))
+                   Dim tm = CType(d.Controls.Find("txtmonto", True)(0), TextBox)
+                   tm.Text = M.My_Formati(monto, M.DecTot, 0)
+                   Dim tr = d.Controls.Find("txtref", True)
+                   If tr.Length > 0 And referencia <> "" Then tr(0).Text = referencia
+                   d.BeginInvoke(New MethodInvoker(Sub() CType(d.Controls.Find("btnaceptar", True)(0), Button).PerformClick()))
+               End Sub)
         EsperarCierre(Of Global.Colegios.MediosPagosAdd)()
-        Console.WriteLine("Pagado: " & Ui.Run(Function() Ui.F.Pago.LblPagado.Text) & " msgs: " & String.Join(" / ", Ui.Messages))
-        Post(Sub() Ui.F.Pago.BtnFacturar.PerformClick())
+    End Sub
+
+    Private Shared Function Pedido(p As Global.Colegios.Pago) As Integer
+        Return Ui.Run(Function() CInt(Val(p.LblPedidoE.Tag)))
+    End Function
+
+    Private Shared Function Num(p As Global.Colegios.Pago, f As Func(Of Global.Colegios.Pago, Label)) As Double
+        Return Ui.Run(Function() CDbl(f(p).Text))
+    End Function
+
+    Private Shared Sub Facturar(p As Global.Colegios.Pago)
+        Post(Sub() p.BtnFacturar.PerformClick())
         EsperarCierre(Of Global.Colegios.Pago)()
-        Console.WriteLine("msgs: " & String.Join(" / ", Ui.Messages))
-        Dim v = TestDb.Table("select * from ventas")
+    End Sub
+
+    Private Shared Function Pdf(numero As String, Optional prefijo As String = "FCT") As String
+        Return Path.Combine(TestDb.DataFolder, "Base1", "Clientes", prefijo & numero & ".pdf")
+    End Function
+#End Region
+
+    <Fact>
+    Public Sub OtrosConceptosEnEfectivoAFacturaPDF()
+        Preparar()
+        Dim p = AbrirOtrosConceptos()
+        AgregarConcepto(p, "MAT01", 2)
+        Assert.Equal(200.0, Num(p, Function(x) x.LblFinal))
+        ClienteDeContado(p)
+        Pagar(p, "Efectivo", 200)
+        Assert.Equal(200.0, Num(p, Function(x) x.LblPagado))
+        Dim ped = Pedido(p)
+        Facturar(p)
+        Dim v = TestDb.Table("select * from ventas where fpedid=@p0 and ftipo='FCT'", ped)
         Assert.Equal(1, v.Rows.Count)
+        Assert.Equal(200.0, CDbl(v.Rows(0)("ftotal")))
+        Assert.Equal("CONTADO", v.Rows(0)("fcondicion"))
+        Assert.Equal("V12345678", v.Rows(0)("fclienterif"))
+        Dim lineas = TestDb.Table("select * from docventas where dv_idpedido=@p0", ped)
+        Assert.Equal(1, lineas.Rows.Count)
+        Assert.Equal("OTRMAT01", lineas.Rows(0)("dv_code"))
+        Assert.Equal(2.0, CDbl(lineas.Rows(0)("dv_qty")))
+        Dim pagos = TestDb.Table("select * from ispagos where sidped=@p0 and stipodoc=0", ped)
+        Assert.Equal(1, pagos.Rows.Count)
+        Assert.Equal(200.0, CDbl(pagos.Rows(0)("smontoa")))
+        Assert.Equal(1, CInt(pagos.Rows(0)("sstatuspayme")))
+        Assert.True(File.Exists(Pdf(CStr(v.Rows(0)("fnumero")))), Mensajes())
+    End Sub
+
+    <Fact>
+    Public Sub MediosMixtosEfectivoYTransferencia()
+        Preparar()
+        Dim p = AbrirOtrosConceptos()
+        AgregarConcepto(p, "UNI01", 2)
+        ClienteDeContado(p)
+        Pagar(p, "Efectivo", 100)
+        Assert.Equal(200.0, Num(p, Function(x) x.LblFalta))
+        Pagar(p, "Transferencia", 200, "TR-7781")
+        Assert.Equal(300.0, Num(p, Function(x) x.LblPagado))
+        ' Several media: the document carries the mixed-payment category.
+        Assert.Equal(Ui.Run(Function() New Global.Colegios.Prod_listados().DevCategoriaMedioPagoSTR(11)), Ui.Run(Function() p.lblpgo.Text))
+        Dim ped = Pedido(p)
+        Facturar(p)
+        Dim pagos = TestDb.Table("select * from ispagos where sidped=@p0 and stipodoc=0 order by sidpayme", ped)
+        Assert.Equal(2, pagos.Rows.Count)
+        Assert.Equal("TR-7781", pagos.Rows(1)("sref"))
+        Assert.Equal(4, CInt(pagos.Rows(1)("stipopago")))
+        Assert.True(pagos.Rows.Cast(Of DataRow).All(Function(r) CInt(r("sstatuspayme")) = 1))
+        Assert.Equal(300.0, CDbl(TestDb.Scalar("select ftotal from ventas where fpedid=@p0", ped)))
+    End Sub
+
+    <Fact>
+    Public Sub NoFacturaSinPagoCompletoNiCredito()
+        Preparar()
+        Dim p = AbrirOtrosConceptos()
+        AgregarConcepto(p, "MAT01", 1)
+        ClienteDeContado(p)
+        Dim ped = Pedido(p)
+        Ui.Reset()
+        Post(Sub() p.BtnFacturar.PerformClick())
+        Assert.True(Ui.WaitFor(Function() Ui.Messages.Any(Function(m) m.Contains("ningún Pago"))), Mensajes())
+        Pagar(p, "Efectivo", 40)
+        Ui.Reset()
+        Post(Sub() p.BtnFacturar.PerformClick())
+        Assert.True(Ui.WaitFor(Function() Ui.Messages.Any(Function(m) m.Contains("Pago Incompleto"))), Mensajes())
+        Assert.Equal(0, CInt(TestDb.Scalar("select count(*) from ventas where fpedid=@p0", ped)))
+        ' Leaving with a partial payment: the payment stays recorded but unlinked (sstatuspayme 0).
+        Post(Sub() p.Button6.PerformClick())
+        EsperarCierre(Of Global.Colegios.Pago)()
+        Assert.Equal(0, CInt(TestDb.Scalar("select sstatuspayme from ispagos where sidped=@p0", ped)))
+    End Sub
+
+    <Fact>
+    Public Sub VentaACreditoDejaDeudaDelCliente()
+        Preparar()
+        Dim p = AbrirOtrosConceptos()
+        AgregarConcepto(p, "UNI01", 1)
+        ' Billed to a registered client, found by RIF without separators.
+        Ui.Run(Sub()
+                   p.cmbfacturaA.Text = "Cliente"
+                   p.lblaquienfacturo.Text = 1
+                   p.TxtSearch.Text = "J300000010"
+                   p.LocalizaA1()
+               End Sub)
+        Assert.Equal("COMERCIAL LOS ANDES", Ui.Run(Function() p.LblNcliente.Text))
+        Dim idcl = Ui.Run(Function() CInt(Val(p.lblidcl.Text)))
+        Assert.True(idcl > 0)
+        Post(Sub() p.Button4.PerformClick())
+        Dim sc = Esperar(Of Global.Colegios.SellToCredit)()
+        Ui.Run(Sub() sc.rb30.Checked = True)
+        Post(Sub() sc.btnaceptar.PerformClick())
+        EsperarCierre(Of Global.Colegios.SellToCredit)()
+        Assert.Equal("CREDITO", Ui.Run(Function() p.lbltipodevenTa.Text))
+        Dim ped = Pedido(p)
+        Facturar(p)
+        Dim v = TestDb.Table("select * from ventas where fpedid=@p0", ped)
+        Assert.Equal("CREDITO", v.Rows(0)("fcondicion"))
+        Dim deuda = TestDb.Table("select * from deudacustomerlist where lpedidodoc=@p0", ped)
+        Assert.Equal(1, deuda.Rows.Count)
+        Assert.Equal(idcl, CInt(deuda.Rows(0)("lidcliente")))
+        Assert.Equal(150.0, CDbl(deuda.Rows(0)("ltotaldeuda")))
+        Assert.Equal(CStr(v.Rows(0)("fnumero")), CStr(deuda.Rows(0)("ldocnumber")))
+    End Sub
+
+    <Fact>
+    Public Sub DaVueltoDelEfectivo()
+        Preparar()
+        Dim p = AbrirOtrosConceptos()
+        AgregarConcepto(p, "MAT01", 1)
+        ClienteDeContado(p)
+        Pagar(p, "Efectivo", 150)
+        Assert.True(Ui.Run(Function() p.BtnVuelto.Enabled))
+        Assert.Equal(50.0, Num(p, Function(x) x.LblFalta))
+        Post(Sub() p.BtnVuelto.PerformClick())
+        RegistrarMedio("Efectivo", 50, "")
+        Assert.Equal(100.0, Num(p, Function(x) x.LblPagado))
+        Dim ped = Pedido(p)
+        Facturar(p)
+        Dim pagos = TestDb.Table("select smontoa,sdebehaber from ispagos where sidped=@p0 order by sidpayme", ped)
+        Assert.Equal(2, pagos.Rows.Count)
+        Assert.Equal(150.0, CDbl(pagos.Rows(0)("smontoa")))
+        Assert.Equal(50.0, CDbl(pagos.Rows(1)("smontoa")))
+        Assert.Equal(1, CInt(pagos.Rows(1)("sdebehaber")))
+        Assert.Equal(100.0, CDbl(TestDb.Scalar("select ftotal from ventas where fpedid=@p0", ped)))
+    End Sub
+
+    <Fact>
+    Public Sub ExcedenteQuedaComoSaldoAFavorDelCliente()
+        Preparar()
+        TestDb.Exec("update clientes set ciafavor=0 where crif='J-30000001-0'")
+        Dim p = AbrirOtrosConceptos()
+        AgregarConcepto(p, "MAT01", 1)
+        Ui.Run(Sub()
+                   p.cmbfacturaA.Text = "Cliente"
+                   p.lblaquienfacturo.Text = 1
+                   p.TxtSearch.Text = "J-30000001-0"
+                   p.LocalizaA1()
+               End Sub)
+        Pagar(p, "Efectivo", 130)
+        Assert.True(Ui.Run(Function() p.BtnAfavorCliente.Enabled))
+        Post(Sub() p.BtnAfavorCliente.PerformClick())
+        Dim a = Esperar(Of Global.Colegios.Tpay_asigSaldoFavor)()
+        Post(Sub() a.btnaceptar.PerformClick())
+        EsperarCierre(Of Global.Colegios.Tpay_asigSaldoFavor)()
+        ' The excess shows as a negative "Cambio Saldo a Favor" line, so the sale is paid exactly.
+        Assert.Equal(100.0, Num(p, Function(x) x.LblPagado))
+        Facturar(p)
+        Assert.Equal(30.0, CDbl(TestDb.Scalar("select ciafavor from clientes where crif='J-30000001-0'")))
+    End Sub
+
+    <Fact>
+    Public Sub DescuentoHastaElMaximoPermitido()
+        Preparar()
+        Dim p = AbrirOtrosConceptos()
+        AgregarConcepto(p, "MAT01", 2)
+        ClienteDeContado(p)
+        ' max_des is 10 %: 15 % is refused, 10 % applied.
+        Post(Sub() p.BtnDescuento.PerformClick())
+        Dim d = Esperar(Of Global.Colegios.FrmDesc)()
+        Ui.Reset()
+        Ui.Run(Sub() d.txtporcent.Text = "15")
+        Post(Sub() d.btnaceptar.PerformClick())
+        Assert.True(Ui.WaitFor(Function() Ui.Messages.Any(Function(m) m.Contains("supera el máximo"))), Mensajes())
+        Ui.Run(Sub() d.txtporcent.Text = "10")
+        Post(Sub() d.btnaceptar.PerformClick())
+        EsperarCierre(Of Global.Colegios.FrmDesc)()
+        Assert.Equal(180.0, Num(p, Function(x) x.LblFinal))
+        Assert.Equal(20.0, Num(p, Function(x) x.lbldesc1))
+        Pagar(p, "Efectivo", 180)
+        Dim ped = Pedido(p)
+        Facturar(p)
+        Dim v = TestDb.Table("select ftotal,fpdesc,fdescuento from ventas where fpedid=@p0", ped)
+        Assert.Equal(180.0, CDbl(v.Rows(0)("ftotal")))
+        Assert.Equal(10.0, CDbl(v.Rows(0)("fpdesc")))
+        Assert.Equal(20.0, CDbl(v.Rows(0)("fdescuento")))
+    End Sub
+
+    <Fact>
+    Public Sub FacturaPorCuentaDeTerceros()
+        Preparar()
+        Dim p = AbrirOtrosConceptos()
+        AgregarConcepto(p, "MAT01", 1)
+        ClienteDeContado(p)
+        Post(Sub() p.FacturaciónATercerosImplementarToolStripMenuItem.PerformClick())
+        Dim t = Esperar(Of Global.Colegios.FctTercerosAdd)()
+        Ui.Run(Sub()
+                   t.txtrif.Text = "J-30000001-0"
+                   t.btnbuscar.PerformClick()
+               End Sub)
+        Assert.Equal("COMERCIAL LOS ANDES", Ui.Run(Function() t.CmbNombre.Text))
+        Post(Sub() t.btnaceptar.PerformClick())
+        EsperarCierre(Of Global.Colegios.FctTercerosAdd)()
+        Assert.True(Ui.Run(Function() p.PnlTerceros.Visible))
+        ' The existing line is now billed for the third party (column 21).
+        Assert.Equal(1, Ui.Run(Function() CInt(Val(p.Db1(21, 0).Value))))
+        Assert.Equal(100.0, Num(p, Function(x) x.lblTotalTerceros))
+        Pagar(p, "Efectivo", 100)
+        Dim ped = Pedido(p)
+        Facturar(p)
+        Dim v = TestDb.Table("select ftotalthirds,fexentot,idnamethirds from ventas where fpedid=@p0", ped)
+        Assert.Equal(100.0, CDbl(v.Rows(0)("ftotalthirds")))
+        Assert.Equal(100.0, CDbl(v.Rows(0)("fexentot")))
+        Assert.True(CInt(v.Rows(0)("idnamethirds")) > 0)
+        Assert.Equal(1.0, CDbl(TestDb.Scalar("select dv_thirds from docventas where dv_idpedido=@p0", ped)))
+    End Sub
+
+    <Fact>
+    Public Sub FacturaManualNoImprimeYGuardaSuNumero()
+        Preparar()
+        Dim p = AbrirOtrosConceptos()
+        AgregarConcepto(p, "MAT01", 1)
+        ClienteDeContado(p)
+        Pagar(p, "Efectivo", 100)
+        Dim ped = Pedido(p)
+        Post(Sub() p.FacturadoManualmenteToolStripMenuItem.PerformClick())
+        Dim fm = Esperar(Of Global.Colegios.fmanual)()
+        Ui.Reset()
+        Ui.Run(Sub() fm.txtnumero.Text = "M-00451")
+        Post(Sub() fm.btnaceptar.PerformClick())
+        ' The payment must be confirmed first.
+        Assert.True(Ui.WaitFor(Function() Ui.Messages.Any(Function(m) m.Contains("confirmar"))), Mensajes())
+        Ui.Run(Sub() fm.chkmoney.Checked = True)
+        Post(Sub() fm.btnaceptar.PerformClick())
+        EsperarCierre(Of Global.Colegios.Pago)()
+        Assert.Equal("M-00451", TestDb.Scalar("select fnumero from ventas where fpedid=@p0", ped))
+        Assert.False(File.Exists(Pdf("M-00451")))
+    End Sub
+
+    <Fact>
+    Public Sub NoEliminaUnPagoCertificado()
+        Preparar()
+        ' A payment of the student's credit balance is certified (sinborrable).
+        TestDb.Exec("insert into alumnos(anombre,arif,aafavor) values('ANA PEREZ','V-30111222',500)")
+        Dim ida = CInt(TestDb.Scalar("select max(aid) from alumnos"))
+        Dim p = AbrirOtrosConceptos()
+        Ui.Run(Sub() p.LblIDalumno.Text = ida)
+        AgregarConcepto(p, "MAT01", 1)
+        Ui.Run(Sub()
+                   p.cmbfacturaA.Text = "Alumno"
+                   p.lblaquienfacturo.Text = 2
+                   p.TxtSearch.Text = "V30111222"
+                   p.LocalizaA1()
+               End Sub)
+        Assert.Equal(500.0, Num(p, Function(x) x.lblSaldoDispo))
+        Post(Sub() p.Button7.PerformClick())
+        RegistrarMedio(Ui.Run(Function() New Global.Colegios.Prod_listados().DevCategoriaMedioPagoSTR(5)), 60, "")
+        ' The balance is taken at once.
+        Assert.Equal(440.0, CDbl(TestDb.Scalar("select aafavor from alumnos where aid=@p0", ida)))
+        Ui.Reset()
+        Ui.Run(Sub()
+                   p.DbPagos.CurrentCell = p.DbPagos(1, 0)
+                   p.Selecc()
+               End Sub)
+        Post(Sub() p.Btndeletepay.PerformClick())
+        Assert.True(Ui.WaitFor(Function() Ui.Messages.Any(Function(m) m.Contains("Certificado"))), Mensajes())
+        Assert.Equal(1, Ui.Run(Function() p.DbPagos.RowCount))
+        Pagar(p, "Efectivo", 40)
+        Facturar(p)
     End Sub
 End Class

@@ -10,8 +10,53 @@ Imports M = Colegios.ModMain
 ''' counters, the station file setup writes, the cipher pair, the hashes and the schema upkeep.
 ''' </summary>
 Public Class ModulosTests
+    Implements IDisposable
 
     Private Shared ReadOnly Sep As String = CultureInfo.CurrentCulture.NumberFormat.NumberDecimalSeparator
+
+    ' What each test may change and puts back afterwards, so the other tests of the run see the
+    ' program as the start left it: the module's settings, this station's file and the day row.
+    Private ReadOnly EstadoModulo As New Dictionary(Of FieldInfo, Object)
+    Private ReadOnly ArchivoLocal As String
+    Private ReadOnly ConfLocal As Byte()
+    Private ReadOnly Diario As DataRow
+
+    Public Sub New()
+        Programa.Iniciar()
+        For Each f In GetType(M).GetFields(BindingFlags.Static Or BindingFlags.Public Or BindingFlags.NonPublic)
+            If f.IsLiteral OrElse f.IsInitOnly Then Continue For
+            Dim v = f.GetValue(Nothing)
+            If TypeOf v Is StringBuilder Then
+                EstadoModulo(f) = v.ToString
+            ElseIf v Is Nothing OrElse TypeOf v Is String OrElse v.GetType().IsValueType Then
+                EstadoModulo(f) = v
+            End If
+        Next
+        ArchivoLocal = M.RutaMain.ToString & M.EmpFolder & "Data\" & M.YoSoy & "_con.ini"
+        If File.Exists(ArchivoLocal) Then ConfLocal = File.ReadAllBytes(ArchivoLocal)
+        Diario = TestDb.Table("select destadodia,dfecha1,dstranscc,dotros from dailydat where ddecovi=10").Rows(0)
+    End Sub
+
+    Public Sub Dispose() Implements IDisposable.Dispose
+        If ConfLocal Is Nothing Then
+            If File.Exists(ArchivoLocal) Then File.Delete(ArchivoLocal)
+        Else
+            File.WriteAllBytes(ArchivoLocal, ConfLocal)
+        End If
+        TestDb.Exec("UPDATE dailydat SET destadodia=@p0,dfecha1=@p1,dstranscc=@p2,dotros=@p3 WHERE ddecovi=10",
+                    Diario("destadodia"), Diario("dfecha1"), Diario("dstranscc"), Diario("dotros"))
+        For Each kv In EstadoModulo
+            Dim actual = kv.Key.GetValue(Nothing)
+            If TypeOf actual Is StringBuilder Then
+                CType(actual, StringBuilder).Length = 0
+                CType(actual, StringBuilder).Append(kv.Value)
+            Else
+                kv.Key.SetValue(Nothing, kv.Value)
+            End If
+        Next
+        Ui.Run(Sub() Ui.F.Main.UpdateHeres())
+        Ui.Reset()
+    End Sub
 
     <Fact>
     Public Sub DecimalesDeLaBaseAlTextoYDeVuelta()
@@ -356,10 +401,130 @@ Public Class ModulosTests
             Assert.Equal(CLng(TestDb.Scalar("select count(*) from information_schema.tables where table_schema=@p0", TestDb.Name)),
                          CLng(TestDb.Scalar("select count(*) from information_schema.tables where table_schema=@p0", vieja)))
             Assert.True(Ui.Run(Function() M.VerificarVerDB()))
+            ' Data the queued migrations move: a plain-text key, a supplier balance, a sale whose
+            ' lines are only in its legacy file, exchange rates without the internal rate.
+            TestDb.Exec("INSERT INTO `" & vieja & "`.usuarios(usuario,logsg,password,permisos) VALUES('ana',25,'clave','1')")
+            TestDb.Exec("INSERT INTO `" & vieja & "`.proveedores(srif,ssaldo) VALUES('J-1',250.5)")
+            TestDb.Exec("INSERT INTO `" & vieja & "`.ventas(fpedid,ftipo,fdate) VALUES(77,'FCT',@p0)", Date.Today.AddDays(-5))
+            TestDb.Exec("UPDATE `" & vieja & "`.otrmoney SET vnomb1='USD', vcambioa1=36.5, vcambiob1=0 WHERE vdecov=10")
+            Dim ventas = M.RutaMain.ToString & M.EmpFolder & "Ventas\FCT77.low"
+            Dim linea = String.Join(vbTab, {"2", "M09", "MENSUALIDAD", "150", "300", "IVA1", "UNI", "", "", "", "", "0", "0", "1", "12", "2025", "ANA", "0", "4", "16", "0"})
+            File.WriteAllLines(ventas, {M.EncryptStr(linea, "1082")})
+            Assert.True(Ui.Run(Function() M.CargarSetupValues()))
+            Assert.Equal("", TestDb.Scalar("select holddbname from `" & vieja & "`.fijos where hdecov=10").ToString)
+            Assert.Equal(64, TestDb.Scalar("select password from `" & vieja & "`.usuarios where usuario='ana'").ToString.Length)
+            Assert.Equal(CStr(TestDb.Scalar("select SHA2('clave',256)")), TestDb.Scalar("select password from `" & vieja & "`.usuarios where usuario='ana'").ToString)
+            Assert.Equal(250.5, CDbl(TestDb.Scalar("select ltotaldeuda from `" & vieja & "`.deudasupplierlist")))
+            Assert.Equal(36.5, CDbl(TestDb.Scalar("select vcambiob1 from `" & vieja & "`.otrmoney where vdecov=10")))
+            Dim lineas = TestDb.Table("select dv_code,dv_qty,dv_priceunit,dv_taxid from `" & vieja & "`.docventas where dv_idpedido=77")
+            Assert.Equal(1, lineas.Rows.Count)
+            Assert.Equal("M09", lineas.Rows(0)("dv_code").ToString)
+            Assert.Equal(150.0, CDbl(lineas.Rows(0)("dv_priceunit")))
+            Assert.Equal(1, CInt(lineas.Rows(0)("dv_taxid")))
+            File.Delete(ventas)
         Finally
             M.DBGlobal = baseActual
             TestDb.Exec("DROP DATABASE IF EXISTS `" & vieja & "`")
+            Ui.Run(Sub()
+                       M.CargarSetupValues()
+                       Ui.F.Main.UpdateHeres()
+                   End Sub)
         End Try
+    End Sub
+
+    <Fact>
+    Public Sub FacturaAgrupadaSeGuardaYSeAbre()
+        Programa.Iniciar()
+        Dim archivo = M.RutaMain.ToString & M.EmpFolder & "Cuentas\Gshovagsrt" & M.YoSoy & ".shh"
+        If File.Exists(archivo) Then File.Delete(archivo)
+        Ui.Run(Sub()
+                   Dim p = Ui.F.Pago
+                   M.eLocal_inicia(p.Db1)
+                   p.Db1.Rows.Clear()
+                   p.Db1.Rows.Add("1", "M09", "MENSUALIDAD SEPTIEMBRE", "150,00", "150,00", "EXENTO", "UNI", "NO APLICA", "MENSUALIDAD", "", "", "0", "0", "1", "12", "2025-2026", "ANA PEREZ", "0", "4", "0", "0", "0")
+                   p.Db1.Rows.Add("1", "M10", "MENSUALIDAD OCTUBRE", "150,00", "150,00", "EXENTO", "UNI", "NO APLICA", "MENSUALIDAD", "", "", "0", "0", "1", "12", "2025-2026", "ANA PEREZ", "0", "4", "0", "0", "0")
+                   p.lblaquienfacturo.Text = "2"
+                   p.TxtRif.Text = "V-12345"
+                   ' Pago's own writer of the group file.
+                   Assert.True(CBool(GetType(Global.Colegios.Pago).GetMethod("GuardaGrupo", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(p, Nothing)))
+                   p.Db1.Rows.Clear()
+                   p.lblaquienfacturo.Text = "0"
+                   p.TxtRif.Text = ""
+               End Sub)
+        Assert.DoesNotContain("MENSUALIDAD", File.ReadAllText(archivo))
+        Ui.Run(Sub()
+                   Dim p = Ui.F.Pago
+                   Assert.True(M.AbrirGrupo())
+                   Assert.Equal(2, p.Db1.Rows.Count)
+                   Assert.Equal("M10", p.Db1.Rows(1).Cells(1).Value)
+                   Assert.Equal("ANA PEREZ", p.Db1.Rows(0).Cells(16).Value)
+                   Assert.Equal("2", p.lblaquienfacturo.Text)
+                   Assert.Equal("V-12345", p.TxtRif.Text)
+                   Assert.Equal("¡Grupo de Facturas Abierto!", p.lblgroupDone.Text)
+                   p.Db1.Rows.Clear()
+               End Sub)
+        File.Delete(archivo)
+        Assert.False(Ui.Run(Function() M.AbrirGrupo()))
+    End Sub
+
+    <Fact>
+    Public Sub CopiaDeSeguridadYEliminarBase()
+        Programa.Iniciar()
+        ' The dump tool is found in RutaMysqlS (PATH3 of eLoad.ini).
+        Dim carpeta = Path.Combine(Path.GetTempPath(), "colegios-copia-" & TestDb.Name) & "\"
+        If Directory.Exists(carpeta.TrimEnd("\"c)) Then Directory.Delete(carpeta.TrimEnd("\"c), True)
+        Assert.True(M.MakeAccionBackup(carpeta, M.DBGlobal, "copia"))
+        Dim volcado = File.ReadAllText(carpeta.TrimEnd("\"c) & Path.DirectorySeparatorChar & "copia.sql")
+        Assert.Contains("CREATE TABLE `dailydat`", volcado)
+        Assert.True(File.Exists(carpeta.TrimEnd("\"c) & Path.DirectorySeparatorChar & "Instrucciones.txt"))
+        ' The daily automatic copy ("" folder) runs only when this station makes daily copies.
+        M.NBackYesHere1 = False
+        Assert.False(Ui.Run(Function() M.MakeAccionBackup("", M.DBGlobal, "diaria")))
+        ' Dropping a database (Funciones Avanzadas de BD).
+        Dim otra = TestDb.Name & "_borrar"
+        TestDb.Exec("CREATE DATABASE IF NOT EXISTS `" & otra & "`")
+        Assert.True(M.Dkill_dBase(otra))
+        Assert.Equal(0L, CLng(TestDb.Scalar("select count(*) from information_schema.schemata where schema_name=@p0", otra)))
+    End Sub
+
+    <Fact>
+    Public Sub SinBaseDeDatosElArranqueAvisaYNoSigue()
+        Programa.Iniciar()
+        Dim baseActual = M.DBGlobal
+        Try
+            M.DBGlobal = TestDb.Name & "_no_existe"
+            Assert.False(Ui.Run(Function() M.VerificarVerDB()))
+            Assert.Contains(Ui.Messages, Function(x) x.Contains("No se encuentra la Base de Datos " & M.DBGlobal))
+        Finally
+            M.DBGlobal = baseActual
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub ReinicioDeInstitucionRecargaTodo()
+        Programa.Iniciar()
+        TestDb.Exec("UPDATE fijos SET hempresaf='Colegio San Prueba', hcolormain=@p0 WHERE hdecov=10", Drawing.Color.DarkGreen.ToArgb())
+        ' A MySQL folder given without its version gets the version's bin folder appended once.
+        Dim mysql = Path.Combine(Path.GetTempPath(), "colegios-mysql")
+        Directory.CreateDirectory(Path.Combine(mysql, "MySQL", "MySql Server 8.0", "bin"))
+        Dim rutaMysql = M.RutaMysqlS.ToString
+        M.RutaMysqlS.Length = 0
+        M.RutaMysqlS.Append(mysql & "\MySQL\")
+        Ui.Run(Sub()
+                   M.ReinicioEmpresa()
+                   Assert.Equal(mysql & "\MySQL\MySql Server 8.0\bin\", M.RutaMysqlS.ToString)
+                   M.RutaMysqlS.Length = 0
+                   M.RutaMysqlS.Append(rutaMysql)
+                   Assert.Equal("Colegio San Prueba", M.NombreEmpresa.ToString)
+                   Assert.Equal(Drawing.Color.DarkGreen.ToArgb(), M.MyColorDordaBex.ToArgb())
+                   Assert.Equal(M.MyColorDordaBex, M.MyColorD3xD)
+                   Assert.Contains("Colegio San Prueba", Ui.F.Main.Text)
+                   Assert.Equal("Activar Programa", Ui.F.Main.mnuactivarSofware.Text)
+                   Assert.Equal("Programa sin Activar", Ui.F.Main.lblelmensaje.Text)
+                   ' The working menus are unlocked: the institution folder is writable.
+                   Assert.True(Ui.F.Main.mnucaja.Enabled)
+               End Sub)
+        TestDb.Exec("UPDATE fijos SET hempresaf='', hcolormain=0 WHERE hdecov=10")
     End Sub
 
     Private Shared Function Sha256Hex(t As String) As String

@@ -254,7 +254,7 @@ Public Class SetupTests
                        CerrarSetup()
                    End Sub)
         Finally
-            If anterior <> "" Then Ui.Run(Sub() New Correo().Save_Correo(anterior))
+            If anterior <> "" Then Ui.Run(Sub() Call New Correo().Save_Correo(anterior))
         End Try
     End Sub
 

@@ -2,7 +2,7 @@ Imports System.Diagnostics
 Imports System.Drawing
 Imports System.IO
 Imports Colegios
-Imports M = Global.Colegios.ModMain
+Imports M = Colegios.ModMain
 
 ''' <summary>
 ''' The shared classes: the lookup lists, the cipher pair and the hash, the HTML and bar code
@@ -144,6 +144,87 @@ Public Class SharedTests
         Next
     End Sub
 
+    ''' <summary>A one-message SMTP server on this machine that records what it receives.</summary>
+    Private Shared Function ServidorSmtp(listener As System.Net.Sockets.TcpListener, recibido As System.Text.StringBuilder) As System.Threading.Thread
+        Dim t As New System.Threading.Thread(Sub()
+                                          Using cliente = listener.AcceptTcpClient(), flujo = cliente.GetStream(),
+                                                lector As New StreamReader(flujo), escritor As New StreamWriter(flujo) With {.AutoFlush = True, .NewLine = vbCrLf}
+                                              escritor.WriteLine("220 prueba")
+                                              Dim enDatos = False
+                                              Do
+                                                  Dim linea = lector.ReadLine()
+                                                  If linea Is Nothing Then Exit Do
+                                                  SyncLock recibido
+                                                      recibido.AppendLine(linea)
+                                                  End SyncLock
+                                                  If enDatos Then
+                                                      If linea = "." Then
+                                                          enDatos = False
+                                                          escritor.WriteLine("250 OK")
+                                                      End If
+                                                  ElseIf linea.StartsWith("EHLO") OrElse linea.StartsWith("HELO") Then
+                                                      escritor.WriteLine("250 prueba")
+                                                  ElseIf linea.StartsWith("DATA") Then
+                                                      enDatos = True
+                                                      escritor.WriteLine("354 fin con .")
+                                                  ElseIf linea.StartsWith("QUIT") Then
+                                                      escritor.WriteLine("221 adios")
+                                                      Exit Do
+                                                  Else
+                                                      escritor.WriteLine("250 OK")
+                                                  End If
+                                              Loop
+                                          End Using
+                                      End Sub) With {.IsBackground = True}
+        t.Start()
+        Return t
+    End Function
+
+    <Fact>
+    Public Sub CorreoGuardaLaConfiguracionYEnviaAlServidor()
+        Programa.Iniciar()
+        Dim c As New Correo
+        Dim anterior As String = Ui.Run(Function() c.Open_Correo())
+        Dim archivo = Path.Combine(TestDb.DataFolder, "Base1", "Data", "mcorreo.dat")
+        Dim listener As New System.Net.Sockets.TcpListener(System.Net.IPAddress.Loopback, 0)
+        listener.Start()
+        Dim puerto = CType(listener.LocalEndpoint, System.Net.IPEndPoint).Port
+        Try
+            Dim conf = "colegio@prueba.test" & ChrW(166) & "127.0.0.1" & ChrW(166) & puerto & ChrW(166) & "" & ChrW(166) & "" & ChrW(166) &
+                       "director@prueba.test" & ChrW(166) & "0" & ChrW(166) & "0" & ChrW(166) & "0"
+            Assert.True(Ui.Run(Function() c.Save_Correo(conf)))
+            Assert.Equal(conf, Ui.Run(Function() c.Open_Correo()))
+            ' Kept encrypted: the file does not show the settings.
+            Assert.DoesNotContain("127.0.0.1", File.ReadAllText(archivo))
+            ' An empty recipient goes to the stored one.
+            Dim recibido As New System.Text.StringBuilder
+            Dim hilo = ServidorSmtp(listener, recibido)
+            Assert.True(Ui.Run(Function() c.Enviar_correo("", "Informe de prueba", "<p>Cuerpo</p>", "", "")))
+            hilo.Join(10000)
+            Dim texto = recibido.ToString()
+            Assert.Contains("MAIL FROM:<colegio@prueba.test>", texto)
+            Assert.Contains("RCPT TO:<director@prueba.test>", texto)
+            Assert.Contains("Subject: Informe de prueba", texto)
+            ' ";"-joined recipients with empty entries, as the mail dialog passes them.
+            recibido.Clear()
+            hilo = ServidorSmtp(listener, recibido)
+            Assert.True(Ui.Run(Function() c.Enviar_correo("alu@prueba.test;;mama@prueba.test", "Aviso", "Texto", "", "")))
+            hilo.Join(10000)
+            Assert.Contains("RCPT TO:<alu@prueba.test>", recibido.ToString())
+            Assert.Contains("RCPT TO:<mama@prueba.test>", recibido.ToString())
+            ' Nobody listening: False.
+            listener.Stop()
+            Assert.False(Ui.Run(Function() c.Enviar_correo("", "Sin servidor", "Texto", "", "")))
+        Finally
+            listener.Stop()
+            If anterior <> "" Then
+                Ui.Run(Sub() c.Save_Correo(anterior))
+            Else
+                File.Delete(archivo)
+            End If
+        End Try
+    End Sub
+
     <Fact>
     Public Sub PaginaHtml()
         Dim archivo = Path.Combine(Path.GetTempPath(), "colegios-htm", "prueba.htm")
@@ -179,6 +260,12 @@ Public Class SharedTests
                    M.WhitOutSafe = False
                    M.UsarBiometricFingerKey = 0
                End Sub)
+        ' The dialog closes with OK on a right password and Cancel on a wrong one.
+        ResponderClave(ClaveAdmin)
+        Assert.Equal(DialogResult.OK, Ui.Run(Function() Ui.F.Password.ShowDialog()))
+        ResponderClave("no-es-la-clave")
+        Assert.Equal(DialogResult.Cancel, Ui.Run(Function() Ui.F.Password.ShowDialog()))
+        Ui.Reset()
         ' The administrator's password: Seguridad(2) grants.
         ResponderClave(ClaveAdmin)
         Ui.Run(Sub() M.Seguro(2, "Saldo a Favor"))
@@ -215,9 +302,12 @@ Public Class SharedTests
                        M.NoBiometricHere = False
                        M.UsarBiometricFingerKey = 1
                    End Sub)
-            Ui.Run(Sub() M.Seguro(2, "Saldo a Favor"))
-            Assert.False(Ui.Run(Function() M.HRespA))
-            Assert.Contains("lector de huellas", Mensajes())
+            For vez = 1 To 2
+                Ui.Reset()
+                Ui.Run(Sub() M.Seguro(2, "Saldo a Favor"))
+                Assert.False(Ui.Run(Function() M.HRespA))
+                Assert.Contains("lector de huellas", Mensajes())
+            Next
         Finally
             Ui.Run(Sub() M.UsarBiometricFingerKey = 0)
         End Try
