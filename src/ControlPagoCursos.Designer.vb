@@ -1005,7 +1005,7 @@ Partial Class ControlPagoCursos
         Me.lblnumpause.Font = New System.Drawing.Font("Segoe UI", 9.0!, System.Drawing.FontStyle.Bold)
         Me.lblnumpause.Location = New System.Drawing.Point(790, 142)
         Me.lblnumpause.Name = "lblnumpause"
-        Me.lblnumpause.Size = New System.Drawing.Size(104, 18)
+        Me.lblnumpause.Size = New System.Drawing.Size(30, 18)
         Me.lblnumpause.TabIndex = 70
         Me.lblnumpause.Text = ""
         '
@@ -1033,9 +1033,9 @@ Partial Class ControlPagoCursos
         Me.lblfechapause.AutoSize = False
         Me.lblfechapause.TextAlign = System.Drawing.ContentAlignment.MiddleLeft
         Me.lblfechapause.Font = New System.Drawing.Font("Segoe UI", 9.0!, System.Drawing.FontStyle.Bold)
-        Me.lblfechapause.Location = New System.Drawing.Point(790, 182)
+        Me.lblfechapause.Location = New System.Drawing.Point(822, 142)
         Me.lblfechapause.Name = "lblfechapause"
-        Me.lblfechapause.Size = New System.Drawing.Size(104, 18)
+        Me.lblfechapause.Size = New System.Drawing.Size(72, 18)
         Me.lblfechapause.TabIndex = 73
         Me.lblfechapause.Text = ""
         '

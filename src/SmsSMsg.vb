@@ -62,7 +62,7 @@ Public Class SmsSMsg
             End Using
             Return truk
         Catch ex As Exception
-            Return False
+            Return ""
         End Try
     End Function
 

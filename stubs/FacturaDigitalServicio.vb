@@ -57,6 +57,7 @@ Public Class FacturaDigitalServicio
                 Dim respuesta As String = Atender(cuerpo)
                 Dim bytes As Byte() = Encoding.UTF8.GetBytes(respuesta)
                 ctx.Response.ContentType = "text/xml; charset=utf-8"
+                ctx.Response.KeepAlive = False
                 ctx.Response.ContentLength64 = bytes.Length
                 ctx.Response.OutputStream.Write(bytes, 0, bytes.Length)
                 ctx.Response.Close()

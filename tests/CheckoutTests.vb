@@ -13,7 +13,11 @@ Public Class CheckoutTests
 #Region "Ayudas"
     ''' <summary>Runs the action later on the UI thread, so a modal dialog it opens does not block the test.</summary>
     Private Shared Sub Post(action As Action)
-        Ui.Run(Sub() Ui.F.Main.BeginInvoke(New MethodInvoker(Sub() action())))
+        Ui.Run(Sub()
+                   Dim m = Ui.F.Main
+                   If Not m.IsHandleCreated Then Console.WriteLine("MAIN SIN HANDLE disposed=" & m.IsDisposed & " forms=" & String.Join(",", Application.OpenForms.OfType(Of Form).Select(Function(f) f.Name & ":" & f.Visible & ":" & f.IsHandleCreated)) & " same=" & Application.OpenForms.OfType(Of Form).Contains(m))
+                   m.BeginInvoke(New MethodInvoker(Sub() action()))
+               End Sub)
     End Sub
 
     Private Shared Function Esperar(Of T As Form)() As T
@@ -28,9 +32,11 @@ Public Class CheckoutTests
     End Function
 
     Private Shared Sub EsperarCierre(Of T As Form)()
-        If Not Ui.WaitFor(Function() Not Application.OpenForms.OfType(Of T).Any(Function(x) x.Visible), 90) Then
+        If Not Ui.WaitFor(Function() Not Application.OpenForms.OfType(Of T).Any(), 90) Then
             Throw New Exception(GetType(T).Name & " no se cerró: " & String.Join(" / ", Ui.Messages))
         End If
+        ' Lets the closed dialog finish unwinding its modal loop before the next step.
+        Threading.Thread.Sleep(300)
     End Sub
 
     Private Shared Function Mensajes() As String
@@ -39,13 +45,14 @@ Public Class CheckoutTests
 
     ''' <summary>The program started, this station set to invoice to PDF, payment media and services defined.</summary>
     Private Shared Sub Preparar()
+        Console.WriteLine("PREPARAR " & New StackFrame(1).GetMethod().Name & " MSGS: " & Mensajes())
         Programa.Iniciar()
         ' A failed test may leave its dialogs open: they are closed (innermost first) before the next one.
         For vuelta = 1 To 10
             Dim quedan = Ui.Run(Function()
                                     Dim abiertos = Application.OpenForms.OfType(Of Form).Where(Function(x) x.Visible AndAlso x.Modal).ToList()
                                     If abiertos.Count = 0 Then Return False
-                                    abiertos.Last().Dispose()
+                                    abiertos.Last().Close()
                                     Return True
                                 End Function)
             If Not quedan Then Exit For
@@ -124,18 +131,16 @@ Public Class CheckoutTests
 
     Private Shared Sub RegistrarMedio(medio As String, monto As Double, referencia As String)
         Dim mp = Esperar(Of Global.Colegios.MediosPagosAdd)()
+        ' The list fills in Load, after any message about the available credit balance.
+        If Not Ui.WaitFor(Function() mp.Db1.Rows.Cast(Of DataGridViewRow).Any(Function(r) CStr(r.Cells(1).Value) = medio), 30) Then
+            Throw New Exception("MediosPagosAdd no lista " & medio & ": " & Mensajes())
+        End If
         Ui.Run(Sub()
                    For i = 0 To mp.Db1.RowCount - 1
                        If CStr(mp.Db1(1, i).Value) = medio Then mp.Db1.CurrentCell = mp.Db1(1, i)
                    Next
                End Sub)
-        Post(Sub()
-                 Try
-                     mp.Selecc()
-                 Catch ex As Exception
-                     Console.WriteLine("SELECC: " & ex.ToString())
-                 End Try
-             End Sub)
+        Post(Sub() mp.Selecc())
         If Not Ui.WaitFor(Function() Application.OpenForms.OfType(Of Form).Any(Function(x) x.Visible AndAlso x.GetType().Name.StartsWith("Tpay_")), 60) Then
             Throw New Exception("No se abrió el diálogo del medio: " & Mensajes())
         End If

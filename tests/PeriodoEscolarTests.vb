@@ -100,6 +100,8 @@ Friend NotInheritable Class Inscripciones
                    File.WriteAllLines(archivo, lineas)
                    M.Conf_Local_OPEN()
                    M.WhitOutSafe = False
+                   ' Prices in the program's own currency only, so the amounts below are the stored ones.
+                   M.PvpEnOtraMOneda = False
                    M.PeriodosSimultaneos = False
                    M.Now_periodo.Length = 0
                    M.Now_periodo.Append(Periodo)
@@ -150,8 +152,20 @@ Friend NotInheritable Class Inscripciones
                       End Function)
     End Function
 
+    ''' <summary>ControlPagosPerid opened as AlumnosAll.cmdcontrolperiodo opens it: the search runs before Show.</summary>
+    Friend Shared Function AbrirDesdeAlumnos(aid As Integer) As Global.Colegios.ControlPagosPerid
+        Return Ui.Run(Function()
+                          Dim c = Ui.F.ControlPagosPerid
+                          c.BuscarAlumno(CStr(aid), 0)
+                          c.MdiParent = Ui.F.Main
+                          c.Show()
+                          Return c
+                      End Function)
+    End Function
+
+    ''' <summary>The month button (call it on the UI thread).</summary>
     Friend Shared Function Mes(c As Global.Colegios.ControlPagosPerid, numero As Integer) As Button
-        Return Ui.Run(Function() c.tl1.Controls.OfType(Of Button).First(Function(b) b.Text = M.Dev_Mes(numero)))
+        Return c.tl1.Controls.OfType(Of Button).First(Function(b) b.Text = M.Dev_Mes(numero))
     End Function
 
     ''' <summary>The lines ControlPagosPerid.FacturarAqui runs after Legaliza (which refuses here), then the cashier's work.</summary>
@@ -297,7 +311,8 @@ Public Class PeriodoEscolarTests
         Inscripciones.Preparar()
         Dim aid = Inscripciones.NuevoAlumno("ALUMNO DOS MESES")
         Inscripciones.Inscrito(aid)
-        Dim c = Inscripciones.AbrirControl(aid)
+        Dim c = Inscripciones.AbrirDesdeAlumnos(aid)
+        Assert.Equal("1", Ui.Run(Function() CStr(c.ci1.Tag)))
         Ui.Run(Sub()
                    Inscripciones.Mes(c, 9).PerformClick()
                    Inscripciones.Mes(c, 10).PerformClick()
@@ -538,5 +553,48 @@ Public Class PeriodoEscolarTests
         Assert.Equal("1999-01-01", CStr(a("aperiodo")))
         Assert.Equal(0.0, CDbl(a("atotald")))
         Ui.Run(Sub() c.Close())
+    End Sub
+    <Fact>
+    Public Sub MigraLaDeudaAnteriorAlNuevoEsquema()
+        Inscripciones.Preparar()
+        ' A period of its own, so applying the prices to every grade touches only this student.
+        Const Anterior As String = "2030-2031"
+        Dim aid = Inscripciones.NuevoAlumno("ALUMNO MIGRADO")
+        TestDb.Exec("update alumnos set agrado=@p0 where aid=@p1", Inscripciones.Grado1, aid)
+        TestDb.Exec("insert into pdeuda(pid,pperiodo) values(@p0,@p1)", aid, Anterior)
+        Ui.Run(Sub()
+                   M.Now_periodo.Length = 0
+                   M.Now_periodo.Append(Anterior)
+               End Sub)
+        Try
+            Assert.True(Ui.Run(Function() New Global.Colegios.Colegios().SiMigrarLoViejo(Anterior)))
+            ' LosMigradores opens the wizard at start when old pdeuda rows exist.
+            Post(Sub() Ui.F.act_deuda.ShowDialog())
+            Dim w = Inscripciones.Esperar(Of Global.Colegios.act_deuda)()
+            Ui.Run(Sub() w.Button1.PerformClick())
+            Assert.True(Ui.Run(Function() w.ListBox1.Items.Contains(Inscripciones.Grado1)))
+            Assert.Equal("Todos", Ui.Run(Function() w.Label11.Text))
+            Ui.Run(Sub()
+                       w.txtcostoinscribe.Text = 90
+                       For Each t In w.grp1.Controls.OfType(Of TextBox)()
+                           t.Text = If(CStr(t.Tag).StartsWith("a"), 70, 60)
+                       Next
+                   End Sub)
+            Post(Sub() w.cmdfact.PerformClick())
+            Inscripciones.EsperarCierre(Of Global.Colegios.act_deuda)()
+            Dim r = Inscripciones.Fila(aid, Anterior)
+            Assert.Equal(Inscripciones.IdGrado(Inscripciones.Grado1), CInt(r("pidgrado")))
+            Assert.Equal(90.0, CDbl(r("ins1")))
+            Assert.Equal(90.0, CDbl(r("ins")))
+            For k = 1 To 12
+                Assert.Equal(70.0, CDbl(r("im" & k)))
+            Next
+            Assert.False(Ui.Run(Function() New Global.Colegios.Colegios().SiMigrarLoViejo(Anterior)))
+        Finally
+            Ui.Run(Sub()
+                       M.Now_periodo.Length = 0
+                       M.Now_periodo.Append(Inscripciones.Periodo)
+                   End Sub)
+        End Try
     End Sub
 End Class

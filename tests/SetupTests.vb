@@ -39,6 +39,11 @@ Public Class SetupTests
         s.tlmodif.PerformClick()
         s.txtperiodo.Text = "2025-2026"
         If s.cmbuseriva.Items.Count > 0 Then s.cmbuseriva.SelectedIndex = 0
+        ' A free-form invoice and no alternate, whatever other tests left in the local file.
+        s.cmfacturaaqui.Text = s.cmfacturaaqui.Items.Cast(Of Object)().Select(Function(o) o.ToString()).First(Function(t) t.StartsWith("Forma Libre"))
+        s.cmfacturaaquiAlterna.SelectedIndex = -1
+        s.ChkCaptahuella.Checked = False
+        s.chkSiPvpOtra.Checked = False
         Return s
     End Function
 

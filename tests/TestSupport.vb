@@ -59,7 +59,9 @@ Friend NotInheritable Class Ui
                                                End Try
                                            End Sub))
         If Not done.WaitOne(seconds * 1000) Then
-            Throw New TimeoutException("La interfaz quedó esperando: " & String.Join(" / ", OpenDialogs()))
+            Dim abiertos = String.Join(" / ", OpenDialogs())
+            CerrarDialogos()
+            Throw New TimeoutException("La interfaz quedó esperando: " & abiertos)
         End If
         If failure IsNot Nothing Then Runtime.ExceptionServices.ExceptionDispatchInfo.Capture(failure).Throw()
     End Sub
@@ -131,6 +133,26 @@ Friend NotInheritable Class Ui
     End Function
 
     Private Shared Busy As Boolean
+    Private Shared Cerrando As Boolean
+
+    ''' <summary>
+    ''' Closes the dialogs a previous test left open (Cancel) and every window but Main, so the next
+    ''' test starts at Main.
+    ''' </summary>
+    Friend Shared Sub CerrarDialogos()
+        EnsureThread()
+        Cerrando = True
+        Dim limit = DateTime.Now.AddSeconds(30)
+        Do While OpenDialogs().Count > 0 AndAlso DateTime.Now < limit
+            Thread.Sleep(100)
+        Loop
+        Cerrando = False
+        Run(Sub()
+                For Each frm In Application.OpenForms.Cast(Of Form)().ToList()
+                    If Not TypeOf frm Is Global.Colegios.Main AndAlso Not frm.IsDisposed Then frm.Close()
+                Next
+            End Sub)
+    End Sub
 
     Private Shared Sub Watch_Tick(sender As Object, e As EventArgs)
         If Busy Then Return
@@ -144,6 +166,11 @@ Friend NotInheritable Class Ui
                 If frm.IsDisposed OrElse Not frm.Visible Then Continue For
                 If frm.GetType().Name = "MessageBoxForm" Then
                     CloseMessage(frm)
+                    Continue For
+                End If
+                If Cerrando AndAlso frm.Modal Then
+                    frm.DialogResult = DialogResult.Cancel
+                    frm.Close()
                     Continue For
                 End If
                 Dim found As Action(Of Form) = Nothing
@@ -288,6 +315,7 @@ Friend NotInheritable Class Programa
 
     Friend Shared Sub Iniciar()
         If Started Then
+            Ui.CerrarDialogos()
             Ui.Reset()
             Return
         End If

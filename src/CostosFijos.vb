@@ -1,0 +1,17 @@
+''' <summary>
+''' Costos Fijos: ventana que Main abre; el primer código no trae lógica propia para ella.
+''' </summary>
+Public Class CostosFijos
+
+    Private Sub CostosFijos_Load(sender As Object, e As EventArgs) Handles MyBase.Load
+        lp1.BackColor = MyColorDordaBex
+    End Sub
+
+    Private Sub CostosFijos_FormClosed(sender As Object, e As FormClosedEventArgs) Handles Me.FormClosed
+        Me.Dispose()
+    End Sub
+
+    Private Sub btnsalir_Click(sender As Object, e As EventArgs) Handles btnsalir.Click
+        Me.Close()
+    End Sub
+End Class
