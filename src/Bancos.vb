@@ -53,6 +53,7 @@ Public Class Bancos
     End Sub
 
     Private Sub db1_SelectionChanged(sender As Object, e As EventArgs) Handles db1.SelectionChanged
+        If Me.Disposing Then Exit Sub
         ListarMovimientos()
     End Sub
 

@@ -78,8 +78,7 @@ Public Class CuentaCont
     Private Sub laccion1()
         If Label3.Text = "Seleccione la Cuenta Aplicable" Then
             Gastos.cmbgastos.Text = db1.Item(1, slrow).Value
-            Me.Close()
-            Me.Dispose()
+            Me.DialogResult = DialogResult.OK
         Else
             tleditar.Enabled = True
             tleliminar.Enabled = True

@@ -14,4 +14,8 @@ Public Class ErrorProcesos
         Timer1.Enabled = False
         Me.Close()
     End Sub
+
+    Private Sub ErrorProcesos_FormClosed(sender As Object, e As FormClosedEventArgs) Handles Me.FormClosed
+        Me.Dispose()
+    End Sub
 End Class

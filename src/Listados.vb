@@ -83,14 +83,22 @@ Public Class Listados
         Select Case lblllamada.Text
             Case "Mensualidades"
                 Pago.Addotros(ncant, ncodigo, ndescribe, nprecio, ntasa)
-                Me.Close()
+                CerrarLuego()
             Case "Inscripciones"
                 inscribir.Addotros(ncant, ncodigo, ndescribe, nprecio, ntasa)
-                Me.Close()
+                CerrarLuego()
             Case "Productos de Servicio"
                 iServicios.FindServicio(ncodigo)
-                Me.Close()
+                CerrarLuego()
         End Select
+    End Sub
+
+    ''' <summary>
+    ''' Cierra después de terminar el evento en curso (el doble clic de la grilla sigue usando la grilla
+    ''' después del manejador).
+    ''' </summary>
+    Private Sub CerrarLuego()
+        Me.BeginInvoke(New MethodInvoker(AddressOf Me.Close))
     End Sub
 
     Private Sub btncerrar_Click(sender As Object, e As EventArgs) Handles btncerrar.Click

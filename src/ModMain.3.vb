@@ -195,7 +195,7 @@ Retry:
                         MeRetienenIVA = dr.GetDouble("hivareten")
                         VMaxsaldo1 = dr.GetDouble("hvmone2")
                         VMaxsaldo2 = dr.GetDouble("hvmone3")
-                        ModVpos = dr.GetInt32("hsilotes")
+                        ModVpos = dr.GetInt32("hloc3")
                         ModoColegio = dr.GetInt32("hloc2") ' 0-Colegio 2-Cursos
                         PeriodoIniciaEn = dr.GetInt32("hloc4") '9-sep o 10- Oct
                         ' A stored 0 means the start month was never set and falls back to 9. The

@@ -53,4 +53,8 @@ Public Class Tpay_CajaChica
             MediosPagosAdd.GetRecibeValoresFrom(0, 0, Mone.ToString, 0, "", "", 0, 0, Main.LblFecaja.Text)
         End If
     End Sub
+
+    Private Sub Tpay_CajaChica_FormClosed(sender As Object, e As FormClosedEventArgs) Handles Me.FormClosed
+        Me.Dispose()
+    End Sub
 End Class

@@ -60,4 +60,8 @@ Public Class Tpay_Cash
             MediosPagosAdd.GetRecibeValoresFrom(0, 0, MonedaLocal, 0, "", "", 0, 0, Main.LblFecaja.Text)
         End If
     End Sub
+
+    Private Sub Tpay_Cash_FormClosed(sender As Object, e As FormClosedEventArgs) Handles Me.FormClosed
+        Me.Dispose()
+    End Sub
 End Class

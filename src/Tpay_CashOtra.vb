@@ -72,4 +72,8 @@ Public Class Tpay_CashOtra
             MediosPagosAdd.GetRecibeValoresFrom(0, 0, MonedaLocal, TasaLocal, "", "", 0, 0, Main.LblFecaja.Text)
         End If
     End Sub
+
+    Private Sub Tpay_CashOtra_FormClosed(sender As Object, e As FormClosedEventArgs) Handles Me.FormClosed
+        Me.Dispose()
+    End Sub
 End Class

@@ -69,4 +69,8 @@ Public Class Tpay_Docs
             MediosPagosAdd.GetRecibeValoresFrom(0, 0, MonedaLocal, 0, "", "", 0, 0, Main.LblFecaja.Text)
         End If
     End Sub
+
+    Private Sub Tpay_Docs_FormClosed(sender As Object, e As FormClosedEventArgs) Handles Me.FormClosed
+        Me.Dispose()
+    End Sub
 End Class

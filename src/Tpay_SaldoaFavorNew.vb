@@ -122,4 +122,8 @@ Public Class Tpay_SaldoaFavorNew
             MediosPagosAdd.GetRecibeValoresFrom(0, 0, Mone.ToString, 0, "", "", 0, 0, Main.LblFecaja.Text)
         End If
     End Sub
+
+    Private Sub Tpay_SaldoaFavorNew_FormClosed(sender As Object, e As FormClosedEventArgs) Handles Me.FormClosed
+        Me.Dispose()
+    End Sub
 End Class

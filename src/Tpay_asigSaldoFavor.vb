@@ -32,4 +32,8 @@ Public Class Tpay_asigSaldoFavor
     Private Sub btncancelar_Click(sender As Object, e As EventArgs) Handles btncancelar.Click
         Me.Close()
     End Sub
+
+    Private Sub Tpay_asigSaldoFavor_FormClosed(sender As Object, e As FormClosedEventArgs) Handles Me.FormClosed
+        Me.Dispose()
+    End Sub
 End Class

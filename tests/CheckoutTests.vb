@@ -13,11 +13,7 @@ Public Class CheckoutTests
 #Region "Ayudas"
     ''' <summary>Runs the action later on the UI thread, so a modal dialog it opens does not block the test.</summary>
     Private Shared Sub Post(action As Action)
-        Ui.Run(Sub()
-                   Dim m = Ui.F.Main
-                   If Not m.IsHandleCreated Then Console.WriteLine("MAIN SIN HANDLE disposed=" & m.IsDisposed & " forms=" & String.Join(",", Application.OpenForms.OfType(Of Form).Select(Function(f) f.Name & ":" & f.Visible & ":" & f.IsHandleCreated)) & " same=" & Application.OpenForms.OfType(Of Form).Contains(m))
-                   m.BeginInvoke(New MethodInvoker(Sub() action()))
-               End Sub)
+        Ui.Run(Sub() Ui.F.Main.BeginInvoke(New MethodInvoker(Sub() action())))
     End Sub
 
     Private Shared Function Esperar(Of T As Form)() As T
@@ -45,14 +41,18 @@ Public Class CheckoutTests
 
     ''' <summary>The program started, this station set to invoice to PDF, payment media and services defined.</summary>
     Private Shared Sub Preparar()
-        Console.WriteLine("PREPARAR " & New StackFrame(1).GetMethod().Name & " MSGS: " & Mensajes())
         Programa.Iniciar()
         ' A failed test may leave its dialogs open: they are closed (innermost first) before the next one.
         For vuelta = 1 To 10
             Dim quedan = Ui.Run(Function()
                                     Dim abiertos = Application.OpenForms.OfType(Of Form).Where(Function(x) x.Visible AndAlso x.Modal).ToList()
                                     If abiertos.Count = 0 Then Return False
-                                    abiertos.Last().Close()
+                                    Dim ultimo = abiertos.Last()
+                                    ' Pago asks (and asks for a password) before leaving a paid sale; a test that failed
+                                    ' is left without asking.
+                                    Dim marca = ultimo.GetType().GetField("PlugDoneExit", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance)
+                                    If marca IsNot Nothing Then marca.SetValue(ultimo, True)
+                                    ultimo.Close()
                                     Return True
                                 End Function)
             If Not quedan Then Exit For
@@ -170,6 +170,25 @@ Public Class CheckoutTests
 
     Private Shared Function Pdf(numero As String, Optional prefijo As String = "FCT") As String
         Return Path.Combine(TestDb.DataFolder, "Base1", "Clientes", prefijo & numero & ".pdf")
+    End Function
+
+    ''' <summary>The next Password dialog (behind Seguro) gets the shipped administrator's password.</summary>
+    Private Shared Sub ResponderClave()
+        Ui.OnShown(Of Global.Colegios.Password)(Sub(f) f.BeginInvoke(New MethodInvoker(Sub()
+                                                                                          f.txtpasword.Text = "admin"
+                                                                                          f.Button1.PerformClick()
+                                                                                      End Sub)))
+    End Sub
+
+    ''' <summary>A cash sale of other concepts, invoiced; returns the order number.</summary>
+    Private Shared Function VentaFacturada(codigo As String, cantidad As Integer, monto As Double) As Integer
+        Dim p = AbrirOtrosConceptos()
+        AgregarConcepto(p, codigo, cantidad)
+        ClienteDeContado(p)
+        Pagar(p, "Efectivo", monto)
+        Dim ped = Pedido(p)
+        Facturar(p)
+        Return ped
     End Function
 #End Region
 
@@ -429,5 +448,203 @@ Public Class CheckoutTests
         Assert.Equal(1, Ui.Run(Function() p.DbPagos.RowCount))
         Pagar(p, "Efectivo", 40)
         Facturar(p)
+    End Sub
+    <Fact>
+    Public Sub FacturaAgrupadaSeGuardaYSeReabre()
+        Inscripciones.Preparar()
+        Preparar()
+        Dim aid = Inscripciones.NuevoAlumno("ALUMNO GRUPO")
+        Inscripciones.Inscrito(aid)
+        Dim c = Inscripciones.AbrirDesdeAlumnos(aid)
+        Ui.Run(Sub() Inscripciones.Mes(c, 9).PerformClick())
+        ' ControlPagosPerid.FacturarAqui after Legaliza (refused in the running program).
+        Post(Sub()
+                 Dim p = Ui.F.Pago
+                 p.LblFinal.Text = c.Lbltotf.Text
+                 c.AddenCuenta(1)
+                 p.lblavisa.Text = "Mensualidad"
+                 p.LblIDalumno.Text = c.Lblidcl.Text
+                 p.LBLNAME.Text = c.lblgalumno.Text.ToUpper
+                 p.TlAgruparfct.Enabled = True
+                 p.lblaquienfacturo.Text = 0
+                 p.TxtRif.Text = c.lblrifaquienfacturo.Text
+                 c.lblPedido.Text = M.AumentarNumbers("i"c)
+                 p.LblPedidoE.Tag = c.lblPedido.Text
+                 p.ShowDialog()
+             End Sub)
+        Dim pg = Esperar(Of Global.Colegios.Pago)()
+        ResponderClave()
+        Post(Sub() pg.TlAgruparfct.PerformClick())
+        EsperarCierre(Of Global.Colegios.Pago)()
+        Dim archivo = Ui.Run(Function() M.RutaMain.ToString & M.EmpFolder & "Cuentas/Gshovagsrt" & M.YoSoy & ".shh")
+        Assert.True(File.Exists(archivo), Mensajes())
+        Ui.Run(Sub() c.Close())
+        ' Main > Procesos > Abrir una factura agrupada: the group comes back into Pago and is invoiced.
+        ResponderClave()
+        Post(Sub() Ui.F.Main.AbrirUnaFacturaAgrupadaToolStripMenuItem.PerformClick())
+        Dim p2 = Esperar(Of Global.Colegios.Pago)()
+        Assert.Equal("¡Grupo de Facturas Abierto!", Ui.Run(Function() p2.lblgroupDone.Text))
+        Assert.Equal(50.0, Num(p2, Function(x) x.LblFinal))
+        ClienteDeContado(p2)
+        Pagar(p2, "Efectivo", 50)
+        Dim ped = Pedido(p2)
+        Facturar(p2)
+        Assert.Equal(50.0, CDbl(TestDb.Scalar("select ftotal from ventas where fpedid=@p0", ped)))
+        Assert.Equal(50.0, CDbl(Inscripciones.Fila(aid)("m9")))
+        Assert.False(File.Exists(archivo))
+    End Sub
+
+    <Fact>
+    Public Sub NotaDeCreditoDeUnaFacturaConLineaLibre()
+        Preparar()
+        Dim ped = VentaFacturada("UNI01", 2, 300)
+        Dim numero = CStr(TestDb.Scalar("select fnumero from ventas where fpedid=@p0 and ftipo='FCT'", ped))
+        ' Main > Procesos > Devoluciones (Notas de Crédito): Seguro(24) and the password.
+        ResponderClave()
+        Post(Sub() Ui.F.Main.mnudevolverventa.PerformClick())
+        Dim d = Esperar(Of Global.Colegios.Devolucion)()
+        Ui.Run(Sub()
+                   d.txtbuscar.Text = numero
+                   d.btnbuscar.PerformClick()
+                   For i = 0 To d.dbfacturas.RowCount - 1
+                       If CInt(d.dbfacturas(0, i).Value) = ped Then d.dbfacturas.CurrentCell = d.dbfacturas(0, i)
+                   Next
+                   d.btnabrir.PerformClick()
+                   d.dblineas.CurrentCell = d.dblineas(0, 0)
+                   d.nucant.Value = 1
+                   d.btnagregar.PerformClick()
+               End Sub)
+        Assert.Equal(150.0, Ui.Run(Function() CDbl(d.lbltotalnota.Text)))
+        ' A free line through NotaAjust.
+        Post(Sub() d.btnlibre.PerformClick())
+        Dim n = Esperar(Of Global.Colegios.NotaAjust)()
+        Ui.Run(Sub()
+                   n.TextBox1.Text = "AJUSTE POR ATRASO"
+                   n.cmbiva.Text = "EXENTO"
+                   n.TXTCANT.Text = "1"
+                   n.TXTPRECIO.Text = "10"
+                   n.Button1.PerformClick()
+               End Sub)
+        Post(Sub() n.Button4.PerformClick())
+        EsperarCierre(Of Global.Colegios.NotaAjust)()
+        Assert.Equal(160.0, Ui.Run(Function() CDbl(d.lbltotalnota.Text)))
+        Ui.Run(Sub() d.txtmotivo.Text = "DEVOLUCION DE UNIFORME")
+        Ui.Run(Sub() d.btnemitir.PerformClick())
+        Assert.Contains(Ui.Messages, Function(m) m.Contains("Nota de Crédito") And m.Contains("satisfactoriamente"))
+        Dim nc = TestDb.Table("select * from ventas where ftipo='NCD' and fnafec=@p0", numero)
+        Assert.Equal(1, nc.Rows.Count)
+        Assert.Equal(160.0, CDbl(nc.Rows(0)("ftotal")))
+        Assert.Equal(2, CInt(TestDb.Scalar("select count(*) from docventas where dv_idpedido=@p0", nc.Rows(0)("fpedid"))))
+        Assert.True(File.Exists(Pdf(CStr(nc.Rows(0)("fnumero")), "NCD")), Mensajes())
+        Ui.Run(Sub() d.Close())
+    End Sub
+
+    <Fact>
+    Public Sub ReciboPorSaldoAFavorAgregadoAlAlumno()
+        Preparar()
+        TestDb.Exec("insert into alumnos(anombre,arif,aafavor) values('ALUMNO CON SALDO','V-30999111',0)")
+        Dim aid = CInt(TestDb.Scalar("select aid from alumnos where arif='V-30999111' order by aid desc limit 1"))
+        ' AlumnosAll "Incluir saldo a favor" after its confirmation.
+        Post(Sub() M.PrepararDocsIngresosNew(7, 1, 0, "Ingreso de Saldo a Favor - Alumnos en " & M.Mone.ToString, "", 0, Ui.F.Main.LblFecaja.Text, 0, 0, 0.0, 0.0, 0, False, aid, "V-30999111", M.DevMonedaID(M.Mone.ToString), M.UsuarioEnMemoriaTemporal, M.EstacionDiarioTurno, M.DevMonedaValorcambioDeCobroDBL(M.DevMonedaSTR(1)), False))
+        Dim pc = Esperar(Of Global.Colegios.PagoCtrlNew)()
+        Assert.Equal("ALUMNO CON SALDO", Ui.Run(Function() pc.lblnombre.Text))
+        Post(Sub() pc.BtnAgregarPago.PerformClick())
+        RegistrarMedio("Efectivo", 75, "")
+        Assert.Equal(75.0, Ui.Run(Function() CDbl(pc.LblPagado.Text)))
+        Post(Sub() pc.BtnProcesar.PerformClick())
+        Dim er = Esperar(Of Global.Colegios.EmiteRecibos)()
+        Assert.Equal("COB", Ui.Run(Function() er.Lbltiporecibo.Text))
+        Assert.Equal(75.0, Ui.Run(Function() CDbl(er.LblTotalRecibo.Text)))
+        Assert.Equal(1, Ui.Run(Function() er.DbPagos.RowCount))
+        Post(Sub() er.BtnCerrar.PerformClick())
+        EsperarCierre(Of Global.Colegios.PagoCtrlNew)()
+        ' The balance of the currency the receipt was made in (secondary when Mone is the currency with id 1).
+        Dim columna = If(Ui.Run(Function() M.DevMonedaID(M.Mone.ToString)) = 1, "aafavor1", "aafavor")
+        Assert.Equal(75.0, CDbl(TestDb.Scalar("select " & columna & " from alumnos where aid=@p0", aid)))
+        Dim v = TestDb.Table("select * from ventas where ftipo='COB' and fclienteid=@p0", aid)
+        Assert.Equal(1, v.Rows.Count)
+        Assert.Equal(75.0, CDbl(v.Rows(0)("ftotal")))
+        Assert.Equal(1, CInt(TestDb.Scalar("select sstatuspayme from ispagos where sidped=@p0 and stipodoc=3", v.Rows(0)("fpedid"))))
+    End Sub
+
+    <Fact>
+    Public Sub CreaUnServicioEnElInventario()
+        Preparar()
+        TestDb.Exec("delete from servicios where scode='SRV77'")
+        ' Main's "Inventario de Otros Conceptos": Seguro(18) opens iServicios.
+        ResponderClave()
+        Post(Sub() M.Seguro(18, ""))
+        Dim f = Esperar(Of Global.Colegios.iServicios)()
+        Ui.Run(Sub() f.FindServicio("SRV77"))
+        Ui.Run(Sub()
+                   f.txtdescribe.Text = "TRANSPORTE ESCOLAR"
+                   f.txtcosto.Text = "20"
+                   f.txtprecio1.Text = "35"
+                   f.cmbiva.Text = "EXENTO"
+                   f.tlsalvar.PerformClick()
+               End Sub)
+        Dim r = TestDb.Table("select * from servicios where scode='SRV77'")
+        Assert.Equal(1, r.Rows.Count)
+        Assert.Equal("TRANSPORTE ESCOLAR", r.Rows(0)("sdescribe"))
+        Assert.Equal(35.0, CDbl(r.Rows(0)("sventa1")))
+        Assert.False(Ui.Run(Function() f.tlsalvar.Enabled))
+        Ui.Run(Sub() f.Close())
+    End Sub
+
+    <Fact>
+    Public Sub CobroConElTerminalDeTarjetas()
+        Preparar()
+        ' The card-terminal service (stand-in) on its own port; the station points at it.
+        Dim puerto = 18000 + (Process.GetCurrentProcess().Id Mod 1000)
+        Dim carpeta = Path.Combine(TestDb.DataFolder, "vouchers")
+        Dim servidor = Process.Start(New ProcessStartInfo("mono", """" & Path.Combine(TestDb.ProgramFolder, "VposServer.exe") & """ " & puerto & " """ & carpeta & """") With {.UseShellExecute = False})
+        Try
+            Threading.Thread.Sleep(1500)
+            Ui.Run(Sub() Call New Global.Colegios.Vpos_msEnlace().CierraConfVpos(CStr(puerto)))
+            TestDb.Exec("insert into fmediospagos(mpidcode,mpnombre,mptipo,mpmoneda,mpvisible,mpemiteorecibe,mpposicion,mpidpasarela) values(9,'Punto de Venta',9,0,0,0,9,1)")
+            Dim p = AbrirOtrosConceptos()
+            AgregarConcepto(p, "MAT01", 1)
+            ClienteDeContado(p)
+            Pagar(p, "Punto de Venta", 100)
+            Assert.Contains(Ui.Messages, Function(m) m.Contains("Pago Aprobado"))
+            Dim ped = Pedido(p)
+            Dim pago = TestDb.Table("select * from ispagos where sidped=@p0", ped).Rows(0)
+            Assert.Equal(9, CInt(pago("stipopago")))
+            Assert.Equal(100.0, CDbl(pago("smontoa")))
+            Assert.NotEqual("", CStr(pago("sref")))
+            Assert.True(Directory.GetFiles(carpeta, "voucher_*").Length > 0)
+            Facturar(p)
+        Finally
+            servidor.Kill()
+        End Try
+    End Sub
+    <Fact>
+    Public Sub PlantillaDeFacturaSeGuardaYLaLeeLaImpresion()
+        Preparar()
+        ' setup > plantilla de la factura: prefix, "Código" column and option 11 (use the prefix) saved.
+        Ui.Run(Sub()
+                   Dim f = Ui.F.Plantillado
+                   f.PreparaEntornoPlantilla("Factura", "Forma Libre Estandar")
+                   f.txtprefijo.Text = "A-"
+                   f.chk2.Checked = False
+                   For r = 0 To f.db1.RowCount - 1
+                       If CInt(f.db1(0, r).Value) = 12 Then f.db1(2, r).Value = "1"
+                   Next
+                   Assert.True(f.GuardarPlantilla())
+                   f.Close()
+               End Sub)
+        ' The printing reads the file (CargarConfDoc) and the saved marks from Plantillado's default instance.
+        Ui.Run(Sub()
+                   Dim fc As New Global.Colegios.Facturacion
+                   Assert.True(fc.CargarConfDoc("LEForma Libre Estandar"))
+                   Assert.Equal(1, CInt(fc.Plt_Opciones(11)))
+                   Assert.Equal("A-", fc.Plt_Datos(1))
+                   Dim viejo = M.ImpFact.ToString
+                   M.ImpFact.Clear() : M.ImpFact.Append("Forma Libre Estandar")
+                   Assert.Equal("A-", Ui.F.Plantillado.txtprefijo.Text)
+                   Assert.False(Ui.F.Plantillado.chk2.Checked)
+                   Ui.F.Plantillado.Dispose()
+                   M.ImpFact.Clear() : M.ImpFact.Append(viejo)
+               End Sub)
     End Sub
 End Class

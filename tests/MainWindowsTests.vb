@@ -137,7 +137,7 @@ Public Class MainWindowsTests
             Gastar(g, idprov, "G-3001", 50, False)
             Assert.Equal(1, CInt(TestDb.Scalar("select count(*) from lista_gastos where gidprov=@p0", idprov)))
             Dim contado = Gastar(g, idprov, "G-3002", 50, False)
-            Assert.Equal(58.0, CDbl(TestDb.Scalar("select gpagado from lista_gastos where gref=@p0", contado)))
+            Assert.Equal(68.0, CDbl(TestDb.Scalar("select gpagado from lista_gastos where gref=@p0", contado)))
             Assert.Equal(0, CInt(TestDb.Scalar("select count(*) from deudasupplierlist where lidreferencia=@p0", contado)))
             ' Deleting (Seguro 33) removes the expense, its book line and its debt.
             ResponderClave()
@@ -181,10 +181,10 @@ Public Class MainWindowsTests
         Assert.Equal(40.0, CDbl(TestDb.Scalar("select gpagado from lista_gastos where gref=@p0", gref)))
         Assert.Equal(960.0, CDbl(TestDb.Scalar("select btotal from banco where bid=@p0", idbanco)))
         Assert.Equal(1, CInt(TestDb.Scalar("select count(*) from paysinvoice where pays_idpedidodoc=@p0", gref)))
-        ' The rest (50) and 30 more: the debt is settled and the 30 are left in the supplier's favour.
+        ' The rest of the 100 (60) and 20 more: the debt is settled and the 20 are left in the supplier's favour.
         Pagar(80, "Transferencia")
         Assert.Equal(0.0, CDbl(TestDb.Scalar("select ltotaldeuda-ltotalpagado from deudasupplierlist where lidcliente=@p0 and lidreferencia=@p1", idprov, gref)))
-        Assert.Equal(30.0, CDbl(TestDb.Scalar("select ssaldoa from proveedores where sproid=@p0", idprov)))
+        Assert.Equal(20.0, CDbl(TestDb.Scalar("select ssaldoa from proveedores where sproid=@p0", idprov)))
         Assert.Equal(2, Ui.Run(Function() pp.db2.Rows.Count))
         Assert.Equal(2, File.ReadAllLines(Carpeta("Cuentas/pr_" & idprov & "v.shc")).Length)
         ' A paid expense can no longer be deleted.
@@ -341,10 +341,7 @@ Public Class MainWindowsTests
     <Fact>
     Public Sub SmsMasivoEnviadoALaPasarela()
         Programa.Iniciar()
-        Dim l As New TcpListener(IPAddress.Loopback, 0)
-        l.Start()
-        Dim puerto = CType(l.LocalEndpoint, IPEndPoint).Port
-        l.Stop()
+        Dim puerto = PuertoLibre()
         Dim bandeja = Path.Combine(Path.GetTempPath(), "sms-mw-" & puerto & ".txt")
         Using gw = Process.Start(New ProcessStartInfo("mono", """" & Path.Combine(TestDb.ProgramFolder, "SmsGateway.exe") & """ " & puerto & " escuela clave-sms """ & bandeja & """") With {.UseShellExecute = False, .RedirectStandardOutput = True})
             Try
@@ -366,7 +363,8 @@ Public Class MainWindowsTests
                        End Sub)
                 Dim enviados = File.ReadAllLines(bandeja)
                 Assert.Equal({"04141234567", "04247654321"}, enviados.Select(Function(x) x.Split(vbTab(0))(1)).ToArray())
-                Assert.Equal("Reunión de representantes el lunes", enviados(0).Split(vbTab(0))(2))
+                ' The text goes without accents (ReemP).
+                Assert.Equal("Reunion de representantes el lunes", enviados(0).Split(vbTab(0))(2))
                 ' With a wrong password the gateway refuses and the history says so.
                 Ui.Run(Sub()
                            s.txtclave.Text = "otra"
@@ -440,6 +438,42 @@ Public Class MainWindowsTests
                    mb.Close()
                End Sub)
         Assert.Equal(200.0, CDbl(TestDb.Scalar("select zcostoreal from fmoviliario where zdescribe='PIZARRA ACRILICA'")))
+    End Sub
+
+    Private Shared Function PuertoLibre() As Integer
+        Dim l As New TcpListener(IPAddress.Loopback, 0)
+        l.Start()
+        Dim puerto = CType(l.LocalEndpoint, IPEndPoint).Port
+        l.Stop()
+        Return puerto
+    End Function
+
+    <Fact>
+    Public Sub CierreDeLoteEnFuncionesMerchant()
+        Programa.Iniciar()
+        Dim puerto = PuertoLibre()
+        Dim vouchers = Path.Combine(Path.GetTempPath(), "vpos-mw-" & puerto)
+        Dim conf = Path.Combine(TestDb.ProgramFolder, "clmalm1.dat")
+        File.WriteAllText(conf, "Ü" & puerto & vbLf)
+        Using vp = Process.Start(New ProcessStartInfo("mono", """" & Path.Combine(TestDb.ProgramFolder, "VposServer.exe") & """ " & puerto & " """ & vouchers & """") With {.UseShellExecute = False, .RedirectStandardOutput = True})
+            Try
+                vp.StandardOutput.ReadLine()
+                Dim mo = Ui.Run(Function()
+                                    Dim f = Ui.F.MerchantOtp
+                                    f.Show()
+                                    f.btncierre.PerformClick()
+                                    Return f
+                                End Function)
+                Assert.StartsWith("Cierre de Lote: APROBADA", Ui.Run(Function() mo.txtrespuesta.Text))
+                Assert.True(File.Exists(Path.Combine(vouchers, "cierre_1.txt")))
+                Ui.Run(Sub() mo.btnultimocierre.PerformClick())
+                Assert.StartsWith("Último Cierre: APROBADA", Ui.Run(Function() mo.txtrespuesta.Text))
+                Ui.Run(Sub() mo.Close())
+            Finally
+                vp.Kill()
+                File.Delete(conf)
+            End Try
+        End Using
     End Sub
 
     <Fact>

@@ -54,7 +54,11 @@ Public Class ModulosTests
                 kv.Key.SetValue(Nothing, kv.Value)
             End If
         Next
-        Ui.Run(Sub() Ui.F.Main.UpdateHeres())
+        Ui.Run(Sub()
+                   Ui.F.Main.UpdateHeres()
+                   M.VerificarModulos()
+                   M.SetMsgMainTitle()
+               End Sub)
         Ui.Reset()
     End Sub
 
@@ -503,7 +507,7 @@ Public Class ModulosTests
     <Fact>
     Public Sub ReinicioDeInstitucionRecargaTodo()
         Programa.Iniciar()
-        TestDb.Exec("UPDATE fijos SET hempresaf='Colegio San Prueba', hcolormain=@p0 WHERE hdecov=10", Drawing.Color.DarkGreen.ToArgb())
+        TestDb.Exec("UPDATE fijos SET hempresaf='Colegio San Prueba', hcolormain=@p0, hloc3=1 WHERE hdecov=10", Drawing.Color.DarkGreen.ToArgb())
         ' A MySQL folder given without its version gets the version's bin folder appended once.
         Dim mysql = Path.Combine(Path.GetTempPath(), "colegios-mysql")
         Directory.CreateDirectory(Path.Combine(mysql, "MySQL", "MySql Server 8.0", "bin"))
@@ -523,8 +527,11 @@ Public Class ModulosTests
                    Assert.Equal("Programa sin Activar", Ui.F.Main.lblelmensaje.Text)
                    ' The working menus are unlocked: the institution folder is writable.
                    Assert.True(Ui.F.Main.mnucaja.Enabled)
+                   ' "Permitir Integración con Servicios Merchant" (hloc3) shows Funciones Merchant.
+                   Assert.Equal(1, M.ModVpos)
+                   Assert.True(Ui.F.Main.mnuvpos.Available)
                End Sub)
-        TestDb.Exec("UPDATE fijos SET hempresaf='', hcolormain=0 WHERE hdecov=10")
+        TestDb.Exec("UPDATE fijos SET hempresaf='', hcolormain=0, hloc3=0 WHERE hdecov=10")
     End Sub
 
     Private Shared Function Sha256Hex(t As String) As String

@@ -256,41 +256,49 @@ Public Class SharedTests
     Public Sub PasswordConcedeYNiegaPorSeguro()
         Programa.Iniciar()
         CrearUsuarios()
-        Ui.Run(Sub()
-                   M.WhitOutSafe = False
-                   M.UsarBiometricFingerKey = 0
-               End Sub)
-        ' The dialog closes with OK on a right password and Cancel on a wrong one.
-        ResponderClave(ClaveAdmin)
-        Assert.Equal(DialogResult.OK, Ui.Run(Function() Ui.F.Password.ShowDialog()))
-        ResponderClave("no-es-la-clave")
-        Assert.Equal(DialogResult.Cancel, Ui.Run(Function() Ui.F.Password.ShowDialog()))
-        Ui.Reset()
-        ' The administrator's password: Seguridad(2) grants.
-        ResponderClave(ClaveAdmin)
-        Ui.Run(Sub() M.Seguro(2, "Saldo a Favor"))
-        Assert.True(Ui.Run(Function() M.HRespA), Mensajes())
-        Assert.Equal("25" & StrDup(200, "1"), Ui.Run(Function() M.Quien_es))
-        Assert.Equal("prueba-admin", Ui.Run(Function() M.UsuarioEnMemoriaTemporal))
-        ' A wrong password refuses and says so.
-        Ui.Reset()
-        ResponderClave("no-es-la-clave")
-        Ui.Run(Sub() M.Seguro(2, "Saldo a Favor"))
-        Assert.False(Ui.Run(Function() M.HRespA))
-        Assert.Contains("Contraseña incorrecta", Mensajes())
-        ' An empty password refuses.
-        Ui.Reset()
-        ResponderClave("")
-        Ui.Run(Sub() M.Seguro(2, "Saldo a Favor"))
-        Assert.False(Ui.Run(Function() M.HRespA))
-        Assert.Contains("Debe escribir su contraseña", Mensajes())
-        ' A right password of a user whose flags deny the action: Seguridad refuses.
-        Ui.Reset()
-        ResponderClave(ClaveLimitada)
-        Ui.Run(Sub() M.Seguro(2, "Saldo a Favor"))
-        Assert.False(Ui.Run(Function() M.HRespA))
-        Assert.Equal("prueba-limitado", Ui.Run(Function() M.UsuarioEnMemoriaTemporal))
-        Assert.Contains("Acceso denegado a este usuario", Mensajes())
+        Dim antes = Ui.Run(Function() {M.Quien_es, M.UsuarioEnMemoriaTemporal})
+        Try
+            Ui.Run(Sub()
+                       M.WhitOutSafe = False
+                       M.UsarBiometricFingerKey = 0
+                   End Sub)
+            ' The dialog closes with OK on a right password and Cancel on a wrong one.
+            ResponderClave(ClaveAdmin)
+            Assert.Equal(DialogResult.OK, Ui.Run(Function() Ui.F.Password.ShowDialog()))
+            ResponderClave("no-es-la-clave")
+            Assert.Equal(DialogResult.Cancel, Ui.Run(Function() Ui.F.Password.ShowDialog()))
+            Ui.Reset()
+            ' The administrator's password: Seguridad(2) grants.
+            ResponderClave(ClaveAdmin)
+            Ui.Run(Sub() M.Seguro(2, "Saldo a Favor"))
+            Assert.True(Ui.Run(Function() M.HRespA), Mensajes())
+            Assert.Equal("25" & StrDup(200, "1"), Ui.Run(Function() M.Quien_es))
+            Assert.Equal("prueba-admin", Ui.Run(Function() M.UsuarioEnMemoriaTemporal))
+            ' A wrong password refuses and says so.
+            Ui.Reset()
+            ResponderClave("no-es-la-clave")
+            Ui.Run(Sub() M.Seguro(2, "Saldo a Favor"))
+            Assert.False(Ui.Run(Function() M.HRespA))
+            Assert.Contains("Contraseña incorrecta", Mensajes())
+            ' An empty password refuses.
+            Ui.Reset()
+            ResponderClave("")
+            Ui.Run(Sub() M.Seguro(2, "Saldo a Favor"))
+            Assert.False(Ui.Run(Function() M.HRespA))
+            Assert.Contains("Debe escribir su contraseña", Mensajes())
+            ' A right password of a user whose flags deny the action: Seguridad refuses.
+            Ui.Reset()
+            ResponderClave(ClaveLimitada)
+            Ui.Run(Sub() M.Seguro(2, "Saldo a Favor"))
+            Assert.False(Ui.Run(Function() M.HRespA))
+            Assert.Equal("prueba-limitado", Ui.Run(Function() M.UsuarioEnMemoriaTemporal))
+            Assert.Contains("Acceso denegado a este usuario", Mensajes())
+        Finally
+            Ui.Run(Sub()
+                       M.Quien_es = antes(0)
+                       M.UsuarioEnMemoriaTemporal = antes(1)
+                   End Sub)
+        End Try
     End Sub
 
     <Fact>

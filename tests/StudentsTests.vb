@@ -66,12 +66,15 @@ Public Class StudentsTests
                End Sub)
     End Sub
 
-    Private Shared Sub Periodo(p As String)
-        Ui.Run(Sub()
-                   M.Now_periodo.Length = 0
-                   M.Now_periodo.Append(p)
-               End Sub)
-    End Sub
+    ''' <summary>Sets the current school period and returns the one it replaces.</summary>
+    Private Shared Function Periodo(p As String) As String
+        Return Ui.Run(Function()
+                          Dim antes = M.Now_periodo.ToString()
+                          M.Now_periodo.Length = 0
+                          M.Now_periodo.Append(p)
+                          Return antes
+                      End Function)
+    End Function
 
     Private Shared Function Inscribir(aid As Object, periodo As String, gid As Integer, grado As String) As Boolean
         Return Ui.Run(Function() New Global.Colegios.Colegios().Set_Inscribir(aid.ToString, periodo, gid, 100, 50, 50, 700, "", 0, "", "", False, grado, 0, 0, "01/09/2019"))
@@ -357,7 +360,7 @@ Public Class StudentsTests
     <Fact>
     Public Sub GradoConSusMensualidades()
         Programa.Iniciar()
-        Periodo("2019-2020")
+        Dim antes = Periodo("2019-2020")
         Clave()
         Lanzar(Sub() Ui.F.Main.mnumensycostos.PerformClick())
         Assert.True(Visible(Of Mensualidades)(), Mensajes())
@@ -415,6 +418,7 @@ Public Class StudentsTests
             Assert.Equal(0L, TestDb.Scalar("SELECT COUNT(*) FROM grados_todos WHERE ggrado='GRADO SIN ALUMNOS'"))
         Finally
             Cerrar(Of Mensualidades)()
+            Periodo(antes)
         End Try
     End Sub
 
@@ -426,7 +430,7 @@ Public Class StudentsTests
     <Fact>
     Public Sub AulaAsignadaAAlumnosInscritos()
         Programa.Iniciar()
-        Periodo("2019-2020")
+        Dim antes = Periodo("2019-2020")
         TestDb.Exec("INSERT INTO profesores (pnombre,prif) VALUES ('CARLA SUAREZ','V7654321')")
         TestDb.Exec("INSERT INTO grados_todos (ggrado,gins,gmes1) VALUES ('CUARTO GRADO',100,50)")
         Dim gid = CInt(TestDb.Scalar("SELECT gid FROM grados_todos WHERE ggrado='CUARTO GRADO'"))
@@ -514,6 +518,7 @@ Public Class StudentsTests
         Finally
             Cerrar(Of aulas)()
             Cerrar(Of Matricular)()
+            Periodo(antes)
         End Try
     End Sub
 
@@ -663,6 +668,8 @@ Public Class StudentsTests
             Ui.Run(Sub() Ui.F.Emisiones.ShowDialog())
         Finally
             Ui.Run(Sub() M.Iva1 = iva)
+            TestDb.Exec("DELETE FROM docventas WHERE dv_idpedido=9001")
+            TestDb.Exec("DELETE FROM ventas WHERE fpedid=9001")
         End Try
     End Sub
 
