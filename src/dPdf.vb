@@ -238,15 +238,15 @@ Public Class dPdf
             Nps = (Nps - 10)
             cb.SetFontAndSize(baseFont, 7)
             ' RowCount also counts the new-row placeholder of an editable grid. Every counted row
-            ' is printed, and the columns read are 0-7, 16 and 18-21, plus 27 when third parties
-            ' apply.
+            ' is printed, and the columns read are 0-7, 16 and 18-21; column 21 also marks the
+            ' third-party lines.
             For Fila = 0 To gr.RowCount - 1
                 Dim el_th As String = ""
                 ' The "(**) " marker goes in front of the quantity only when the document carries
-                ' third-party amounts and column 27 is 1. The matching legend is printed once
+                ' third-party amounts and column 21 is 1. The matching legend is printed once
                 ' after the last row.
                 If TotalThirds > 0 Then
-                    If Val(gr.Item(27, Fila).Value) = 1 Then
+                    If Val(gr.Item(21, Fila).Value) = 1 Then
                         el_th = "(**) "
                     End If
                 End If

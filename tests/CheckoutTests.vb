@@ -9,6 +9,20 @@ Imports M = Colegios.ModMain
 ''' tests open Pago the way that menu does after its check.
 ''' </summary>
 Public Class CheckoutTests
+    Implements IDisposable
+
+    ''' <summary>
+    ''' After each test the program is left at Main even when the test failed half-way: a Pago still open
+    ''' closes without its "already paid" questions (and their password), then every dialog closes.
+    ''' </summary>
+    Public Sub Dispose() Implements IDisposable.Dispose
+        Ui.Run(Sub()
+                   For Each pg In Application.OpenForms.OfType(Of Global.Colegios.Pago)().ToList()
+                       pg.GetType().GetField("PlugDoneExit", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).SetValue(pg, True)
+                   Next
+               End Sub)
+        Ui.CerrarDialogos()
+    End Sub
 
 #Region "Ayudas"
     ''' <summary>Runs the action later on the UI thread, so a modal dialog it opens does not block the test.</summary>
@@ -42,43 +56,25 @@ Public Class CheckoutTests
     ''' <summary>The program started, this station set to invoice to PDF, payment media and services defined.</summary>
     Private Shared Sub Preparar()
         Programa.Iniciar()
-        ' A failed test may leave its dialogs open: they are closed (innermost first) before the next one.
-        For vuelta = 1 To 10
-            Dim quedan = Ui.Run(Function()
-                                    Dim abiertos = Application.OpenForms.OfType(Of Form).Where(Function(x) x.Visible AndAlso x.Modal).ToList()
-                                    If abiertos.Count = 0 Then Return False
-                                    Dim ultimo = abiertos.Last()
-                                    ' Pago asks (and asks for a password) before leaving a paid sale; a test that failed
-                                    ' is left without asking.
-                                    Dim marca = ultimo.GetType().GetField("PlugDoneExit", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance)
-                                    If marca IsNot Nothing Then marca.SetValue(ultimo, True)
-                                    ultimo.Close()
-                                    Return True
-                                End Function)
-            If Not quedan Then Exit For
-            Threading.Thread.Sleep(300)
-        Next
-        Ui.Reset()
         Ui.Run(Sub()
                    ' Station settings as setup writes them (Data\<equipo>_con.ini): invoicing allowed,
                    ' model "Documento Virtual en PDF", receipts on letter paper.
-                   Dim lineas(65) As String
-                   For k = 0 To 65 : lineas(k) = "Ü" : Next
+                   ' Only those three lines change; the rest of the file stays as other tests left it.
+                   Dim archivo = M.RutaMain.ToString & M.EmpFolder & "Data/" & M.YoSoy & "_con.ini"
+                   Dim lineas = Enumerable.Repeat("Ü", 66).ToArray()
+                   If File.Exists(archivo) Then File.ReadAllLines(archivo).Take(66).ToArray().CopyTo(lineas, 0)
                    lineas(1) = "Ü1"
                    lineas(16) = "ÜDocumento Virtual en PDF"
                    lineas(41) = "ÜCarta I"
-                   Dim archivo = M.RutaMain.ToString & M.EmpFolder & "Data/" & M.YoSoy & "_con.ini"
                    Directory.CreateDirectory(Path.GetDirectoryName(archivo))
                    File.WriteAllLines(archivo, lineas)
                    M.Conf_Local_OPEN()
                    M.max_des = 10
                    M.MdescU = False
                End Sub)
-        TestDb.Exec("delete from fmediospagos")
-        TestDb.Exec("insert into fmediospagos(mpidcode,mpnombre,mptipo,mpmoneda,mpvisible,mpemiteorecibe,mpposicion) values(1,'Efectivo',1,0,0,0,1),(2,'Transferencia',4,0,0,0,2),(3,'Tarjeta Debito',2,0,0,0,3)")
-        If CInt(TestDb.Scalar("select count(*) from servicios")) = 0 Then
-            TestDb.Exec("insert into servicios(scode,sdescribe,scosto,sventa1,siva) values('MAT01','MATERIAL DIDACTICO',50,100,0),('UNI01','UNIFORME',80,150,0)")
-        End If
+        TestDb.Exec("replace into fmediospagos(mpidcode,mpnombre,mptipo,mpmoneda,mpvisible,mpemiteorecibe,mpposicion) values(61,'Efectivo',1,0,0,0,1),(62,'Transferencia',4,0,0,0,2)")
+        TestDb.Exec("delete from servicios where scode in ('CKMAT1','CKUNI1')")
+        TestDb.Exec("insert into servicios(scode,sdescribe,scosto,sventa1,siva) values('CKMAT1','MATERIAL DIDACTICO',50,100,0),('CKUNI1','UNIFORME',80,150,0)")
         If CInt(TestDb.Scalar("select count(*) from clientes where crif='J-30000001-0'")) = 0 Then
             TestDb.Exec("insert into clientes(crif,cnombre,cdireccion,ctelefono,ccorreo) values('J-30000001-0','COMERCIAL LOS ANDES','AV. PRINCIPAL','0212-5550000','andes@correo.com')")
         End If
@@ -196,7 +192,7 @@ Public Class CheckoutTests
     Public Sub OtrosConceptosEnEfectivoAFacturaPDF()
         Preparar()
         Dim p = AbrirOtrosConceptos()
-        AgregarConcepto(p, "MAT01", 2)
+        AgregarConcepto(p, "CKMAT1", 2)
         Assert.Equal(200.0, Num(p, Function(x) x.LblFinal))
         ClienteDeContado(p)
         Pagar(p, "Efectivo", 200)
@@ -210,7 +206,7 @@ Public Class CheckoutTests
         Assert.Equal("V12345678", v.Rows(0)("fclienterif"))
         Dim lineas = TestDb.Table("select * from docventas where dv_idpedido=@p0", ped)
         Assert.Equal(1, lineas.Rows.Count)
-        Assert.Equal("OTRMAT01", lineas.Rows(0)("dv_code"))
+        Assert.Equal("OTRCKMAT1", lineas.Rows(0)("dv_code"))
         Assert.Equal(2.0, CDbl(lineas.Rows(0)("dv_qty")))
         Dim pagos = TestDb.Table("select * from ispagos where sidped=@p0 and stipodoc=0", ped)
         Assert.Equal(1, pagos.Rows.Count)
@@ -223,7 +219,7 @@ Public Class CheckoutTests
     Public Sub MediosMixtosEfectivoYTransferencia()
         Preparar()
         Dim p = AbrirOtrosConceptos()
-        AgregarConcepto(p, "UNI01", 2)
+        AgregarConcepto(p, "CKUNI1", 2)
         ClienteDeContado(p)
         Pagar(p, "Efectivo", 100)
         Assert.Equal(200.0, Num(p, Function(x) x.LblFalta))
@@ -245,7 +241,7 @@ Public Class CheckoutTests
     Public Sub NoFacturaSinPagoCompletoNiCredito()
         Preparar()
         Dim p = AbrirOtrosConceptos()
-        AgregarConcepto(p, "MAT01", 1)
+        AgregarConcepto(p, "CKMAT1", 1)
         ClienteDeContado(p)
         Dim ped = Pedido(p)
         Ui.Reset()
@@ -266,7 +262,7 @@ Public Class CheckoutTests
     Public Sub VentaACreditoDejaDeudaDelCliente()
         Preparar()
         Dim p = AbrirOtrosConceptos()
-        AgregarConcepto(p, "UNI01", 1)
+        AgregarConcepto(p, "CKUNI1", 1)
         ' Billed to a registered client, found by RIF without separators.
         Ui.Run(Sub()
                    p.cmbfacturaA.Text = "Cliente"
@@ -298,7 +294,7 @@ Public Class CheckoutTests
     Public Sub DaVueltoDelEfectivo()
         Preparar()
         Dim p = AbrirOtrosConceptos()
-        AgregarConcepto(p, "MAT01", 1)
+        AgregarConcepto(p, "CKMAT1", 1)
         ClienteDeContado(p)
         Pagar(p, "Efectivo", 150)
         Assert.True(Ui.Run(Function() p.BtnVuelto.Enabled))
@@ -321,7 +317,7 @@ Public Class CheckoutTests
         Preparar()
         TestDb.Exec("update clientes set ciafavor=0 where crif='J-30000001-0'")
         Dim p = AbrirOtrosConceptos()
-        AgregarConcepto(p, "MAT01", 1)
+        AgregarConcepto(p, "CKMAT1", 1)
         Ui.Run(Sub()
                    p.cmbfacturaA.Text = "Cliente"
                    p.lblaquienfacturo.Text = 1
@@ -344,7 +340,7 @@ Public Class CheckoutTests
     Public Sub DescuentoHastaElMaximoPermitido()
         Preparar()
         Dim p = AbrirOtrosConceptos()
-        AgregarConcepto(p, "MAT01", 2)
+        AgregarConcepto(p, "CKMAT1", 2)
         ClienteDeContado(p)
         ' max_des is 10 %: 15 % is refused, 10 % applied.
         Post(Sub() p.BtnDescuento.PerformClick())
@@ -371,7 +367,7 @@ Public Class CheckoutTests
     Public Sub FacturaPorCuentaDeTerceros()
         Preparar()
         Dim p = AbrirOtrosConceptos()
-        AgregarConcepto(p, "MAT01", 1)
+        AgregarConcepto(p, "CKMAT1", 1)
         ClienteDeContado(p)
         Post(Sub() p.FacturaciónATercerosImplementarToolStripMenuItem.PerformClick())
         Dim t = Esperar(Of Global.Colegios.FctTercerosAdd)()
@@ -400,7 +396,7 @@ Public Class CheckoutTests
     Public Sub FacturaManualNoImprimeYGuardaSuNumero()
         Preparar()
         Dim p = AbrirOtrosConceptos()
-        AgregarConcepto(p, "MAT01", 1)
+        AgregarConcepto(p, "CKMAT1", 1)
         ClienteDeContado(p)
         Pagar(p, "Efectivo", 100)
         Dim ped = Pedido(p)
@@ -422,15 +418,16 @@ Public Class CheckoutTests
     Public Sub NoEliminaUnPagoCertificado()
         Preparar()
         ' A payment of the student's credit balance is certified (sinborrable).
-        TestDb.Exec("insert into alumnos(anombre,arif,aafavor) values('ANA PEREZ','V-30111222',500)")
+        Dim cedula = CStr(31000000 + New Random().Next(999999))
+        TestDb.Exec("insert into alumnos(anombre,arif,aafavor) values('ANA PEREZ',@p0,500)", "V-" & cedula)
         Dim ida = CInt(TestDb.Scalar("select max(aid) from alumnos"))
         Dim p = AbrirOtrosConceptos()
         Ui.Run(Sub() p.LblIDalumno.Text = ida)
-        AgregarConcepto(p, "MAT01", 1)
+        AgregarConcepto(p, "CKMAT1", 1)
         Ui.Run(Sub()
                    p.cmbfacturaA.Text = "Alumno"
                    p.lblaquienfacturo.Text = 2
-                   p.TxtSearch.Text = "V30111222"
+                   p.TxtSearch.Text = "V" & cedula
                    p.LocalizaA1()
                End Sub)
         Assert.Equal(500.0, Num(p, Function(x) x.lblSaldoDispo))
@@ -497,7 +494,7 @@ Public Class CheckoutTests
     <Fact>
     Public Sub NotaDeCreditoDeUnaFacturaConLineaLibre()
         Preparar()
-        Dim ped = VentaFacturada("UNI01", 2, 300)
+        Dim ped = VentaFacturada("CKUNI1", 2, 300)
         Dim numero = CStr(TestDb.Scalar("select fnumero from ventas where fpedid=@p0 and ftipo='FCT'", ped))
         ' Main > Procesos > Devoluciones (Notas de Crédito): Seguro(24) and the password.
         ResponderClave()
@@ -543,7 +540,7 @@ Public Class CheckoutTests
     Public Sub ReciboPorSaldoAFavorAgregadoAlAlumno()
         Preparar()
         TestDb.Exec("insert into alumnos(anombre,arif,aafavor) values('ALUMNO CON SALDO','V-30999111',0)")
-        Dim aid = CInt(TestDb.Scalar("select aid from alumnos where arif='V-30999111' order by aid desc limit 1"))
+        Dim aid = CInt(TestDb.Scalar("select max(aid) from alumnos"))
         ' AlumnosAll "Incluir saldo a favor" after its confirmation.
         Post(Sub() M.PrepararDocsIngresosNew(7, 1, 0, "Ingreso de Saldo a Favor - Alumnos en " & M.Mone.ToString, "", 0, Ui.F.Main.LblFecaja.Text, 0, 0, 0.0, 0.0, 0, False, aid, "V-30999111", M.DevMonedaID(M.Mone.ToString), M.UsuarioEnMemoriaTemporal, M.EstacionDiarioTurno, M.DevMonedaValorcambioDeCobroDBL(M.DevMonedaSTR(1)), False))
         Dim pc = Esperar(Of Global.Colegios.PagoCtrlNew)()
@@ -601,9 +598,9 @@ Public Class CheckoutTests
         Try
             Threading.Thread.Sleep(1500)
             Ui.Run(Sub() Call New Global.Colegios.Vpos_msEnlace().CierraConfVpos(CStr(puerto)))
-            TestDb.Exec("insert into fmediospagos(mpidcode,mpnombre,mptipo,mpmoneda,mpvisible,mpemiteorecibe,mpposicion,mpidpasarela) values(9,'Punto de Venta',9,0,0,0,9,1)")
+            TestDb.Exec("replace into fmediospagos(mpidcode,mpnombre,mptipo,mpmoneda,mpvisible,mpemiteorecibe,mpposicion,mpidpasarela) values(69,'Punto de Venta',9,0,0,0,9,1)")
             Dim p = AbrirOtrosConceptos()
-            AgregarConcepto(p, "MAT01", 1)
+            AgregarConcepto(p, "CKMAT1", 1)
             ClienteDeContado(p)
             Pagar(p, "Punto de Venta", 100)
             Assert.Contains(Ui.Messages, Function(m) m.Contains("Pago Aprobado"))
@@ -646,5 +643,41 @@ Public Class CheckoutTests
                    Ui.F.Plantillado.Dispose()
                    M.ImpFact.Clear() : M.ImpFact.Append(viejo)
                End Sub)
+    End Sub
+    <Fact>
+    Public Sub CuentasDeGastoSeCreanYSeEligen()
+        Preparar()
+        TestDb.Exec("delete from cucontable where ccdescribe='PAPELERIA DE PRUEBA'")
+        Dim g = Ui.Run(Function()
+                           Dim x = Ui.F.Gastos
+                           x.MdiParent = Ui.F.Main
+                           x.Show()
+                           Return x
+                       End Function)
+        ' Gastos > Cuentas: the accounts list, a new account saved.
+        Post(Sub() g.btncuentas.PerformClick())
+        Dim c = Esperar(Of Global.Colegios.CuentaCont)()
+        Ui.Run(Sub()
+                   c.tlnuevo.PerformClick()
+                   c.txtgasto.Text = "PAPELERIA DE PRUEBA"
+                   c.tlsave.PerformClick()
+               End Sub)
+        Post(Sub() c.Close())
+        EsperarCierre(Of Global.Colegios.CuentaCont)()
+        Dim fecha = TestDb.Scalar("select ccfecha from cucontable where ccdescribe='PAPELERIA DE PRUEBA'")
+        Assert.Equal(Ui.Run(Function() M.FechaFormatedYMD(Ui.F.Main.LblFecaja.Text)), CStr(fecha))
+        Assert.Contains("PAPELERIA DE PRUEBA", Ui.Run(Function() g.cmbgastos.Items.Cast(Of String)().ToList()))
+        ' Gastos > "...": the account is picked with a double click.
+        Post(Sub() g.btncuenta.PerformClick())
+        c = Esperar(Of Global.Colegios.CuentaCont)()
+        Ui.Run(Sub()
+                   For i = 0 To c.db1.RowCount - 1
+                       If CStr(c.db1(1, i).Value) = "PAPELERIA DE PRUEBA" Then c.db1.CurrentCell = c.db1(1, i)
+                   Next
+               End Sub)
+        Post(Sub() c.GetType().GetMethod("db1_DoubleClick", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(c, {c.db1, EventArgs.Empty}))
+        EsperarCierre(Of Global.Colegios.CuentaCont)()
+        Assert.Equal("PAPELERIA DE PRUEBA", Ui.Run(Function() g.cmbgastos.Text))
+        Ui.Run(Sub() g.Close())
     End Sub
 End Class

@@ -277,10 +277,16 @@ Public Class MainWindowsTests
         Crear("otro-mw", "clave-operador-mw")
         Assert.Equal(0, CInt(TestDb.Scalar("select count(*) from usuarios where usuario='otro-mw'")))
         Ui.Run(Sub() u.Close())
-        ResponderClave("clave-operador-mw")
-        Assert.Equal(DialogResult.OK, Ui.Run(Function() Ui.F.Password.ShowDialog()))
-        Assert.Equal("19" & StrDup(200, "1"), M.Quien_es)
-        Assert.Equal("operador-mw", M.UsuarioEnMemoriaTemporal)
+        Dim quien = M.Quien_es, usuario = M.UsuarioEnMemoriaTemporal
+        Try
+            ResponderClave("clave-operador-mw")
+            Assert.Equal(DialogResult.OK, Ui.Run(Function() Ui.F.Password.ShowDialog()))
+            Assert.Equal("19" & StrDup(200, "1"), M.Quien_es)
+            Assert.Equal("operador-mw", M.UsuarioEnMemoriaTemporal)
+        Finally
+            M.Quien_es = quien
+            M.UsuarioEnMemoriaTemporal = usuario
+        End Try
     End Sub
 
     <Fact>

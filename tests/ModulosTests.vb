@@ -359,6 +359,16 @@ Public Class ModulosTests
         Programa.Iniciar()
         Dim pedido = 900000 + New Random().Next(1000)
         Dim fecha = Date.Today
+        ' The line is removed afterwards: an active order above the order counter blocks setup's
+        ' correlatives edit.
+        Try
+            LineaDeVenta(pedido, fecha)
+        Finally
+            TestDb.Exec("delete from docventas where dv_idpedido=@p0", pedido)
+        End Try
+    End Sub
+
+    Private Shared Sub LineaDeVenta(pedido As Integer, fecha As Date)
         Assert.True(M.Inst_Add_ProdVentas(pedido, "M09", 1, "MENSUALIDAD SEPTIEMBRE", 150.5, 1, 0, "NO APLICA", "MENSUALIDAD", "", "", 0, 0, 1, 12, "2025-2026",
                                           "ANA PEREZ", "3", 4, 16, 0, 0, 0, fecha, 0, M.DevTipoDocumentoSoloPagosByte("FCT"), 0, 0))
         Dim fila = TestDb.Table("select * from docventas where dv_idpedido=@p0", pedido).Rows(0)
@@ -507,7 +517,16 @@ Public Class ModulosTests
     <Fact>
     Public Sub ReinicioDeInstitucionRecargaTodo()
         Programa.Iniciar()
+        Dim antes = TestDb.Table("select hempresaf, hcolormain, hloc3 from fijos where hdecov=10").Rows(0)
         TestDb.Exec("UPDATE fijos SET hempresaf='Colegio San Prueba', hcolormain=@p0, hloc3=1 WHERE hdecov=10", Drawing.Color.DarkGreen.ToArgb())
+        Try
+            Reinicio()
+        Finally
+            TestDb.Exec("UPDATE fijos SET hempresaf=@p0, hcolormain=@p1, hloc3=@p2 WHERE hdecov=10", antes("hempresaf"), antes("hcolormain"), antes("hloc3"))
+        End Try
+    End Sub
+
+    Private Shared Sub Reinicio()
         ' A MySQL folder given without its version gets the version's bin folder appended once.
         Dim mysql = Path.Combine(Path.GetTempPath(), "colegios-mysql")
         Directory.CreateDirectory(Path.Combine(mysql, "MySQL", "MySql Server 8.0", "bin"))
@@ -531,7 +550,6 @@ Public Class ModulosTests
                    Assert.Equal(1, M.ModVpos)
                    Assert.True(Ui.F.Main.mnuvpos.Available)
                End Sub)
-        TestDb.Exec("UPDATE fijos SET hempresaf='', hcolormain=0, hloc3=0 WHERE hdecov=10")
     End Sub
 
     Private Shared Function Sha256Hex(t As String) As String

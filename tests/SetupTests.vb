@@ -238,6 +238,10 @@ Public Class SetupTests
     Public Sub GuardaLaConfiguracionDeCorreo()
         Programa.Iniciar()
         Dim anterior As String = Ui.Run(Function() New Correo().Open_Correo())
+        ' The save writes the mail header page when missing; it goes with the test (its accented
+        ' text would change the encoding of every later mail).
+        Dim encabezado = Path.Combine(TestDb.DataFolder, "Base1", "Resources", "1.php")
+        Dim habia = File.Exists(encabezado)
         Try
             Ui.Run(Sub()
                        Dim s = AbrirSetup()
@@ -259,7 +263,12 @@ Public Class SetupTests
                        CerrarSetup()
                    End Sub)
         Finally
-            If anterior <> "" Then Ui.Run(Sub() Call New Correo().Save_Correo(anterior))
+            If anterior <> "" Then
+                Ui.Run(Sub() Call New Correo().Save_Correo(anterior))
+            Else
+                File.Delete(Path.Combine(TestDb.DataFolder, "Base1", "Data", "mcorreo.dat"))
+            End If
+            If Not habia AndAlso File.Exists(encabezado) Then File.Delete(encabezado)
         End Try
     End Sub
 

@@ -46,6 +46,10 @@ Friend NotInheritable Class Ui
 
     ''' <summary>Runs the code on the UI thread and waits for it; exceptions reach the test.</summary>
     Friend Shared Sub Run(code As Action, Optional seconds As Integer = 120)
+        Run(code, seconds, True)
+    End Sub
+
+    Private Shared Sub Run(code As Action, seconds As Integer, limpiar As Boolean)
         EnsureThread()
         Dim failure As Exception = Nothing
         Dim done As New ManualResetEvent(False)
@@ -60,7 +64,7 @@ Friend NotInheritable Class Ui
                                            End Sub))
         If Not done.WaitOne(seconds * 1000) Then
             Dim abiertos = String.Join(" / ", OpenDialogs())
-            CerrarDialogos()
+            If limpiar Then CerrarDialogos()
             Throw New TimeoutException("La interfaz quedó esperando: " & abiertos)
         End If
         If failure IsNot Nothing Then Runtime.ExceptionServices.ExceptionDispatchInfo.Capture(failure).Throw()
@@ -134,43 +138,114 @@ Friend NotInheritable Class Ui
 
     Private Shared Busy As Boolean
     Private Shared Cerrando As Boolean
+    ''' <summary>The dialogs the clean-up asked to close, with the time of the last request.</summary>
+    Private Shared ReadOnly Pedidos As New Dictionary(Of Form, DateTime)
 
     ''' <summary>
     ''' Closes the dialogs a previous test left open (Cancel) and every window but Main, so the next
-    ''' test starts at Main.
+    ''' test starts at Main. A window whose FormClosing refuses (an edit still open, a paid sale) is
+    ''' closed the second time without its FormClosing handlers.
     ''' </summary>
     Friend Shared Sub CerrarDialogos()
         EnsureThread()
         Cerrando = True
-        Dim limit = DateTime.Now.AddSeconds(30)
-        Do While OpenDialogs().Count > 0 AndAlso DateTime.Now < limit
-            Thread.Sleep(100)
-        Loop
-        Cerrando = False
-        Run(Sub()
-                For Each frm In Application.OpenForms.Cast(Of Form)().ToList()
-                    If Not TypeOf frm Is Global.Colegios.Main AndAlso Not frm.IsDisposed Then frm.Close()
-                Next
-            End Sub)
+        Try
+            Dim limit = DateTime.Now.AddSeconds(20)
+            Do While OpenDialogs().Count > 0 AndAlso DateTime.Now < limit
+                Thread.Sleep(100)
+            Loop
+            Run(Sub()
+                    For Each frm In Application.OpenForms.Cast(Of Form)().ToList()
+                        If TypeOf frm Is Global.Colegios.Main OrElse frm.IsDisposed OrElse frm.Modal Then Continue For
+                        frm.Close()
+                        If frm.IsDisposed OrElse Not frm.Visible Then Continue For
+                        CerrarSinPreguntar(frm)
+                        If Not frm.IsDisposed AndAlso frm.Visible Then frm.Dispose()
+                    Next
+                End Sub, 60, False)
+        Finally
+            Cerrando = False
+            SyncLock Pedidos
+                Pedidos.Clear()
+            End SyncLock
+        End Try
+    End Sub
+
+    ''' <summary>
+    ''' Closes a window whose FormClosing refused, without its FormClosing (and Closing) handlers; they
+    ''' are put back afterwards, as a dialog's default instance is used again by later tests.
+    ''' </summary>
+    Private Shared Sub CerrarSinPreguntar(frm As Form)
+        Console.WriteLine("[limpieza] " & frm.GetType().Name & " '" & frm.Text & "' no se cerraba: se cierra sin su FormClosing")
+        Dim lista = CType(GetType(System.ComponentModel.Component).GetProperty("Events", BindingFlags.NonPublic Or BindingFlags.Instance).GetValue(frm), System.ComponentModel.EventHandlerList)
+        Dim guardados As New Dictionary(Of Object, [Delegate])
+        ' Mono's and .NET Framework's names of the event keys.
+        For Each nombre In {"FormClosingEvent", "ClosingEvent", "EVENT_FORMCLOSING", "EVENT_CLOSING"}
+            Dim clave = GetType(Form).GetField(nombre, BindingFlags.NonPublic Or BindingFlags.Static)
+            If clave Is Nothing Then Continue For
+            guardados(clave.GetValue(Nothing)) = lista(clave.GetValue(Nothing))
+            lista(clave.GetValue(Nothing)) = Nothing
+        Next
+        Try
+            If frm.Modal Then frm.DialogResult = DialogResult.Cancel
+            frm.Close()
+        Finally
+            For Each kv In guardados
+                lista(kv.Key) = kv.Value
+            Next
+        End Try
+    End Sub
+
+    ''' <summary>Runs the action after the current tick, so a modal loop it opens does not stop the watch.</summary>
+    Private Shared Sub Despues(accion As Action)
+        Host.BeginInvoke(New MethodInvoker(Sub()
+                                               Try
+                                                   accion()
+                                               Catch ex As Exception
+                                                   SyncLock Messages
+                                                       Messages.Add("ERROR EN MANEJADOR: " & ex.ToString())
+                                                   End SyncLock
+                                               End Try
+                                           End Sub))
     End Sub
 
     Private Shared Sub Watch_Tick(sender As Object, e As EventArgs)
-        If Busy Then Return
-        Busy = True
+        Dim forms As New List(Of Form)
         Try
-            Dim forms As New List(Of Form)
             For Each frm As Form In Application.OpenForms
                 forms.Add(frm)
             Next
+        Catch
+            Return
+        End Try
+        ' Message boxes are answered even while an earlier tick waits.
+        For Each frm In forms
+            If Not frm.IsDisposed AndAlso frm.Visible AndAlso frm.GetType().Name = "MessageBoxForm" Then CloseMessage(frm)
+        Next
+        If Busy Then Return
+        Busy = True
+        Try
             For Each frm In forms
-                If frm.IsDisposed OrElse Not frm.Visible Then Continue For
-                If frm.GetType().Name = "MessageBoxForm" Then
-                    CloseMessage(frm)
-                    Continue For
-                End If
+                If frm.IsDisposed OrElse Not frm.Visible OrElse frm.GetType().Name = "MessageBoxForm" Then Continue For
                 If Cerrando AndAlso frm.Modal Then
-                    frm.DialogResult = DialogResult.Cancel
-                    frm.Close()
+                    ' Cancel first; a dialog still open a second later is closed without its FormClosing.
+                    Dim antes As DateTime
+                    Dim insiste As Boolean
+                    SyncLock Pedidos
+                        If Pedidos.TryGetValue(frm, antes) AndAlso DateTime.Now < antes.AddSeconds(1) Then Continue For
+                        insiste = Pedidos.ContainsKey(frm)
+                        Pedidos(frm) = DateTime.Now
+                    End SyncLock
+                    Dim d = frm
+                    Despues(Sub()
+                                If d.IsDisposed OrElse Not d.Visible Then Return
+                                If insiste Then
+                                    CerrarSinPreguntar(d)
+                                Else
+                                    d.DialogResult = DialogResult.Cancel
+                                    d.Close()
+                                End If
+                            End Sub)
                     Continue For
                 End If
                 Dim found As Action(Of Form) = Nothing
@@ -183,7 +258,10 @@ Friend NotInheritable Class Ui
                         End If
                     Next
                 End SyncLock
-                If found IsNot Nothing Then found(frm)
+                If found IsNot Nothing Then
+                    Dim f = frm
+                    Despues(Sub() found(f))
+                End If
             Next
         Catch ex As Exception
             SyncLock Messages
@@ -315,6 +393,10 @@ Friend NotInheritable Class Programa
 
     Friend Shared Sub Iniciar()
         If Started Then
+            ' Answers or handlers a previous test left unused must not act on the clean-up.
+            Ui.Reset()
+            Dim abiertas = Ui.Run(Function() String.Join(" / ", Application.OpenForms.Cast(Of Form)().Where(Function(f) f.Visible AndAlso Not TypeOf f Is Global.Colegios.Main).Select(Function(f) f.GetType().Name)))
+            If abiertas <> "" Then Console.WriteLine("[limpieza] antes de " & PruebaActual() & " seguían abiertas: " & abiertas)
             Ui.CerrarDialogos()
             Ui.Reset()
             Return
@@ -328,4 +410,14 @@ Friend NotInheritable Class Programa
         Started = True
         Ui.Reset()
     End Sub
+
+    ''' <summary>The test method that called (for the clean-up's notes in the log).</summary>
+    Private Shared Function PruebaActual() As String
+        For Each marco In New Diagnostics.StackTrace().GetFrames()
+            Dim m = marco.GetMethod()
+            If m IsNot Nothing AndAlso m.GetCustomAttributes(GetType(FactAttribute), True).Length > 0 Then Return m.DeclaringType.Name & "." & m.Name
+            If m IsNot Nothing AndAlso m.IsConstructor AndAlso m.DeclaringType.Name.EndsWith("Tests") Then Return m.DeclaringType.Name & " (constructor)"
+        Next
+        Return "?"
+    End Function
 End Class
