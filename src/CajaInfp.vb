@@ -22,25 +22,6 @@ Public Class CajaInfp
         MostrarTurno()
     End Sub
 
-    ''' <summary>
-    ''' Runs one statement with its parameters (name, value, name, value...); True when it ran.
-    ''' </summary>
-    Private Function EjecutarSQL(ByVal nsql As String, ByVal ParamArray pares() As Object) As Boolean
-        If Not ConectaLe(Ser_localHost, UserDordaBexRoot, PassDordaBexRoot, DBGlobal) Then Return False
-        Try
-            Dim Cmd As New MySqlCommand(nsql, CoN)
-            For k As Integer = 0 To UBound(pares) - 1 Step 2
-                Cmd.Parameters.AddWithValue(CStr(pares(k)), pares(k + 1))
-            Next
-            Cmd.ExecuteNonQuery()
-            CN_Close(CoN)
-            Return True
-        Catch ex As Exception
-            CN_Close(CoN)
-            Return False
-        End Try
-    End Function
-
     Private Sub ListarEstaciones()
         ListarEstacionesAll(cmbestacion)
         lststations.Items.Clear()
@@ -93,7 +74,7 @@ Public Class CajaInfp
             MsgBox("¡La estación ya existe!", MsgBoxStyle.Information, "Estaciones")
             Exit Sub
         End If
-        If EjecutarSQL("INSERT INTO stations (nequipo) VALUES (@n)", "@n", nest) Then
+        If CrearVariosParam("INSERT INTO stations (nequipo) VALUES (@n)", "@n", nest) Then
             txtestacion.Text = ""
             ListarEstaciones()
         Else
@@ -105,7 +86,7 @@ Public Class CajaInfp
         If lststations.SelectedIndex < 0 Then Exit Sub
         Dim nest As String = lststations.SelectedItem.ToString
         If MsgBox("¿Desea eliminar la estación " & nest & "?", vbYesNo + vbQuestion, "Estaciones") = vbNo Then Exit Sub
-        If EjecutarSQL("DELETE FROM stations WHERE nequipo=@n", "@n", nest) Then ListarEstaciones()
+        If CrearVariosParam("DELETE FROM stations WHERE nequipo=@n", "@n", nest) Then ListarEstaciones()
     End Sub
 
     Private Sub btnaddop_Click(sender As Object, e As EventArgs) Handles btnaddop.Click
@@ -118,7 +99,7 @@ Public Class CajaInfp
             MsgBox("¡El operador ya existe!", MsgBoxStyle.Information, "Operadores")
             Exit Sub
         End If
-        If EjecutarSQL("INSERT INTO operadores (onombre,oclave) VALUES (@n,SHA2(@c,256))", "@n", nop, "@c", txtclaveop.Text) Then
+        If CrearVariosParam("INSERT INTO operadores (onombre,oclave) VALUES (@n,SHA2(@c,256))", "@n", nop, "@c", txtclaveop.Text) Then
             txtoperador.Text = ""
             txtclaveop.Text = ""
             ListarOperadores()
@@ -131,7 +112,7 @@ Public Class CajaInfp
         If Db1.CurrentRow Is Nothing Then Exit Sub
         Dim nop As String = Convert.ToString(Db1.CurrentRow.Cells(1).Value)
         If MsgBox("¿Desea eliminar el operador " & nop & "?", vbYesNo + vbQuestion, "Operadores") = vbNo Then Exit Sub
-        If EjecutarSQL("DELETE FROM operadores WHERE idoperador=@id", "@id", Val(Db1.CurrentRow.Cells(0).Value)) Then ListarOperadores()
+        If CrearVariosParam("DELETE FROM operadores WHERE idoperador=@id", "@id", Val(Db1.CurrentRow.Cells(0).Value)) Then ListarOperadores()
     End Sub
 
     ''' <summary>
@@ -151,7 +132,7 @@ Public Class CajaInfp
             Return False
         End Try
         If Not valido Then Return False
-        If Not EjecutarSQL("UPDATE operadores SET oestado=1, oestacion=@e, ofecha=@f, ohora=@h WHERE onombre=@n",
+        If Not CrearVariosParam("UPDATE operadores SET oestado=1, oestacion=@e, ofecha=@f, ohora=@h WHERE onombre=@n",
                            "@e", nestacion, "@f", FechaFormatedYMD(Main.LblFecaja.Text), "@h", Format(TimeOfDay, "HH:mm:ss"), "@n", noperador) Then Return False
         OperadorDiariodeTurno = noperador
         EstacionDiarioTurno = nestacion
@@ -164,7 +145,7 @@ Public Class CajaInfp
     ''' </summary>
     Friend Function TerminarTurno(ByVal nestado As Integer) As Boolean
         If OperadorDiariodeTurno = "" Then Return False
-        If Not EjecutarSQL("UPDATE operadores SET oestado=@s WHERE onombre=@n", "@s", nestado, "@n", OperadorDiariodeTurno) Then Return False
+        If Not CrearVariosParam("UPDATE operadores SET oestado=@s WHERE onombre=@n", "@s", nestado, "@n", OperadorDiariodeTurno) Then Return False
         OperadorDiariodeTurno = ""
         EstacionDiarioTurno = ""
         Quien_esDiarioOper = ""

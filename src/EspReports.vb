@@ -568,7 +568,6 @@ Public Class Espreports
                                "<td class='ftit5'>" & HtmTexto(Lreports.Dbh.Item(2, x).Value) & "</td>" & "</td>" &
                                "<td class='ftit5'>" & HtmTexto(Lreports.Dbh.Item(4, x).Value) & "</td>" & "</td>" &
                                "<td class='ftit5'>" & HtmTexto(Lreports.Dbh.Item(5, x).Value) & "</td>")
-
             texs.Append("</tr>")
         Next
         texs.Append("</table>")

@@ -27,7 +27,6 @@ Partial Class Libros
         Me.cmbmoving = New System.Windows.Forms.ComboBox()
         Me.cmbmodo = New System.Windows.Forms.ComboBox()
         Me.BtnConsultar = New System.Windows.Forms.Button()
-        Me.BtnExportar = New System.Windows.Forms.Button()
         Me.BtnSalir = New System.Windows.Forms.Button()
         Me.lbldondeE = New System.Windows.Forms.Label()
         Me.TabLibros = New System.Windows.Forms.TabControl()
@@ -104,7 +103,6 @@ Partial Class Libros
         Me.PanelTop.Controls.Add(Me.Label5)
         Me.PanelTop.Controls.Add(Me.cmbmodo)
         Me.PanelTop.Controls.Add(Me.BtnConsultar)
-        Me.PanelTop.Controls.Add(Me.BtnExportar)
         Me.PanelTop.Controls.Add(Me.BtnSalir)
         Me.PanelTop.Controls.Add(Me.lbldondeE)
         Me.PanelTop.Dock = System.Windows.Forms.DockStyle.Top
@@ -177,17 +175,9 @@ Partial Class Libros
         Me.BtnConsultar.Text = "Consultar"
         Me.BtnConsultar.UseVisualStyleBackColor = True
         '
-        'BtnExportar
-        '
-        Me.BtnExportar.Location = New System.Drawing.Point(680, 5)
-        Me.BtnExportar.Name = "BtnExportar"
-        Me.BtnExportar.Size = New System.Drawing.Size(90, 23)
-        Me.BtnExportar.Text = "Exportar"
-        Me.BtnExportar.UseVisualStyleBackColor = True
-        '
         'BtnSalir
         '
-        Me.BtnSalir.Location = New System.Drawing.Point(774, 5)
+        Me.BtnSalir.Location = New System.Drawing.Point(680, 5)
         Me.BtnSalir.Name = "BtnSalir"
         Me.BtnSalir.Size = New System.Drawing.Size(60, 23)
         Me.BtnSalir.Text = "Salir"
@@ -694,7 +684,6 @@ Partial Class Libros
     Friend WithEvents cmbmoving As System.Windows.Forms.ComboBox
     Friend WithEvents cmbmodo As System.Windows.Forms.ComboBox
     Friend WithEvents BtnConsultar As System.Windows.Forms.Button
-    Friend WithEvents BtnExportar As System.Windows.Forms.Button
     Friend WithEvents BtnSalir As System.Windows.Forms.Button
     Friend WithEvents lbldondeE As System.Windows.Forms.Label
     Friend WithEvents TabLibros As System.Windows.Forms.TabControl

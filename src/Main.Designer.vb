@@ -930,7 +930,7 @@ Partial Class Main
         Me.lblestado.Location = New System.Drawing.Point(12, 16)
         Me.lblestado.Name = "lblestado"
         Me.lblestado.RightToLeft = System.Windows.Forms.RightToLeft.No
-        Me.lblestado.Size = New System.Drawing.Size(113, 21)
+        Me.lblestado.Size = New System.Drawing.Size(113, 17)
         Me.lblestado.TabIndex = 33
         Me.lblestado.Text = "Sin Conexión"
         '

@@ -38,10 +38,6 @@ Public Class MerchantSettings
             txtterminal.Text = vline(3)
             Dim Claves As New Correo
             If vline(4) <> "" Then txtclave.Text = Claves.DesEncriptarCadena(vline(4))
-            NMerchantParam.Length = 0
-            NMerchantParam.Append(nproveedor)
-            Ndatamerchant.Length = 0
-            Ndatamerchant.Append(txthost.Text & "|" & txtpuerto.Text & "|" & txtcomercio.Text & "|" & txtterminal.Text)
         Catch ex As Exception
             FileClose(VarArchfile)
         End Try
@@ -62,10 +58,6 @@ Public Class MerchantSettings
             FileClose(1)
             Return False
         End Try
-        NMerchantParam.Length = 0
-        NMerchantParam.Append(ProveedorLocal)
-        Ndatamerchant.Length = 0
-        Ndatamerchant.Append(txthost.Text & "|" & txtpuerto.Text & "|" & txtcomercio.Text & "|" & txtterminal.Text)
         Return True
     End Function
 

@@ -179,12 +179,12 @@ Partial Class OrdenC
         Me.cmbordenes.FormattingEnabled = True
         Me.cmbordenes.Location = New System.Drawing.Point(530, 20)
         Me.cmbordenes.Name = "cmbordenes"
-        Me.cmbordenes.Size = New System.Drawing.Size(200, 21)
+        Me.cmbordenes.Size = New System.Drawing.Size(150, 21)
         Me.cmbordenes.TabIndex = 9
         '
         'btnabrir
         '
-        Me.btnabrir.Location = New System.Drawing.Point(735, 18)
+        Me.btnabrir.Location = New System.Drawing.Point(685, 18)
         Me.btnabrir.Name = "btnabrir"
         Me.btnabrir.Size = New System.Drawing.Size(70, 24)
         Me.btnabrir.TabIndex = 10
@@ -220,7 +220,7 @@ Partial Class OrdenC
         '
         Me.txtobserva.Location = New System.Drawing.Point(540, 50)
         Me.txtobserva.Name = "txtobserva"
-        Me.txtobserva.Size = New System.Drawing.Size(265, 20)
+        Me.txtobserva.Size = New System.Drawing.Size(215, 20)
         Me.txtobserva.TabIndex = 14
         '
         'GroupBox2
@@ -287,12 +287,12 @@ Partial Class OrdenC
         '
         Me.txtdescripcion.Location = New System.Drawing.Point(305, 20)
         Me.txtdescripcion.Name = "txtdescripcion"
-        Me.txtdescripcion.Size = New System.Drawing.Size(190, 20)
+        Me.txtdescripcion.Size = New System.Drawing.Size(150, 20)
         Me.txtdescripcion.TabIndex = 21
         '
         'Label10
         '
-        Me.Label10.Location = New System.Drawing.Point(500, 22)
+        Me.Label10.Location = New System.Drawing.Point(460, 22)
         Me.Label10.Name = "Label10"
         Me.Label10.Size = New System.Drawing.Size(38, 17)
         Me.Label10.TabIndex = 22
@@ -300,15 +300,15 @@ Partial Class OrdenC
         '
         'txtcosto
         '
-        Me.txtcosto.Location = New System.Drawing.Point(540, 20)
+        Me.txtcosto.Location = New System.Drawing.Point(500, 20)
         Me.txtcosto.Name = "txtcosto"
-        Me.txtcosto.Size = New System.Drawing.Size(70, 20)
+        Me.txtcosto.Size = New System.Drawing.Size(60, 20)
         Me.txtcosto.TabIndex = 23
         Me.txtcosto.Text = "0"
         '
         'Label11
         '
-        Me.Label11.Location = New System.Drawing.Point(615, 22)
+        Me.Label11.Location = New System.Drawing.Point(565, 22)
         Me.Label11.Name = "Label11"
         Me.Label11.Size = New System.Drawing.Size(30, 17)
         Me.Label11.TabIndex = 24
@@ -316,7 +316,7 @@ Partial Class OrdenC
         '
         'txtunidad
         '
-        Me.txtunidad.Location = New System.Drawing.Point(645, 20)
+        Me.txtunidad.Location = New System.Drawing.Point(595, 20)
         Me.txtunidad.Name = "txtunidad"
         Me.txtunidad.Size = New System.Drawing.Size(40, 20)
         Me.txtunidad.TabIndex = 25
@@ -326,14 +326,14 @@ Partial Class OrdenC
         '
         Me.cmbtax.DropDownStyle = System.Windows.Forms.ComboBoxStyle.DropDownList
         Me.cmbtax.FormattingEnabled = True
-        Me.cmbtax.Location = New System.Drawing.Point(690, 20)
+        Me.cmbtax.Location = New System.Drawing.Point(640, 20)
         Me.cmbtax.Name = "cmbtax"
-        Me.cmbtax.Size = New System.Drawing.Size(70, 21)
+        Me.cmbtax.Size = New System.Drawing.Size(65, 21)
         Me.cmbtax.TabIndex = 26
         '
         'btnagregar
         '
-        Me.btnagregar.Location = New System.Drawing.Point(765, 18)
+        Me.btnagregar.Location = New System.Drawing.Point(710, 18)
         Me.btnagregar.Name = "btnagregar"
         Me.btnagregar.Size = New System.Drawing.Size(24, 24)
         Me.btnagregar.TabIndex = 27
@@ -342,7 +342,7 @@ Partial Class OrdenC
         '
         'btnquitar
         '
-        Me.btnquitar.Location = New System.Drawing.Point(791, 18)
+        Me.btnquitar.Location = New System.Drawing.Point(736, 18)
         Me.btnquitar.Name = "btnquitar"
         Me.btnquitar.Size = New System.Drawing.Size(24, 24)
         Me.btnquitar.TabIndex = 28
@@ -542,7 +542,7 @@ Partial Class OrdenC
         '
         'btnsalir
         '
-        Me.btnsalir.Location = New System.Drawing.Point(725, 33)
+        Me.btnsalir.Location = New System.Drawing.Point(670, 33)
         Me.btnsalir.Name = "btnsalir"
         Me.btnsalir.Size = New System.Drawing.Size(85, 26)
         Me.btnsalir.TabIndex = 41

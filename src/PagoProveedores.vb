@@ -55,7 +55,7 @@ Public Class PagoProveedores
         Next
         lbldeuda.Text = My_Formati(Deuda, DecTot, 1)
         lblafavor.Text = My_Formati(Saldo_ProveedoresAmount(IdProveedor(), 0, 1), DecTot, 1)
-        If db1.Rows.Count > 0 Then txtmonto.Text = db1.Item(7, 0).Value
+        txtmonto.Text = If(db1.Rows.Count > 0, db1.Item(7, 0).Value, "0")
         ListarPagos()
     End Sub
 

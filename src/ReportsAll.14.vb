@@ -145,7 +145,6 @@ Partial Public Class ReportsAll
         Lreports.lblp20.Text = My_Formati(sum(20), DecTot, 1)
         Lreports.lblp21.Text = My_Formati(sum(21), DecTot, 1)
         Lreports.lblp22.Text = My_Formati(sum(22), DecTot, 1)
-
     End Sub
 #End Region
 

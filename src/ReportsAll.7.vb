@@ -211,7 +211,6 @@ Partial Public Class ReportsAll
                     Lreports.Dbh.Rows.Add(periodo(0), periodo(2), periodo(3), (My_Formati(CDbl(periodo(4)), DecTot, 1)), (periodo(5)), (periodo(6)))
                 ElseIf intlo <> 1 And CDbl(periodo(1)) <> 2 Then
                     Lreports.Dbh.Rows.Add(periodo(0), periodo(2), periodo(3), (My_Formati(CDbl(periodo(4)), DecTot, 1)), (periodo(5)), (periodo(6)))
-
                 End If
             Loop
             If Lreports.Dbh.RowCount > 0 Then

@@ -25,7 +25,6 @@ Partial Class Rfinanciero
         Me.BtnConsultar = New System.Windows.Forms.Button()
         Me.BtnMedio = New System.Windows.Forms.Button()
         Me.BtnTodos = New System.Windows.Forms.Button()
-        Me.BtnExportar = New System.Windows.Forms.Button()
         Me.BtnSalir = New System.Windows.Forms.Button()
         Me.LblExplicaMedioFiltro = New System.Windows.Forms.Label()
         Me.Dbcaja = New System.Windows.Forms.DataGridView()
@@ -44,7 +43,6 @@ Partial Class Rfinanciero
         Me.PanelTop.Controls.Add(Me.BtnConsultar)
         Me.PanelTop.Controls.Add(Me.BtnMedio)
         Me.PanelTop.Controls.Add(Me.BtnTodos)
-        Me.PanelTop.Controls.Add(Me.BtnExportar)
         Me.PanelTop.Controls.Add(Me.BtnSalir)
         Me.PanelTop.Controls.Add(Me.LblExplicaMedioFiltro)
         Me.PanelTop.Dock = System.Windows.Forms.DockStyle.Top
@@ -103,17 +101,9 @@ Partial Class Rfinanciero
         Me.BtnTodos.Text = "Todos"
         Me.BtnTodos.UseVisualStyleBackColor = True
         '
-        'BtnExportar
-        '
-        Me.BtnExportar.Location = New System.Drawing.Point(564, 5)
-        Me.BtnExportar.Name = "BtnExportar"
-        Me.BtnExportar.Size = New System.Drawing.Size(90, 23)
-        Me.BtnExportar.Text = "Exportar"
-        Me.BtnExportar.UseVisualStyleBackColor = True
-        '
         'BtnSalir
         '
-        Me.BtnSalir.Location = New System.Drawing.Point(658, 5)
+        Me.BtnSalir.Location = New System.Drawing.Point(564, 5)
         Me.BtnSalir.Name = "BtnSalir"
         Me.BtnSalir.Size = New System.Drawing.Size(60, 23)
         Me.BtnSalir.Text = "Salir"
@@ -184,7 +174,6 @@ Partial Class Rfinanciero
     Friend WithEvents BtnConsultar As System.Windows.Forms.Button
     Friend WithEvents BtnMedio As System.Windows.Forms.Button
     Friend WithEvents BtnTodos As System.Windows.Forms.Button
-    Friend WithEvents BtnExportar As System.Windows.Forms.Button
     Friend WithEvents BtnSalir As System.Windows.Forms.Button
     Friend WithEvents LblExplicaMedioFiltro As System.Windows.Forms.Label
     Friend WithEvents Dbcaja As System.Windows.Forms.DataGridView

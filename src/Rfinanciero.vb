@@ -131,26 +131,6 @@ Public Class Rfinanciero
         Cargar()
     End Sub
 
-    Private Sub BtnExportar_Click(sender As Object, e As EventArgs) Handles BtnExportar.Click
-        If Dbcaja.Rows.Count = 0 Then Exit Sub
-        Dim Dlg1 As New SaveFileDialog
-        Dlg1.Title = "Exportar Informe "
-        Dlg1.Filter = "Archivo de Excel (*.csv) |*.csv| Archivo de texto delimitado por tabulaciones (*.txt) |*.txt"
-        Try
-            If Dlg1.ShowDialog = System.Windows.Forms.DialogResult.OK Then
-                Dim separa_til As String = vbTab
-                If Microsoft.VisualBasic.Right(Dlg1.FileName, 3) = "csv" Then separa_til = ";"
-                If ExportarReporteS(Dbcaja, Me.Text, Dlg1.FileName, "", separa_til, False) Then
-                    MsgBox("¡Exportado satisfactoriamente!", MsgBoxStyle.Information Or MsgBoxStyle.OkOnly, "Exportar")
-                Else
-                    MsgBox("Imposible Exportar archivo", MsgBoxStyle.Exclamation Or MsgBoxStyle.OkOnly, "No Encontrado")
-                End If
-            End If
-        Catch ex As Exception
-
-        End Try
-    End Sub
-
     Private Sub BtnSalir_Click(sender As Object, e As EventArgs) Handles BtnSalir.Click
         Me.Close()
     End Sub

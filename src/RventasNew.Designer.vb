@@ -21,7 +21,6 @@ Partial Class RventasNew
         Me.MnuReportes = New System.Windows.Forms.ToolStripMenuItem()
         Me.ReporteDeUtilidadOGananciaToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem()
         Me.SorteoToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem()
-        Me.ExportarToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem()
         Me.SalirToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem()
         Me.PanelTop = New System.Windows.Forms.Panel()
         Me.Label2 = New System.Windows.Forms.Label()
@@ -133,7 +132,7 @@ Partial Class RventasNew
         '
         'MenuStrip1
         '
-        Me.MenuStrip1.Items.AddRange(New System.Windows.Forms.ToolStripItem() {Me.MnuReportes, Me.ExportarToolStripMenuItem, Me.SalirToolStripMenuItem})
+        Me.MenuStrip1.Items.AddRange(New System.Windows.Forms.ToolStripItem() {Me.MnuReportes, Me.SalirToolStripMenuItem})
         Me.MenuStrip1.Location = New System.Drawing.Point(0, 0)
         Me.MenuStrip1.Name = "MenuStrip1"
         Me.MenuStrip1.Size = New System.Drawing.Size(980, 24)
@@ -157,12 +156,6 @@ Partial Class RventasNew
         Me.SorteoToolStripMenuItem.Name = "SorteoToolStripMenuItem"
         Me.SorteoToolStripMenuItem.Size = New System.Drawing.Size(220, 22)
         Me.SorteoToolStripMenuItem.Text = "Sorteo entre Documentos"
-        '
-        'ExportarToolStripMenuItem
-        '
-        Me.ExportarToolStripMenuItem.Name = "ExportarToolStripMenuItem"
-        Me.ExportarToolStripMenuItem.Size = New System.Drawing.Size(220, 22)
-        Me.ExportarToolStripMenuItem.Text = "Exportar"
         '
         'SalirToolStripMenuItem
         '
@@ -1085,7 +1078,6 @@ Partial Class RventasNew
     Friend WithEvents MnuReportes As System.Windows.Forms.ToolStripMenuItem
     Friend WithEvents ReporteDeUtilidadOGananciaToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
     Friend WithEvents SorteoToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
-    Friend WithEvents ExportarToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
     Friend WithEvents SalirToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
     Friend WithEvents PanelTop As System.Windows.Forms.Panel
     Friend WithEvents Label2 As System.Windows.Forms.Label

@@ -259,26 +259,6 @@ Public Class RventasNew
         SorteoLocal.ShowDialog()
     End Sub
 
-    Private Sub ExportarToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles ExportarToolStripMenuItem.Click
-        If Db1.Rows.Count = 0 Then Exit Sub
-        Dim Dlg1 As New SaveFileDialog
-        Dlg1.Title = "Exportar Informe "
-        Dlg1.Filter = "Archivo de Excel (*.csv) |*.csv| Archivo de texto delimitado por tabulaciones (*.txt) |*.txt"
-        Try
-            If Dlg1.ShowDialog = System.Windows.Forms.DialogResult.OK Then
-                Dim separa_til As String = vbTab
-                If Microsoft.VisualBasic.Right(Dlg1.FileName, 3) = "csv" Then separa_til = ";"
-                If ExportarReporteS(Db1, Me.Text, Dlg1.FileName, "", separa_til, False) Then
-                    MsgBox("¡Exportado satisfactoriamente!", MsgBoxStyle.Information Or MsgBoxStyle.OkOnly, "Exportar")
-                Else
-                    MsgBox("Imposible Exportar archivo", MsgBoxStyle.Exclamation Or MsgBoxStyle.OkOnly, "No Encontrado")
-                End If
-            End If
-        Catch ex As Exception
-
-        End Try
-    End Sub
-
     Private Sub SalirToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles SalirToolStripMenuItem.Click
         Me.Close()
     End Sub

@@ -116,8 +116,6 @@ Partial Public Class setup
                 conta += 1
                 chl44.CheckState = Sarr(conta)
                 conta += 1
-                ' chl50e, Chl51e and Chl63e take the stored number without CBool, so all three
-                ' CheckState values, including Indeterminate (2), come back as saved.
                 chl50e.CheckState = Sarr(conta)
                 conta += 1
                 Chl51e.CheckState = Sarr(conta)

@@ -12,7 +12,6 @@ Imports System.Text
 Namespace TfhkaNet.[IF]
 
     Public Class PrinterStatus
-        Public Property PrinterStatusCode As Integer
         Public Property PrinterErrorCode As Integer
     End Class
 
@@ -99,16 +98,6 @@ Namespace TfhkaNet.[IF]
             Return DateTime.Now.AddSeconds(Num("desfase"))
         End Function
 
-        ''' <summary>Puts the printer in a fault (an error code every command then gets, e.g. 3 = no paper); 0 clears it.</summary>
-        Public Shared Sub SimularFalla(ByVal codigo As Integer)
-            SyncLock Cerrojo
-                Dim p As New TfhkaCommon
-                p.CargarEstado()
-                p.PonNum("falla", codigo)
-                p.GuardarEstado()
-            End SyncLock
-        End Sub
-
         ' ---- port ----
         Public Function OpenFpCtrl(ByVal puerto As String) As Boolean
             If String.IsNullOrEmpty(puerto) Then Return False
@@ -131,13 +120,9 @@ Namespace TfhkaNet.[IF]
 
         Public Function GetPrinterStatus() As PrinterStatus
             SyncLock Cerrojo
-                If Not StatusPort Then Return New PrinterStatus With {.PrinterStatusCode = 0, .PrinterErrorCode = &H89}
+                If Not StatusPort Then Return New PrinterStatus With {.PrinterErrorCode = &H89}
                 CargarEstado()
-                Dim st As New PrinterStatus
-                st.PrinterErrorCode = CInt(If(Num("falla") <> 0, Num("falla"), Num("error")))
-                ' 4 = fiscal document open, 5 = non-fiscal document open, 1 = waiting
-                st.PrinterStatusCode = If(Txt("doc") = "", 1, If(Txt("doc") = "N", 5, 4))
-                Return st
+                Return New PrinterStatus With {.PrinterErrorCode = CInt(If(Num("falla") <> 0, Num("falla"), Num("error")))}
             End SyncLock
         End Function
 
