@@ -5,7 +5,8 @@ Imports MySql.Data.MySqlClient
 ''' <summary>
 ''' Digital invoice (country 170, models "Factura Digital ..."): builds the document from the
 ''' billing data, sends it to the e-invoice service and keeps the number it gives. The service
-''' address and the company tokens are the fijos settings hdigurl, hdigtoken and hdigclave.
+''' address and the company tokens are the fijos settings hdigurl (by default the local stand-in,
+''' stubs/FacturaDigitalService, on 127.0.0.1:8093), hdigtoken and hdigclave.
 ''' </summary>
 Public Class FctDigital
 
@@ -14,7 +15,7 @@ Public Class FctDigital
     End Function
 
     ''' <summary>Reads the service address and tokens from fijos. False when they cannot be read.</summary>
-    Friend Function LeerServicio(ByRef url As String, ByRef token As String, ByRef clave As String) As Boolean
+    Private Function LeerServicio(ByRef url As String, ByRef token As String, ByRef clave As String) As Boolean
         If ConectaLe(Ser_localHost, UserDordaBexRoot, PassDordaBexRoot, DBGlobal) = False Then Return False
         Dim dt As New DataTable
         MyCommand.Connection = CoN

@@ -307,11 +307,15 @@ Partial Module ModMain
     End Function
 
     ''' <summary>
-    ''' Profit percentage of a sale price over its cost, as iServicios computes it.
+    ''' Profit percentage of a sale price over its cost (iServicios and the services import).
     ''' </summary>
     Friend Function DevPorcent(ByVal basecAL As Double, ByVal aMonto As Double) As Double
+        Dim precio_costo As Double
+        Dim Utilidad As Double
         If basecAL > 0 And aMonto > 0 Then
-            Return Format((aMonto - basecAL) / basecAL * 100, "00.00")
+            'devuelve el % de la resta del aMonto - precio devuelto restado entre el costo multiplicado por 100
+            Utilidad = (aMonto - basecAL) / basecAL * 100
+            Return Format(Utilidad, "00.00")
         End If
         Return 0
     End Function

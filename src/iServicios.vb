@@ -228,16 +228,6 @@ Public Class iServicios
 
     End Sub
 
-    Private Function DevPorcent(ByVal basecAL As Double, ByVal aMonto As Double) As Double
-        Dim precio_costo As Double
-        Dim Utilidad As Double
-        If basecAL > 0 And aMonto > 0 Then
-            'devuelve el % de la resta del aMonto - precio devuelto restado entre el costo multiplicado por 100
-            Utilidad = (aMonto - basecAL) / basecAL * 100
-            Return Format(Utilidad, "00.00")
-        End If
-        Return 0
-    End Function
     Private Function DevValor(ByVal basecAL As Double, ByVal aMonto As Double) As Double
         Dim precio_costo As Double
         Dim Utilidad As Double

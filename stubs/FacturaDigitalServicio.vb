@@ -11,7 +11,6 @@ Imports System.IO
 Imports System.Net
 Imports System.Security.Cryptography
 Imports System.Text
-Imports System.Xml.Linq
 
 Public Class FacturaDigitalServicio
 
@@ -29,9 +28,9 @@ Public Class FacturaDigitalServicio
 
     Private ReadOnly Oyente As New HttpListener
 
-    ''' <summary>prefijo, e.g. "http://127.0.0.1:8093/".</summary>
+    ''' <summary>Listens on 127.0.0.1 only, at the port of prefijo (e.g. "http://127.0.0.1:8093/").</summary>
     Public Sub Iniciar(ByVal prefijo As String)
-        Oyente.Prefixes.Add(prefijo)
+        Oyente.Prefixes.Add("http://127.0.0.1:" & New Uri(prefijo).Port & "/")
         Oyente.Start()
         Dim hilo As New Threading.Thread(AddressOf Escuchar) With {.IsBackground = True}
         hilo.Start()
@@ -72,7 +71,7 @@ Public Class FacturaDigitalServicio
     End Sub
 
     ''' <summary>Answers one SOAP request envelope.</summary>
-    Public Function Atender(ByVal sobre As String) As String
+    Private Function Atender(ByVal sobre As String) As String
         Dim doc = XDocument.Parse(sobre)
         Dim op = doc.Root.Elements().First(Function(x) x.Name.LocalName = "Body").Elements().First()
         SyncLock GetType(FacturaDigitalServicio)

@@ -4,7 +4,8 @@
 ' default <temp>/tfhka-standin) and answers the status queries S1, S2, S3, S6 and S7 from them.
 ' An invoice, credit note or debit note takes its number when it closes (full payment "1nn", or
 ' partial payments "2nn<amount>" reaching the total); items add to the daily totals; "7" cancels the
-' open document; the Z report counts up and resets the daily totals.
+' open document; the Z report counts up and resets the daily totals. A fault kept in the state
+' (falla=<code>, e.g. 3 = no paper) refuses every command with that code until it is 0 again.
 Imports System.Globalization
 Imports System.IO
 Imports System.Text

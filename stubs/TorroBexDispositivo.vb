@@ -14,16 +14,16 @@ Public Class TorroBexDispositivo
 
     Private Const STX As Byte = 2, ETX As Byte = 3, FS As Byte = 28
 
-    Public Shared Property Carpeta As String = If(Environment.GetEnvironmentVariable("TORROBEX_STANDIN_DIR"),
-                                                  Path.Combine(Path.GetTempPath(), "torrobex-standin"))
+    Private Shared ReadOnly Carpeta As String = If(Environment.GetEnvironmentVariable("TORROBEX_STANDIN_DIR"),
+                                                   Path.Combine(Path.GetTempPath(), "torrobex-standin"))
 
-    Public Shared ReadOnly Property ArchivoLog As String
+    Private Shared ReadOnly Property ArchivoLog As String
         Get
             Return Path.Combine(Carpeta, "commands.log")
         End Get
     End Property
 
-    Public Shared ReadOnly Property ArchivoEstado As String
+    Private Shared ReadOnly Property ArchivoEstado As String
         Get
             Return Path.Combine(Carpeta, "state.txt")
         End Get
@@ -46,7 +46,7 @@ Public Class TorroBexDispositivo
     End Sub
 
     ''' <summary>Takes one byte from the line; returns the reply when a whole frame has arrived.</summary>
-    Public Function Recibir(ByVal b As Byte) As Byte()
+    Private Function Recibir(ByVal b As Byte) As Byte()
         If Trama.Count = 0 AndAlso b <> STX Then Return Nothing ' bytes between frames (the driver pads with zeros)
         Trama.Add(b)
         Dim pEtx As Integer = Trama.IndexOf(ETX)

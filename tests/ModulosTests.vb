@@ -451,6 +451,25 @@ Public Class ModulosTests
         Programa.Iniciar()
         Dim archivo = M.RutaMain.ToString & M.EmpFolder & "Cuentas\Gshovagsrt" & M.YoSoy & ".shh"
         If File.Exists(archivo) Then File.Delete(archivo)
+        ' Pago's default instance is used again by later tests: what AbrirGrupo loads into it goes
+        ' back (an open group sends Pago's next invoice through the group route).
+        Dim antes = Ui.Run(Function() New String() {Ui.F.Pago.lblaquienfacturo.Text, Ui.F.Pago.TxtRif.Text, Ui.F.Pago.TxtSearch.Text, Ui.F.Pago.lblgroupDone.Text})
+        Try
+            GrupoIdaYVuelta(archivo)
+        Finally
+            If File.Exists(archivo) Then File.Delete(archivo)
+            Ui.Run(Sub()
+                       Dim p = Ui.F.Pago
+                       p.Db1.Rows.Clear()
+                       p.lblaquienfacturo.Text = antes(0)
+                       p.TxtRif.Text = antes(1)
+                       p.TxtSearch.Text = antes(2)
+                       p.lblgroupDone.Text = antes(3)
+                   End Sub)
+        End Try
+    End Sub
+
+    Private Shared Sub GrupoIdaYVuelta(archivo As String)
         Ui.Run(Sub()
                    Dim p = Ui.F.Pago
                    M.eLocal_inicia(p.Db1)

@@ -11,7 +11,6 @@
 Imports System.Net
 Imports System.Text
 Imports System.IO
-Imports System.Collections.Generic
 
 Friend Module SmsGatewayStandIn
     Private Puerto As Integer = 8095

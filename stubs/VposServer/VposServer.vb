@@ -13,7 +13,6 @@
 Imports System.Net
 Imports System.Text
 Imports System.IO
-Imports System.Collections.Generic
 Imports System.Text.RegularExpressions
 
 Friend Module VposStandIn
