@@ -9,7 +9,8 @@ Public Class CuentaCont
         If Me.Text = "Listado de Cuentas y Gastos Empresariales" Then
             Gastos.ListadodeCuentas()
         End If
-        Me.Dispose()
+        ' Disposed once the click that closed it is done: the grid still handles that click.
+        Me.BeginInvoke(New MethodInvoker(AddressOf Me.Dispose))
     End Sub
 
     Private Sub CuentaCont_Load(sender As Object, e As EventArgs) Handles MyBase.Load
@@ -108,11 +109,11 @@ Public Class CuentaCont
 
     Private Sub tlsave_Click(sender As Object, e As EventArgs) Handles tlsave.Click
         If editar = 0 Then
-            If CrearVarios("INSERT INTO cucontable(ccdescribe,ccsub,ccfecha) VALUES('" & SqlTexto(txtgasto.Text) & "',0,'" & FechaFormatedYMD(Main.LblFecaja.Text) & "');", 0) Then
+            If CrearVarios("INSERT INTO cucontable(ccdescribe,ccsub,ccfecha) VALUES('" & SqlTexto(txtgasto.Text) & "',0,'" & Main.LblFecaja.Text & "');", 0) Then
                 MsgBox("¡Cuenta Creada satisfactoriamente!", MsgBoxStyle.Information, "Cuentas de Gastos")
             End If
         Else
-            If CrearVarios("UPDATE cucontable SET ccdescribe ='" & SqlTexto(txtgasto.Text) & "',ccsub=0,ccfecha='" & FechaFormatedYMD(Main.LblFecaja.Text) & "' where ccid =" & Val(Lblid.Text) & ";", 0) Then
+            If CrearVarios("UPDATE cucontable SET ccdescribe ='" & SqlTexto(txtgasto.Text) & "',ccsub=0,ccfecha='" & Main.LblFecaja.Text & "' where ccid =" & Val(Lblid.Text) & ";", 0) Then
                 MsgBox("¡Cuenta Modificada satisfactoriamente!", MsgBoxStyle.Information, "Cuentas de Gastos")
             End If
         End If

@@ -330,8 +330,10 @@ Public Class SetupTests
                            Assert.True(s.txtfacn.Enabled)
                            s.txtfacn.Text = "150"
                            s.TxtNumcompras.Text = "7"
+                           ' The order counter may not go below an active order other tests left.
+                           s.txtpedidos.Text = Math.Max(Val(s.txtpedidos.Text), Val(ModMain.VerificarEstabilidadCorre("pedido")))
                            Invocar(s, "butsavec_LinkClicked")
-                           Assert.False(s.butsavec.Enabled)
+                           Assert.False(s.butsavec.Enabled, Mensajes())
                        End Sub)
                 Assert.Equal(150, CInt(TestDb.Scalar("select corre1 from correlos")))
                 Assert.Equal(7, CInt(TestDb.Scalar("select corre6 from correlos")))

@@ -140,6 +140,8 @@ Friend NotInheritable Class Ui
     Private Shared Cerrando As Boolean
     ''' <summary>The dialogs the clean-up asked to close, with the time of the last request.</summary>
     Private Shared ReadOnly Pedidos As New Dictionary(Of Form, DateTime)
+    ''' <summary>The dialogs closed without their FormClosing: disposed once their modal loop ended.</summary>
+    Private Shared ReadOnly Forzados As New List(Of Form)
 
     ''' <summary>
     ''' Closes the dialogs a previous test left open (Cancel) and every window but Main, so the next
@@ -162,6 +164,14 @@ Friend NotInheritable Class Ui
                         CerrarSinPreguntar(frm)
                         If Not frm.IsDisposed AndAlso frm.Visible Then frm.Dispose()
                     Next
+                    ' A dialog left in the middle of its work would show that state to the next test
+                    ' that opens it (its default instance): the program makes a new one.
+                    SyncLock Forzados
+                        For Each frm In Forzados
+                            If Not frm.IsDisposed AndAlso Not frm.Visible Then frm.Dispose()
+                        Next
+                        Forzados.Clear()
+                    End SyncLock
                 End Sub, 60, False)
         Finally
             Cerrando = False
@@ -187,7 +197,12 @@ Friend NotInheritable Class Ui
             lista(clave.GetValue(Nothing)) = Nothing
         Next
         Try
-            If frm.Modal Then frm.DialogResult = DialogResult.Cancel
+            If frm.Modal Then
+                SyncLock Forzados
+                    Forzados.Add(frm)
+                End SyncLock
+                frm.DialogResult = DialogResult.Cancel
+            End If
             frm.Close()
         Finally
             For Each kv In guardados
