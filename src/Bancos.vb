@@ -66,7 +66,7 @@ Public Class Bancos
             MsgBox("¡Indique el Banco y el Nº de Cuenta!", MsgBoxStyle.Exclamation, "Bancos")
             Exit Sub
         End If
-        If DatosVentana.Ejecutar("insert into banco(bnombre,bcuenta,btotal) values(@p0,@p1,0)", Trim(txtbanco.Text).ToUpper, Trim(txtnrocuenta.Text)) Then
+        If CrearVariosParam("insert into banco(bnombre,bcuenta,btotal) values(@p0,@p1,0)", "@p0", Trim(txtbanco.Text).ToUpper, "@p1", Trim(txtnrocuenta.Text)) Then
             txtbanco.Text = "" : txtnrocuenta.Text = ""
             ListarCuentas()
         Else

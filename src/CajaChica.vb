@@ -57,9 +57,9 @@ Public Class CajaChica
         End If
         Seguro(101, "Modificar Saldos de Efectivo de " & cmbusuario.Text)
         If HRespA = False Then Exit Sub
-        If Not DatosVentana.Ejecutar("insert into fondocaja(nusuario,nfondomov1,nfondomov2,nfondomov3) values(@p0,@p1,@p2,@p3) " &
-                                     "on duplicate key update nfondomov1=@p1,nfondomov2=@p2,nfondomov3=@p3", Usuario(),
-                                     CDbl(txtfondo1.Text), CDbl(txtfondo2.Text), CDbl(txtfondo3.Text)) Then
+        If Not CrearVariosParam("insert into fondocaja(nusuario,nfondomov1,nfondomov2,nfondomov3) values(@p0,@p1,@p2,@p3) " &
+                                "on duplicate key update nfondomov1=@p1,nfondomov2=@p2,nfondomov3=@p3", "@p0", Usuario(),
+                                "@p1", CDbl(txtfondo1.Text), "@p2", CDbl(txtfondo2.Text), "@p3", CDbl(txtfondo3.Text)) Then
             MsgBox("¡Petición no realizada!", MsgBoxStyle.Exclamation, "Caja Chica")
         End If
         ListarFondos()
@@ -69,7 +69,7 @@ Public Class CajaChica
         If MsgBox("¿Desea dejar en cero los fondos acumulados de todas las cajas?", MsgBoxStyle.Question + MsgBoxStyle.YesNo, "Caja Chica") = MsgBoxResult.No Then Exit Sub
         Seguro(109, "Limpiar saldo de cuentas de valores acumulados")
         If HRespA = False Then Exit Sub
-        DatosVentana.Ejecutar("update fondocaja set nfondomov1=0,nfondomov2=0,nfondomov3=0")
+        CrearVariosParam("update fondocaja set nfondomov1=0,nfondomov2=0,nfondomov3=0")
         ListarFondos()
     End Sub
 

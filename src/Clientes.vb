@@ -70,9 +70,9 @@ Public Class Clientes
         Else
             Seguro(5, "Modificar datos del Cliente " & lblidcl.Text)
             If HRespA = False Then Exit Sub
-            Hecho = DatosVentana.Ejecutar("update clientes set crif=@p0,cnombre=@p1,cdireccion=@p2,ctelefono=@p3,ccorreo=@p4,cobservaciones=@p5 where cid=@p6",
-                                          Trim(txtrif.Text).ToUpper, Trim(txtnombre.Text).ToUpper, txtdireccion.Text, txttelefono.Text, txtcorreo.Text.ToLower,
-                                          txtobserva.Text, CInt(Val(lblidcl.Text)))
+            Hecho = CrearVariosParam("update clientes set crif=@p0,cnombre=@p1,cdireccion=@p2,ctelefono=@p3,ccorreo=@p4,cobservaciones=@p5 where cid=@p6",
+                                     "@p0", Trim(txtrif.Text).ToUpper, "@p1", Trim(txtnombre.Text).ToUpper, "@p2", txtdireccion.Text, "@p3", txttelefono.Text, "@p4", txtcorreo.Text.ToLower,
+                                     "@p5", txtobserva.Text, "@p6", CInt(Val(lblidcl.Text)))
         End If
         If Hecho Then
             MsgBox("¡Cliente guardado satisfactoriamente!", MsgBoxStyle.Information, "Clientes")

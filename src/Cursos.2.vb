@@ -464,7 +464,6 @@ Partial Public Class Cursos
         bloqCtrl(False)
         txtcod.Text = ""
         Ctrlclear()
-        TabControl1.SelectTab(1)
         txtcod.Focus()
     End Sub
 

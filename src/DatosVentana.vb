@@ -1,18 +1,11 @@
 Imports MySql.Data.MySqlClient
 
 ''' <summary>
-''' Consultas con parámetros (@p0, @p1 ...) de las ventanas de Main (Clientes, proveedor, Gastos,
+''' Consultas SELECT con parámetros (@p0, @p1 ...) de las ventanas de Main (Clientes, proveedor, Gastos,
 ''' Bancos, usuariosf ...) sobre la conexión compartida: ConectaLe, MyCommand, MyAdapter, CN_Close.
+''' Sus INSERT/UPDATE/DELETE van por CrearVariosParam.
 ''' </summary>
 Friend NotInheritable Class DatosVentana
-
-    Private Shared Sub Parametros(ByVal valores() As Object)
-        MyCommand.Connection = CoN
-        MyCommand.Parameters.Clear()
-        For i As Integer = 0 To UBound(valores)
-            MyCommand.Parameters.AddWithValue("@p" & i, valores(i))
-        Next
-    End Sub
 
     ''' <summary>
     ''' Filas del SELECT; una tabla vacía si no hay conexión o la consulta falla.
@@ -21,7 +14,11 @@ Friend NotInheritable Class DatosVentana
         Dim resultado As New DataTable
         If Not ConectaLe(Ser_localHost, UserD3xDRoot, PassD3xDRoot, DBGlobal) Then Return resultado
         Try
-            Parametros(valores)
+            MyCommand.Connection = CoN
+            MyCommand.Parameters.Clear()
+            For i As Integer = 0 To UBound(valores)
+                MyCommand.Parameters.AddWithValue("@p" & i, valores(i))
+            Next
             MyCommand.CommandText = sql
             MyAdapter.SelectCommand = MyCommand
             MyAdapter.Fill(resultado)
@@ -32,24 +29,5 @@ Friend NotInheritable Class DatosVentana
             CN_Close(CoN)
         End Try
         Return resultado
-    End Function
-
-    ''' <summary>
-    ''' Ejecuta un INSERT/UPDATE/DELETE; True si se ejecutó.
-    ''' </summary>
-    Friend Shared Function Ejecutar(ByVal sql As String, ParamArray valores() As Object) As Boolean
-        If Not ConectaLe(Ser_localHost, UserD3xDRoot, PassD3xDRoot, DBGlobal) Then Return False
-        Try
-            Parametros(valores)
-            MyCommand.CommandText = sql
-            MyCommand.ExecuteNonQuery()
-            Return True
-        Catch ex As Exception
-            Errores_locales(Err.Number, ex.Message, "Guardando datos")
-            Return False
-        Finally
-            MyCommand.Parameters.Clear()
-            CN_Close(CoN)
-        End Try
     End Function
 End Class

@@ -119,10 +119,6 @@ Public Class Gastos
         Dim IdProv As Integer = Val(cmbproveedor.Text)
         Dim Prov As DataTable = DatosVentana.Tabla("select srif,snombre from proveedores where sproid=@p0", IdProv)
         If Prov.Rows.Count = 0 Then Exit Sub
-        If DatosVentana.Tabla("select gref from lista_gastos where gidprov=@p0 and gnumerof=@p1", IdProv, Trim(txtfactura.Text)).Rows.Count > 0 Then
-            MsgBox("¡Esta factura del proveedor ya fue registrada!", MsgBoxStyle.Exclamation, "Gastos y Servicios")
-            Exit Sub
-        End If
         Dim Gref As Integer = AumentarNumbers("f"c)
         If Gref = 0 Then
             MsgBox("¡No se pudo obtener la referencia del gasto!", MsgBoxStyle.Exclamation, "Gastos y Servicios")
@@ -130,9 +126,9 @@ Public Class Gastos
         End If
         Dim Fecha As String = dtfecha.Value.ToShortDateString
         Dim Pagado As Double = If(chkcredito.Checked, 0, Total)
-        If Not DatosVentana.Ejecutar("insert into lista_gastos(gref,gbtotal,gdefine,gfecha,gfechavence,gidprov,gnumerof,gotrsaldoajustado,gpagado,gtasacambio,gcuenta) " &
-                                     "values(@p0,@p1,0,@p2,@p3,@p4,@p5,@p1,@p6,0,@p7)", Gref, Total, dtfecha.Value.Date, dtvence.Value.Date, IdProv,
-                                     Trim(txtfactura.Text), Pagado, cmbgastos.Text) Then
+        If Not CrearVariosParam("insert into lista_gastos(gref,gbtotal,gdefine,gfecha,gfechavence,gidprov,gnumerof,gotrsaldoajustado,gpagado,gtasacambio,gcuenta) " &
+                                "values(@p0,@p1,0,@p2,@p3,@p4,@p5,@p1,@p6,0,@p7)", "@p0", Gref, "@p1", Total, "@p2", dtfecha.Value.Date, "@p3", dtvence.Value.Date, "@p4", IdProv,
+                                "@p5", Trim(txtfactura.Text), "@p6", Pagado, "@p7", cmbgastos.Text) Then
             DisminuirNumbers("f"c)
             MsgBox("¡Petición no realizada!", MsgBoxStyle.Exclamation, "Gastos y Servicios")
             Exit Sub
@@ -168,8 +164,8 @@ Public Class Gastos
         If HRespA = False Then Exit Sub
         Dim Deuda() As Integer = DevIDCreditoSupplierAndMoneda(IdProv, Gref)
         If Deuda(0) > 0 Then BorraDeudaSupplier(Deuda(0))
-        DatosVentana.Ejecutar("delete from lbcompras where lbref=@p0 and lgasto=1", CStr(Gref))
-        DatosVentana.Ejecutar("delete from lista_gastos where gref=@p0", Gref)
+        CrearVariosParam("delete from lbcompras where lbref=@p0 and lgasto=1", "@p0", CStr(Gref))
+        CrearVariosParam("delete from lista_gastos where gref=@p0", "@p0", Gref)
         ListarGastos()
     End Sub
 

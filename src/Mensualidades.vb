@@ -200,10 +200,6 @@ Public Class Mensualidades
 
     Private Sub btneliminar_Click(sender As Object, e As EventArgs) Handles btneliminar.Click
         If Val(lblgid.Text) = 0 Then Exit Sub
-        If ContarInscritosGrado(Val(lblgid.Text)) > 0 Then
-            MsgBox("¡No puede eliminar un Grado, mientras tenga Alumnos Inscritos!", MsgBoxStyle.Exclamation, "Grados")
-            Exit Sub
-        End If
         If MsgBox("¿Desea Eliminar este Grado (" & txtgrado.Text & ")?", MsgBoxStyle.Question + MsgBoxStyle.YesNo, "Eliminar Grado") = MsgBoxResult.No Then Exit Sub
         Seguro(34, "Eliminar Grado " & txtgrado.Text)
         If HRespA = False Then Exit Sub
@@ -225,26 +221,6 @@ Public Class Mensualidades
         LimpiarGrado()
         ListarGrados()
     End Sub
-
-    Friend Function ContarInscritosGrado(ByVal gid As Integer) As Integer
-        If Not ConectaLe(Ser_localHost, UserDordaBexRoot, PassDordaBexRoot, DBGlobal) Then Return 0
-        MyData = New DataTable
-        MyCommand.Connection = CoN
-        MyCommand.CommandText = "select pid from pdeuda_per where pidgrado=@gid;"
-        MyCommand.Parameters.Clear()
-        MyCommand.Parameters.AddWithValue("@gid", gid)
-        MyAdapter.SelectCommand = MyCommand
-        Try
-            MyAdapter.Fill(MyData)
-            MyCommand.Parameters.Clear()
-            CN_Close(CoN)
-            Return MyData.Rows.Count
-        Catch ex As Exception
-            MyCommand.Parameters.Clear()
-            CN_Close(CoN)
-            Return 0
-        End Try
-    End Function
 
     ''' <summary>
     ''' Applies the grade's fees to its students enrolled in the current period, from the month in

@@ -125,8 +125,8 @@ Public Class OrdenC
         If Val(lblnumero.Text) = 0 Then
             CrearOrdenesOCandMore(0, Nro, dtfecha.Value.ToShortDateString, IdProv, Prov.Rows(0)("srif").ToString, Nombre, 0, 0, 0)
         Else
-            DatosVentana.Ejecutar("update ordencyr set odate=@p0,oidprov=@p1,orifprov=@p2,onombreprov=@p3 where otipo=0 and oidlist=@p4",
-                                  dtfecha.Value.Date, IdProv, Prov.Rows(0)("srif").ToString, Nombre, Nro)
+            CrearVariosParam("update ordencyr set odate=@p0,oidprov=@p1,orifprov=@p2,onombreprov=@p3 where otipo=0 and oidlist=@p4",
+                             "@p0", dtfecha.Value.Date, "@p1", IdProv, "@p2", Prov.Rows(0)("srif").ToString, "@p3", Nombre, "@p4", Nro)
         End If
         lblnumero.Text = Nro
         ListarOrdenes()

@@ -99,13 +99,13 @@ Public Class PagoProveedores
             MsgBox("¡Petición no realizada!", MsgBoxStyle.Exclamation, "Pago a Proveedores")
             Exit Sub
         End If
-        DatosVentana.Ejecutar("update lista_gastos set gpagado=gpagado+@p0 where gref=@p1", Aplica, Gref)
+        CrearVariosParam("update lista_gastos set gpagado=gpagado+@p0 where gref=@p1", "@p0", Aplica, "@p1", Gref)
         If Forma = "Saldo a Favor" Then Saldo_Proveedores(IdProveedor(), Monto, 0, "-", 1)
         If Monto > Aplica Then Saldo_Proveedores(IdProveedor(), Monto - Aplica, 0, "+", 1)
         Dim Detalle As String = "Pagado en: " & Forma & If(Trim(txtref.Text) <> "", " # " & Trim(txtref.Text), "")
         Dim NroPago As Integer = Reportar_Pagos_Proveedores(IdProveedor(), Main.LblFecaja.Text, Detalle, Monto, db1.Item(2, Fila).Value,
                                                             db1.Item(4, Fila).Value, "Procesado", "", "Documento Unico")
-        DatosVentana.Ejecutar("insert into paysinvoice(pays_idpedidodoc,pays_vinculoidpay) values(@p0,@p1)", Gref, NroPago)
+        CrearVariosParam("insert into paysinvoice(pays_idpedidodoc,pays_vinculoidpay) values(@p0,@p1)", "@p0", Gref, "@p1", NroPago)
         Dim IdBanco As Integer = Val(cmbbanco.Text)
         If IdBanco > 0 And Forma <> "Saldo a Favor" Then
             Dim Concepto As String = "Pago a Proveedor " & Mid(cmbproveedor.Text, InStr(cmbproveedor.Text, "-") + 2) & " Doc. " & db1.Item(2, Fila).Value

@@ -156,10 +156,6 @@ Public Class Profesores
 
     Private Sub btneliminar_Click(sender As Object, e As EventArgs) Handles btneliminar.Click
         If Val(lblid.Text) = 0 Then Exit Sub
-        If ContarCursosProfesor(Val(lblid.Text)) > 0 Then
-            MsgBox("¡No puede eliminar un Profesor, mientras tenga Cursos asignados!", MsgBoxStyle.Exclamation, "Profesores")
-            Exit Sub
-        End If
         If MsgBox("¿Desea Eliminar este Profesor (" & txtnombre.Text & ")?", MsgBoxStyle.Question + MsgBoxStyle.YesNo, "Eliminar Profesor") = MsgBoxResult.No Then Exit Sub
         Seguro(45, "Eliminar Profesor " & txtnombre.Text)
         If HRespA = False Then Exit Sub
@@ -181,26 +177,6 @@ Public Class Profesores
         LimpiarProfesor()
         ListarProfesores("")
     End Sub
-
-    Friend Function ContarCursosProfesor(ByVal idprof As Integer) As Integer
-        If Not ConectaLe(Ser_localHost, UserDordaBexRoot, PassDordaBexRoot, DBGlobal) Then Return 0
-        MyData = New DataTable
-        MyCommand.Connection = CoN
-        MyCommand.CommandText = "select codcurso from cursos where cprofid=@id;"
-        MyCommand.Parameters.Clear()
-        MyCommand.Parameters.AddWithValue("@id", idprof.ToString)
-        MyAdapter.SelectCommand = MyCommand
-        Try
-            MyAdapter.Fill(MyData)
-            MyCommand.Parameters.Clear()
-            CN_Close(CoN)
-            Return MyData.Rows.Count
-        Catch ex As Exception
-            MyCommand.Parameters.Clear()
-            CN_Close(CoN)
-            Return 0
-        End Try
-    End Function
 
     Private Sub btnsalir_Click(sender As Object, e As EventArgs) Handles btnsalir.Click
         Me.Close()

@@ -102,16 +102,16 @@ Public Class RetencionEmitida
         Dim Fecha As Date = If(IsDate(Main.LblFecaja.Text), CDate(Main.LblFecaja.Text), Today)
         Dim Secuencia As Integer = Val(DatosVentana.Tabla("select count(*) from " & Tabla).Rows(0)(0).ToString) + 1
         Dim Comprobante As String = Format(Fecha, "yyyyMM") & Format(Secuencia, "00000000")
-        If Not DatosVentana.Ejecutar("insert into " & Tabla & "(" & ColId & "," & ColNombre & "," & Prefijo & "fecha," & Prefijo & "porcen," & Prefijo & "monto" &
-                                     If(Tipo = 2, ",peconcepto", "") & ") values(@p0,@p1,@p2,@p3,@p4" & If(Tipo = 2, ",@p5", "") & ")",
-                                     Gref, Comprobante, Fecha, Porcentaje, Monto, Trim(txtconcepto.Text)) Then
+        If Not CrearVariosParam("insert into " & Tabla & "(" & ColId & "," & ColNombre & "," & Prefijo & "fecha," & Prefijo & "porcen," & Prefijo & "monto" &
+                                If(Tipo = 2, ",peconcepto", "") & ") values(@p0,@p1,@p2,@p3,@p4" & If(Tipo = 2, ",@p5", "") & ")",
+                                "@p0", Gref, "@p1", Comprobante, "@p2", Fecha, "@p3", Porcentaje, "@p4", Monto, "@p5", Trim(txtconcepto.Text)) Then
             MsgBox("¡Petición no realizada!", MsgBoxStyle.Exclamation, Me.Text)
             Exit Sub
         End If
-        If Tipo = 1 Then DatosVentana.Ejecutar("update lbcompras set lbreten=lbreten+@p0,lrete1=@p1 where lbref=@p2", Monto, Comprobante, CStr(Gref))
-        If Tipo = 2 Then DatosVentana.Ejecutar("update lbcompras set lrete2=@p0 where lbref=@p1", Comprobante, CStr(Gref))
+        If Tipo = 1 Then CrearVariosParam("update lbcompras set lbreten=lbreten+@p0,lrete1=@p1 where lbref=@p2", "@p0", Monto, "@p1", Comprobante, "@p2", CStr(Gref))
+        If Tipo = 2 Then CrearVariosParam("update lbcompras set lrete2=@p0 where lbref=@p1", "@p0", Comprobante, "@p1", CStr(Gref))
         If AbonarDeudaSupplierSinNroLyo(IdProv, Gref, Monto, 0, True) Then
-            DatosVentana.Ejecutar("update lista_gastos set gpagado=gpagado+@p0 where gref=@p1", Monto, Gref)
+            CrearVariosParam("update lista_gastos set gpagado=gpagado+@p0 where gref=@p1", "@p0", Monto, "@p1", Gref)
         End If
         Save_RETENCIÓN_line("RET" & Clase() & Format(Fecha, "yyyyMM"), Comprobante & vbTab & Fecha.ToShortDateString & vbTab & db1.Item(2, Fila).Value & vbTab &
                             db1.Item(3, Fila).Value & vbTab & db1.Item(4, Fila).Value & vbTab & My_Formati(Sujeto, DecTot, 0) & vbTab & Porcentaje & vbTab & My_Formati(Monto, DecTot, 0))
@@ -205,12 +205,12 @@ Public Class RetencionEmitida
         If MsgBox("¿Desea anular el comprobante " & Comprobante & "?", MsgBoxStyle.Question + MsgBoxStyle.YesNo, Me.Text) = MsgBoxResult.No Then Exit Sub
         Dim Gref As Integer = Val(db2.Item(2, Fila).Value)
         Dim Monto As Double = CDbl(db2.Item(5, Fila).Value)
-        If Not DatosVentana.Ejecutar("update " & Tabla & " set " & ColNombre & "='ANULADO' where " & ColNombre & "=@p0", Comprobante) Then Exit Sub
-        If Tipo = 1 Then DatosVentana.Ejecutar("update lbcompras set lbreten=lbreten-@p0,lrete1='' where lbref=@p1", Monto, CStr(Gref))
-        If Tipo = 2 Then DatosVentana.Ejecutar("update lbcompras set lrete2='' where lbref=@p0", CStr(Gref))
+        If Not CrearVariosParam("update " & Tabla & " set " & ColNombre & "='ANULADO' where " & ColNombre & "=@p0", "@p0", Comprobante) Then Exit Sub
+        If Tipo = 1 Then CrearVariosParam("update lbcompras set lbreten=lbreten-@p0,lrete1='' where lbref=@p1", "@p0", Monto, "@p1", CStr(Gref))
+        If Tipo = 2 Then CrearVariosParam("update lbcompras set lrete2='' where lbref=@p0", "@p0", CStr(Gref))
         Dim Prov As DataTable = DatosVentana.Tabla("select gidprov from lista_gastos where gref=@p0", Gref)
         If Prov.Rows.Count > 0 AndAlso AbonarDeudaSupplierSinNroLyo(Val(Prov.Rows(0)(0)), Gref, Monto, 0, False) Then
-            DatosVentana.Ejecutar("update lista_gastos set gpagado=gpagado-@p0 where gref=@p1", Monto, Gref)
+            CrearVariosParam("update lista_gastos set gpagado=gpagado-@p0 where gref=@p1", "@p0", Monto, "@p1", Gref)
         End If
         Listar()
     End Sub

@@ -102,6 +102,7 @@ Public Class SmsSMsg
             Dim estado_resp As Integer = DirectCast(respons, HttpWebResponse).StatusCode
             Dim maIoSTR As New StreamReader(respons.GetResponseStream())
             Dim respusXML As String = maIoSTR.ReadToEnd()
+            respons.Close()
 
             ' Success needs both status 200 and a body of exactly "200 / 1". Any other body, "401"
             ' included, gives False, as does any exception.

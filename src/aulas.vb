@@ -185,10 +185,6 @@ Public Class aulas
 
     Private Sub btneliminar_Click(sender As Object, e As EventArgs) Handles btneliminar.Click
         If Val(lblcodaula.Text) = 0 Then Exit Sub
-        If ContarMatriculados(Val(lblcodaula.Text)) > 0 Then
-            MsgBox("¡No puede eliminar un Aula, mientras tenga Alumnos Matriculados!", MsgBoxStyle.Exclamation, "Aulas")
-            Exit Sub
-        End If
         If MsgBox("¿Desea Eliminar esta Aula (" & lblcodaula.Text & " " & txtseccion.Text & ")?", MsgBoxStyle.Question + MsgBoxStyle.YesNo, "Eliminar Aula") = MsgBoxResult.No Then Exit Sub
         Seguro(36, "Eliminar Aula " & lblcodaula.Text)
         If HRespA = False Then Exit Sub
@@ -210,26 +206,6 @@ Public Class aulas
         LimpiarAula()
         ListarAulas()
     End Sub
-
-    Friend Function ContarMatriculados(ByVal codaula As Integer) As Integer
-        If Not ConectaLe(Ser_localHost, UserDordaBexRoot, PassDordaBexRoot, DBGlobal) Then Return 0
-        MyData = New DataTable
-        MyCommand.Connection = CoN
-        MyCommand.CommandText = "select pid from pdeuda_per where psecc=@cod;"
-        MyCommand.Parameters.Clear()
-        MyCommand.Parameters.AddWithValue("@cod", codaula)
-        MyAdapter.SelectCommand = MyCommand
-        Try
-            MyAdapter.Fill(MyData)
-            MyCommand.Parameters.Clear()
-            CN_Close(CoN)
-            Return MyData.Rows.Count
-        Catch ex As Exception
-            MyCommand.Parameters.Clear()
-            CN_Close(CoN)
-            Return 0
-        End Try
-    End Function
 
     Private Sub btnsalir_Click(sender As Object, e As EventArgs) Handles btnsalir.Click
         Me.Close()

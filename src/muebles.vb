@@ -49,13 +49,13 @@ Public Class muebles
         End If
         Dim Hecho As Boolean
         If Val(lblid.Text) = 0 Then
-            Hecho = DatosVentana.Ejecutar("insert into fmoviliario(zdescribe,zcosto,zcostoreal) values(@p0,@p1,@p2)", Trim(txtdescripcion.Text).ToUpper,
-                                          CDbl(txtcosto.Text), CDbl(txtcostoreal.Text))
+            Hecho = CrearVariosParam("insert into fmoviliario(zdescribe,zcosto,zcostoreal) values(@p0,@p1,@p2)", "@p0", Trim(txtdescripcion.Text).ToUpper,
+                                     "@p1", CDbl(txtcosto.Text), "@p2", CDbl(txtcostoreal.Text))
         Else
             Seguro(89, "Modificar datos de Equipo de Mobiliario " & lblid.Text)
             If HRespA = False Then Exit Sub
-            Hecho = DatosVentana.Ejecutar("update fmoviliario set zdescribe=@p0,zcosto=@p1,zcostoreal=@p2 where zid=@p3", Trim(txtdescripcion.Text).ToUpper,
-                                          CDbl(txtcosto.Text), CDbl(txtcostoreal.Text), CInt(Val(lblid.Text)))
+            Hecho = CrearVariosParam("update fmoviliario set zdescribe=@p0,zcosto=@p1,zcostoreal=@p2 where zid=@p3", "@p0", Trim(txtdescripcion.Text).ToUpper,
+                                     "@p1", CDbl(txtcosto.Text), "@p2", CDbl(txtcostoreal.Text), "@p3", CInt(Val(lblid.Text)))
         End If
         If Not Hecho Then MsgBox("¡Petición no realizada!", MsgBoxStyle.Exclamation, "Equipos y Mobiliario")
         LimpiarEquipo()
@@ -67,7 +67,7 @@ Public Class muebles
         If MsgBox("¿Desea eliminar el equipo " & txtdescripcion.Text & "?", MsgBoxStyle.Question + MsgBoxStyle.YesNo, "Equipos y Mobiliario") = MsgBoxResult.No Then Exit Sub
         Seguro(90, "Eliminar datos de Equipo de Mobiliario " & lblid.Text)
         If HRespA = False Then Exit Sub
-        DatosVentana.Ejecutar("delete from fmoviliario where zid=@p0", CInt(Val(lblid.Text)))
+        CrearVariosParam("delete from fmoviliario where zid=@p0", "@p0", CInt(Val(lblid.Text)))
         LimpiarEquipo()
         ListarEquipos()
     End Sub

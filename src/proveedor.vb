@@ -80,10 +80,10 @@ Public Class proveedor
         Else
             Seguro(62, "Modificar datos de proveedor " & lblidprov.Text)
             If HRespA = False Then Exit Sub
-            Hecho = DatosVentana.Ejecutar("update proveedores set srif=@p0,snombre=@p1,sdireccion=@p2,stelefono=@p3,scorreo=@p4,svendedor=@p5," &
-                                          "smontorettax=@p6,sdaycredit=@p7,sobserva=@p8 where sproid=@p9",
-                                          Trim(txtrif.Text).ToUpper, Trim(txtnombre.Text).ToUpper, txtdireccion.Text, txttelefono.Text, txtcorreo.Text.ToLower,
-                                          txtvendedor.Text, CDbl(txtretencion.Text), CInt(Val(txtdiascredito.Text)), txtobserva.Text, CInt(Val(lblidprov.Text)))
+            Hecho = CrearVariosParam("update proveedores set srif=@p0,snombre=@p1,sdireccion=@p2,stelefono=@p3,scorreo=@p4,svendedor=@p5," &
+                                     "smontorettax=@p6,sdaycredit=@p7,sobserva=@p8 where sproid=@p9",
+                                     "@p0", Trim(txtrif.Text).ToUpper, "@p1", Trim(txtnombre.Text).ToUpper, "@p2", txtdireccion.Text, "@p3", txttelefono.Text, "@p4", txtcorreo.Text.ToLower,
+                                     "@p5", txtvendedor.Text, "@p6", CDbl(txtretencion.Text), "@p7", CInt(Val(txtdiascredito.Text)), "@p8", txtobserva.Text, "@p9", CInt(Val(lblidprov.Text)))
         End If
         If Hecho Then
             MsgBox("¡Proveedor guardado satisfactoriamente!", MsgBoxStyle.Information, "Proveedores")

@@ -65,10 +65,6 @@ Public Class usuariosf
             MsgBox("¡La contraseña y su confirmación deben coincidir!", MsgBoxStyle.Exclamation, "Usuarios")
             Exit Sub
         End If
-        If txtpermisos.Text = "" Or txtpermisos.Text.Trim("0"c, "1"c) <> "" Then
-            MsgBox("¡Los permisos son una cadena de 0 y 1!", MsgBoxStyle.Exclamation, "Usuarios")
-            Exit Sub
-        End If
         Dim Lcifra As New Correo
         Dim Clave As String = If(txtclave.Text = "", "", Lcifra.ObtenerHashSHA256(txtclave.Text))
         ' El diálogo Password reconoce al usuario solo por su contraseña: no puede repetirse.
@@ -83,10 +79,10 @@ Public Class usuariosf
         Dim Nivel As Integer = CInt(Strings.Left(cmbnivel.Text, 2))
         Dim Hecho As Boolean
         If Nuevo Then
-            Hecho = DatosVentana.Ejecutar("insert into usuarios(usuario,logsg,password,permisos) values(@p0,@p1,@p2,@p3)", Trim(txtusuario.Text), Nivel, Clave, txtpermisos.Text)
+            Hecho = CrearVariosParam("insert into usuarios(usuario,logsg,password,permisos) values(@p0,@p1,@p2,@p3)", "@p0", Trim(txtusuario.Text), "@p1", Nivel, "@p2", Clave, "@p3", txtpermisos.Text)
         Else
-            Hecho = DatosVentana.Ejecutar("update usuarios set usuario=@p0,logsg=@p1,permisos=@p2,password=if(@p3='',password,@p3) where usuario=@p4",
-                                          Trim(txtusuario.Text), Nivel, txtpermisos.Text, Clave, lblusuario.Text)
+            Hecho = CrearVariosParam("update usuarios set usuario=@p0,logsg=@p1,permisos=@p2,password=if(@p3='',password,@p3) where usuario=@p4",
+                                     "@p0", Trim(txtusuario.Text), "@p1", Nivel, "@p2", txtpermisos.Text, "@p3", Clave, "@p4", lblusuario.Text)
         End If
         If Hecho Then
             MsgBox("¡Usuario guardado satisfactoriamente!", MsgBoxStyle.Information, "Usuarios")
@@ -100,7 +96,7 @@ Public Class usuariosf
     Private Sub btneliminar_Click(sender As Object, e As EventArgs) Handles btneliminar.Click
         If lblusuario.Text = "" Then Exit Sub
         If MsgBox("¿Desea eliminar el usuario " & lblusuario.Text & "?", MsgBoxStyle.Question + MsgBoxStyle.YesNo, "Eliminar Usuario") = MsgBoxResult.No Then Exit Sub
-        If DatosVentana.Ejecutar("delete from usuarios where usuario=@p0", lblusuario.Text) Then
+        If CrearVariosParam("delete from usuarios where usuario=@p0", "@p0", lblusuario.Text) Then
             LimpiarUsuario()
             ListarUsuarios()
         Else

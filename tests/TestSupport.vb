@@ -128,11 +128,26 @@ Friend NotInheritable Class Ui
     Private Shared Function OpenDialogs() As List(Of String)
         Dim l As New List(Of String)
         Try
-            For Each frm As Form In Application.OpenForms
-                If frm.Modal Then l.Add(frm.GetType().Name & " '" & frm.Text & "'")
+            For Each frm In Formas()
+                If frm.Modal AndAlso Not frm.IsDisposed Then l.Add(frm.GetType().Name & " '" & frm.Text & "'")
             Next
         Catch
         End Try
+        Return l
+    End Function
+
+    ''' <summary>
+    ''' The open forms, and the dialogs the clean-up asked to close whose ShowDialog has not returned
+    ''' yet (Mono takes a closed dialog out of OpenForms before its modal loop ends).
+    ''' </summary>
+    Private Shared Function Formas() As List(Of Form)
+        Dim l As New List(Of Form)
+        For Each frm As Form In Application.OpenForms
+            l.Add(frm)
+        Next
+        SyncLock Pedidos
+            l.AddRange(Pedidos.Keys.Where(Function(f) Not l.Contains(f)))
+        End SyncLock
         Return l
     End Function
 
@@ -167,10 +182,10 @@ Friend NotInheritable Class Ui
                     ' A dialog left in the middle of its work would show that state to the next test
                     ' that opens it (its default instance): the program makes a new one.
                     SyncLock Forzados
-                        For Each frm In Forzados
-                            If Not frm.IsDisposed AndAlso Not frm.Visible Then frm.Dispose()
+                        For Each frm In Forzados.Where(Function(f) f.IsDisposed OrElse Not f.Modal).ToList()
+                            If Not frm.IsDisposed Then frm.Dispose()
+                            Forzados.Remove(frm)
                         Next
-                        Forzados.Clear()
                     End SyncLock
                 End Sub, 60, False)
         Finally
@@ -182,8 +197,7 @@ Friend NotInheritable Class Ui
     End Sub
 
     ''' <summary>
-    ''' Closes a window whose FormClosing refused, without its FormClosing (and Closing) handlers; they
-    ''' are put back afterwards, as a dialog's default instance is used again by later tests.
+    ''' Closes a window whose FormClosing refused, without its FormClosing (and Closing) handlers.
     ''' </summary>
     Private Shared Sub CerrarSinPreguntar(frm As Form)
         Console.WriteLine("[limpieza] " & frm.GetType().Name & " '" & frm.Text & "' no se cerraba: se cierra sin su FormClosing")
@@ -196,19 +210,20 @@ Friend NotInheritable Class Ui
             guardados(clave.GetValue(Nothing)) = lista(clave.GetValue(Nothing))
             lista(clave.GetValue(Nothing)) = Nothing
         Next
-        Try
-            If frm.Modal Then
-                SyncLock Forzados
-                    Forzados.Add(frm)
-                End SyncLock
-                frm.DialogResult = DialogResult.Cancel
-            End If
+        If frm.Modal Then
+            ' The modal loop raises FormClosing again when it ends: the handlers stay out, and the
+            ' dialog is disposed once its ShowDialog returned (CerrarDialogos).
+            SyncLock Forzados
+                Forzados.Add(frm)
+            End SyncLock
+            frm.DialogResult = DialogResult.Cancel
             frm.Close()
-        Finally
-            For Each kv In guardados
-                lista(kv.Key) = kv.Value
-            Next
-        End Try
+            Return
+        End If
+        frm.Close()
+        For Each kv In guardados
+            lista(kv.Key) = kv.Value
+        Next
     End Sub
 
     ''' <summary>Runs the action after the current tick, so a modal loop it opens does not stop the watch.</summary>
@@ -225,11 +240,9 @@ Friend NotInheritable Class Ui
     End Sub
 
     Private Shared Sub Watch_Tick(sender As Object, e As EventArgs)
-        Dim forms As New List(Of Form)
+        Dim forms As List(Of Form)
         Try
-            For Each frm As Form In Application.OpenForms
-                forms.Add(frm)
-            Next
+            forms = Formas()
         Catch
             Return
         End Try
@@ -414,16 +427,74 @@ Friend NotInheritable Class Programa
             If abiertas <> "" Then Console.WriteLine("[limpieza] antes de " & PruebaActual() & " seguían abiertas: " & abiertas)
             Ui.CerrarDialogos()
             Ui.Reset()
+            Ui.Run(Sub() Reponer())
             Return
         End If
         TestDb.Recreate()
+        ' Dialogs the last test left open would keep the runner from ending.
+        AddHandler AppDomain.CurrentDomain.ProcessExit, Sub()
+                                                            Try
+                                                                Ui.Reset()
+                                                                Ui.CerrarDialogos()
+                                                            Catch
+                                                            End Try
+                                                        End Sub
         Ui.Reset()
         Ui.Run(Sub() Ui.F.splash.Show())
         If Not Ui.WaitFor(Function() Application.OpenForms.OfType(Of Global.Colegios.Main).Any(Function(m) m.Visible)) Then
             Throw New Exception("Main no se abrió: " & String.Join(" / ", Ui.Messages))
         End If
+        Ui.Run(Sub() Application.DoEvents())
+        Ui.Run(Sub() Guardar())
         Started = True
         Ui.Reset()
+    End Sub
+
+    ' The module settings (ModMain, Module1 ...) and this station's file as the start left them: every
+    ' test starts from them, whatever the tests before it set (Seguro's WhitOutSafe, the period, the
+    ' invoicing model ...).
+    Private Shared ReadOnly Inicio As New Dictionary(Of FieldInfo, Object)
+    Private Shared Estacion As String
+    Private Shared EstacionInicio As Byte()
+
+    Private Shared Sub Guardar()
+        For Each t In GetType(Global.Colegios.Main).Assembly.GetTypes().Where(Function(x) x.IsDefined(GetType(CompilerServices.StandardModuleAttribute), False))
+            For Each f In t.GetFields(BindingFlags.Static Or BindingFlags.Public Or BindingFlags.NonPublic)
+                If f.IsLiteral OrElse f.IsInitOnly Then Continue For
+                Dim v = f.GetValue(Nothing)
+                If TypeOf v Is Text.StringBuilder Then
+                    Inicio(f) = v.ToString
+                ElseIf f.FieldType Is GetType(String) OrElse f.FieldType.IsValueType Then
+                    Inicio(f) = v
+                End If
+            Next
+        Next
+        Estacion = Global.Colegios.ModMain.RutaMain.ToString & Global.Colegios.ModMain.EmpFolder & "Data\" & Global.Colegios.ModMain.YoSoy & "_con.ini"
+        EstacionInicio = If(File.Exists(Estacion), File.ReadAllBytes(Estacion), Nothing)
+    End Sub
+
+    Private Shared Sub Reponer()
+        For Each kv In Inicio
+            If TypeOf kv.Value Is String AndAlso kv.Key.FieldType Is GetType(Text.StringBuilder) Then
+                Dim b = CType(kv.Key.GetValue(Nothing), Text.StringBuilder)
+                If b Is Nothing Then
+                    kv.Key.SetValue(Nothing, New Text.StringBuilder(CStr(kv.Value)))
+                Else
+                    b.Length = 0
+                    b.Append(kv.Value)
+                End If
+            Else
+                kv.Key.SetValue(Nothing, kv.Value)
+            End If
+        Next
+        If EstacionInicio IsNot Nothing Then
+            File.WriteAllBytes(Estacion, EstacionInicio)
+        ElseIf File.Exists(Estacion) Then
+            File.Delete(Estacion)
+        End If
+        Ui.F.Main.UpdateHeres()
+        Global.Colegios.ModMain.VerificarModulos()
+        Global.Colegios.ModMain.SetMsgMainTitle()
     End Sub
 
     ''' <summary>The test method that called (for the clean-up's notes in the log).</summary>

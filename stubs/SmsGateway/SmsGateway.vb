@@ -4,7 +4,7 @@
 '
 ' Usage: SmsGateway.exe [port (default 8095)] [user (default colegios)] [password (default colegios)] [outbox file
 ' (default ./outbox.txt)]
-' Protocol (as SmsSMsg sends it): POST http://localhost:<port>/sms/?phonenumber=..&Text=..&user=..&password=..
+' Listens on 127.0.0.1 only. Protocol (as SmsSMsg sends it): POST http://127.0.0.1:<port>/sms/?phonenumber=..&Text=..&user=..&password=..
 ' with the same pairs also in the form body. The reply body is "200 / 1" when the message was accepted, "401"
 ' when the user or password is wrong and "400" when the number or the text is missing. Each accepted message
 ' is appended to the outbox as "date-time<TAB>number<TAB>text<TAB>sequence".
@@ -26,7 +26,6 @@ Friend Module SmsGatewayStandIn
         Bandeja = If(args.Length > 3, args(3), Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "outbox.txt"))
         If File.Exists(Bandeja) Then Secuencia = File.ReadAllLines(Bandeja).Length
         Dim oyente As New HttpListener()
-        oyente.Prefixes.Add("http://localhost:" & Puerto & "/sms/")
         oyente.Prefixes.Add("http://127.0.0.1:" & Puerto & "/sms/")
         oyente.Start()
         Console.WriteLine("SmsGateway (stand-in) escuchando en el puerto " & Puerto & ", bandeja " & Bandeja)
