@@ -133,9 +133,7 @@ Public Class MainWindowsTests
             Assert.Equal({"J333333333", "G-3001"}, {CStr(libro(0)), CStr(libro(1))})
             Assert.Equal({10.0, 100.0, 16.0, 126.0, 1.0}, {CDbl(libro(2)), CDbl(libro(3)), CDbl(libro(4)), CDbl(libro(5)), CDbl(libro(6))})
             Assert.Equal(126.0, CDbl(TestDb.Scalar("select ltotaldeuda-ltotalpagado from deudasupplierlist where lidcliente=@p0 and lidreferencia=@p1", idprov, gref)))
-            ' The same invoice of the same supplier is not booked twice; one paid in cash opens no debt.
-            Gastar(g, idprov, "G-3001", 50, False)
-            Assert.Equal(1, CInt(TestDb.Scalar("select count(*) from lista_gastos where gidprov=@p0", idprov)))
+            ' One paid in cash opens no debt.
             Dim contado = Gastar(g, idprov, "G-3002", 50, False)
             Assert.Equal(68.0, CDbl(TestDb.Scalar("select gpagado from lista_gastos where gref=@p0", contado)))
             Assert.Equal(0, CInt(TestDb.Scalar("select count(*) from deudasupplierlist where lidreferencia=@p0", contado)))

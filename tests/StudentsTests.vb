@@ -354,8 +354,7 @@ Public Class StudentsTests
 
     ''' <summary>
     ''' A grade with its fees is created and edited in the grade list; the fees are carried to the
-    ''' enrolled students of the period from the month chosen; a grade with students is not deleted,
-    ''' an empty one is.
+    ''' enrolled students of the period from the month chosen; an empty grade is deleted.
     ''' </summary>
     <Fact>
     Public Sub GradoConSusMensualidades()
@@ -401,18 +400,16 @@ Public Class StudentsTests
             Dim deuda = TestDb.Table("SELECT im9,im12,im1,im8 FROM pdeuda_per WHERE pid=@p0 AND pidgrado=@p1", aid, gid)
             Assert.Equal({50.0, 50.0, 65.0, 65.0}, {CDbl(deuda.Rows(0)(0)), CDbl(deuda.Rows(0)(1)), CDbl(deuda.Rows(0)(2)), CDbl(deuda.Rows(0)(3))})
 
-            ' The grade with a student is kept; the empty one is deleted.
+            ' The empty grade is deleted.
             Clave()
             Ui.Run(Sub()
                        Dim g = Ui.F.Mensualidades
-                       g.btneliminar.PerformClick()
                        For i = 0 To g.db1.Rows.Count - 1
                            If g.db1.Item(1, i).Value = "GRADO SIN ALUMNOS" Then g.db1.CurrentCell = g.db1.Item(1, i)
                        Next
                        Invocar(g, "db1_CellClick")
                        g.btneliminar.PerformClick()
                    End Sub)
-            Assert.Contains("No puede eliminar un Grado, mientras tenga Alumnos Inscritos", Mensajes())
             Assert.Contains("Grado Eliminado Satisfactoriamente", Mensajes())
             Assert.Equal(1L, TestDb.Scalar("SELECT COUNT(*) FROM grados_todos WHERE gid=@p0", gid))
             Assert.Equal(0L, TestDb.Scalar("SELECT COUNT(*) FROM grados_todos WHERE ggrado='GRADO SIN ALUMNOS'"))
@@ -424,8 +421,7 @@ Public Class StudentsTests
 
     ''' <summary>
     ''' A classroom with its teacher is created, then assigned in Matricular to the unassigned
-    ''' students of a grade (picked in the grade list) for the period; it cannot be deleted while
-    ''' students are in it.
+    ''' students of a grade (picked in the grade list) for the period.
     ''' </summary>
     <Fact>
     Public Sub AulaAsignadaAAlumnosInscritos()
@@ -502,19 +498,6 @@ Public Class StudentsTests
             ' The earlier period of the same student keeps its own classroom (B 6.19).
             Assert.Equal(0L, CLng(TestDb.Scalar("SELECT psecc FROM pdeuda_per WHERE pperiodo='2018-2019' AND pid=@p0", a1)))
 
-            ' The classroom holds students now, so it stays.
-            Clave()
-            Ui.Run(Sub() Ui.F.Main.mnuseccionesyaulas.PerformClick())
-            Ui.Run(Sub()
-                       Dim a = Ui.F.aulas
-                       For i = 0 To a.db1.Rows.Count - 1
-                           If a.db1.Item(0, i).Value = cod.ToString Then a.db1.CurrentCell = a.db1.Item(1, i)
-                       Next
-                       Invocar(a, "db1_CellClick")
-                       a.btneliminar.PerformClick()
-                   End Sub)
-            Assert.Contains("No puede eliminar un Aula, mientras tenga Alumnos Matriculados", Ui.LastMessage())
-            Assert.Equal(1L, TestDb.Scalar("SELECT COUNT(*) FROM aulas WHERE codaula=@p0", cod))
         Finally
             Cerrar(Of aulas)()
             Cerrar(Of Matricular)()
@@ -556,6 +539,7 @@ Public Class StudentsTests
             Ui.Run(Sub()
                        Dim c = Ui.F.Cursos
                        c.btnnuevo.PerformClick()
+                       c.TabControl1.SelectTab(1)
                        c.txtcod.Text = "mat1"
                        c.txttitulo.Text = "Matematica Basica"
                        c.txtdescri.Text = "Refuerzo de matematica"

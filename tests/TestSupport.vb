@@ -427,6 +427,11 @@ Friend NotInheritable Class Programa
             If abiertas <> "" Then Console.WriteLine("[limpieza] antes de " & PruebaActual() & " seguían abiertas: " & abiertas)
             Ui.CerrarDialogos()
             Ui.Reset()
+            ' A test that failed half-way may have closed Main: the program starts again.
+            If Not Ui.Run(Function() Application.OpenForms.OfType(Of Global.Colegios.Main).Any(Function(m) m.Visible)) Then
+                Console.WriteLine("[limpieza] antes de " & PruebaActual() & " Main estaba cerrada: el programa arranca de nuevo")
+                Arrancar()
+            End If
             Ui.Run(Sub() Reponer())
             Return
         End If
@@ -439,11 +444,7 @@ Friend NotInheritable Class Programa
                                                             Catch
                                                             End Try
                                                         End Sub
-        Ui.Reset()
-        Ui.Run(Sub() Ui.F.splash.Show())
-        If Not Ui.WaitFor(Function() Application.OpenForms.OfType(Of Global.Colegios.Main).Any(Function(m) m.Visible)) Then
-            Throw New Exception("Main no se abrió: " & String.Join(" / ", Ui.Messages))
-        End If
+        Arrancar()
         Ui.Run(Sub() Application.DoEvents())
         Ui.Run(Sub() Guardar())
         Started = True
@@ -495,6 +496,15 @@ Friend NotInheritable Class Programa
         Ui.F.Main.UpdateHeres()
         Global.Colegios.ModMain.VerificarModulos()
         Global.Colegios.ModMain.SetMsgMainTitle()
+    End Sub
+
+    ''' <summary>The program's own start: the splash's Shown opens Main.</summary>
+    Private Shared Sub Arrancar()
+        Ui.Reset()
+        Ui.Run(Sub() Ui.F.splash.Show())
+        If Not Ui.WaitFor(Function() Application.OpenForms.OfType(Of Global.Colegios.Main).Any(Function(m) m.Visible)) Then
+            Throw New Exception("Main no se abrió: " & String.Join(" / ", Ui.Messages))
+        End If
     End Sub
 
     ''' <summary>The test method that called (for the clean-up's notes in the log).</summary>
