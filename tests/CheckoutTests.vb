@@ -665,7 +665,7 @@ Public Class CheckoutTests
         Post(Sub() c.Close())
         EsperarCierre(Of Global.Colegios.CuentaCont)()
         Dim fecha = TestDb.Scalar("select ccfecha from cucontable where ccdescribe='PAPELERIA DE PRUEBA'")
-        Assert.Equal(Ui.Run(Function() M.FechaFormatedYMD(Ui.F.Main.LblFecaja.Text)), CStr(fecha))
+        Assert.Equal(Ui.Run(Function() Ui.F.Main.LblFecaja.Text), CStr(fecha))
         Assert.Contains("PAPELERIA DE PRUEBA", Ui.Run(Function() g.cmbgastos.Items.Cast(Of String)().ToList()))
         ' Gastos > "...": the account is picked with a double click.
         Post(Sub() g.btncuenta.PerformClick())

@@ -85,7 +85,7 @@ Public Class ReportesTests
     <Fact>
     Public Sub GradosPagosDelPeriodo()
         Programa.Iniciar()
-        TestDb.Exec("insert into pdeuda_per(pid,pperiodo,pidgrado,psecc,im9,m9,im10,m10,mstatus) values(9007,'2031-2032',1,1,120,120,120,60,0)")
+        TestDb.Exec("insert into pdeuda_per(pid,pperiodo,pidgrado,psecc,im9,m9,im10,m10,mstatus) values(9004,'2031-2032',1,1,120,120,120,60,0)")
         Assert.True(Ui.Run(Function() New Global.Colegios.ReportsAll().Report_PagosPerio(0, "2031-2032", 0)))
         Assert.Equal(1, Filas())
         Assert.Equal(33, Ui.Run(Function() Ui.F.Lreports.Dbh.Columns.Count))

@@ -418,18 +418,23 @@ End Class
 ''' <summary>Starts the program once per test run, from its own start: the splash's Shown opens Main.</summary>
 Friend NotInheritable Class Programa
     Private Shared Started As Boolean
+    Private Shared Ultima As String
 
     Friend Shared Sub Iniciar()
+        ' A test that calls it twice (two areas' preparations) keeps what the first one set.
+        Dim prueba = PruebaActual()
+        If Started AndAlso prueba = Ultima AndAlso prueba <> "?" Then Return
+        Ultima = prueba
         If Started Then
             ' Answers or handlers a previous test left unused must not act on the clean-up.
             Ui.Reset()
             Dim abiertas = Ui.Run(Function() String.Join(" / ", Application.OpenForms.Cast(Of Form)().Where(Function(f) f.Visible AndAlso Not TypeOf f Is Global.Colegios.Main).Select(Function(f) f.GetType().Name)))
-            If abiertas <> "" Then Console.WriteLine("[limpieza] antes de " & PruebaActual() & " seguían abiertas: " & abiertas)
+            If abiertas <> "" Then Console.WriteLine("[limpieza] antes de " & prueba & " seguían abiertas: " & abiertas)
             Ui.CerrarDialogos()
             Ui.Reset()
             ' A test that failed half-way may have closed Main: the program starts again.
             If Not Ui.Run(Function() Application.OpenForms.OfType(Of Global.Colegios.Main).Any(Function(m) m.Visible)) Then
-                Console.WriteLine("[limpieza] antes de " & PruebaActual() & " Main estaba cerrada: el programa arranca de nuevo")
+                Console.WriteLine("[limpieza] antes de " & prueba & " Main estaba cerrada: el programa arranca de nuevo")
                 Arrancar()
             End If
             Ui.Run(Sub() Reponer())
