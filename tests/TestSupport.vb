@@ -9,12 +9,40 @@ Imports MySql.Data.MySqlClient
 ''' Runs test code on the one thread that owns the program's default form instances (they are kept
 ''' per thread), answers the message boxes and dialogs the code opens, and records their texts.
 ''' </summary>
+''' <summary>The messages the program showed: the UI thread adds them while a test reads them, so a read walks a copy.</summary>
+Friend NotInheritable Class Mensajes
+    Implements IEnumerable(Of String)
+    Private ReadOnly Lista As New List(Of String)
+
+    Friend Sub Add(texto As String)
+        SyncLock Lista
+            Lista.Add(texto)
+        End SyncLock
+    End Sub
+
+    Friend Sub Clear()
+        SyncLock Lista
+            Lista.Clear()
+        End SyncLock
+    End Sub
+
+    Public Function GetEnumerator() As IEnumerator(Of String) Implements IEnumerable(Of String).GetEnumerator
+        SyncLock Lista
+            Return Lista.ToList().GetEnumerator()
+        End SyncLock
+    End Function
+
+    Private Function GetEnumerator1() As IEnumerator Implements IEnumerable.GetEnumerator
+        Return GetEnumerator()
+    End Function
+End Class
+
 Friend NotInheritable Class Ui
     Private Shared Host As Control
     Private Shared ReadOnly Ready As New ManualResetEvent(False)
     Private Shared ReadOnly Handlers As New List(Of KeyValuePair(Of Func(Of Form, Boolean), Action(Of Form)))
     Private Shared ReadOnly Answers As New Queue(Of DialogResult)
-    Friend Shared ReadOnly Messages As New List(Of String)
+    Friend Shared ReadOnly Messages As New Mensajes()
 
     ''' <summary>The program's default form instances (Main, Pago, setup ...), as its own code sees them.</summary>
     Friend Shared ReadOnly Property F As Global.Colegios.My.MyProject.MyForms
@@ -121,7 +149,7 @@ Friend NotInheritable Class Ui
 
     Friend Shared Function LastMessage() As String
         SyncLock Messages
-            Return If(Messages.Count = 0, "", Messages(Messages.Count - 1))
+            Return If(Messages.LastOrDefault(), "")
         End SyncLock
     End Function
 
