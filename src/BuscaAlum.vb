@@ -1,5 +1,3 @@
-Imports MySql.Data.MySqlClient
-
 ''' <summary>
 ''' Busca un alumno por ID, cédula o nombre (Procesos > Control de Pago (Cursos)) y abre su control
 ''' de cursos con el mismo camino que AlumnosAll.cmdcontrolcursos.
@@ -24,24 +22,11 @@ Public Class BuscaAlum
     Private Sub Buscar()
         db1.Rows.Clear()
         If Trim(txtbuscar.Text) = "" Then Exit Sub
-        If Not ConectaLe(Ser_localHost, UserD3xDRoot, PassD3xDRoot, DBGlobal) Then Exit Sub
-        MyData = New DataTable
-        MyCommand.Connection = CoN
-        MyCommand.Parameters.Clear()
-        MyCommand.CommandText = "select aid,anombre,arif from alumnos where aid=@aid or arif like @texto or anombre like @texto order by anombre asc limit 500;"
-        MyCommand.Parameters.AddWithValue("@aid", CInt(Val(txtbuscar.Text)))
-        MyCommand.Parameters.AddWithValue("@texto", "%" & Trim(txtbuscar.Text) & "%")
-        MyAdapter.SelectCommand = MyCommand
-        Try
-            MyAdapter.Fill(MyData)
-            For i As Integer = 0 To MyData.Rows.Count - 1
-                db1.Rows.Add(MyData.Rows(i).Item("aid").ToString, MyData.Rows(i).Item("anombre").ToString.ToUpper, MyData.Rows(i).Item("arif").ToString)
-            Next
-            CN_Close(CoN)
-            If db1.Rows.Count = 0 Then MsgBox("¡No Existe " & Strings.Left(txtbuscar.Text, 20) & "...!", MsgBoxStyle.Exclamation, "Buscar Alumno")
-        Catch ex As Exception
-            CN_Close(CoN)
-        End Try
+        For Each r As DataRow In DatosVentana.Tabla("select aid,anombre,arif from alumnos where aid=@p0 or arif like @p1 or anombre like @p1 order by anombre asc limit 500;",
+                                                    CInt(Val(txtbuscar.Text)), "%" & Trim(txtbuscar.Text) & "%").Rows
+            db1.Rows.Add(r("aid").ToString, r("anombre").ToString.ToUpper, r("arif").ToString)
+        Next
+        If db1.Rows.Count = 0 Then MsgBox("¡No Existe " & Strings.Left(txtbuscar.Text, 20) & "...!", MsgBoxStyle.Exclamation, "Buscar Alumno")
     End Sub
 
     Private Sub db1_DoubleClick(sender As Object, e As EventArgs) Handles db1.DoubleClick

@@ -586,24 +586,8 @@ Public Class Colegios
 
         ' Matricular gives the period and grade it works on: only that row gets the classroom.
         If periodo <> "" Then
-            If Not ConectaLe(Ser_localHost, UserD3xDRoot, PassD3xDRoot, DBGlobal) Then Return False
-            Try
-                MyCommand.Connection = CoN
-                MyCommand.Parameters.Clear()
-                MyCommand.CommandText = "Update pdeuda_per set psecc=@psecc WHERE pid=@pid and pperiodo=@pperiodo and pidgrado=@pidgrado;"
-                MyCommand.Parameters.AddWithValue("@psecc", idaulad)
-                MyCommand.Parameters.AddWithValue("@pid", CInt(Val(laIdenti)))
-                MyCommand.Parameters.AddWithValue("@pperiodo", periodo)
-                MyCommand.Parameters.AddWithValue("@pidgrado", idgrado)
-                MyCommand.ExecuteNonQuery()
-                MyCommand.Parameters.Clear()
-                CN_Close(CoN)
-                Return True
-            Catch ex As Exception
-                MyCommand.Parameters.Clear()
-                CN_Close(CoN)
-                Return False
-            End Try
+            Return CrearVariosParam("Update pdeuda_per set psecc=@psecc WHERE pid=@pid and pperiodo=@pperiodo and pidgrado=@pidgrado;",
+                                    "@psecc", idaulad, "@pid", CInt(Val(laIdenti)), "@pperiodo", periodo, "@pidgrado", idgrado)
         End If
         ' Without them it matches every pdeuda_per row of the student, across all periods and grades.
         If CrearVarios("Update pdeuda_per set psecc=" & idaulad & " WHERE pid ='" & EscaparTexto(laIdenti) & "';") Then

@@ -1,5 +1,3 @@
-Imports MySql.Data.MySqlClient
-
 ''' <summary>
 ''' Devoluciones: se elige una factura guardada, MostrarMyDocumento la carga en Emisiones (que no se muestra
 ''' y sirve de modelo: db1 = líneas de la factura, Db2 = líneas de la nota, como las agrega NotaAjust) y se
@@ -37,25 +35,10 @@ Public Class Devolucion
 
     Friend Sub ListarFacturas(ByVal bfind As String)
         dbfacturas.Rows.Clear()
-        If Not ConectaLe(Ser_localHost, UserD3xDRoot, PassD3xDRoot, DBGlobal) Then Exit Sub
-        MyData = New DataTable
-        MyCommand.Connection = CoN
-        MyCommand.Parameters.Clear()
-        MyCommand.CommandText = "select fpedid,fnumero,fdate,fclienten,fclienterif,ftotal from ventas where ftipo='FCT' and (fnumero like @b or fclienten like @b or fclienterif like @b) order by fdate desc,fpedid desc limit 300"
-        MyCommand.Parameters.AddWithValue("@b", "%" & bfind & "%")
-        MyAdapter.SelectCommand = MyCommand
-        Try
-            MyAdapter.Fill(MyData)
-            MyCommand.Parameters.Clear()
-            For i As Integer = 0 To MyData.Rows.Count - 1
-                dbfacturas.Rows.Add(MyData.Rows(i).Item("fpedid").ToString, MyData.Rows(i).Item("fnumero").ToString, FechaFormatedCustomFromYMD(MyData.Rows(i).Item("fdate").ToString),
-                                    MyData.Rows(i).Item("fclienten").ToString, MyData.Rows(i).Item("fclienterif").ToString, My_Formati(Val(MyData.Rows(i).Item("ftotal").ToString), DecTot, 1))
-            Next
-            CN_Close(CoN)
-        Catch ex As Exception
-            MyCommand.Parameters.Clear()
-            CN_Close(CoN)
-        End Try
+        For Each r As DataRow In DatosVentana.Tabla("select fpedid,fnumero,fdate,fclienten,fclienterif,ftotal from ventas where ftipo='FCT' and (fnumero like @p0 or fclienten like @p0 or fclienterif like @p0) order by fdate desc,fpedid desc limit 300", "%" & bfind & "%").Rows
+            dbfacturas.Rows.Add(r("fpedid").ToString, r("fnumero").ToString, FechaFormatedCustomFromYMD(r("fdate").ToString),
+                                r("fclienten").ToString, r("fclienterif").ToString, My_Formati(Val(r("ftotal").ToString), DecTot, 1))
+        Next
     End Sub
 
     Private Sub btnbuscar_Click(sender As Object, e As EventArgs) Handles btnbuscar.Click

@@ -1,5 +1,3 @@
-Imports MySql.Data.MySqlClient
-
 ''' <summary>
 ''' Muestra un recibo COB/ADM guardado en ventas (MostrarReciboHistorico llena las etiquetas) y lo imprime
 ''' con Facturacion.RecibosAll.
@@ -35,25 +33,9 @@ Public Class EmiteRecibos
 
     Private Sub CargarPagos()
         DbPagos.Rows.Clear()
-        If Not ConectaLe(Ser_localHost, UserD3xDRoot, PassD3xDRoot, DBGlobal) Then Exit Sub
-        MyData = New DataTable
-        MyCommand.Connection = CoN
-        MyCommand.Parameters.Clear()
-        MyCommand.CommandText = "select * from ispagos where sidped=@p and stipodoc=@t"
-        MyCommand.Parameters.AddWithValue("@p", CInt(Val(lblPedidoInterno.Text)))
-        MyCommand.Parameters.AddWithValue("@t", DevTipoDocumentoSoloPagosByte(Lbltiporecibo.Text))
-        MyAdapter.SelectCommand = MyCommand
-        Try
-            MyAdapter.Fill(MyData)
-            MyCommand.Parameters.Clear()
-            For I As Integer = 0 To MyData.Rows.Count - 1
-                DbPagos.Rows.Add(MyData.Rows(I)("sdeta").ToString, DevMonedaSTR(CInt(Val(MyData.Rows(I)("smoneda").ToString))), My_Formati(Val(MyData.Rows(I)("smontob").ToString), DecTot, 1), MyData.Rows(I)("sref").ToString)
-            Next
-            CN_Close(CoN)
-        Catch ex As Exception
-            MyCommand.Parameters.Clear()
-            CN_Close(CoN)
-        End Try
+        For Each r As DataRow In DatosVentana.Tabla("select * from ispagos where sidped=@p0 and stipodoc=@p1", CInt(Val(lblPedidoInterno.Text)), DevTipoDocumentoSoloPagosByte(Lbltiporecibo.Text)).Rows
+            DbPagos.Rows.Add(r("sdeta").ToString, DevMonedaSTR(CInt(Val(r("smoneda").ToString))), My_Formati(Val(r("smontob").ToString), DecTot, 1), r("sref").ToString)
+        Next
     End Sub
 
     ''' <summary>

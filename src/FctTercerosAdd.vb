@@ -2,21 +2,9 @@ Public Class FctTercerosAdd
 
     Private Sub FctTercerosAdd_Load(sender As Object, e As EventArgs) Handles MyBase.Load
         CmbNombre.Items.Clear()
-        If Not ConectaLe(Ser_localHost, UserD3xDRoot, PassD3xDRoot, DBGlobal) Then Exit Sub
-        MyData = New DataTable
-        MyCommand.Connection = CoN
-        MyCommand.Parameters.Clear()
-        MyCommand.CommandText = "select cnombre from clientes order by cnombre asc"
-        MyAdapter.SelectCommand = MyCommand
-        Try
-            MyAdapter.Fill(MyData)
-            For i As Integer = 0 To MyData.Rows.Count - 1
-                CmbNombre.Items.Add(MyData.Rows(i).Item("cnombre").ToString.ToUpper)
-            Next
-            CN_Close(CoN)
-        Catch ex As Exception
-            CN_Close(CoN)
-        End Try
+        For Each r As DataRow In DatosVentana.Tabla("select cnombre from clientes order by cnombre asc").Rows
+            CmbNombre.Items.Add(r("cnombre").ToString.ToUpper)
+        Next
     End Sub
 
     ''' <summary>

@@ -27,21 +27,13 @@ Public Class FiscalInf
 
     Private Sub btnreportex_Click(ByVal sender As Object, ByVal e As EventArgs) Handles btnreportex.Click
         Dim pf As New Fiscales
-        If pf.Set_CierreX(ImpFact.ToString) Then
-            MsgBox("Reporte X impreso", MsgBoxStyle.Information, "Impresora Fiscal")
-        Else
-            MsgBox("¡No se ha recibido respuesta desde la Impresora fiscal!", MsgBoxStyle.Critical, "Impresora Fiscal")
-        End If
+        Avisar(pf.Set_CierreX(ImpFact.ToString), "Reporte X impreso")
     End Sub
 
     Private Sub btnreportez_Click(ByVal sender As Object, ByVal e As EventArgs) Handles btnreportez.Click
         If MsgBox("¿Desea imprimir un CIERRE Z?", MsgBoxStyle.Question + MsgBoxStyle.YesNo, "Cierre Fiscal") <> MsgBoxResult.Yes Then Exit Sub
         Dim pf As New Fiscales
-        If pf.Set_CierreZ(ImpFact.ToString) Then
-            MsgBox("Reporte Z impreso", MsgBoxStyle.Information, "Impresora Fiscal")
-        Else
-            MsgBox("¡No se ha recibido respuesta desde la Impresora fiscal!", MsgBoxStyle.Critical, "Impresora Fiscal")
-        End If
+        Avisar(pf.Set_CierreZ(ImpFact.ToString), "Reporte Z impreso")
     End Sub
 
     Private Sub btnreporte_Click(ByVal sender As Object, ByVal e As EventArgs) Handles btnreporte.Click
@@ -70,8 +62,13 @@ Public Class FiscalInf
         Else
             ok = pf.Set_ReporteAuditoria(ImpFact.ToString, desde, hasta, rbfecha.Checked, tipo)
         End If
-        If ok Then
-            MsgBox("Reporte impreso", MsgBoxStyle.Information, "Impresora Fiscal")
+        Avisar(ok, "Reporte impreso")
+    End Sub
+
+    ''' <summary>Tells whether the printer printed the report (texto) or did not answer.</summary>
+    Private Shared Sub Avisar(ByVal impreso As Boolean, ByVal texto As String)
+        If impreso Then
+            MsgBox(texto, MsgBoxStyle.Information, "Impresora Fiscal")
         Else
             MsgBox("¡No se ha recibido respuesta desde la Impresora fiscal!", MsgBoxStyle.Critical, "Impresora Fiscal")
         End If

@@ -1,5 +1,3 @@
-Imports MySql.Data.MySqlClient
-
 ''' <summary>
 ''' Sales book (ventas: FCT, NDB, NCD), purchase book (lbcompras) and their summary. Callers set
 ''' date1/date2, cmbmoving ("Mes"/"Rango") and cmbmodo, then PreparoCriterio and Mostrardato fill the
@@ -48,21 +46,6 @@ Public Class Libros
         End If
     End Sub
 
-    Private Function Leer(ByVal sql As String) As DataTable
-        Dim dt As New DataTable
-        If Not ConectaLe(Ser_localHost, UserDordaBexRoot, PassDordaBexRoot, DBGlobal) Then Return dt
-        Try
-            Dim cmd As New MySqlCommand(sql, CoN)
-            cmd.Parameters.AddWithValue("@d1", fDesde)
-            cmd.Parameters.AddWithValue("@d2", fHasta)
-            Dim da As New MySqlDataAdapter(cmd)
-            da.Fill(dt)
-        Catch ex As Exception
-        End Try
-        CN_Close(CoN)
-        Return dt
-    End Function
-
     Private Function Fm(ByVal v As Double) As String
         Return My_Formati(v, 2)
     End Function
@@ -74,7 +57,7 @@ Public Class Libros
     Public Sub Mostrardato(ByVal modo As String)
         dbv.Rows.Clear()
         Dim t(20) As Double
-        Dim dt As DataTable = Leer("select fdate,ftipo,fnumero,fnfact2,fnafec,fclienterif,fclienten,ftotal,fexento,fbase1,fiva1,fbase2,fiva2,fbase3,fiva3,fretiva,fespec from ventas where fdate between @d1 and @d2 and ftipo in ('FCT','NDB','NCD') order by fdate asc, fnumero asc")
+        Dim dt As DataTable = DatosVentana.Tabla("select fdate,ftipo,fnumero,fnfact2,fnafec,fclienterif,fclienten,ftotal,fexento,fbase1,fiva1,fbase2,fiva2,fbase3,fiva3,fretiva,fespec from ventas where fdate between @p0 and @p1 and ftipo in ('FCT','NDB','NCD') order by fdate asc, fnumero asc", fDesde, fHasta)
         Dim resumen As New SortedDictionary(Of Date, Double())
         For Each r As DataRow In dt.Rows
             Dim signo As Double = If(r("ftipo").ToString = "NCD", -1, 1)
@@ -119,7 +102,7 @@ Public Class Libros
     Public Sub EjecutarOrdenes()
         dbc.Rows.Clear()
         Dim t(9) As Double
-        Dim dt As DataTable = Leer("select lbfecha,lbtipo,lbnfac,lbnnc,lbctrl,lbnafec,lbrif,lbnombre,lbanula,lbtotal,lbexento,lbbase1,lbiva1,lbbase2,lbiva2,lbbase3,lbiva3,lbreten from lbcompras where lbfecha between @d1 and @d2 order by lbfecha asc")
+        Dim dt As DataTable = DatosVentana.Tabla("select lbfecha,lbtipo,lbnfac,lbnnc,lbctrl,lbnafec,lbrif,lbnombre,lbanula,lbtotal,lbexento,lbbase1,lbiva1,lbbase2,lbiva2,lbbase3,lbiva3,lbreten from lbcompras where lbfecha between @p0 and @p1 order by lbfecha asc", fDesde, fHasta)
         For Each r As DataRow In dt.Rows
             Dim signo As Double = If(r("lbnnc").ToString <> "", -1, 1)
             If Val(r("lbanula").ToString) <> 0 Then signo = 0

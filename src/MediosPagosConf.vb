@@ -122,39 +122,30 @@ Public Class MediosPagosConf
     ''' MediosPagosAdd.
     ''' </summary>
     Friend Function GuardarMedioPago() As Boolean
-        If Not ConectaLe(Ser_localHost, UserDordaBexRoot, PassDordaBexRoot, DBGlobal) Then Return False
-        Try
-            Dim nsql As String
-            If Val(lblid.Text) = 0 Then
-                nsql = "INSERT INTO fmediospagos (mpnombre,mptipo,mpmoneda,mpemiteorecibe,mpposicion,mpdecimales,mpvisible,mpigtf,mpdigitalfisico,mpbancario,mpnacinternac,mautopago,mpsobreretntipo,mpretencionporcent) " &
-                       "VALUES (@nombre,@tipo,@moneda,@emite,@posicion,@decimales,@visible,@igtf,@digital,@bancario,@nacional,@auto,@retencion,@porcentaje)"
-            Else
-                nsql = "UPDATE fmediospagos SET mpnombre=@nombre,mptipo=@tipo,mpmoneda=@moneda,mpemiteorecibe=@emite,mpposicion=@posicion,mpdecimales=@decimales,mpvisible=@visible," &
-                       "mpigtf=@igtf,mpdigitalfisico=@digital,mpbancario=@bancario,mpnacinternac=@nacional,mautopago=@auto,mpsobreretntipo=@retencion,mpretencionporcent=@porcentaje WHERE mpidcode=@id"
-            End If
-            Dim Cmd As New MySqlCommand(nsql, CoN)
-            Cmd.Parameters.AddWithValue("@nombre", Trim(txtnombre.Text))
-            Cmd.Parameters.AddWithValue("@tipo", CInt(Esther.DevCategoriaMedioPagoBYTE(cmbcategoria.Text)))
-            Cmd.Parameters.AddWithValue("@moneda", IdMonedas(Math.Max(0, cmbmoneda.SelectedIndex)))
-            Cmd.Parameters.AddWithValue("@emite", cmbemite.SelectedIndex)
-            Cmd.Parameters.AddWithValue("@posicion", CInt(nuposicion.Value))
-            Cmd.Parameters.AddWithValue("@decimales", CInt(nudecimales.Value))
-            Cmd.Parameters.AddWithValue("@visible", If(chkoculto.Checked, 1, 0))
-            Cmd.Parameters.AddWithValue("@igtf", If(chkigtf.Checked, 1, 0))
-            Cmd.Parameters.AddWithValue("@digital", If(chkdigital.Checked, 1, 0))
-            Cmd.Parameters.AddWithValue("@bancario", If(chkbancario.Checked, 1, 0))
-            Cmd.Parameters.AddWithValue("@nacional", If(chkinternacional.Checked, 1, 0))
-            Cmd.Parameters.AddWithValue("@auto", If(chkautopago.Checked, 1, 0))
-            Cmd.Parameters.AddWithValue("@retencion", cmbretencion.SelectedIndex)
-            Cmd.Parameters.AddWithValue("@porcentaje", CDbl(txtporcentaje.Text))
-            Cmd.Parameters.AddWithValue("@id", CInt(Val(lblid.Text)))
-            Cmd.ExecuteNonQuery()
-            CN_Close(CoN)
-            Return True
-        Catch ex As Exception
-            CN_Close(CoN)
-            Return False
-        End Try
+        Dim nsql As String
+        If Val(lblid.Text) = 0 Then
+            nsql = "INSERT INTO fmediospagos (mpnombre,mptipo,mpmoneda,mpemiteorecibe,mpposicion,mpdecimales,mpvisible,mpigtf,mpdigitalfisico,mpbancario,mpnacinternac,mautopago,mpsobreretntipo,mpretencionporcent) " &
+                   "VALUES (@nombre,@tipo,@moneda,@emite,@posicion,@decimales,@visible,@igtf,@digital,@bancario,@nacional,@auto,@retencion,@porcentaje)"
+        Else
+            nsql = "UPDATE fmediospagos SET mpnombre=@nombre,mptipo=@tipo,mpmoneda=@moneda,mpemiteorecibe=@emite,mpposicion=@posicion,mpdecimales=@decimales,mpvisible=@visible," &
+                   "mpigtf=@igtf,mpdigitalfisico=@digital,mpbancario=@bancario,mpnacinternac=@nacional,mautopago=@auto,mpsobreretntipo=@retencion,mpretencionporcent=@porcentaje WHERE mpidcode=@id"
+        End If
+        Return CrearVariosParam(nsql,
+            "@nombre", Trim(txtnombre.Text),
+            "@tipo", CInt(Esther.DevCategoriaMedioPagoBYTE(cmbcategoria.Text)),
+            "@moneda", IdMonedas(Math.Max(0, cmbmoneda.SelectedIndex)),
+            "@emite", cmbemite.SelectedIndex,
+            "@posicion", CInt(nuposicion.Value),
+            "@decimales", CInt(nudecimales.Value),
+            "@visible", If(chkoculto.Checked, 1, 0),
+            "@igtf", If(chkigtf.Checked, 1, 0),
+            "@digital", If(chkdigital.Checked, 1, 0),
+            "@bancario", If(chkbancario.Checked, 1, 0),
+            "@nacional", If(chkinternacional.Checked, 1, 0),
+            "@auto", If(chkautopago.Checked, 1, 0),
+            "@retencion", cmbretencion.SelectedIndex,
+            "@porcentaje", CDbl(txtporcentaje.Text),
+            "@id", CInt(Val(lblid.Text)))
     End Function
 
     Private Sub btnguardar_Click(sender As Object, e As EventArgs) Handles btnguardar.Click

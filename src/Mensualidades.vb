@@ -45,29 +45,16 @@ Public Class Mensualidades
 
     Friend Function ListarGrados() As Integer
         db1.Rows.Clear()
-        If Not ConectaLe(Ser_localHost, UserDordaBexRoot, PassDordaBexRoot, DBGlobal) Then Return 0
-        MyData = New DataTable
-        MyCommand.Connection = CoN
-        MyCommand.CommandText = "select gid,ggrado,gotro,gstatus,gins,gmes1,gmes2,gmes3 from Grados_todos order by ggrado asc;"
-        MyCommand.Parameters.Clear()
-        MyAdapter.SelectCommand = MyCommand
-        Try
-            MyAdapter.Fill(MyData)
-            CN_Close(CoN)
-            For i As Integer = 0 To MyData.Rows.Count - 1
-                db1.Rows.Add(MyData.Rows(i).Item("gid").ToString, MyData.Rows(i).Item("ggrado").ToString,
-                             My_Formati(Reemplazardecimales(MyData.Rows(i).Item("gins").ToString), DecTot, 0),
-                             My_Formati(Reemplazardecimales(MyData.Rows(i).Item("gmes1").ToString), DecTot, 0),
-                             My_Formati(Reemplazardecimales(MyData.Rows(i).Item("gmes2").ToString), DecTot, 0),
-                             My_Formati(Reemplazardecimales(MyData.Rows(i).Item("gmes3").ToString), DecTot, 0),
-                             MyData.Rows(i).Item("gotro").ToString)
-            Next
-            lblcuenta.Text = db1.Rows.Count & " Grados"
-            Return db1.Rows.Count
-        Catch ex As Exception
-            CN_Close(CoN)
-            Return 0
-        End Try
+        For Each r As DataRow In DatosVentana.Tabla("select gid,ggrado,gotro,gstatus,gins,gmes1,gmes2,gmes3 from Grados_todos order by ggrado asc;").Rows
+            db1.Rows.Add(r("gid").ToString, r("ggrado").ToString,
+                         My_Formati(Reemplazardecimales(r("gins").ToString), DecTot, 0),
+                         My_Formati(Reemplazardecimales(r("gmes1").ToString), DecTot, 0),
+                         My_Formati(Reemplazardecimales(r("gmes2").ToString), DecTot, 0),
+                         My_Formati(Reemplazardecimales(r("gmes3").ToString), DecTot, 0),
+                         r("gotro").ToString)
+        Next
+        lblcuenta.Text = db1.Rows.Count & " Grados"
+        Return db1.Rows.Count
     End Function
 
     Private Sub LimpiarGrado()
@@ -203,21 +190,11 @@ Public Class Mensualidades
         If MsgBox("¿Desea Eliminar este Grado (" & txtgrado.Text & ")?", MsgBoxStyle.Question + MsgBoxStyle.YesNo, "Eliminar Grado") = MsgBoxResult.No Then Exit Sub
         Seguro(34, "Eliminar Grado " & txtgrado.Text)
         If HRespA = False Then Exit Sub
-        If Not ConectaLe(Ser_localHost, UserDordaBexRoot, PassDordaBexRoot, DBGlobal) Then Exit Sub
-        Try
-            MyCommand.Connection = CoN
-            MyCommand.Parameters.Clear()
-            MyCommand.Parameters.AddWithValue("@gid", Val(lblgid.Text))
-            MyCommand.CommandText = "delete from Grados_todos where gid=@gid;"
-            MyCommand.ExecuteNonQuery()
-            MyCommand.Parameters.Clear()
-            CN_Close(CoN)
+        If CrearVariosParam("delete from Grados_todos where gid=@p0;", "@p0", Val(lblgid.Text)) Then
             MsgBox("¡Grado Eliminado Satisfactoriamente!", MsgBoxStyle.Information, "Grados")
-        Catch ex As Exception
-            MyCommand.Parameters.Clear()
-            CN_Close(CoN)
+        Else
             MsgBox("¡Petición no realizada!", MsgBoxStyle.Exclamation, "Grados")
-        End Try
+        End If
         LimpiarGrado()
         ListarGrados()
     End Sub

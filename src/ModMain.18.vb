@@ -130,22 +130,10 @@ Partial Module ModMain
     ''' </summary>
     Friend Function listaRLosGrados(ByVal ncombo As ComboBox) As Boolean
         ncombo.Items.Clear()
-        If Not ConectaLe(Ser_localHost, UserD3xDRoot, PassD3xDRoot, DBGlobal) Then Return False
-        MyData = New DataTable
-        MyCommand.Connection = CoN
-        MyCommand.CommandText = "select ggrado from Grados_todos order by ggrado asc;"
-        MyAdapter.SelectCommand = MyCommand
-        Try
-            MyAdapter.Fill(MyData)
-            CN_Close(CoN)
-            For Each fila As DataRow In MyData.Rows
-                ncombo.Items.Add(fila("ggrado").ToString)
-            Next
-            Return ncombo.Items.Count > 0
-        Catch ex As Exception
-            CN_Close(CoN)
-            Return False
-        End Try
+        For Each fila As DataRow In DatosVentana.Tabla("select ggrado from Grados_todos order by ggrado asc;").Rows
+            ncombo.Items.Add(fila("ggrado").ToString)
+        Next
+        Return ncombo.Items.Count > 0
     End Function
 
 #End Region
@@ -188,14 +176,7 @@ Partial Module ModMain
     ''' Connection text of the main database with the loaded settings.
     ''' </summary>
     Friend Function CadenaPrincipal() As String
-        Dim cs As New MySqlConnectionStringBuilder With {
-            .Server = Ser_localHost,
-            .Database = DBGlobal,
-            .UserID = UserD3xDRoot,
-            .Password = PassD3xDRoot
-        }
-        If WhereIam Then cs.ConnectionTimeout = TimeOutMainSqlRemote
-        Return cs.ToString
+        Return CadenaConexion(Ser_localHost, UserD3xDRoot, PassD3xDRoot, DBGlobal)
     End Function
 
     ''' <summary>

@@ -219,22 +219,10 @@ Partial Module ModMain
     ''' ventas ("" for none).
     ''' </summary>
     Friend Sub MigrarDocsVentas(ByVal nfiltro As String)
-        If Not ConectaLe(Ser_localHost, UserD3xDRoot, PassD3xDRoot, DBGlobal) Then Exit Sub
         Dim desde As Date = DateAdd(DateInterval.Month, -3, Today)
         If IsDate(Main.LblFecaja.Text) Then desde = DateAdd(DateInterval.Month, -3, CDate(Main.LblFecaja.Text))
-        MyData = New DataTable
-        MyCommand.CommandText = "select v.fpedid,v.ftipo,v.fdate from ventas v where v.fdate>=@d" & If(nfiltro <> "", " and (" & nfiltro & ")", "") &
-            " and not exists (select 1 from docventas d where d.dv_idpedido=v.fpedid)"
-        MyCommand.Parameters.AddWithValue("@d", desde)
-        MyAdapter.SelectCommand = MyCommand
-        Dim ventas As New DataTable
-        Try
-            MyAdapter.Fill(ventas)
-            CN_Close(CoN)
-        Catch ex As Exception
-            CN_Close(CoN)
-            Exit Sub
-        End Try
+        Dim ventas As DataTable = DatosVentana.Tabla("select v.fpedid,v.ftipo,v.fdate from ventas v where v.fdate>=@p0" & If(nfiltro <> "", " and (" & nfiltro & ")", "") &
+            " and not exists (select 1 from docventas d where d.dv_idpedido=v.fpedid)", desde)
         For Each v As DataRow In ventas.Rows
             Dim pedido As Integer = CInt(Val(v("fpedid").ToString))
             Dim tipo As String = v("ftipo").ToString
@@ -257,18 +245,7 @@ Partial Module ModMain
     ''' deudasupplierlist, once.
     ''' </summary>
     Friend Sub MigrarCuentasxPagarAnteriores()
-        If Not ConectaLe(Ser_localHost, UserD3xDRoot, PassD3xDRoot, DBGlobal) Then Exit Sub
-        MyData = New DataTable
-        MyCommand.CommandText = "select p.sproid,p.ssaldo from proveedores p where p.ssaldo>0 and not exists (select 1 from deudasupplierlist d where d.lidcliente=p.sproid)"
-        MyAdapter.SelectCommand = MyCommand
-        Dim saldos As New DataTable
-        Try
-            MyAdapter.Fill(saldos)
-            CN_Close(CoN)
-        Catch ex As Exception
-            CN_Close(CoN)
-            Exit Sub
-        End Try
+        Dim saldos As DataTable = DatosVentana.Tabla("select p.sproid,p.ssaldo from proveedores p where p.ssaldo>0 and not exists (select 1 from deudasupplierlist d where d.lidcliente=p.sproid)")
         Dim fecha As String = If(IsDate(Main.LblFecaja.Text), Main.LblFecaja.Text, Today.ToShortDateString)
         For Each r As DataRow In saldos.Rows
             Inst_CrearEditarDeudaSupplierxDocs(0, 0, CInt(r("sproid")), 0, 0, "SALDO ANTERIOR", fecha, fecha, 0, CDbl(r("ssaldo")), 0, 0, 0, 0, "", 0, "", 0, "Saldo anterior")

@@ -202,16 +202,8 @@ lopkSS:
     ''' </summary>
     Friend Function ConectaLe(ByVal cServer As String, ByVal cuser As String, ByVal cpassword As String, ByVal cDataBase As String) As Boolean
         If CoN Is Nothing OrElse CoN.State <> ConnectionState.Open OrElse String.Compare(CoN.Database, cDataBase, True) <> 0 Then
-            Dim cadena As New MySqlConnectionStringBuilder
-            With cadena
-                .Server = cServer
-                .Database = cDataBase
-                .UserID = cuser
-                .Password = cpassword
-                If WhereIam Then .ConnectionTimeout = TimeOutMainSqlRemote
-            End With
             CN_Close(CoN)
-            CoN = New MySqlConnection(cadena.ToString)
+            CoN = New MySqlConnection(CadenaConexion(cServer, cuser, cpassword, cDataBase))
             Try
                 CoN.Open()
             Catch ex As Exception
@@ -223,6 +215,21 @@ lopkSS:
         MyCommand.Connection = CoN
         MyAdapter = New MySqlDataAdapter
         Return True
+    End Function
+
+    ''' <summary>
+    ''' Connection text of a database with the given account; a remote station (WhereIam) waits
+    ''' TimeOutMainSqlRemote seconds to connect.
+    ''' </summary>
+    Friend Function CadenaConexion(ByVal cServer As String, ByVal cuser As String, ByVal cpassword As String, ByVal cDataBase As String) As String
+        Dim cadena As New MySqlConnectionStringBuilder With {
+            .Server = cServer,
+            .Database = cDataBase,
+            .UserID = cuser,
+            .Password = cpassword
+        }
+        If WhereIam Then cadena.ConnectionTimeout = TimeOutMainSqlRemote
+        Return cadena.ToString
     End Function
 
     Friend Sub CN_Close(ByVal cn As MySqlConnection)

@@ -39,8 +39,9 @@ Public Class MoneyAllsType
             Db1.Rows.Clear()
             ' One row for each currency that has a name; the others keep their rates.
             For k As Integer = 1 To 5
-                If DevMonedaSTR(k) <> "" Then
-                    Db1.Rows.Add(DevMonedaSTR(k), DevMonedaValorcambioDeCobroDBL(DevMonedaSTR(k)), DevMonedaValorcambioInternaDBL(DevMonedaSTR(k)), k)
+                Dim moneda As String = DevMonedaSTR(k)
+                If moneda <> "" Then
+                    Db1.Rows.Add(moneda, DevMonedaValorcambioDeCobroDBL(moneda), DevMonedaValorcambioInternaDBL(moneda), k)
                 End If
             Next
         End If

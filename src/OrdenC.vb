@@ -169,12 +169,16 @@ Public Class OrdenC
         Return Prov.Rows(0)
     End Function
 
-    Private Function OrdenGuardada() As Boolean
-        If Val(lblnumero.Text) = 0 Or db1.Rows.Count = 0 Or DatosProveedor() Is Nothing Then
+    ''' <summary>
+    ''' El proveedor de la orden guardada con renglones; Nothing (con el aviso) si falta algo.
+    ''' </summary>
+    Private Function ProveedorOrdenGuardada() As DataRow
+        Dim p As DataRow = DatosProveedor()
+        If Val(lblnumero.Text) = 0 Or db1.Rows.Count = 0 Or p Is Nothing Then
             MsgBox("¡Guarde la orden antes de imprimirla!", MsgBoxStyle.Exclamation, "Orden de Compra")
-            Return False
+            Return Nothing
         End If
-        Return True
+        Return p
     End Function
 
     Private Function CantidadArticulos() As Double
@@ -189,10 +193,10 @@ Public Class OrdenC
     ''' Escribe OrBuy\OC&lt;n&gt;.pdf; True si quedó escrito.
     ''' </summary>
     Friend Function EscribirPDF() As Boolean
-        If Not OrdenGuardada() Then Return False
+        Dim p As DataRow = ProveedorOrdenGuardada()
+        If p Is Nothing Then Return False
         Dim b() As Double = Nothing, i() As Double = Nothing
         Totalizar(b, i)
-        Dim p As DataRow = DatosProveedor()
         Dim Archivo As String = RutaMain.ToString & EmpFolder & "OrBuy\OC" & lblnumero.Text & ".pdf"
         Dim Pdf As New dPdf
         If Pdf.PDFOrdenCompra(Archivo, lblnumero.Text, db1, b.Sum(), b.Sum() + i.Sum(), 0, 0, 0, 0, False, p("snombre").ToString, p("srif").ToString,
@@ -211,10 +215,10 @@ Public Class OrdenC
     End Sub
 
     Private Sub btnimprimir_Click(sender As Object, e As EventArgs) Handles btnimprimir.Click
-        If Not OrdenGuardada() Then Exit Sub
+        Dim p As DataRow = ProveedorOrdenGuardada()
+        If p Is Nothing Then Exit Sub
         Dim b() As Double = Nothing, i() As Double = Nothing
         Totalizar(b, i)
-        Dim p As DataRow = DatosProveedor()
         Dim Modelo As String = If(TipoOrdenCompra.ToString = "", "Estandar", TipoOrdenCompra.ToString)
         Dim Fct As New Facturacion
         Fct.OrdendeCompra(lblnumero.Text, Modelo, "", db1, b.Sum(), b.Sum() + i.Sum(), 0, 0, 0, 0, False, p("snombre").ToString, p("srif").ToString,

@@ -182,17 +182,13 @@ Partial Public Class Pago
     Private Sub SeleccionarClienteToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles SeleccionarClienteToolStripMenuItem.Click
         If cmbfacturaA.Text = "Cliente" Then
             listaAlumnos.lp1.Text = "Busqueda de Clientes"
-            listaAlumnos.chkopcion.Text = "Agregar Resultados a Nuevo Pago"
-            listaAlumnos.Show()
         ElseIf cmbfacturaA.Text = "Alumno" Then
             listaAlumnos.lp1.Text = "Busqueda de Alumnos"
-            listaAlumnos.chkopcion.Text = "Agregar Resultados a Nuevo Pago"
-            listaAlumnos.Show()
         Else
             listaAlumnos.lp1.Text = "Busqueda de Representantes"
-            listaAlumnos.chkopcion.Text = "Agregar Resultados a Nuevo Pago"
-            listaAlumnos.Show()
         End If
+        listaAlumnos.chkopcion.Text = "Agregar Resultados a Nuevo Pago"
+        listaAlumnos.Show()
     End Sub
 
     Private Sub VistaPreviaDeFacturaToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles VistaPreviaDeFacturaToolStripMenuItem.Click

@@ -1,5 +1,3 @@
-Imports MySql.Data.MySqlClient
-
 ''' <summary>
 ''' Teacher payments for a course. Cursos.Añadir finds the teacher, fills db1 with one row per
 ''' student (id, name, cédula, course, instalments, instalment price, %, teacher amount, date, "")
@@ -28,27 +26,12 @@ Public Class PagoProfesores
 
     Friend Function FindProfesor(ByVal bfind As String) As Boolean
         If Val(bfind) = 0 Then Return False
-        If Not ConectaLe(Ser_localHost, UserDordaBexRoot, PassDordaBexRoot, DBGlobal) Then Return False
-        MyData = New DataTable
-        MyCommand.Connection = CoN
-        MyCommand.CommandText = "select profid,pnombre,prif,ptel from profesores where profid=@id;"
-        MyCommand.Parameters.Clear()
-        MyCommand.Parameters.AddWithValue("@id", Val(bfind))
-        MyAdapter.SelectCommand = MyCommand
-        Try
-            MyAdapter.Fill(MyData)
-            MyCommand.Parameters.Clear()
-            CN_Close(CoN)
-            If MyData.Rows.Count = 0 Then Return False
-            lblidprof.Text = MyData.Rows(0).Item("profid").ToString
-            lblprofesor.Text = MyData.Rows(0).Item("pnombre").ToString
-            lblrifprof.Text = MyData.Rows(0).Item("prif").ToString
-            Return True
-        Catch ex As Exception
-            MyCommand.Parameters.Clear()
-            CN_Close(CoN)
-            Return False
-        End Try
+        Dim Tb As DataTable = DatosVentana.Tabla("select profid,pnombre,prif,ptel from profesores where profid=@p0;", Val(bfind))
+        If Tb.Rows.Count = 0 Then Return False
+        lblidprof.Text = Tb.Rows(0).Item("profid").ToString
+        lblprofesor.Text = Tb.Rows(0).Item("pnombre").ToString
+        lblrifprof.Text = Tb.Rows(0).Item("prif").ToString
+        Return True
     End Function
 
     ''' <summary>
@@ -56,36 +39,20 @@ Public Class PagoProfesores
     ''' </summary>
     Friend Sub AbrirHistorico(ByVal bcurso As String)
         db2.Rows.Clear()
-        If Not ConectaLe(Ser_localHost, UserDordaBexRoot, PassDordaBexRoot, DBGlobal) Then Exit Sub
-        MyData = New DataTable
-        MyCommand.Connection = CoN
         Dim filtro As String = ""
-        If bcurso <> "" Then filtro = " and ppcurso=@curso"
-        MyCommand.CommandText = "select ppid,ppfecha,ppcurso,ppidalumno,ppalumno,ppcuotas,ppmonto,ppstatus,ppusuario from pagoprofesores where ppprofid=@id" & filtro & " order by ppid desc;"
-        MyCommand.Parameters.Clear()
-        MyCommand.Parameters.AddWithValue("@id", Val(lblidprof.Text))
-        MyCommand.Parameters.AddWithValue("@curso", bcurso)
-        MyAdapter.SelectCommand = MyCommand
-        Try
-            MyAdapter.Fill(MyData)
-            MyCommand.Parameters.Clear()
-            CN_Close(CoN)
-            Dim total As Double = 0
-            For i As Integer = 0 To MyData.Rows.Count - 1
-                Dim monto As Double = PriceInDifMoneyUPS(Reemplazardecimales(MyData.Rows(i).Item("ppmonto").ToString), DevMonedaValorcambioInternaDBL(DevMonedaSTR(MonedaProcesos)))
-                Dim estado As String = "Pagado"
-                If Val(MyData.Rows(i).Item("ppstatus").ToString) = 1 Then
-                    estado = "Anulado"
-                Else
-                    total = total + monto
-                End If
-                db2.Rows.Add(MyData.Rows(i).Item("ppid").ToString, FechaFormatedCustomFromYMD(MyData.Rows(i).Item("ppfecha").ToString), MyData.Rows(i).Item("ppcurso").ToString, MyData.Rows(i).Item("ppidalumno").ToString, MyData.Rows(i).Item("ppalumno").ToString, MyData.Rows(i).Item("ppcuotas").ToString, My_Formati(monto, DecTot, 1), estado, MyData.Rows(i).Item("ppusuario").ToString)
-            Next
-            lbltotalhist.Text = My_Formati(total, DecTot, 1)
-        Catch ex As Exception
-            MyCommand.Parameters.Clear()
-            CN_Close(CoN)
-        End Try
+        If bcurso <> "" Then filtro = " and ppcurso=@p1"
+        Dim total As Double = 0
+        For Each r As DataRow In DatosVentana.Tabla("select ppid,ppfecha,ppcurso,ppidalumno,ppalumno,ppcuotas,ppmonto,ppstatus,ppusuario from pagoprofesores where ppprofid=@p0" & filtro & " order by ppid desc;", Val(lblidprof.Text), bcurso).Rows
+            Dim monto As Double = PriceInDifMoneyUPS(Reemplazardecimales(r("ppmonto").ToString), DevMonedaValorcambioInternaDBL(DevMonedaSTR(MonedaProcesos)))
+            Dim estado As String = "Pagado"
+            If Val(r("ppstatus").ToString) = 1 Then
+                estado = "Anulado"
+            Else
+                total = total + monto
+            End If
+            db2.Rows.Add(r("ppid").ToString, FechaFormatedCustomFromYMD(r("ppfecha").ToString), r("ppcurso").ToString, r("ppidalumno").ToString, r("ppalumno").ToString, r("ppcuotas").ToString, My_Formati(monto, DecTot, 1), estado, r("ppusuario").ToString)
+        Next
+        lbltotalhist.Text = My_Formati(total, DecTot, 1)
     End Sub
 
     ''' <summary>
@@ -136,30 +103,9 @@ Public Class PagoProfesores
     End Sub
 
     Private Function GuardarHistorico(ByVal aid As String, ByVal alumno As String, ByVal curso As String, ByVal cuotas As Short, ByVal montocuota As Double, ByVal porcent As Double, ByVal monto As Double) As Boolean
-        If Not ConectaLe(Ser_localHost, UserDordaBexRoot, PassDordaBexRoot, DBGlobal) Then Return False
-        Try
-            MyCommand.Connection = CoN
-            MyCommand.Parameters.Clear()
-            MyCommand.Parameters.AddWithValue("@prof", Val(lblidprof.Text))
-            MyCommand.Parameters.AddWithValue("@curso", curso)
-            MyCommand.Parameters.AddWithValue("@aid", Val(aid))
-            MyCommand.Parameters.AddWithValue("@alumno", alumno)
-            MyCommand.Parameters.AddWithValue("@cuotas", cuotas)
-            MyCommand.Parameters.AddWithValue("@montocuota", montocuota)
-            MyCommand.Parameters.AddWithValue("@porcent", porcent)
-            MyCommand.Parameters.AddWithValue("@monto", monto)
-            MyCommand.Parameters.AddWithValue("@fecha", FechaFormatedYMD(Main.LblFecaja.Text))
-            MyCommand.Parameters.AddWithValue("@usuario", YoSoy)
-            MyCommand.CommandText = "insert into pagoprofesores(ppprofid,ppcurso,ppidalumno,ppalumno,ppcuotas,ppmontocuota,ppporcent,ppmonto,ppfecha,ppusuario,ppstatus) values(@prof,@curso,@aid,@alumno,@cuotas,@montocuota,@porcent,@monto,@fecha,@usuario,0);"
-            MyCommand.ExecuteNonQuery()
-            MyCommand.Parameters.Clear()
-            CN_Close(CoN)
-            Return True
-        Catch ex As Exception
-            MyCommand.Parameters.Clear()
-            CN_Close(CoN)
-            Return False
-        End Try
+        Return CrearVariosParam("insert into pagoprofesores(ppprofid,ppcurso,ppidalumno,ppalumno,ppcuotas,ppmontocuota,ppporcent,ppmonto,ppfecha,ppusuario,ppstatus) values(@prof,@curso,@aid,@alumno,@cuotas,@montocuota,@porcent,@monto,@fecha,@usuario,0);",
+                                "@prof", Val(lblidprof.Text), "@curso", curso, "@aid", Val(aid), "@alumno", alumno, "@cuotas", cuotas, "@montocuota", montocuota,
+                                "@porcent", porcent, "@monto", monto, "@fecha", FechaFormatedYMD(Main.LblFecaja.Text), "@usuario", YoSoy)
     End Function
 
     Private Sub btnanular_Click(sender As Object, e As EventArgs) Handles btnanular.Click
@@ -167,46 +113,18 @@ Public Class PagoProfesores
         Dim r As Integer = db2.CurrentRow.Index
         If db2.Item(7, r).Value <> "Pagado" Then Exit Sub
         If MsgBox("¿Desea anular el pago #" & db2.Item(0, r).Value & " de " & db2.Item(5, r).Value & " cuota(s) del alumno " & db2.Item(4, r).Value & "?", MsgBoxStyle.Question + MsgBoxStyle.YesNo, "Anular Pago a Profesor") = MsgBoxResult.No Then Exit Sub
-        If Not ConectaLe(Ser_localHost, UserDordaBexRoot, PassDordaBexRoot, DBGlobal) Then Exit Sub
-        MyData = New DataTable
-        MyCommand.Connection = CoN
-        MyCommand.CommandText = "select ppidalumno,ppcurso,ppcuotas,ppmonto from pagoprofesores where ppid=@id and ppstatus=0;"
-        MyCommand.Parameters.Clear()
-        MyCommand.Parameters.AddWithValue("@id", Val(db2.Item(0, r).Value))
-        MyAdapter.SelectCommand = MyCommand
-        Try
-            MyAdapter.Fill(MyData)
-            MyCommand.Parameters.Clear()
-            CN_Close(CoN)
-        Catch ex As Exception
-            MyCommand.Parameters.Clear()
-            CN_Close(CoN)
-            Exit Sub
-        End Try
-        If MyData.Rows.Count = 0 Then Exit Sub
-        Dim aid As String = MyData.Rows(0).Item("ppidalumno").ToString
-        Dim curso As String = MyData.Rows(0).Item("ppcurso").ToString
-        Dim cuotas As Short = Val(MyData.Rows(0).Item("ppcuotas").ToString)
-        Dim monto As Double = Reemplazardecimales(MyData.Rows(0).Item("ppmonto").ToString)
+        Dim Tb As DataTable = DatosVentana.Tabla("select ppidalumno,ppcurso,ppcuotas,ppmonto from pagoprofesores where ppid=@p0 and ppstatus=0;", Val(db2.Item(0, r).Value))
+        If Tb.Rows.Count = 0 Then Exit Sub
+        Dim aid As String = Tb.Rows(0).Item("ppidalumno").ToString
+        Dim curso As String = Tb.Rows(0).Item("ppcurso").ToString
+        Dim cuotas As Short = Val(Tb.Rows(0).Item("ppcuotas").ToString)
+        Dim monto As Double = Reemplazardecimales(Tb.Rows(0).Item("ppmonto").ToString)
         Dim e1 As New instituto
         If e1.Des_PagoProf(aid, curso, cuotas, monto, "Anulado pago #" & db2.Item(0, r).Value) = False Then
             MsgBox("¡Petición no realizada!", MsgBoxStyle.Exclamation, "Anular Pago a Profesor")
             Exit Sub
         End If
-        If ConectaLe(Ser_localHost, UserDordaBexRoot, PassDordaBexRoot, DBGlobal) Then
-            Try
-                MyCommand.Connection = CoN
-                MyCommand.Parameters.Clear()
-                MyCommand.Parameters.AddWithValue("@id", Val(db2.Item(0, r).Value))
-                MyCommand.CommandText = "update pagoprofesores set ppstatus=1 where ppid=@id;"
-                MyCommand.ExecuteNonQuery()
-                MyCommand.Parameters.Clear()
-                CN_Close(CoN)
-            Catch ex As Exception
-                MyCommand.Parameters.Clear()
-                CN_Close(CoN)
-            End Try
-        End If
+        CrearVariosParam("update pagoprofesores set ppstatus=1 where ppid=@p0;", "@p0", Val(db2.Item(0, r).Value))
         MsgBox("¡Pago Anulado Satisfactoriamente!", MsgBoxStyle.Information, "Anular Pago a Profesor")
         AbrirHistorico("")
         If Cursos.txtcod.Text <> "" Then Cursos.ProcesarDatosPago(Cursos.txtcod.Text)

@@ -13,27 +13,12 @@ Public Class Password
     ''' </summary>
     Friend Function ValidarClave(ByVal clave As String) As Boolean
         If clave = "" Then Return False
-        If ConectaLe(Ser_localHost, UserD3xDRoot, PassD3xDRoot, DBGlobal) = False Then Return False
-        Try
-            Dim Lcifra As New Correo
-            MyData = New DataTable
-            MyCommand.Connection = CoN
-            MyCommand.CommandText = "select usuario,logsg,permisos from usuarios where password=@clave limit 1"
-            MyCommand.Parameters.Clear()
-            MyCommand.Parameters.AddWithValue("@clave", Lcifra.ObtenerHashSHA256(clave))
-            MyAdapter.SelectCommand = MyCommand
-            MyAdapter.Fill(MyData)
-            MyCommand.Parameters.Clear()
-            CN_Close(CoN)
-            If MyData.Rows.Count = 0 Then Return False
-            Quien_es = MyData.Rows(0).Item("logsg").ToString & MyData.Rows(0).Item("permisos").ToString
-            UsuarioEnMemoriaTemporal = MyData.Rows(0).Item("usuario").ToString
-            Return True
-        Catch ex As Exception
-            MyCommand.Parameters.Clear()
-            CN_Close(CoN)
-            Return False
-        End Try
+        Dim Lcifra As New Correo
+        Dim usuario As DataTable = DatosVentana.Tabla("select usuario,logsg,permisos from usuarios where password=@p0 limit 1", Lcifra.ObtenerHashSHA256(clave))
+        If usuario.Rows.Count = 0 Then Return False
+        Quien_es = usuario.Rows(0).Item("logsg").ToString & usuario.Rows(0).Item("permisos").ToString
+        UsuarioEnMemoriaTemporal = usuario.Rows(0).Item("usuario").ToString
+        Return True
     End Function
 
     Private Sub Button1_Click(sender As Object, e As EventArgs) Handles Button1.Click

@@ -21,27 +21,11 @@ Public Class Profesores
 
     Friend Function ListarProfesores(ByVal bfind As String) As Integer
         db1.Rows.Clear()
-        If Not ConectaLe(Ser_localHost, UserDordaBexRoot, PassDordaBexRoot, DBGlobal) Then Return 0
-        MyData = New DataTable
-        MyCommand.Connection = CoN
-        MyCommand.CommandText = "select profid,pnombre,prif,ptel,pemail,pdir from profesores where pnombre like @b or prif like @b order by pnombre asc;"
-        MyCommand.Parameters.Clear()
-        MyCommand.Parameters.AddWithValue("@b", "%" & bfind & "%")
-        MyAdapter.SelectCommand = MyCommand
-        Try
-            MyAdapter.Fill(MyData)
-            MyCommand.Parameters.Clear()
-            For i As Integer = 0 To MyData.Rows.Count - 1
-                db1.Rows.Add(MyData.Rows(i).Item("profid").ToString, MyData.Rows(i).Item("pnombre").ToString, MyData.Rows(i).Item("prif").ToString, MyData.Rows(i).Item("ptel").ToString, MyData.Rows(i).Item("pemail").ToString, MyData.Rows(i).Item("pdir").ToString)
-            Next
-            CN_Close(CoN)
-            lblcuenta.Text = db1.Rows.Count & " Profesores Encontrados"
-            Return db1.Rows.Count
-        Catch ex As Exception
-            MyCommand.Parameters.Clear()
-            CN_Close(CoN)
-            Return 0
-        End Try
+        For Each r As DataRow In DatosVentana.Tabla("select profid,pnombre,prif,ptel,pemail,pdir from profesores where pnombre like @p0 or prif like @p0 order by pnombre asc;", "%" & bfind & "%").Rows
+            db1.Rows.Add(r("profid").ToString, r("pnombre").ToString, r("prif").ToString, r("ptel").ToString, r("pemail").ToString, r("pdir").ToString)
+        Next
+        lblcuenta.Text = db1.Rows.Count & " Profesores Encontrados"
+        Return db1.Rows.Count
     End Function
 
     Private Sub LimpiarProfesor()
@@ -159,21 +143,11 @@ Public Class Profesores
         If MsgBox("¿Desea Eliminar este Profesor (" & txtnombre.Text & ")?", MsgBoxStyle.Question + MsgBoxStyle.YesNo, "Eliminar Profesor") = MsgBoxResult.No Then Exit Sub
         Seguro(45, "Eliminar Profesor " & txtnombre.Text)
         If HRespA = False Then Exit Sub
-        If Not ConectaLe(Ser_localHost, UserDordaBexRoot, PassDordaBexRoot, DBGlobal) Then Exit Sub
-        Try
-            MyCommand.Connection = CoN
-            MyCommand.Parameters.Clear()
-            MyCommand.Parameters.AddWithValue("@id", Val(lblid.Text))
-            MyCommand.CommandText = "delete from profesores where profid=@id;"
-            MyCommand.ExecuteNonQuery()
-            MyCommand.Parameters.Clear()
-            CN_Close(CoN)
+        If CrearVariosParam("delete from profesores where profid=@p0;", "@p0", Val(lblid.Text)) Then
             MsgBox("¡Profesor Eliminado Satisfactoriamente!", MsgBoxStyle.Information, "Profesores")
-        Catch ex As Exception
-            MyCommand.Parameters.Clear()
-            CN_Close(CoN)
+        Else
             MsgBox("¡Petición no realizada!", MsgBoxStyle.Exclamation, "Profesores")
-        End Try
+        End If
         LimpiarProfesor()
         ListarProfesores("")
     End Sub

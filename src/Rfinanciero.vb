@@ -9,7 +9,6 @@ Imports MySql.Data.MySqlClient
 ''' </summary>
 Public Class Rfinanciero
     Private mUsuario As String = ""
-    Private mEquipo As String = ""
 
     Public Sub New()
         InitializeComponent()
@@ -34,14 +33,12 @@ Public Class Rfinanciero
     End Sub
 
     ''' <summary>
-    ''' Sets the range and loads it. nusuario/nequipo other than "" keep that operator's or
-    ''' station's payments. The numeric and Boolean arguments of the callers do not change what
-    ''' is loaded.
+    ''' Sets the range and loads it. nusuario other than "" keeps that operator's payments. nequipo
+    ''' and the numeric and Boolean arguments of the callers do not change what is loaded.
     ''' </summary>
     Public Sub SetDatosIniciales(ByVal nusuario As String, ByVal nequipo As String, ByVal fecha1 As String, ByVal fecha2 As String, ByVal titulo As String, ByVal n1 As Integer, ByVal n2 As Integer, ByVal n3 As Integer, ByVal b1 As Boolean, ByVal desdeCorreo As Boolean)
         Me.Text = titulo
         mUsuario = nusuario
-        mEquipo = nequipo
         If IsDate(fecha1) Then date1.Value = CDate(fecha1)
         If IsDate(fecha2) Then date2.Value = CDate(fecha2)
         Cargar()

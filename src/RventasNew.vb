@@ -71,7 +71,6 @@ Public Class RventasNew
     ''' </summary>
     Public Sub SetDatosIniciales(ByVal nusuario As String, ByVal nequipo As String, ByVal fecha1 As String, ByVal fecha2 As String, ByVal titulo As String, ByVal criterio As String, ByVal datacriterio As String, ByVal moneda As String, ByVal modo As Integer)
         Me.Text = titulo
-        InicioReporte()
         If nusuario = "" Then nusuario = "Todos"
         If criterio = "" Then criterio = "Todos"
         mUsuario = nusuario

@@ -1,5 +1,3 @@
-Imports MySql.Data.MySqlClient
-
 Public Class Tpay_SaldoaFavorNew
     Dim Aceptado As Boolean = False
     Dim TipoSaldo As Byte = 0
@@ -36,30 +34,16 @@ Public Class Tpay_SaldoaFavorNew
         SaldoPrincipal = 0
         SaldoSecundario = 0
         SaldoDisponible = 0
-        If Not ConectaLe(Ser_localHost, UserD3xDRoot, PassD3xDRoot, DBGlobal) Then Exit Sub
-        MyData = New DataTable
-        MyCommand.Connection = CoN
-        MyCommand.Parameters.Clear()
+        Dim Tb As DataTable
         If TipoSaldo = 2 Then
-            MyCommand.CommandText = "select aafavor as s1,aafavor1 as s2 from alumnos where aid=@id"
-            MyCommand.Parameters.AddWithValue("@id", IdLocal)
+            Tb = DatosVentana.Tabla("select aafavor as s1,aafavor1 as s2 from alumnos where aid=@p0", IdLocal)
         Else
-            MyCommand.CommandText = "select ciafavor as s1,ciafavor1 as s2 from clientes where replace(replace(crif,'-',''),'.','')=@rif"
-            MyCommand.Parameters.AddWithValue("@rif", Replace(Replace(CedulaLocal, "-", ""), ".", ""))
+            Tb = DatosVentana.Tabla("select ciafavor as s1,ciafavor1 as s2 from clientes where replace(replace(crif,'-',''),'.','')=@p0", Replace(Replace(CedulaLocal, "-", ""), ".", ""))
         End If
-        MyAdapter.SelectCommand = MyCommand
-        Try
-            MyAdapter.Fill(MyData)
-            MyCommand.Parameters.Clear()
-            If MyData.Rows.Count > 0 Then
-                SaldoPrincipal = Val(MyData.Rows(0).Item("s1").ToString)
-                SaldoSecundario = Val(MyData.Rows(0).Item("s2").ToString)
-            End If
-            CN_Close(CoN)
-        Catch ex As Exception
-            MyCommand.Parameters.Clear()
-            CN_Close(CoN)
-        End Try
+        If Tb.Rows.Count > 0 Then
+            SaldoPrincipal = Val(Tb.Rows(0).Item("s1").ToString)
+            SaldoSecundario = Val(Tb.Rows(0).Item("s2").ToString)
+        End If
         SaldoDisponible = My_Formati(SaldoPrincipal + PriceInDifMoneyUPS(SaldoSecundario, DevMonedaValorcambioDeCobroDBL(Monex1.ToString)), DecTot, 0)
     End Sub
 

@@ -469,64 +469,30 @@ Partial Public Class act_deuda
         If idgrado = 0 Then Return False
         Dim Costoins As Double = 0
         If IsNumeric(txtcostoinscribe.Text) Then Costoins = CDbl(txtcostoinscribe.Text)
-        If Not ConectaLe(Ser_localHost, UserD3xDRoot, PassD3xDRoot, DBGlobal) Then Return False
-        Try
-            MyCommand.Connection = CoN
-            MyCommand.Parameters.Clear()
-            MyCommand.Parameters.AddWithValue("@per", Now_periodo.ToString)
-            MyCommand.Parameters.AddWithValue("@gid", idgrado)
-            MyCommand.Parameters.AddWithValue("@grado", ngrado)
-            MyCommand.Parameters.AddWithValue("@ins", Costoins)
-            MyCommand.Parameters.AddWithValue("@fecha", FechaFormatedYMD(Main.LblFecaja.Text))
-            ' Los alumnos del grado con cuenta anterior pasan al nuevo esquema como inscritos.
-            MyCommand.CommandText = "insert ignore into pdeuda_per(pid,pperiodo,pidgrado,ins1,ins,mfechains) select distinct p.pid,p.pperiodo,@gid,@ins,@ins,@fecha from pdeuda p inner join alumnos a on a.aid=p.pid where p.pperiodo=@per and a.agrado=@grado;"
-            MyCommand.ExecuteNonQuery()
-            Dim letras() As String = {"a", "b", "c"}
-            For regimen As Integer = 0 To 2
-                Dim campos As String = "ins1=@ins"
-                MyCommand.Parameters.Clear()
-                MyCommand.Parameters.AddWithValue("@per", Now_periodo.ToString)
-                MyCommand.Parameters.AddWithValue("@gid", idgrado)
-                MyCommand.Parameters.AddWithValue("@ins", Costoins)
-                MyCommand.Parameters.AddWithValue("@reg", regimen)
-                For Each ctl As Control In grp1.Controls
-                    If TypeOf ctl Is TextBox AndAlso Strings.Left(CStr(ctl.Tag), 1) = letras(regimen) Then
-                        Dim nmes As Integer = CInt(Val(Mid(CStr(ctl.Tag), 2)))
-                        Dim valor As Double = 0
-                        If IsNumeric(ctl.Text) Then valor = CDbl(ctl.Text)
-                        campos = campos & ",im" & nmes & "=@im" & nmes
-                        MyCommand.Parameters.AddWithValue("@im" & nmes, valor)
-                    End If
-                Next
-                MyCommand.CommandText = "update pdeuda_per set " & campos & " where pperiodo=@per and pidgrado=@gid and mregimen=@reg;"
-                MyCommand.ExecuteNonQuery()
+        ' Los alumnos del grado con cuenta anterior pasan al nuevo esquema como inscritos.
+        If Not CrearVariosParam("insert ignore into pdeuda_per(pid,pperiodo,pidgrado,ins1,ins,mfechains) select distinct p.pid,p.pperiodo,@gid,@ins,@ins,@fecha from pdeuda p inner join alumnos a on a.aid=p.pid where p.pperiodo=@per and a.agrado=@grado;",
+                                "@per", Now_periodo.ToString, "@gid", idgrado, "@grado", ngrado, "@ins", Costoins, "@fecha", FechaFormatedYMD(Main.LblFecaja.Text)) Then Return False
+        Dim letras() As String = {"a", "b", "c"}
+        For regimen As Integer = 0 To 2
+            Dim campos As String = "ins1=@ins"
+            Dim pares As New List(Of Object) From {"@per", Now_periodo.ToString, "@gid", idgrado, "@ins", Costoins, "@reg", regimen}
+            For Each ctl As Control In grp1.Controls
+                If TypeOf ctl Is TextBox AndAlso Strings.Left(CStr(ctl.Tag), 1) = letras(regimen) Then
+                    Dim nmes As Integer = CInt(Val(Mid(CStr(ctl.Tag), 2)))
+                    Dim valor As Double = 0
+                    If IsNumeric(ctl.Text) Then valor = CDbl(ctl.Text)
+                    campos = campos & ",im" & nmes & "=@im" & nmes
+                    pares.Add("@im" & nmes)
+                    pares.Add(valor)
+                End If
             Next
-            MyCommand.Parameters.Clear()
-            CN_Close(CoN)
-            Return True
-        Catch ex As Exception
-            MyCommand.Parameters.Clear()
-            CN_Close(CoN)
-            Return False
-        End Try
+            If Not CrearVariosParam("update pdeuda_per set " & campos & " where pperiodo=@per and pidgrado=@gid and mregimen=@reg;", pares.ToArray()) Then Return False
+        Next
+        Return True
     End Function
 
     Private Function BorrarDeudaAnterior() As Boolean
-        If Not ConectaLe(Ser_localHost, UserD3xDRoot, PassD3xDRoot, DBGlobal) Then Return False
-        Try
-            MyCommand.Connection = CoN
-            MyCommand.Parameters.Clear()
-            MyCommand.Parameters.AddWithValue("@per", Now_periodo.ToString)
-            MyCommand.CommandText = "delete from pdeuda where pperiodo=@per;"
-            MyCommand.ExecuteNonQuery()
-            MyCommand.Parameters.Clear()
-            CN_Close(CoN)
-            Return True
-        Catch ex As Exception
-            MyCommand.Parameters.Clear()
-            CN_Close(CoN)
-            Return False
-        End Try
+        Return CrearVariosParam("delete from pdeuda where pperiodo=@per;", "@per", Now_periodo.ToString)
     End Function
 
     ''' <summary>

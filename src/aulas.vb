@@ -33,24 +33,11 @@ Public Class aulas
 
     Friend Function ListarAulas() As Integer
         db1.Rows.Clear()
-        If Not ConectaLe(Ser_localHost, UserDordaBexRoot, PassDordaBexRoot, DBGlobal) Then Return 0
-        MyData = New DataTable
-        MyCommand.Connection = CoN
-        MyCommand.CommandText = "select codaula,seccion,detalle,profid,profesor,mcupos from aulas order by codaula asc;"
-        MyCommand.Parameters.Clear()
-        MyAdapter.SelectCommand = MyCommand
-        Try
-            MyAdapter.Fill(MyData)
-            CN_Close(CoN)
-            For i As Integer = 0 To MyData.Rows.Count - 1
-                db1.Rows.Add(MyData.Rows(i).Item("codaula").ToString, MyData.Rows(i).Item("seccion").ToString, MyData.Rows(i).Item("detalle").ToString, MyData.Rows(i).Item("profid").ToString, MyData.Rows(i).Item("profesor").ToString, MyData.Rows(i).Item("mcupos").ToString)
-            Next
-            lblcuenta.Text = db1.Rows.Count & " Aulas"
-            Return db1.Rows.Count
-        Catch ex As Exception
-            CN_Close(CoN)
-            Return 0
-        End Try
+        For Each r As DataRow In DatosVentana.Tabla("select codaula,seccion,detalle,profid,profesor,mcupos from aulas order by codaula asc;").Rows
+            db1.Rows.Add(r("codaula").ToString, r("seccion").ToString, r("detalle").ToString, r("profid").ToString, r("profesor").ToString, r("mcupos").ToString)
+        Next
+        lblcuenta.Text = db1.Rows.Count & " Aulas"
+        Return db1.Rows.Count
     End Function
 
     ''' <summary>
@@ -58,21 +45,9 @@ Public Class aulas
     ''' </summary>
     Private Sub ListarProfesoresCombo()
         cmbprofesor.Items.Clear()
-        If Not ConectaLe(Ser_localHost, UserDordaBexRoot, PassDordaBexRoot, DBGlobal) Then Exit Sub
-        MyData = New DataTable
-        MyCommand.Connection = CoN
-        MyCommand.CommandText = "select profid,pnombre from profesores order by pnombre asc;"
-        MyCommand.Parameters.Clear()
-        MyAdapter.SelectCommand = MyCommand
-        Try
-            MyAdapter.Fill(MyData)
-            CN_Close(CoN)
-            For i As Integer = 0 To MyData.Rows.Count - 1
-                cmbprofesor.Items.Add(MyData.Rows(i).Item("profid").ToString & "-" & MyData.Rows(i).Item("pnombre").ToString)
-            Next
-        Catch ex As Exception
-            CN_Close(CoN)
-        End Try
+        For Each r As DataRow In DatosVentana.Tabla("select profid,pnombre from profesores order by pnombre asc;").Rows
+            cmbprofesor.Items.Add(r("profid").ToString & "-" & r("pnombre").ToString)
+        Next
     End Sub
 
     Private Sub LimpiarAula()
@@ -188,21 +163,11 @@ Public Class aulas
         If MsgBox("¿Desea Eliminar esta Aula (" & lblcodaula.Text & " " & txtseccion.Text & ")?", MsgBoxStyle.Question + MsgBoxStyle.YesNo, "Eliminar Aula") = MsgBoxResult.No Then Exit Sub
         Seguro(36, "Eliminar Aula " & lblcodaula.Text)
         If HRespA = False Then Exit Sub
-        If Not ConectaLe(Ser_localHost, UserDordaBexRoot, PassDordaBexRoot, DBGlobal) Then Exit Sub
-        Try
-            MyCommand.Connection = CoN
-            MyCommand.Parameters.Clear()
-            MyCommand.Parameters.AddWithValue("@cod", Val(lblcodaula.Text))
-            MyCommand.CommandText = "delete from aulas where codaula=@cod;"
-            MyCommand.ExecuteNonQuery()
-            MyCommand.Parameters.Clear()
-            CN_Close(CoN)
+        If CrearVariosParam("delete from aulas where codaula=@p0;", "@p0", Val(lblcodaula.Text)) Then
             MsgBox("¡Aula Eliminada Satisfactoriamente!", MsgBoxStyle.Information, "Aulas")
-        Catch ex As Exception
-            MyCommand.Parameters.Clear()
-            CN_Close(CoN)
+        Else
             MsgBox("¡Petición no realizada!", MsgBoxStyle.Exclamation, "Aulas")
-        End Try
+        End If
         LimpiarAula()
         ListarAulas()
     End Sub

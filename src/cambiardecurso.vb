@@ -1,5 +1,3 @@
-Imports MySql.Data.MySqlClient
-
 ''' <summary>
 ''' Cambia al alumno de ControlPagoCursos a otro curso: su fila de curso_deuda pasa al curso
 ''' escogido con sus cuotas y pagos (instituto.Set_CambiarCurso).
@@ -16,25 +14,12 @@ Public Class cambiardecurso
 
     Private Sub ListarCursos()
         cmbcursos.Items.Clear() : Codigos.Clear() : Titulos.Clear()
-        If Not ConectaLe(Ser_localHost, UserD3xDRoot, PassD3xDRoot, DBGlobal) Then Exit Sub
-        MyData = New DataTable
-        MyCommand.Connection = CoN
-        MyCommand.Parameters.Clear()
         ' Los cursos finalizados (cstatus 1) no reciben alumnos.
-        MyCommand.CommandText = "select codcurso,ctitulo from cursos where cstatus <> 1 and codcurso <> @actual order by ctitulo asc;"
-        MyCommand.Parameters.AddWithValue("@actual", ControlPagoCursos.lblcodecurso.Text)
-        MyAdapter.SelectCommand = MyCommand
-        Try
-            MyAdapter.Fill(MyData)
-            For i As Integer = 0 To MyData.Rows.Count - 1
-                Codigos.Add(MyData.Rows(i).Item("codcurso").ToString)
-                Titulos.Add(MyData.Rows(i).Item("ctitulo").ToString)
-                cmbcursos.Items.Add(MyData.Rows(i).Item("codcurso").ToString & "-" & MyData.Rows(i).Item("ctitulo").ToString)
-            Next
-            CN_Close(CoN)
-        Catch ex As Exception
-            CN_Close(CoN)
-        End Try
+        For Each r As DataRow In DatosVentana.Tabla("select codcurso,ctitulo from cursos where cstatus <> 1 and codcurso <> @p0 order by ctitulo asc;", ControlPagoCursos.lblcodecurso.Text).Rows
+            Codigos.Add(r("codcurso").ToString)
+            Titulos.Add(r("ctitulo").ToString)
+            cmbcursos.Items.Add(r("codcurso").ToString & "-" & r("ctitulo").ToString)
+        Next
     End Sub
 
     Private Sub Button1_Click(sender As Object, e As EventArgs) Handles Button1.Click

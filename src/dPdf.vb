@@ -14,6 +14,20 @@ Public Class dPdf
     ' The iTextSharp port closes only its own wrapper on Document.Close, not the file stream, so
     ' each PDF closes it here; otherwise the file stays locked for this process.
     Private fsPdf As FileStream
+
+    ''' <summary>
+    ''' Opens NombreArchivo for writing (fsPdf) and returns the writer of doc on it.
+    ''' </summary>
+    Private Function AbrirPdf(ByVal doc As iTextSharp.text.Document, ByVal NombreArchivo As String) As PdfWriter
+        fsPdf = New FileStream(NombreArchivo, FileMode.Create, FileAccess.Write, FileShare.None)
+        Return PdfWriter.GetInstance(doc, fsPdf)
+    End Function
+
+    Private Sub CerrarArchivoPdf()
+        If fsPdf IsNot Nothing Then fsPdf.Dispose()
+        fsPdf = Nothing
+    End Sub
+
     ''' <summary>
     ''' These texts print verbatim on the withholding vouchers. Law_ret_IVA is split at 208
     ''' characters, and the other two print on a single line.
@@ -66,8 +80,7 @@ Public Class dPdf
         Try
             ' FileMode.Create overwrites an existing file of the same name. FileShare.None keeps
             ' every other reader out until the document is closed.
-            fsPdf = New FileStream(NombreArchivo, FileMode.Create, FileAccess.Write, FileShare.None)
-            pw = PdfWriter.GetInstance(doc, fsPdf)
+            pw = AbrirPdf(doc, NombreArchivo)
             doc.Open()
             cb = pw.DirectContent
             doc.NewPage()
@@ -772,8 +785,7 @@ Public Class dPdf
             End If
             PDFDocFiscal = False
         Finally
-            If fsPdf IsNot Nothing Then fsPdf.Dispose()
-            fsPdf = Nothing
+            CerrarArchivoPdf()
             cb = Nothing
             pw = Nothing
             doc = Nothing
@@ -829,8 +841,7 @@ Public Class dPdf
         ' The cast happens outside the Try, so a non-grid Obji throws to the caller.
         gr = Obji
         Try
-            fsPdf = New FileStream(NombreArchivo, FileMode.Create, FileAccess.Write, FileShare.None)
-            pw = PdfWriter.GetInstance(doc, fsPdf)
+            pw = AbrirPdf(doc, NombreArchivo)
             doc.Open()
             cb = pw.DirectContent
             doc.NewPage()
@@ -1004,8 +1015,7 @@ Public Class dPdf
             End If
             ListadosFiles = False
         Finally
-            If fsPdf IsNot Nothing Then fsPdf.Dispose()
-            fsPdf = Nothing
+            CerrarArchivoPdf()
             cb = Nothing
             pw = Nothing
             doc = Nothing
@@ -1043,8 +1053,7 @@ Public Class dPdf
         gr = Obji
         Try
 
-            fsPdf = New FileStream(NombreArchivo, FileMode.Create, FileAccess.Write, FileShare.None)
-            pw = PdfWriter.GetInstance(doc, fsPdf)
+            pw = AbrirPdf(doc, NombreArchivo)
             doc.Open()
             cb = pw.DirectContent
             doc.NewPage()
@@ -1424,8 +1433,7 @@ Public Class dPdf
             PDFOrdenCompra = False
 
         Finally
-            If fsPdf IsNot Nothing Then fsPdf.Dispose()
-            fsPdf = Nothing
+            CerrarArchivoPdf()
             cb = Nothing
             pw = Nothing
             doc = Nothing
@@ -1454,8 +1462,7 @@ Public Class dPdf
         Dim rpts As Integer = 1
         Dim k_Opciones As New Facturacion
         Try
-            fsPdf = New FileStream(NombreArchivo, FileMode.Create, FileAccess.Write, FileShare.None)
-            pw = PdfWriter.GetInstance(doc, fsPdf)
+            pw = AbrirPdf(doc, NombreArchivo)
             doc.Open()
             cb = pw.DirectContent
 
@@ -1615,8 +1622,7 @@ Public Class dPdf
             PDFReciboPago = False
 
         Finally
-            If fsPdf IsNot Nothing Then fsPdf.Dispose()
-            fsPdf = Nothing
+            CerrarArchivoPdf()
             cb = Nothing
             pw = Nothing
             doc = Nothing
@@ -1639,8 +1645,7 @@ Public Class dPdf
         Dim rpts As Integer = 1
 
         Try
-            fsPdf = New FileStream(NombreArchivo, FileMode.Create, FileAccess.Write, FileShare.None)
-            pw = PdfWriter.GetInstance(doc, fsPdf)
+            pw = AbrirPdf(doc, NombreArchivo)
             doc.Open()
             cb = pw.DirectContent
             doc.NewPage()
@@ -1954,8 +1959,7 @@ Public Class dPdf
             End If
             RetencionIVA_PDF = False
         Finally
-            If fsPdf IsNot Nothing Then fsPdf.Dispose()
-            fsPdf = Nothing
+            CerrarArchivoPdf()
             cb = Nothing
             pw = Nothing
             doc = Nothing
@@ -1977,8 +1981,7 @@ Public Class dPdf
         Dim rpts As Integer = 1
 
         Try
-            fsPdf = New FileStream(NombreArchivo, FileMode.Create, FileAccess.Write, FileShare.None)
-            pw = PdfWriter.GetInstance(doc, fsPdf)
+            pw = AbrirPdf(doc, NombreArchivo)
             doc.Open()
             cb = pw.DirectContent
             doc.NewPage()
@@ -2215,8 +2218,7 @@ Public Class dPdf
             RetencionISLR_PDF = False
 
         Finally
-            If fsPdf IsNot Nothing Then fsPdf.Dispose()
-            fsPdf = Nothing
+            CerrarArchivoPdf()
             cb = Nothing
             pw = Nothing
             doc = Nothing
@@ -2237,8 +2239,7 @@ Public Class dPdf
         Dim rpts As Integer = 1
 
         Try
-            fsPdf = New FileStream(NombreArchivo, FileMode.Create, FileAccess.Write, FileShare.None)
-            pw = PdfWriter.GetInstance(doc, fsPdf)
+            pw = AbrirPdf(doc, NombreArchivo)
             doc.Open()
             cb = pw.DirectContent
             doc.NewPage()
@@ -2420,8 +2421,7 @@ Public Class dPdf
             RetencionMCPal_PDF = False
 
         Finally
-            If fsPdf IsNot Nothing Then fsPdf.Dispose()
-            fsPdf = Nothing
+            CerrarArchivoPdf()
             cb = Nothing
             pw = Nothing
             doc = Nothing

@@ -1,5 +1,3 @@
-Imports MySql.Data.MySqlClient
-
 ''' <summary>
 ''' Search list of students, guardians or clients. lp1 says what is searched ("Busqueda de
 ''' Alumnos", "... de Representantes", "... de Clientes"); chkopcion says where the pick goes:
@@ -42,34 +40,17 @@ Public Class listaAlumnos
         db1.Rows.Clear()
         Dim sql As String
         If lp1.Text = "Busqueda de Representantes" Then
-            sql = "select rid as id,rnombre as nombre,rrif as rif,rtel as tel,remail as otro from representantes where rnombre like @b or rrif like @b or rid=@id order by rnombre asc;"
+            sql = "select rid as id,rnombre as nombre,rrif as rif,rtel as tel,remail as otro from representantes where rnombre like @p0 or rrif like @p0 or rid=@p1 order by rnombre asc;"
         ElseIf lp1.Text = "Busqueda de Clientes" Then
-            sql = "select cid as id,cnombre as nombre,crif as rif,ctelefono as tel,ccorreo as otro from clientes where cnombre like @b or crif like @b or cid=@id order by cnombre asc;"
+            sql = "select cid as id,cnombre as nombre,crif as rif,ctelefono as tel,ccorreo as otro from clientes where cnombre like @p0 or crif like @p0 or cid=@p1 order by cnombre asc;"
         Else
-            sql = "select aid as id,anombre as nombre,arif as rif,atel as tel,agrado as otro from alumnos where anombre like @b or arif like @b or aid=@id order by anombre asc;"
+            sql = "select aid as id,anombre as nombre,arif as rif,atel as tel,agrado as otro from alumnos where anombre like @p0 or arif like @p0 or aid=@p1 order by anombre asc;"
         End If
-        If Not ConectaLe(Ser_localHost, UserDordaBexRoot, PassDordaBexRoot, DBGlobal) Then Return 0
-        MyData = New DataTable
-        MyCommand.Connection = CoN
-        MyCommand.CommandText = sql
-        MyCommand.Parameters.Clear()
-        MyCommand.Parameters.AddWithValue("@b", "%" & Trim(bfind) & "%")
-        MyCommand.Parameters.AddWithValue("@id", CInt(Val(bfind)))
-        MyAdapter.SelectCommand = MyCommand
-        Try
-            MyAdapter.Fill(MyData)
-            MyCommand.Parameters.Clear()
-            CN_Close(CoN)
-            For i As Integer = 0 To MyData.Rows.Count - 1
-                db1.Rows.Add(MyData.Rows(i).Item("id").ToString, MyData.Rows(i).Item("nombre").ToString, MyData.Rows(i).Item("rif").ToString, MyData.Rows(i).Item("tel").ToString, MyData.Rows(i).Item("otro").ToString)
-            Next
-            lblcuenta.Text = db1.Rows.Count & " Registros Encontrados"
-            Return db1.Rows.Count
-        Catch ex As Exception
-            MyCommand.Parameters.Clear()
-            CN_Close(CoN)
-            Return 0
-        End Try
+        For Each r As DataRow In DatosVentana.Tabla(sql, "%" & Trim(bfind) & "%", CInt(Val(bfind))).Rows
+            db1.Rows.Add(r("id").ToString, r("nombre").ToString, r("rif").ToString, r("tel").ToString, r("otro").ToString)
+        Next
+        lblcuenta.Text = db1.Rows.Count & " Registros Encontrados"
+        Return db1.Rows.Count
     End Function
 
     ''' <summary>

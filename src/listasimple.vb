@@ -1,5 +1,3 @@
-Imports MySql.Data.MySqlClient
-
 ''' <summary>
 ''' Picker for the reports: PrepararListados(12) lists the users, 9 the stations. The pick goes to
 ''' Reportes.Yumanyitemp; Cancel leaves it as the caller set it.
@@ -22,17 +20,9 @@ Public Class listasimple
             lblTitulo.Text = "Usuarios registrados"
             sql = "select distinct usuario from usuarios where usuario<>'' order by usuario asc"
         End If
-        If Not ConectaLe(Ser_localHost, UserDordaBexRoot, PassDordaBexRoot, DBGlobal) Then Return False
-        Try
-            Dim cmd As New MySqlCommand(sql, CoN)
-            Using rd As MySqlDataReader = cmd.ExecuteReader()
-                While rd.Read()
-                    lst1.Items.Add(rd.GetString(0))
-                End While
-            End Using
-        Catch ex As Exception
-        End Try
-        CN_Close(CoN)
+        For Each fila As DataRow In DatosVentana.Tabla(sql).Rows
+            lst1.Items.Add(fila(0).ToString)
+        Next
         If lst1.Items.Count > 0 Then lst1.SelectedIndex = 0
         Return lst1.Items.Count > 0
     End Function

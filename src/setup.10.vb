@@ -270,6 +270,7 @@ Partial Public Class setup
 
     ''' <summary>
     ''' The decimal filter of txtseguro and txtpadres: digits, Backspace, Enter and either separator.
+    ''' Returns True for Enter.
     ''' </summary>
     Private Function FiltroDecimal(ByVal e As KeyPressEventArgs) As Boolean
         If e.KeyChar = "." Or e.KeyChar = "," Then
@@ -296,14 +297,7 @@ Partial Public Class setup
     End Sub
 
     Private Sub TxtUnidadTributaria_KeyPress(sender As Object, e As KeyPressEventArgs) Handles TxtUnidadTributaria.KeyPress
-        If e.KeyChar = "."c Or e.KeyChar = ","c Then e.KeyChar = Chr(Cambiadecimales(e.KeyChar))
-        Select Case AscW(e.KeyChar)
-            Case 8, 13, Asc(","), Asc(".")
-            Case 48 To 57
-            Case Else
-                e.KeyChar = ""
-                Exit Sub
-        End Select
+        FiltroDecimal(e)
     End Sub
 
     Private Sub TxtUnidadTributaria_LostFocus(sender As Object, e As EventArgs) Handles TxtUnidadTributaria.LostFocus

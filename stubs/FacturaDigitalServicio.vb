@@ -102,24 +102,6 @@ Public Class FacturaDigitalServicio
         Return (TokenEmpresa = "" OrElse t = TokenEmpresa) AndAlso (TokenPassword = "" OrElse p = TokenPassword)
     End Function
 
-    ' ---- state ----
-    Private Shared Function Estado() As Dictionary(Of String, String)
-        Dim e As New Dictionary(Of String, String)
-        Dim f = Path.Combine(Carpeta, "state.txt")
-        If File.Exists(f) Then
-            For Each l In File.ReadAllLines(f)
-                Dim p = l.IndexOf("="c)
-                If p > 0 Then e(l.Substring(0, p)) = l.Substring(p + 1)
-            Next
-        End If
-        Return e
-    End Function
-
-    Private Shared Sub Guardar(ByVal e As Dictionary(Of String, String))
-        Directory.CreateDirectory(Carpeta)
-        File.WriteAllLines(Path.Combine(Carpeta, "state.txt"), e.Select(Function(kv) kv.Key & "=" & kv.Value).ToArray)
-    End Sub
-
     Private Shared Function Numero(ByVal s As String) As Double
         Dim d As Double
         If Double.TryParse(s, NumberStyles.Float, CultureInfo.InvariantCulture, d) Then Return d
@@ -168,10 +150,11 @@ Public Class FacturaDigitalServicio
         End If
 
         Dim tipoDoc = Valor(fac, "tipoDocumento")
-        Dim e = Estado()
+        Dim archivoEstado = Path.Combine(Carpeta, "state.txt")
+        Dim e = EstadoStandIn.Leer(archivoEstado)
         Dim n As Integer = If(e.ContainsKey("consecutivo." & tipoDoc), CInt(e("consecutivo." & tipoDoc)), 0) + 1
         e("consecutivo." & tipoDoc) = CStr(n)
-        Guardar(e)
+        EstadoStandIn.Guardar(archivoEstado, e)
         Dim prefijo = Valor(fac, "rangoNumeracion")
         Dim semilla = prefijo & n & Valor(fac, "fechaEmision") & Valor(fac, "totalMonto") & Valor(fac, "cliente", "numeroDocumento")
         Dim cufe As String

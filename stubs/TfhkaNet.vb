@@ -8,7 +8,6 @@
 ' (falla=<code>, e.g. 3 = no paper) refuses every command with that code until it is 0 again.
 Imports System.Globalization
 Imports System.IO
-Imports System.Text
 
 Namespace TfhkaNet.[IF]
 
@@ -50,49 +49,30 @@ Namespace TfhkaNet.[IF]
         Protected E As Dictionary(Of String, String)
 
         Protected Function Num(clave As String) As Double
-            Dim v As String = Nothing
-            If E.TryGetValue(clave, v) Then
-                Dim d As Double
-                If Double.TryParse(v, NumberStyles.Float, CultureInfo.InvariantCulture, d) Then Return d
-            End If
-            Return 0
+            Return EstadoStandIn.Num(E, clave)
         End Function
 
         Protected Sub PonNum(clave As String, v As Double)
-            E(clave) = Math.Round(v, 4).ToString(CultureInfo.InvariantCulture)
+            EstadoStandIn.PonNum(E, clave, v)
         End Sub
 
-        Protected Function Txt(clave As String, Optional porDefecto As String = "") As String
-            Dim v As String = Nothing
-            If E.TryGetValue(clave, v) Then Return v
-            Return porDefecto
+        Protected Function Txt(clave As String) As String
+            Return EstadoStandIn.Txt(E, clave)
         End Function
 
         Protected Sub CargarEstado()
-            E = New Dictionary(Of String, String)
-            If File.Exists(ArchivoEstado) Then
-                For Each l In File.ReadAllLines(ArchivoEstado)
-                    Dim p = l.IndexOf("="c)
-                    If p > 0 Then E(l.Substring(0, p)) = l.Substring(p + 1)
-                Next
-            End If
+            E = EstadoStandIn.Leer(ArchivoEstado)
             If Not E.ContainsKey("serial") Then E("serial") = "Z1F0000001"
             If Not E.ContainsKey("rif") Then E("rif") = "J-00000000-0"
             If Not E.ContainsKey("tasa1") Then PonNum("tasa1", 16) : PonNum("tasa2", 8) : PonNum("tasa3", 31)
         End Sub
 
         Protected Sub GuardarEstado()
-            Directory.CreateDirectory(Carpeta)
-            Dim sb As New StringBuilder
-            For Each kv In E
-                sb.Append(kv.Key).Append("="c).Append(kv.Value).Append(vbLf)
-            Next
-            File.WriteAllText(ArchivoEstado, sb.ToString)
+            EstadoStandIn.Guardar(ArchivoEstado, E)
         End Sub
 
         Protected Sub Anotar(linea As String)
-            Directory.CreateDirectory(Carpeta)
-            File.AppendAllText(ArchivoLog, DateTime.Now.ToString("yyyy-MM-dd HH:mm:ss") & vbTab & linea & vbLf)
+            EstadoStandIn.Anotar(ArchivoLog, linea)
         End Sub
 
         Protected Function FechaImpresora() As Date

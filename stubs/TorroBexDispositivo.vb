@@ -99,46 +99,30 @@ Public Class TorroBexDispositivo
 
     ' ---- state ----
     Private Function Num(ByVal clave As String) As Double
-        Dim v As String = Nothing, d As Double
-        If E.TryGetValue(clave, v) AndAlso Double.TryParse(v, NumberStyles.Float, CultureInfo.InvariantCulture, d) Then Return d
-        Return 0
+        Return EstadoStandIn.Num(E, clave)
     End Function
 
     Private Sub PonNum(ByVal clave As String, ByVal v As Double)
-        E(clave) = Math.Round(v, 4).ToString(CultureInfo.InvariantCulture)
+        EstadoStandIn.PonNum(E, clave, v)
     End Sub
 
     Private Function Txt(ByVal clave As String) As String
-        Dim v As String = Nothing
-        If E.TryGetValue(clave, v) Then Return v
-        Return ""
+        Return EstadoStandIn.Txt(E, clave)
     End Function
 
     Private Sub CargarEstado()
-        E = New Dictionary(Of String, String)
-        If File.Exists(ArchivoEstado) Then
-            For Each l In File.ReadAllLines(ArchivoEstado)
-                Dim p = l.IndexOf("="c)
-                If p > 0 Then E(l.Substring(0, p)) = l.Substring(p + 1)
-            Next
-        End If
+        E = EstadoStandIn.Leer(ArchivoEstado)
         If Not E.ContainsKey("serial") Then E("serial") = "TBX0000001"
         If Not E.ContainsKey("rif") Then E("rif") = "J-00000000-0"
         If Not E.ContainsKey("tasa.G") Then PonNum("tasa.G", 16) : PonNum("tasa.R", 8) : PonNum("tasa.A", 31)
     End Sub
 
     Private Sub GuardarEstado()
-        Directory.CreateDirectory(Carpeta)
-        Dim sb As New StringBuilder
-        For Each kv In E
-            sb.Append(kv.Key).Append("="c).Append(kv.Value).Append(vbLf)
-        Next
-        File.WriteAllText(ArchivoEstado, sb.ToString)
+        EstadoStandIn.Guardar(ArchivoEstado, E)
     End Sub
 
     Private Sub Anotar(ByVal linea As String)
-        Directory.CreateDirectory(Carpeta)
-        File.AppendAllText(ArchivoLog, DateTime.Now.ToString("yyyy-MM-dd HH:mm:ss") & vbTab & linea & vbLf)
+        EstadoStandIn.Anotar(ArchivoLog, linea)
     End Sub
 
     Private Function Ahora() As Date
