@@ -30,28 +30,13 @@ Public Class CheckoutTests
         Ui.Run(Sub() Ui.F.Main.BeginInvoke(New MethodInvoker(Sub() action())))
     End Sub
 
-    Private Shared Function Esperar(Of T As Form)() As T
-        Dim f As T = Nothing
-        If Not Ui.WaitFor(Function()
-                              f = Application.OpenForms.OfType(Of T).FirstOrDefault(Function(x) x.Visible)
-                              Return f IsNot Nothing
-                          End Function, 60) Then
-            Throw New Exception("No se abrió " & GetType(T).Name & ": " & String.Join(" / ", Ui.Messages))
-        End If
-        Return f
-    End Function
-
     Private Shared Sub EsperarCierre(Of T As Form)()
         If Not Ui.WaitFor(Function() Not Application.OpenForms.OfType(Of T).Any(), 90) Then
-            Throw New Exception(GetType(T).Name & " no se cerró: " & String.Join(" / ", Ui.Messages))
+            Throw New Exception(GetType(T).Name & " no se cerró: " & Ui.Mensajes())
         End If
         ' Lets the closed dialog finish unwinding its modal loop before the next step.
         Threading.Thread.Sleep(300)
     End Sub
-
-    Private Shared Function Mensajes() As String
-        Return String.Join(" / ", Ui.Messages)
-    End Function
 
     ''' <summary>The program started, this station set to invoice to PDF, payment media and services defined.</summary>
     Private Shared Sub Preparar()
@@ -95,13 +80,13 @@ Public Class CheckoutTests
                  p.LBLNAME.Text = ""
                  p.ShowDialog()
              End Sub)
-        Return Esperar(Of Global.Colegios.Pago)()
+        Return Inscripciones.Esperar(Of Global.Colegios.Pago)()
     End Function
 
     ''' <summary>Adds a service through Listados (the "Agregar Concepto" button).</summary>
     Private Shared Sub AgregarConcepto(p As Global.Colegios.Pago, codigo As String, cantidad As Decimal)
         Post(Sub() p.TlAddOtros.PerformClick())
-        Dim l = Esperar(Of Global.Colegios.Listados)()
+        Dim l = Inscripciones.Esperar(Of Global.Colegios.Listados)()
         Ui.Run(Sub()
                    For i = 0 To l.Db1.RowCount - 1
                        If CStr(l.Db1(0, i).Value) = codigo Then l.Db1.CurrentCell = l.Db1(0, i)
@@ -126,10 +111,10 @@ Public Class CheckoutTests
     End Sub
 
     Private Shared Sub RegistrarMedio(medio As String, monto As Double, referencia As String)
-        Dim mp = Esperar(Of Global.Colegios.MediosPagosAdd)()
+        Dim mp = Inscripciones.Esperar(Of Global.Colegios.MediosPagosAdd)()
         ' The list fills in Load, after any message about the available credit balance.
         If Not Ui.WaitFor(Function() mp.Db1.Rows.Cast(Of DataGridViewRow).Any(Function(r) CStr(r.Cells(1).Value) = medio), 30) Then
-            Throw New Exception("MediosPagosAdd no lista " & medio & ": " & Mensajes())
+            Throw New Exception("MediosPagosAdd no lista " & medio & ": " & Ui.Mensajes())
         End If
         Ui.Run(Sub()
                    For i = 0 To mp.Db1.RowCount - 1
@@ -138,7 +123,7 @@ Public Class CheckoutTests
                End Sub)
         Post(Sub() mp.Selecc())
         If Not Ui.WaitFor(Function() Application.OpenForms.OfType(Of Form).Any(Function(x) x.Visible AndAlso x.GetType().Name.StartsWith("Tpay_")), 60) Then
-            Throw New Exception("No se abrió el diálogo del medio: " & Mensajes())
+            Throw New Exception("No se abrió el diálogo del medio: " & Ui.Mensajes())
         End If
         Ui.Run(Sub()
                    Dim d = Application.OpenForms.OfType(Of Form).First(Function(x) x.Visible AndAlso x.GetType().Name.StartsWith("Tpay_"))
@@ -167,14 +152,6 @@ Public Class CheckoutTests
     Private Shared Function Pdf(numero As String, Optional prefijo As String = "FCT") As String
         Return Path.Combine(TestDb.DataFolder, "Base1", "Clientes", prefijo & numero & ".pdf")
     End Function
-
-    ''' <summary>The next Password dialog (behind Seguro) gets the shipped administrator's password.</summary>
-    Private Shared Sub ResponderClave()
-        Ui.OnShown(Of Global.Colegios.Password)(Sub(f) f.BeginInvoke(New MethodInvoker(Sub()
-                                                                                          f.txtpasword.Text = "admin"
-                                                                                          f.Button1.PerformClick()
-                                                                                      End Sub)))
-    End Sub
 
     ''' <summary>A cash sale of other concepts, invoiced; returns the order number.</summary>
     Private Shared Function VentaFacturada(codigo As String, cantidad As Integer, monto As Double) As Integer
@@ -212,7 +189,7 @@ Public Class CheckoutTests
         Assert.Equal(1, pagos.Rows.Count)
         Assert.Equal(200.0, CDbl(pagos.Rows(0)("smontoa")))
         Assert.Equal(1, CInt(pagos.Rows(0)("sstatuspayme")))
-        Assert.True(File.Exists(Pdf(CStr(v.Rows(0)("fnumero")))), Mensajes())
+        Assert.True(File.Exists(Pdf(CStr(v.Rows(0)("fnumero")))), Ui.Mensajes())
     End Sub
 
     <Fact>
@@ -246,11 +223,11 @@ Public Class CheckoutTests
         Dim ped = Pedido(p)
         Ui.Reset()
         Post(Sub() p.BtnFacturar.PerformClick())
-        Assert.True(Ui.WaitFor(Function() Ui.Messages.Any(Function(m) m.Contains("ningún Pago"))), Mensajes())
+        Assert.True(Ui.WaitFor(Function() Ui.Messages.Any(Function(m) m.Contains("ningún Pago"))), Ui.Mensajes())
         Pagar(p, "Efectivo", 40)
         Ui.Reset()
         Post(Sub() p.BtnFacturar.PerformClick())
-        Assert.True(Ui.WaitFor(Function() Ui.Messages.Any(Function(m) m.Contains("Pago Incompleto"))), Mensajes())
+        Assert.True(Ui.WaitFor(Function() Ui.Messages.Any(Function(m) m.Contains("Pago Incompleto"))), Ui.Mensajes())
         Assert.Equal(0, CInt(TestDb.Scalar("select count(*) from ventas where fpedid=@p0", ped)))
         ' Leaving with a partial payment: the payment stays recorded but unlinked (sstatuspayme 0).
         Post(Sub() p.Button6.PerformClick())
@@ -274,7 +251,7 @@ Public Class CheckoutTests
         Dim idcl = Ui.Run(Function() CInt(Val(p.lblidcl.Text)))
         Assert.True(idcl > 0)
         Post(Sub() p.Button4.PerformClick())
-        Dim sc = Esperar(Of Global.Colegios.SellToCredit)()
+        Dim sc = Inscripciones.Esperar(Of Global.Colegios.SellToCredit)()
         Ui.Run(Sub() sc.rb30.Checked = True)
         Post(Sub() sc.btnaceptar.PerformClick())
         EsperarCierre(Of Global.Colegios.SellToCredit)()
@@ -327,7 +304,7 @@ Public Class CheckoutTests
         Pagar(p, "Efectivo", 130)
         Assert.True(Ui.Run(Function() p.BtnAfavorCliente.Enabled))
         Post(Sub() p.BtnAfavorCliente.PerformClick())
-        Dim a = Esperar(Of Global.Colegios.Tpay_asigSaldoFavor)()
+        Dim a = Inscripciones.Esperar(Of Global.Colegios.Tpay_asigSaldoFavor)()
         Post(Sub() a.btnaceptar.PerformClick())
         EsperarCierre(Of Global.Colegios.Tpay_asigSaldoFavor)()
         ' The excess shows as a negative "Cambio Saldo a Favor" line, so the sale is paid exactly.
@@ -344,11 +321,11 @@ Public Class CheckoutTests
         ClienteDeContado(p)
         ' max_des is 10 %: 15 % is refused, 10 % applied.
         Post(Sub() p.BtnDescuento.PerformClick())
-        Dim d = Esperar(Of Global.Colegios.FrmDesc)()
+        Dim d = Inscripciones.Esperar(Of Global.Colegios.FrmDesc)()
         Ui.Reset()
         Ui.Run(Sub() d.txtporcent.Text = "15")
         Post(Sub() d.btnaceptar.PerformClick())
-        Assert.True(Ui.WaitFor(Function() Ui.Messages.Any(Function(m) m.Contains("supera el máximo"))), Mensajes())
+        Assert.True(Ui.WaitFor(Function() Ui.Messages.Any(Function(m) m.Contains("supera el máximo"))), Ui.Mensajes())
         Ui.Run(Sub() d.txtporcent.Text = "10")
         Post(Sub() d.btnaceptar.PerformClick())
         EsperarCierre(Of Global.Colegios.FrmDesc)()
@@ -370,7 +347,7 @@ Public Class CheckoutTests
         AgregarConcepto(p, "CKMAT1", 1)
         ClienteDeContado(p)
         Post(Sub() p.FacturaciónATercerosImplementarToolStripMenuItem.PerformClick())
-        Dim t = Esperar(Of Global.Colegios.FctTercerosAdd)()
+        Dim t = Inscripciones.Esperar(Of Global.Colegios.FctTercerosAdd)()
         Ui.Run(Sub()
                    t.txtrif.Text = "J-30000001-0"
                    t.btnbuscar.PerformClick()
@@ -401,12 +378,12 @@ Public Class CheckoutTests
         Pagar(p, "Efectivo", 100)
         Dim ped = Pedido(p)
         Post(Sub() p.FacturadoManualmenteToolStripMenuItem.PerformClick())
-        Dim fm = Esperar(Of Global.Colegios.fmanual)()
+        Dim fm = Inscripciones.Esperar(Of Global.Colegios.fmanual)()
         Ui.Reset()
         Ui.Run(Sub() fm.txtnumero.Text = "M-00451")
         Post(Sub() fm.btnaceptar.PerformClick())
         ' The payment must be confirmed first.
-        Assert.True(Ui.WaitFor(Function() Ui.Messages.Any(Function(m) m.Contains("confirmar"))), Mensajes())
+        Assert.True(Ui.WaitFor(Function() Ui.Messages.Any(Function(m) m.Contains("confirmar"))), Ui.Mensajes())
         Ui.Run(Sub() fm.chkmoney.Checked = True)
         Post(Sub() fm.btnaceptar.PerformClick())
         EsperarCierre(Of Global.Colegios.Pago)()
@@ -441,7 +418,7 @@ Public Class CheckoutTests
                    p.Selecc()
                End Sub)
         Post(Sub() p.Btndeletepay.PerformClick())
-        Assert.True(Ui.WaitFor(Function() Ui.Messages.Any(Function(m) m.Contains("Certificado"))), Mensajes())
+        Assert.True(Ui.WaitFor(Function() Ui.Messages.Any(Function(m) m.Contains("Certificado"))), Ui.Mensajes())
         Assert.Equal(1, Ui.Run(Function() p.DbPagos.RowCount))
         Pagar(p, "Efectivo", 40)
         Facturar(p)
@@ -469,17 +446,17 @@ Public Class CheckoutTests
                  p.LblPedidoE.Tag = c.lblPedido.Text
                  p.ShowDialog()
              End Sub)
-        Dim pg = Esperar(Of Global.Colegios.Pago)()
-        ResponderClave()
+        Dim pg = Inscripciones.Esperar(Of Global.Colegios.Pago)()
+        Inscripciones.ResponderClave()
         Post(Sub() pg.TlAgruparfct.PerformClick())
         EsperarCierre(Of Global.Colegios.Pago)()
         Dim archivo = Ui.Run(Function() M.RutaMain.ToString & M.EmpFolder & "Cuentas/Gshovagsrt" & M.YoSoy & ".shh")
-        Assert.True(File.Exists(archivo), Mensajes())
+        Assert.True(File.Exists(archivo), Ui.Mensajes())
         Ui.Run(Sub() c.Close())
         ' Main > Procesos > Abrir una factura agrupada: the group comes back into Pago and is invoiced.
-        ResponderClave()
+        Inscripciones.ResponderClave()
         Post(Sub() Ui.F.Main.AbrirUnaFacturaAgrupadaToolStripMenuItem.PerformClick())
-        Dim p2 = Esperar(Of Global.Colegios.Pago)()
+        Dim p2 = Inscripciones.Esperar(Of Global.Colegios.Pago)()
         Assert.Equal("¡Grupo de Facturas Abierto!", Ui.Run(Function() p2.lblgroupDone.Text))
         Assert.Equal(50.0, Num(p2, Function(x) x.LblFinal))
         ClienteDeContado(p2)
@@ -497,9 +474,9 @@ Public Class CheckoutTests
         Dim ped = VentaFacturada("CKUNI1", 2, 300)
         Dim numero = CStr(TestDb.Scalar("select fnumero from ventas where fpedid=@p0 and ftipo='FCT'", ped))
         ' Main > Procesos > Devoluciones (Notas de Crédito): Seguro(24) and the password.
-        ResponderClave()
+        Inscripciones.ResponderClave()
         Post(Sub() Ui.F.Main.mnudevolverventa.PerformClick())
-        Dim d = Esperar(Of Global.Colegios.Devolucion)()
+        Dim d = Inscripciones.Esperar(Of Global.Colegios.Devolucion)()
         Ui.Run(Sub()
                    d.txtbuscar.Text = numero
                    d.btnbuscar.PerformClick()
@@ -514,7 +491,7 @@ Public Class CheckoutTests
         Assert.Equal(150.0, Ui.Run(Function() CDbl(d.lbltotalnota.Text)))
         ' A free line through NotaAjust.
         Post(Sub() d.btnlibre.PerformClick())
-        Dim n = Esperar(Of Global.Colegios.NotaAjust)()
+        Dim n = Inscripciones.Esperar(Of Global.Colegios.NotaAjust)()
         Ui.Run(Sub()
                    n.TextBox1.Text = "AJUSTE POR ATRASO"
                    n.cmbiva.Text = "EXENTO"
@@ -532,7 +509,7 @@ Public Class CheckoutTests
         Assert.Equal(1, nc.Rows.Count)
         Assert.Equal(160.0, CDbl(nc.Rows(0)("ftotal")))
         Assert.Equal(2, CInt(TestDb.Scalar("select count(*) from docventas where dv_idpedido=@p0", nc.Rows(0)("fpedid"))))
-        Assert.True(File.Exists(Pdf(CStr(nc.Rows(0)("fnumero")), "NCD")), Mensajes())
+        Assert.True(File.Exists(Pdf(CStr(nc.Rows(0)("fnumero")), "NCD")), Ui.Mensajes())
         Ui.Run(Sub() d.Close())
     End Sub
 
@@ -543,13 +520,13 @@ Public Class CheckoutTests
         Dim aid = CInt(TestDb.Scalar("select max(aid) from alumnos"))
         ' AlumnosAll "Incluir saldo a favor" after its confirmation.
         Post(Sub() M.PrepararDocsIngresosNew(7, 1, 0, "Ingreso de Saldo a Favor - Alumnos en " & M.Mone.ToString, "", 0, Ui.F.Main.LblFecaja.Text, 0, 0, 0.0, 0.0, 0, False, aid, "V-30999111", M.DevMonedaID(M.Mone.ToString), M.UsuarioEnMemoriaTemporal, M.EstacionDiarioTurno, M.DevMonedaValorcambioDeCobroDBL(M.DevMonedaSTR(1)), False))
-        Dim pc = Esperar(Of Global.Colegios.PagoCtrlNew)()
+        Dim pc = Inscripciones.Esperar(Of Global.Colegios.PagoCtrlNew)()
         Assert.Equal("ALUMNO CON SALDO", Ui.Run(Function() pc.lblnombre.Text))
         Post(Sub() pc.BtnAgregarPago.PerformClick())
         RegistrarMedio("Efectivo", 75, "")
         Assert.Equal(75.0, Ui.Run(Function() CDbl(pc.LblPagado.Text)))
         Post(Sub() pc.BtnProcesar.PerformClick())
-        Dim er = Esperar(Of Global.Colegios.EmiteRecibos)()
+        Dim er = Inscripciones.Esperar(Of Global.Colegios.EmiteRecibos)()
         Assert.Equal("COB", Ui.Run(Function() er.Lbltiporecibo.Text))
         Assert.Equal(75.0, Ui.Run(Function() CDbl(er.LblTotalRecibo.Text)))
         Assert.Equal(1, Ui.Run(Function() er.DbPagos.RowCount))
@@ -569,9 +546,9 @@ Public Class CheckoutTests
         Preparar()
         TestDb.Exec("delete from servicios where scode='SRV77'")
         ' Main's "Inventario de Otros Conceptos": Seguro(18) opens iServicios.
-        ResponderClave()
+        Inscripciones.ResponderClave()
         Post(Sub() M.Seguro(18, ""))
-        Dim f = Esperar(Of Global.Colegios.iServicios)()
+        Dim f = Inscripciones.Esperar(Of Global.Colegios.iServicios)()
         Ui.Run(Sub() f.FindServicio("SRV77"))
         Ui.Run(Sub()
                    f.txtdescribe.Text = "TRANSPORTE ESCOLAR"
@@ -656,7 +633,7 @@ Public Class CheckoutTests
                        End Function)
         ' Gastos > Cuentas: the accounts list, a new account saved.
         Post(Sub() g.btncuentas.PerformClick())
-        Dim c = Esperar(Of Global.Colegios.CuentaCont)()
+        Dim c = Inscripciones.Esperar(Of Global.Colegios.CuentaCont)()
         Ui.Run(Sub()
                    c.tlnuevo.PerformClick()
                    c.txtgasto.Text = "PAPELERIA DE PRUEBA"
@@ -669,7 +646,7 @@ Public Class CheckoutTests
         Assert.Contains("PAPELERIA DE PRUEBA", Ui.Run(Function() g.cmbgastos.Items.Cast(Of String)().ToList()))
         ' Gastos > "...": the account is picked with a double click.
         Post(Sub() g.btncuenta.PerformClick())
-        c = Esperar(Of Global.Colegios.CuentaCont)()
+        c = Inscripciones.Esperar(Of Global.Colegios.CuentaCont)()
         Ui.Run(Sub()
                    For i = 0 To c.db1.RowCount - 1
                        If CStr(c.db1(1, i).Value) = "PAPELERIA DE PRUEBA" Then c.db1.CurrentCell = c.db1(1, i)

@@ -14,26 +14,15 @@ Public Class MainWindowsTests
 
     Private Const Clave As String = "admin"
 
-    ''' <summary>Types the password into the next Password dialog and presses Ingresar.</summary>
-    Private Shared Sub ResponderClave(Optional clave_ As String = Clave)
-        Ui.OnShown(Of Password)(Sub(p)
-                                    p.BeginInvoke(New MethodInvoker(Sub()
-                                                                        p.txtpasword.Text = clave_
-                                                                        p.Button1.PerformClick()
-                                                                        If p.Visible Then p.Button2.PerformClick()
-                                                                    End Sub))
-                                End Sub)
-    End Sub
-
     ''' <summary>Clicks a menu item of Main (answering the password when asked) and returns the window it opened.</summary>
     Private Shared Function Abrir(Of T As Form)(item As Func(Of ToolStripMenuItem), Optional conClave As Boolean = True) As T
-        If conClave Then ResponderClave()
+        If conClave Then Ui.ResponderClave(Clave)
         Ui.Run(Sub() item().PerformClick())
         Dim f As T = Nothing
         Assert.True(Ui.WaitFor(Function()
                                    f = Application.OpenForms.OfType(Of T).FirstOrDefault(Function(x) x.Visible)
                                    Return f IsNot Nothing
-                               End Function, 20), GetType(T).Name & " no se abrió: " & String.Join(" / ", Ui.Messages))
+                               End Function, 20), GetType(T).Name & " no se abrió: " & Ui.Mensajes())
         Return f
     End Function
 
@@ -82,7 +71,7 @@ Public Class MainWindowsTests
         Dim id = CInt(TestDb.Scalar("select cid from clientes where crif='J-31111111-1' and cnombre='LIBRERIA CENTRAL' and ccorreo='central@correo.com'"))
         Assert.True(Ui.Run(Function() c.db1.Rows.Cast(Of DataGridViewRow).Any(Function(r) CStr(r.Cells(0).Value) = CStr(id))))
         ' An existing client changes only after Seguro 5.
-        ResponderClave()
+        Ui.ResponderClave(Clave)
         Ui.Run(Sub()
                    c.lblidcl.Text = id
                    c.txtrif.Text = "J-31111111-1"
@@ -138,7 +127,7 @@ Public Class MainWindowsTests
             Assert.Equal(68.0, CDbl(TestDb.Scalar("select gpagado from lista_gastos where gref=@p0", contado)))
             Assert.Equal(0, CInt(TestDb.Scalar("select count(*) from deudasupplierlist where lidreferencia=@p0", contado)))
             ' Deleting (Seguro 33) removes the expense, its book line and its debt.
-            ResponderClave()
+            Ui.ResponderClave(Clave)
             Ui.Run(Sub()
                        g.ListarGastos()
                        g.db1.CurrentCell = g.db1.Rows.Cast(Of DataGridViewRow).First(Function(r) CStr(r.Cells(0).Value) = CStr(gref)).Cells(1)
@@ -163,7 +152,7 @@ Public Class MainWindowsTests
         Ui.Run(Sub() g.Close())
         Dim pp = Abrir(Of PagoProveedores)(Function() Ui.F.Main.PagoAProveedoresToolStripMenuItem)
         Dim Pagar = Sub(monto As Double, forma As String)
-                        ResponderClave()
+                        Ui.ResponderClave(Clave)
                         Ui.Run(Sub()
                                    pp.cmbproveedor.SelectedIndex = pp.cmbproveedor.Items.Cast(Of String).ToList().FindIndex(Function(s) Val(s) = idprov)
                                    pp.db1.CurrentCell = pp.db1.Item(1, 0)
@@ -277,7 +266,7 @@ Public Class MainWindowsTests
         Ui.Run(Sub() u.Close())
         Dim quien = M.Quien_es, usuario = M.UsuarioEnMemoriaTemporal
         Try
-            ResponderClave("clave-operador-mw")
+            Ui.ResponderClave("clave-operador-mw")
             Assert.Equal(DialogResult.OK, Ui.Run(Function() Ui.F.Password.ShowDialog()))
             Assert.Equal("19" & StrDup(200, "1"), M.Quien_es)
             Assert.Equal("operador-mw", M.UsuarioEnMemoriaTemporal)
@@ -422,7 +411,7 @@ Public Class MainWindowsTests
         Try
             M.VMaxsaldo1 = 100
             Dim cc = Abrir(Of CajaChica)(Function() Ui.F.Main.CajaChicaValoresAcumuladosToolStripMenuItem)
-            ResponderClave()
+            Ui.ResponderClave(Clave)
             Ui.Run(Sub()
                        cc.cmbusuario.Text = "caja-mw"
                        cc.txtfondo1.Text = "150" : cc.txtfondo2.Text = "0" : cc.txtfondo3.Text = "0"
@@ -492,7 +481,7 @@ Public Class MainWindowsTests
             Tuple.Create(Of Func(Of ToolStripMenuItem), Type, Boolean)(Function() Ui.F.Main.mnuRetISLRRecibe, GetType(RetenidoISLR), True),
             Tuple.Create(Of Func(Of ToolStripMenuItem), Type, Boolean)(Function() Ui.F.Main.ToolStripMenuItem1, GetType(RetMcpal), True)}
         For Each caso In casos
-            If caso.Item3 Then ResponderClave()
+            If caso.Item3 Then Ui.ResponderClave(Clave)
             Ui.Run(Sub() caso.Item1.Invoke().PerformClick())
             Assert.True(Ui.WaitFor(Function() Application.OpenForms.Cast(Of Form).Any(Function(f) f.GetType() = caso.Item2 AndAlso f.Visible), 10), caso.Item2.Name)
             Ui.Run(Sub() Application.OpenForms.Cast(Of Form).First(Function(f) f.GetType() = caso.Item2).Close())

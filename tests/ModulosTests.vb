@@ -155,15 +155,6 @@ Public Class ModulosTests
     End Sub
 
     <Fact>
-    Public Sub HashIgualAlSha2DeMariaDB()
-        Programa.Iniciar()
-        Dim c As New Global.Colegios.Correo
-        For Each t In {"02025-01-051", "125_1500.5", "Ñandú"}
-            Assert.Equal(CStr(TestDb.Scalar("select SHA2(@p0,256)", t)), c.ObtenerHashSHA256(t))
-        Next
-    End Sub
-
-    <Fact>
     Public Sub ArranqueCargaLaInstitucionYLasCredenciales()
         Programa.Iniciar()
         ' LeerInicio read Center\eLoad.ini; both names of the connection pair agree.

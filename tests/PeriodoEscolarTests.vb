@@ -22,20 +22,16 @@ Friend NotInheritable Class Inscripciones
                               f = Application.OpenForms.OfType(Of T).FirstOrDefault(Function(x) x.Visible)
                               Return f IsNot Nothing
                           End Function, 60) Then
-            Throw New Exception("No se abrió " & GetType(T).Name & ": " & Mensajes())
+            Throw New Exception("No se abrió " & GetType(T).Name & ": " & Ui.Mensajes())
         End If
         Return f
     End Function
 
     Friend Shared Sub EsperarCierre(Of T As Form)()
         If Not Ui.WaitFor(Function() Not Application.OpenForms.OfType(Of T).Any(Function(x) x.Visible), 90) Then
-            Throw New Exception(GetType(T).Name & " no se cerró: " & Mensajes())
+            Throw New Exception(GetType(T).Name & " no se cerró: " & Ui.Mensajes())
         End If
     End Sub
-
-    Friend Shared Function Mensajes() As String
-        Return String.Join(" / ", Ui.Messages)
-    End Function
 
     Friend Shared Function Dijo(texto As String) As Boolean
         Return Ui.WaitFor(Function() Ui.Messages.Any(Function(m) m.Contains(texto)), 30)
@@ -69,8 +65,8 @@ Friend NotInheritable Class Inscripciones
 
     ''' <summary>Waits until Legaliza refused: its message shown and its activation dialog closed.</summary>
     Friend Shared Sub EsperarRechazoDeLicencia()
-        Assert.True(Dijo("Función No disponible"), Mensajes())
-        Assert.True(Ui.WaitFor(Function() ActivacionVista AndAlso Not Application.OpenForms.OfType(Of Global.Colegios.RperoMain).Any(Function(x) x.Visible)), Mensajes())
+        Assert.True(Dijo("Función No disponible"), Ui.Mensajes())
+        Assert.True(Ui.WaitFor(Function() ActivacionVista AndAlso Not Application.OpenForms.OfType(Of Global.Colegios.RperoMain).Any(Function(x) x.Visible)), Ui.Mensajes())
     End Sub
 
     ''' <summary>Program started; this station invoices to PDF; cash medium; the current period; two grades.</summary>
@@ -206,7 +202,7 @@ Friend NotInheritable Class Inscripciones
                End Sub)
         Post(Sub() mp.Selecc())
         If Not Ui.WaitFor(Function() Application.OpenForms.OfType(Of Form).Any(Function(x) x.Visible AndAlso x.GetType().Name.StartsWith("Tpay_")), 60) Then
-            Throw New Exception("No se abrió el diálogo del medio: " & Mensajes())
+            Throw New Exception("No se abrió el diálogo del medio: " & Ui.Mensajes())
         End If
         Ui.Run(Sub()
                    Dim d = Application.OpenForms.OfType(Of Form).First(Function(x) x.Visible AndAlso x.GetType().Name.StartsWith("Tpay_"))
@@ -257,7 +253,7 @@ Public Class PeriodoEscolarTests
         Assert.Equal(450.0, Ui.Run(Function() CDbl(f.lbldeuda.Text)))
         Post(Sub() f.btninscribe.PerformClick())
         Dim pedido = Inscripciones.Cobrar(Inscripciones.Esperar(Of Global.Colegios.Pago)())
-        Assert.True(Inscripciones.Dijo("Inscripción Realizada"), Inscripciones.Mensajes())
+        Assert.True(Inscripciones.Dijo("Inscripción Realizada"), Ui.Mensajes())
         Inscripciones.EsperarCierre(Of Global.Colegios.inscribir)()
         Dim r = Inscripciones.Fila(aid)
         Assert.Equal(Inscripciones.IdGrado(Inscripciones.Grado1), CInt(r("pidgrado")))
@@ -397,7 +393,7 @@ Public Class PeriodoEscolarTests
         Ui.Run(Sub() c.cmdfacturar.Text = "Exonerar")
         Ui.Run(Sub() Inscripciones.Mes(c, 11).PerformClick())
         Post(Sub() c.cmdfacturar.PerformClick())
-        Assert.True(Ui.WaitFor(Function() CDbl(Inscripciones.Fila(aid)("im11")) = 0.0), Inscripciones.Mensajes())
+        Assert.True(Ui.WaitFor(Function() CDbl(Inscripciones.Fila(aid)("im11")) = 0.0), Ui.Mensajes())
         Assert.Equal(50.0, CDbl(Inscripciones.Fila(aid)("im12")))
         Assert.Equal(550.0, CDbl(Inscripciones.Alumno(aid)("atotald")))
         Assert.Equal(1, CInt(TestDb.Scalar("select count(*) from pagos1 where pid=@p0 and banco='Exonerado'", aid)))
@@ -422,7 +418,7 @@ Public Class PeriodoEscolarTests
         Assert.Equal(50.0, Ui.Run(Function() CDbl(c.Lbltotf.Text)))
         Inscripciones.ResponderClave()
         Post(Sub() c.cmdfacturar.PerformClick())
-        Assert.True(Inscripciones.Dijo("Anulado el Pago de 1 meses"), Inscripciones.Mensajes())
+        Assert.True(Inscripciones.Dijo("Anulado el Pago de 1 meses"), Ui.Mensajes())
         Assert.Equal(0.0, CDbl(Inscripciones.Fila(aid)("m9")))
         Dim a = Inscripciones.Alumno(aid)
         Assert.Equal(0.0, CDbl(a("apagado")))
@@ -469,7 +465,7 @@ Public Class PeriodoEscolarTests
                    Next
                End Sub)
         Post(Sub() mp.Selecc())
-        Assert.True(Ui.WaitFor(Function() Application.OpenForms.OfType(Of Form).Any(Function(x) x.Visible AndAlso x.GetType().Name.StartsWith("Tpay_"))), Inscripciones.Mensajes())
+        Assert.True(Ui.WaitFor(Function() Application.OpenForms.OfType(Of Form).Any(Function(x) x.Visible AndAlso x.GetType().Name.StartsWith("Tpay_"))), Ui.Mensajes())
         Ui.Run(Sub()
                    Dim d = Application.OpenForms.OfType(Of Form).First(Function(x) x.Visible AndAlso x.GetType().Name.StartsWith("Tpay_"))
                    CType(d.Controls.Find("txtmonto", True)(0), TextBox).Text = M.My_Formati(80, M.DecTot, 0)
@@ -497,11 +493,11 @@ Public Class PeriodoEscolarTests
                                                                                                  f.btnseleccionar.PerformClick()
                                                                                              End Sub)))
         Post(Sub() c.GradoDeInscipciónToolStripMenuItem.PerformClick())
-        Assert.True(Inscripciones.Dijo("Grado Cambiado"), Inscripciones.Mensajes())
+        Assert.True(Inscripciones.Dijo("Grado Cambiado"), Ui.Mensajes())
         Assert.Equal(Inscripciones.IdGrado(Inscripciones.Grado2), CInt(Inscripciones.Fila(aid, "2024-2025")("pidgrado")))
         Inscripciones.ResponderClave()
         Post(Sub() c.AñoDeInscripciónToolStripMenuItem.PerformClick())
-        Assert.True(Inscripciones.Dijo("Año Cambiado"), Inscripciones.Mensajes())
+        Assert.True(Inscripciones.Dijo("Año Cambiado"), Ui.Mensajes())
         Assert.Null(Inscripciones.Fila(aid, "2024-2025"))
         Assert.Equal(Inscripciones.IdGrado(Inscripciones.Grado2), CInt(Inscripciones.Fila(aid)("pidgrado")))
         Assert.Equal(Inscripciones.Periodo, CStr(Inscripciones.Alumno(aid)("aperiodo")))
@@ -548,7 +544,7 @@ Public Class PeriodoEscolarTests
         Dim c = Inscripciones.AbrirControl(aid)
         Inscripciones.ResponderClave()
         Post(Sub() c.DesIncribirToolStripMenuItem.PerformClick())
-        Assert.True(Inscripciones.Dijo("anulada Satisfactoriamente"), Inscripciones.Mensajes())
+        Assert.True(Inscripciones.Dijo("anulada Satisfactoriamente"), Ui.Mensajes())
         Assert.Null(Inscripciones.Fila(aid))
         Dim a = Inscripciones.Alumno(aid)
         Assert.Equal("1999-01-01", CStr(a("aperiodo")))

@@ -29,10 +29,6 @@ Public Class SetupTests
         objeto.GetType().GetMethod(metodo, BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(objeto, New Object() {Nothing, Nothing})
     End Sub
 
-    Private Shared Function Mensajes() As String
-        Return String.Join(" / ", Ui.Messages)
-    End Function
-
     ''' <summary>The unlocked window with the fields the save checks filled validly.</summary>
     Private Shared Function SetupListoParaGuardar() As setup
         Dim s = AbrirSetup()
@@ -127,7 +123,7 @@ Public Class SetupTests
                        s.TxtKitcurso.Text = "12"
                        s.GuardarConfiguracion()
                    End Sub)
-            Assert.Contains("satisfactoriamente", Mensajes())
+            Assert.Contains("satisfactoriamente", Ui.Mensajes())
             Assert.Equal("Av. Principal 45", TestDb.Scalar("select hdireccion from fijos where hdecov=10"))
             Assert.Equal("2025-2026", TestDb.Scalar("select hamensaje3 from fijos where hdecov=10"))
             Assert.Equal(12.0, CDbl(TestDb.Scalar("select hdbl4 from fijos where hdecov=10")))
@@ -252,7 +248,7 @@ Public Class SetupTests
                        s.txtrecip.Text = "direccion@colegio.test"
                        Invocar(s, "LinkLabel2_LinkClicked")
                    End Sub)
-            Assert.Contains("Configuración almacenada Satisfactoriamente", Mensajes())
+            Assert.Contains("Configuración almacenada Satisfactoriamente", Ui.Mensajes())
             Assert.Contains("smtp.colegio.test", Ui.Run(Function() New Correo().Open_Correo()))
             Ui.Run(Sub()
                        CerrarSetup()
@@ -302,7 +298,7 @@ Public Class SetupTests
                                                     End Sub)
                        m.ShowDialog()
                    End Sub)
-            Assert.Contains("Tasas de cambio almacenadas", Mensajes())
+            Assert.Contains("Tasas de cambio almacenadas", Ui.Mensajes())
             Assert.Equal(36.5, CDbl(TestDb.Scalar("select vcambioa1 from otrmoney where vdecov=10")))
             Assert.Equal(35.25, CDbl(TestDb.Scalar("select vcambiob1 from otrmoney where vdecov=10")))
             ' The rates survive a reload from the table.
@@ -333,7 +329,7 @@ Public Class SetupTests
                            ' The order counter may not go below an active order other tests left.
                            s.txtpedidos.Text = Math.Max(Val(s.txtpedidos.Text), Val(ModMain.VerificarEstabilidadCorre("pedido")))
                            Invocar(s, "butsavec_LinkClicked")
-                           Assert.False(s.butsavec.Enabled, Mensajes())
+                           Assert.False(s.butsavec.Enabled, Ui.Mensajes())
                        End Sub)
                 Assert.Equal(150, CInt(TestDb.Scalar("select corre1 from correlos")))
                 Assert.Equal(7, CInt(TestDb.Scalar("select corre6 from correlos")))
@@ -501,7 +497,7 @@ Public Class SetupTests
                                              End Sub)
                        Ui.F.backup.ShowDialog()
                    End Sub)
-            Assert.Contains("restaurada Satisfactoriamente", Mensajes())
+            Assert.Contains("restaurada Satisfactoriamente", Ui.Mensajes())
             Assert.Equal(original, TestDb.Scalar("select hotros from fijos where hdecov=10"))
         Finally
             TestDb.Exec("UPDATE fijos SET hotros=@p0 WHERE hdecov=10", original)

@@ -20,22 +20,6 @@ Public Class SharedTests
         TestDb.Exec("INSERT INTO usuarios (usuario,logsg,password,permisos) VALUES ('prueba-limitado',22,SHA2(@p0,256),@p1)", ClaveLimitada, StrDup(200, "0"))
     End Sub
 
-    ''' <summary>Types the password into the next Password dialog and presses Ingresar; when it
-    ''' stays open (refused), presses Cancelar.</summary>
-    Private Shared Sub ResponderClave(clave As String)
-        Ui.OnShown(Of Password)(Sub(p)
-                                    p.BeginInvoke(New MethodInvoker(Sub()
-                                                                        p.txtpasword.Text = clave
-                                                                        p.Button1.PerformClick()
-                                                                        If p.Visible Then p.Button2.PerformClick()
-                                                                    End Sub))
-                                End Sub)
-    End Sub
-
-    Private Shared Function Mensajes() As String
-        Return String.Join(" / ", Ui.Messages)
-    End Function
-
     <Fact>
     Public Sub CategoriasDePagoIdaYVuelta()
         Dim l As New Prod_listados
@@ -263,36 +247,36 @@ Public Class SharedTests
                        M.UsarBiometricFingerKey = 0
                    End Sub)
             ' The dialog closes with OK on a right password and Cancel on a wrong one.
-            ResponderClave(ClaveAdmin)
+            Ui.ResponderClave(ClaveAdmin)
             Assert.Equal(DialogResult.OK, Ui.Run(Function() Ui.F.Password.ShowDialog()))
-            ResponderClave("no-es-la-clave")
+            Ui.ResponderClave("no-es-la-clave")
             Assert.Equal(DialogResult.Cancel, Ui.Run(Function() Ui.F.Password.ShowDialog()))
             Ui.Reset()
             ' The administrator's password: Seguridad(2) grants.
-            ResponderClave(ClaveAdmin)
+            Ui.ResponderClave(ClaveAdmin)
             Ui.Run(Sub() M.Seguro(2, "Saldo a Favor"))
-            Assert.True(Ui.Run(Function() M.HRespA), Mensajes())
+            Assert.True(Ui.Run(Function() M.HRespA), Ui.Mensajes())
             Assert.Equal("25" & StrDup(200, "1"), Ui.Run(Function() M.Quien_es))
             Assert.Equal("prueba-admin", Ui.Run(Function() M.UsuarioEnMemoriaTemporal))
             ' A wrong password refuses and says so.
             Ui.Reset()
-            ResponderClave("no-es-la-clave")
+            Ui.ResponderClave("no-es-la-clave")
             Ui.Run(Sub() M.Seguro(2, "Saldo a Favor"))
             Assert.False(Ui.Run(Function() M.HRespA))
-            Assert.Contains("Contraseña incorrecta", Mensajes())
+            Assert.Contains("Contraseña incorrecta", Ui.Mensajes())
             ' An empty password refuses.
             Ui.Reset()
-            ResponderClave("")
+            Ui.ResponderClave("")
             Ui.Run(Sub() M.Seguro(2, "Saldo a Favor"))
             Assert.False(Ui.Run(Function() M.HRespA))
-            Assert.Contains("Debe escribir su contraseña", Mensajes())
+            Assert.Contains("Debe escribir su contraseña", Ui.Mensajes())
             ' A right password of a user whose flags deny the action: Seguridad refuses.
             Ui.Reset()
-            ResponderClave(ClaveLimitada)
+            Ui.ResponderClave(ClaveLimitada)
             Ui.Run(Sub() M.Seguro(2, "Saldo a Favor"))
             Assert.False(Ui.Run(Function() M.HRespA))
             Assert.Equal("prueba-limitado", Ui.Run(Function() M.UsuarioEnMemoriaTemporal))
-            Assert.Contains("Acceso denegado a este usuario", Mensajes())
+            Assert.Contains("Acceso denegado a este usuario", Ui.Mensajes())
         Finally
             Ui.Run(Sub()
                        M.Quien_es = antes(0)
@@ -314,7 +298,7 @@ Public Class SharedTests
                 Ui.Reset()
                 Ui.Run(Sub() M.Seguro(2, "Saldo a Favor"))
                 Assert.False(Ui.Run(Function() M.HRespA))
-                Assert.Contains("lector de huellas", Mensajes())
+                Assert.Contains("lector de huellas", Ui.Mensajes())
             Next
         Finally
             Ui.Run(Sub() M.UsarBiometricFingerKey = 0)
@@ -331,15 +315,15 @@ Public Class SharedTests
                    M.UsarBiometricFingerKey = 0
                End Sub)
         Try
-            ResponderClave("")
+            Ui.ResponderClave("")
             Ui.Run(Sub() Ui.F.Main.mnualumnos.PerformClick())
-            Assert.False(Ui.Run(abierta), Mensajes())
-            ResponderClave("otra-clave")
+            Assert.False(Ui.Run(abierta), Ui.Mensajes())
+            Ui.ResponderClave("otra-clave")
             Ui.Run(Sub() Ui.F.Main.mnualumnos.PerformClick())
-            Assert.False(Ui.Run(abierta), Mensajes())
-            ResponderClave(ClaveAdmin)
+            Assert.False(Ui.Run(abierta), Ui.Mensajes())
+            Ui.ResponderClave(ClaveAdmin)
             Ui.Run(Sub() Ui.F.Main.mnualumnos.PerformClick())
-            Assert.True(Ui.Run(abierta), Mensajes())
+            Assert.True(Ui.Run(abierta), Ui.Mensajes())
         Finally
             Ui.Run(Sub()
                        For Each f In Application.OpenForms.OfType(Of AlumnosAll)().ToList()
@@ -365,7 +349,7 @@ Public Class SharedTests
                                  End Sub)
         Assert.False(Ui.Run(Function() M.Legaliza()))
         Assert.True(activacion)
-        Assert.Contains("Función No disponible hasta activar el Programa", Mensajes())
+        Assert.Contains("Función No disponible hasta activar el Programa", Ui.Mensajes())
     End Sub
 
 End Class

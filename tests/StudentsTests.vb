@@ -15,17 +15,6 @@ Public Class StudentsTests
 
 #Region "Ayudas"
 
-    ''' <summary>Answers the next Password dialog (behind Seguro) with the administrator's key.</summary>
-    Private Shared Sub Clave()
-        Ui.OnShown(Of Password)(Sub(p)
-                                    p.BeginInvoke(New MethodInvoker(Sub()
-                                                                        p.txtpasword.Text = "admin"
-                                                                        p.Button1.PerformClick()
-                                                                        If p.Visible Then p.Button2.PerformClick()
-                                                                    End Sub))
-                                End Sub)
-    End Sub
-
     ''' <summary>Runs a private event handler of a form, as a click or key on its control would.</summary>
     Private Shared Sub Invocar(objeto As Object, metodo As String, Optional e As Object = Nothing)
         objeto.GetType().GetMethod(metodo, BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(objeto, New Object() {Nothing, e})
@@ -52,10 +41,6 @@ Public Class StudentsTests
 
     Private Shared Function Visible(Of T As Form)() As Boolean
         Return Ui.WaitFor(Function() Application.OpenForms.OfType(Of T)().Any(Function(f) f.Visible), 30)
-    End Function
-
-    Private Shared Function Mensajes() As String
-        Return String.Join(" / ", Ui.Messages)
     End Function
 
     Private Shared Sub Cerrar(Of T As Form)()
@@ -95,7 +80,7 @@ Public Class StudentsTests
     <Fact>
     Public Sub AlumnoYRepresentanteDeLaCreacionAlBorrado()
         Programa.Iniciar()
-        Clave()
+        Ui.ResponderClave("admin")
         Ui.Run(Sub() Ui.F.Main.mnualumnos.PerformClick())
         Try
             Ui.Run(Sub()
@@ -112,7 +97,7 @@ Public Class StudentsTests
                        a.txtMomtel.Text = "0241-5550000"
                        a.TlSave.PerformClick()
                    End Sub)
-            Assert.Contains("Alumno Almacenado satisfactoriamente", Mensajes())
+            Assert.Contains("Alumno Almacenado satisfactoriamente", Ui.Mensajes())
             Dim alu = TestDb.Table("SELECT aid,anombre,arrif,atime,apr1,apr2,aprc1 FROM alumnos WHERE arif='V40100200'")
             Assert.Equal(1, alu.Rows.Count)
             Dim mama = TestDb.Table("SELECT rid,rnombre,rsexo FROM representantes WHERE rrif='V11100200'")
@@ -135,7 +120,7 @@ Public Class StudentsTests
                        a.txtAludir.Text = "Av. Bolivar 10"
                        a.TlSave.PerformClick()
                    End Sub)
-            Assert.Contains("Alumnos Modificado satisfactoriamente", Mensajes())
+            Assert.Contains("Alumnos Modificado satisfactoriamente", Ui.Mensajes())
             alu = TestDb.Table("SELECT arrif,atime,apr1,apr2,adir FROM alumnos WHERE aid=@p0", aid)
             Dim papa = TestDb.Table("SELECT rid,rsexo FROM representantes WHERE rrif='V9900110'")
             Assert.Equal(1, papa.Rows.Count)
@@ -164,7 +149,7 @@ Public Class StudentsTests
                    End Sub)
 
             ' The guardian window lists the student linked to the father and will not delete him.
-            Clave()
+            Ui.ResponderClave("admin")
             Ui.Run(Sub() Ui.F.Main.RepresentantesToolStripMenuItem.PerformClick())
             Ui.Run(Sub()
                        Dim r = Ui.F.Representantes
@@ -191,18 +176,18 @@ Public Class StudentsTests
             ' Without it the student goes, with the enrolment rows of the school periods.
             TestDb.Exec("UPDATE alumnos SET aafavor=0 WHERE aid=@p0", aid)
             Assert.True(Inscribir(aid, "2019-2020", 1, "PRUEBA"))
-            Clave()
+            Ui.ResponderClave("admin")
             Ui.Run(Sub()
                        Dim a = Ui.F.AlumnosAll
                        a.FindAlumnos(aid.ToString, 0)
                        a.EliminarClienteToolStripMenuItem.PerformClick()
                    End Sub)
-            Assert.Contains("Alumno Eliminado Satisfactoriamente", Mensajes())
+            Assert.Contains("Alumno Eliminado Satisfactoriamente", Ui.Mensajes())
             Assert.Equal(0L, TestDb.Scalar("SELECT COUNT(*) FROM alumnos WHERE aid=@p0", aid))
             Assert.Equal(0L, TestDb.Scalar("SELECT COUNT(*) FROM pdeuda_per WHERE pid=@p0", aid))
 
             ' Now the father has no students and is deleted.
-            Clave()
+            Ui.ResponderClave("admin")
             Ui.Run(Sub()
                        Dim r = Ui.F.Representantes
                        r.txtsearch.Text = "V9900110"
@@ -210,7 +195,7 @@ Public Class StudentsTests
                        Assert.Equal("0", r.LblVinculoalumnos.Text)
                        r.EliminarClienteToolStripMenuItem.PerformClick()
                    End Sub)
-            Assert.Contains("Representante Eliminado Satisfactoriamente", Mensajes())
+            Assert.Contains("Representante Eliminado Satisfactoriamente", Ui.Mensajes())
             Assert.Equal(0L, TestDb.Scalar("SELECT COUNT(*) FROM representantes WHERE rrif='V9900110'"))
         Finally
             Cerrar(Of Representantes)()
@@ -225,7 +210,7 @@ Public Class StudentsTests
     <Fact>
     Public Sub RepresentanteCrearEditarBuscarYCedulaDuplicada()
         Programa.Iniciar()
-        Clave()
+        Ui.ResponderClave("admin")
         Ui.Run(Sub() Ui.F.Main.RepresentantesToolStripMenuItem.PerformClick())
         Try
             Ui.Run(Sub()
@@ -238,7 +223,7 @@ Public Class StudentsTests
                        r.txtMomemail.Text = "elena@colegio.test"
                        r.TlSave.PerformClick()
                    End Sub)
-            Assert.Contains("Representante Almacenado satisfactoriamente", Mensajes())
+            Assert.Contains("Representante Almacenado satisfactoriamente", Ui.Mensajes())
             Dim rid = CInt(TestDb.Scalar("SELECT rid FROM representantes WHERE rnombre='Elena Castro'"))
 
             Ui.Run(Sub()
@@ -269,7 +254,7 @@ Public Class StudentsTests
                        Invocar(r, "txtMomCi_LostFocus", EventArgs.Empty)
                        r.tlcancel.PerformClick()
                    End Sub)
-            Assert.Contains("Ya existe un Representante con este numero de Cédula de Nombre: ELENA CASTRO", Mensajes())
+            Assert.Contains("Ya existe un Representante con este numero de Cédula de Nombre: ELENA CASTRO", Ui.Mensajes())
             Assert.Equal(1L, TestDb.Scalar("SELECT COUNT(*) FROM representantes WHERE replace(replace(rrif,'-',''),'.','')='V15222333'"))
         Finally
             Cerrar(Of Representantes)()
@@ -287,7 +272,7 @@ Public Class StudentsTests
         Dim aid = AlumnoNuevo("Tomas Leal", "V40700700")
         TestDb.Exec("UPDATE alumnos SET atime=1, adir='Calle 9', atel='0212-1', alugarnac='Maracay' WHERE aid=@p0", aid)
         TestDb.Exec("INSERT INTO clientes (cnombre,crif) VALUES ('LIBRERIA LEAL','J30700700')")
-        Clave()
+        Ui.ResponderClave("admin")
         Ui.Run(Sub() Ui.F.Main.mnualumnos.PerformClick())
         Try
             Ui.Run(Sub()
@@ -360,9 +345,9 @@ Public Class StudentsTests
     Public Sub GradoConSusMensualidades()
         Programa.Iniciar()
         Dim antes = Periodo("2019-2020")
-        Clave()
+        Ui.ResponderClave("admin")
         Lanzar(Sub() Ui.F.Main.mnumensycostos.PerformClick())
-        Assert.True(Visible(Of Mensualidades)(), Mensajes())
+        Assert.True(Visible(Of Mensualidades)(), Ui.Mensajes())
         Try
             Ui.Run(Sub()
                        Dim g = Ui.F.Mensualidades
@@ -382,7 +367,7 @@ Public Class StudentsTests
             Assert.True(Inscribir(aid, "2019-2020", gid, "TERCER GRADO"))
 
             ' Edit the Plan 1 fee and carry it to the enrolled student from January on.
-            Clave()
+            Ui.ResponderClave("admin")
             Ui.Run(Sub()
                        Dim g = Ui.F.Mensualidades
                        For i = 0 To g.db1.Rows.Count - 1
@@ -395,13 +380,13 @@ Public Class StudentsTests
                        g.cmbmes.Text = "Enero"
                        g.btnaplicar.PerformClick()
                    End Sub)
-            Assert.Contains("Mensualidades aplicadas satisfactoriamente", Mensajes())
+            Assert.Contains("Mensualidades aplicadas satisfactoriamente", Ui.Mensajes())
             Assert.Equal(65.0, CDbl(TestDb.Scalar("SELECT gmes1 FROM grados_todos WHERE gid=@p0", gid)))
             Dim deuda = TestDb.Table("SELECT im9,im12,im1,im8 FROM pdeuda_per WHERE pid=@p0 AND pidgrado=@p1", aid, gid)
             Assert.Equal({50.0, 50.0, 65.0, 65.0}, {CDbl(deuda.Rows(0)(0)), CDbl(deuda.Rows(0)(1)), CDbl(deuda.Rows(0)(2)), CDbl(deuda.Rows(0)(3))})
 
             ' The empty grade is deleted.
-            Clave()
+            Ui.ResponderClave("admin")
             Ui.Run(Sub()
                        Dim g = Ui.F.Mensualidades
                        For i = 0 To g.db1.Rows.Count - 1
@@ -410,7 +395,7 @@ Public Class StudentsTests
                        Invocar(g, "db1_CellClick")
                        g.btneliminar.PerformClick()
                    End Sub)
-            Assert.Contains("Grado Eliminado Satisfactoriamente", Mensajes())
+            Assert.Contains("Grado Eliminado Satisfactoriamente", Ui.Mensajes())
             Assert.Equal(1L, TestDb.Scalar("SELECT COUNT(*) FROM grados_todos WHERE gid=@p0", gid))
             Assert.Equal(0L, TestDb.Scalar("SELECT COUNT(*) FROM grados_todos WHERE ggrado='GRADO SIN ALUMNOS'"))
         Finally
@@ -435,7 +420,7 @@ Public Class StudentsTests
         Assert.True(Inscribir(a1, "2019-2020", gid, "CUARTO GRADO"))
         Assert.True(Inscribir(a2, "2019-2020", gid, "CUARTO GRADO"))
         Assert.True(Inscribir(a1, "2018-2019", gid, "CUARTO GRADO"))
-        Clave()
+        Ui.ResponderClave("admin")
         Ui.Run(Sub() Ui.F.Main.mnuseccionesyaulas.PerformClick())
         Try
             Ui.Run(Sub()
@@ -454,7 +439,7 @@ Public Class StudentsTests
             Assert.Equal("CARLA SUAREZ", aula.Rows(0)("profesor"))
             Dim cod = CInt(aula.Rows(0)("codaula"))
 
-            Clave()
+            Ui.ResponderClave("admin")
             Ui.Run(Sub() Ui.F.Main.mnumatricula.PerformClick())
             AlMostrar(Of Mensualidades)(Sub(g)
                                             Assert.Equal("Seleccionar Grado en Matricula", g.Text)
@@ -493,7 +478,7 @@ Public Class StudentsTests
                        Assert.Equal("25", mt.TextBox3.Text)
                        mt.btnsave.PerformClick()
                    End Sub)
-            Assert.Contains("Alumnos Matriculados Satisfactoriamente", Mensajes())
+            Assert.Contains("Alumnos Matriculados Satisfactoriamente", Ui.Mensajes())
             Assert.Equal(2L, TestDb.Scalar("SELECT COUNT(*) FROM pdeuda_per WHERE pperiodo='2019-2020' AND pidgrado=@p0 AND psecc=@p1", gid, cod))
             ' The earlier period of the same student keeps its own classroom (B 6.19).
             Assert.Equal(0L, CLng(TestDb.Scalar("SELECT psecc FROM pdeuda_per WHERE pperiodo='2018-2019' AND pid=@p0", a1)))
@@ -514,7 +499,7 @@ Public Class StudentsTests
     <Fact>
     Public Sub CursoCreadoYProfesorPagado()
         Programa.Iniciar()
-        Clave()
+        Ui.ResponderClave("admin")
         Ui.Run(Sub() Ui.F.Main.mnuprofsores.PerformClick())
         Ui.Run(Sub()
                    Dim p = Ui.F.Profesores
@@ -527,7 +512,7 @@ Public Class StudentsTests
                End Sub)
         Dim profid = CInt(TestDb.Scalar("SELECT profid FROM profesores WHERE prif='V8800111'"))
         Assert.Equal("RAMON ORTIZ", TestDb.Scalar("SELECT pnombre FROM profesores WHERE profid=@p0", profid))
-        Clave()
+        Ui.ResponderClave("admin")
         Ui.Run(Sub() Ui.F.Main.mnufichacursos.PerformClick())
         Try
             AlMostrar(Of Profesores)(Sub(p)
@@ -556,7 +541,7 @@ Public Class StudentsTests
                        c.txtprforf.Text = "40"
                        c.btnsave.PerformClick()
                    End Sub)
-            Assert.Contains("Curso creado satisfactoriamente", Mensajes())
+            Assert.Contains("Curso creado satisfactoriamente", Ui.Mensajes())
             Dim curso = TestDb.Table("SELECT codcurso,ctitulo,cprofid,cprofesor,cperiodos,ccuota,cporcent FROM cursos WHERE codcurso='MAT1'")
             Assert.Equal(1, curso.Rows.Count)
             Assert.Equal(profid.ToString, curso.Rows(0)("cprofid"))
@@ -593,7 +578,7 @@ Public Class StudentsTests
                                              p.btnsave.PerformClick()
                                          End Sub)
             Ui.Run(Sub() Ui.F.Cursos.btnpagar.PerformClick())
-            Assert.Contains("Pago al Profesor procesado satisfactoriamente", Mensajes())
+            Assert.Contains("Pago al Profesor procesado satisfactoriamente", Ui.Mensajes())
             Dim deuda = TestDb.Table("SELECT opagprof,otopagprof FROM curso_deuda WHERE oid=@p0 AND ocurso='MAT1'", aid)
             Assert.Equal(2, CInt(deuda.Rows(0)("opagprof")))
             Assert.Equal(40.0, CDbl(deuda.Rows(0)("otopagprof")))
@@ -720,7 +705,7 @@ Public Class StudentsTests
                 Assert.True(correo.Save_Correo(String.Join(sep, {"colegio@colegio.test", "127.0.0.1", buzon.Puerto.ToString, "", "", "", "0", "0", "0"})))
                 Dim aid = AlumnoNuevo("Diego Ramos", "V40600600")
                 TestDb.Exec("UPDATE alumnos SET aemail='diego@colegio.test' WHERE aid=@p0", aid)
-                Clave()
+                Ui.ResponderClave("admin")
                 Ui.Run(Sub() Ui.F.Main.mnualumnos.PerformClick())
                 AlMostrar(Of enviarcorreo)(Sub(c)
                                                Assert.Equal("diego@colegio.test;;", c.txtrecip.Text)
@@ -733,7 +718,7 @@ Public Class StudentsTests
                            a.FindAlumnos(aid.ToString, 0)
                            a.ToolStripButton2.PerformClick()
                        End Sub)
-                Assert.Contains("Correo enviado Satisfactoriamente", Mensajes())
+                Assert.Contains("Correo enviado Satisfactoriamente", Ui.Mensajes())
                 Dim todo = String.Join(vbLf, buzon.Recibido)
                 Assert.Contains("RCPT TO:<diego@colegio.test>", todo)
                 Assert.Contains("Subject: Reunion de representantes", todo)

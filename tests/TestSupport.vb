@@ -10,7 +10,7 @@ Imports MySql.Data.MySqlClient
 ''' per thread), answers the message boxes and dialogs the code opens, and records their texts.
 ''' </summary>
 ''' <summary>The messages the program showed: the UI thread adds them while a test reads them, so a read walks a copy.</summary>
-Friend NotInheritable Class Mensajes
+Friend NotInheritable Class ListaDeMensajes
     Implements IEnumerable(Of String)
     Private ReadOnly Lista As New List(Of String)
 
@@ -42,7 +42,7 @@ Friend NotInheritable Class Ui
     Private Shared ReadOnly Ready As New ManualResetEvent(False)
     Private Shared ReadOnly Handlers As New List(Of KeyValuePair(Of Func(Of Form, Boolean), Action(Of Form)))
     Private Shared ReadOnly Answers As New Queue(Of DialogResult)
-    Friend Shared ReadOnly Messages As New Mensajes()
+    Friend Shared ReadOnly Messages As New ListaDeMensajes()
 
     ''' <summary>The program's default form instances (Main, Pago, setup ...), as its own code sees them.</summary>
     Friend Shared ReadOnly Property F As Global.Colegios.My.MyProject.MyForms
@@ -145,6 +145,22 @@ Friend NotInheritable Class Ui
         SyncLock Messages
             Messages.Clear()
         End SyncLock
+    End Sub
+
+    ''' <summary>Every message so far, for an assertion's text.</summary>
+    Friend Shared Function Mensajes() As String
+        Return String.Join(" / ", Messages)
+    End Function
+
+    ''' <summary>The next Password dialog (behind Seguro) gets this password; a refused one is cancelled.</summary>
+    Friend Shared Sub ResponderClave(clave As String)
+        OnShown(Of Global.Colegios.Password)(Sub(p)
+                                                 p.BeginInvoke(New MethodInvoker(Sub()
+                                                                                     p.txtpasword.Text = clave
+                                                                                     p.Button1.PerformClick()
+                                                                                     If p.Visible Then p.Button2.PerformClick()
+                                                                                 End Sub))
+                                             End Sub)
     End Sub
 
     Friend Shared Function LastMessage() As String
@@ -536,7 +552,7 @@ Friend NotInheritable Class Programa
         Ui.Reset()
         Ui.Run(Sub() Ui.F.splash.Show())
         If Not Ui.WaitFor(Function() Application.OpenForms.OfType(Of Global.Colegios.Main).Any(Function(m) m.Visible)) Then
-            Throw New Exception("Main no se abrió: " & String.Join(" / ", Ui.Messages))
+            Throw New Exception("Main no se abrió: " & Ui.Mensajes())
         End If
     End Sub
 
