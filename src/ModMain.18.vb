@@ -111,11 +111,13 @@ Partial Module ModMain
                             g.InterpolationMode = Drawing2D.InterpolationMode.HighQualityBicubic
                             g.DrawImage(orig, 0, 0, nancho, nalto)
                         End Using
-                        If ndestino.ToLower.EndsWith(".png") Then
-                            nueva.Save(ndestino, ImageFormat.Png)
-                        Else
-                            nueva.Save(ndestino, ImageFormat.Jpeg)
-                        End If
+                        Using fs As FileStream = File.Create(ndestino)
+                            If ndestino.ToLower.EndsWith(".png") Then
+                                nueva.Save(fs, ImageFormat.Png)
+                            Else
+                                nueva.Save(fs, ImageFormat.Jpeg)
+                            End If
+                        End Using
                     End Using
                 End Using
             End Using

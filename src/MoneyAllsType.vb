@@ -26,6 +26,7 @@ Public Class MoneyAllsType
             lbltitulo.Text = "Tasa de Cambio de Monedas (" & Mone.ToString & ")"
             pnlmonedas.Visible = False
             Db1.Visible = True
+            Db1.CancelEdit()
             Db1.Columns.Clear()
             Db1.Columns.Add("moneda", "Moneda")
             Db1.Columns.Add("tasaa", "Tasa de Cobro")
