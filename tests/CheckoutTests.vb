@@ -370,6 +370,42 @@ Public Class CheckoutTests
     End Sub
 
     <Fact>
+    Public Sub FacturaMixtaPropiaYPorCuentaDeTerceros()
+        Preparar()
+        TestDb.Exec("delete from servicios where scode='CKTER1'")
+        TestDb.Exec("insert into servicios(scode,sdescribe,scosto,sventa1,siva) values('CKTER1','TRANSPORTE',40,80,0)")
+        Dim p = AbrirOtrosConceptos()
+        ClienteDeContado(p)
+        Post(Sub() p.FacturaciónATercerosImplementarToolStripMenuItem.PerformClick())
+        Dim t = Inscripciones.Esperar(Of Global.Colegios.FctTercerosAdd)()
+        Ui.Run(Sub()
+                   t.txtrif.Text = "J-30000001-0"
+                   t.btnbuscar.PerformClick()
+               End Sub)
+        Post(Sub() t.btnaceptar.PerformClick())
+        EsperarCierre(Of Global.Colegios.FctTercerosAdd)()
+        ' The line added with the panel open is the third party's; after closing it, the next is the institution's.
+        AgregarConcepto(p, "CKTER1", 1)
+        Ui.Run(Sub() p.btncloseFctThirds.PerformClick())
+        AgregarConcepto(p, "CKMAT1", 1)
+        Assert.Equal(80.0, Num(p, Function(x) x.lblTotalTerceros))
+        Assert.Equal(180.0, Num(p, Function(x) x.LblFinal))
+        Pagar(p, "Efectivo", 180)
+        Dim ped = Pedido(p)
+        Facturar(p)
+        Dim v = TestDb.Table("select fnumero,ftotal,ftotalthirds from ventas where fpedid=@p0 and ftipo='FCT'", ped)
+        Assert.Equal(180.0, CDbl(v.Rows(0)("ftotal")))
+        Assert.Equal(80.0, CDbl(v.Rows(0)("ftotalthirds")))
+        ' The texts the PDF page draws: the own total, the third party's and, after "TOTAL GENERAL", the grand total.
+        Dim r As New iTextSharp.text.pdf.PdfReader(Pdf(CStr(v.Rows(0)("fnumero"))))
+        Dim textos = Text.RegularExpressions.Regex.Matches(Text.Encoding.Default.GetString(r.GetPageContent(1)), "\((.*?)\)\s*Tj").Cast(Of Text.RegularExpressions.Match).Select(Function(m) m.Groups(1).Value).ToList()
+        r.Close()
+        Assert.Contains("Total 100,00", textos)
+        Assert.Contains("Total por cuenta de Terceros 80,00", textos)
+        Assert.Equal("180,00", textos(textos.FindIndex(Function(x) x.StartsWith("TOTAL GENERAL")) + 1))
+    End Sub
+
+    <Fact>
     Public Sub FacturaManualNoImprimeYGuardaSuNumero()
         Preparar()
         Dim p = AbrirOtrosConceptos()
