@@ -37,7 +37,7 @@ Public Class Devolucion
         dbfacturas.Rows.Clear()
         For Each r As DataRow In DatosVentana.Tabla("select fpedid,fnumero,fdate,fclienten,fclienterif,ftotal from ventas where ftipo='FCT' and (fnumero like @p0 or fclienten like @p0 or fclienterif like @p0) order by fdate desc,fpedid desc limit 300", "%" & bfind & "%").Rows
             dbfacturas.Rows.Add(r("fpedid").ToString, r("fnumero").ToString, FechaFormatedCustomFromYMD(r("fdate").ToString),
-                                r("fclienten").ToString, r("fclienterif").ToString, My_Formati(Val(r("ftotal").ToString), DecTot, 1))
+                                r("fclienten").ToString, r("fclienterif").ToString, My_Formati(CDbl(r("ftotal").ToString), DecTot, 1))
         Next
     End Sub
 
@@ -98,7 +98,7 @@ Public Class Devolucion
     ''' </summary>
     Friend Function AgregarLinea(ByVal nfila As Integer, ByVal ncant As Double) As Boolean
         If nfila < 0 Or nfila >= Emisiones.db1.Rows.Count Then Return False
-        Dim CantFactura As Double = Val(Emisiones.db1.Item(0, nfila).Value & "")
+        Dim CantFactura As Double = CDbl(Emisiones.db1.Item(0, nfila).Value)
         If ncant <= 0 Or ncant > CantFactura Then
             MsgBox("¡La cantidad debe ser mayor a cero y no superar " & CantFactura & "!", MsgBoxStyle.Exclamation, Me.Text)
             Return False

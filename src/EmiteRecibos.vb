@@ -34,7 +34,7 @@ Public Class EmiteRecibos
     Private Sub CargarPagos()
         DbPagos.Rows.Clear()
         For Each r As DataRow In DatosVentana.Tabla("select * from ispagos where sidped=@p0 and stipodoc=@p1", CInt(Val(lblPedidoInterno.Text)), DevTipoDocumentoSoloPagosByte(Lbltiporecibo.Text)).Rows
-            DbPagos.Rows.Add(r("sdeta").ToString, DevMonedaSTR(CInt(Val(r("smoneda").ToString))), My_Formati(Val(r("smontob").ToString), DecTot, 1), r("sref").ToString)
+            DbPagos.Rows.Add(r("sdeta").ToString, DevMonedaSTR(CInt(Val(r("smoneda").ToString))), My_Formati(CDbl(r("smontob").ToString), DecTot, 1), r("sref").ToString)
         Next
     End Sub
 

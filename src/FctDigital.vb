@@ -70,8 +70,8 @@ Public Class FctDigital
         If grid IsNot Nothing Then
             For r As Integer = 0 To grid.Rows.Count - 1
                 If grid.Rows(r).IsNewRow Then Continue For
-                Dim cant As Double = Val(grid.Item(0, r).Value)
-                Dim precio As Double = Val(grid.Item(3, r).Value)
+                Dim cant As Double = CDbl(grid.Item(0, r).Value)
+                Dim precio As Double = CDbl(grid.Item(3, r).Value)
                 Dim pdesc As Double = If(IsNumeric(grid.Item(16, r).Value), CDbl(grid.Item(16, r).Value), 0)
                 Dim neto As Double = Math.Round(cant * precio * (1 - pdesc / 100), 2)
                 Dim tasa As Double = 0

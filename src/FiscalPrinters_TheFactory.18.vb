@@ -136,7 +136,7 @@ Partial Public Class FiscalPrinters_TheFactory
                 Else
                     ur = "(E)"
                 End If
-                PRECIO_U = CDbl(I.Item(3, y).Value) - CDbl(I.Item(3, y).Value) * Val(I.Item(16, y).Value) / 100
+                PRECIO_U = CDbl(I.Item(3, y).Value) - CDbl(I.Item(3, y).Value) * If(IsNumeric(I.Item(16, y).Value), CDbl(I.Item(16, y).Value), 0) / 100
                 Dim Mtotal As Double = CType(PRECIO_U * CDbl(I.Item(0, y).Value), Double)
 
 

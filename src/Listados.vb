@@ -38,7 +38,7 @@ Public Class Listados
             Dim TasaProceso As Double = DevMonedaValorcambioInternaDBL(DevMonedaSTR(MonedaProcesos))
             For i As Integer = 0 To MyData.Rows.Count - 1
                 ' sventa1 se guarda en la moneda de procesos con el impuesto incluido.
-                Dim Precio As Double = PriceInDifMoneyUPS(Val(MyData.Rows(i).Item("sventa1").ToString), TasaProceso)
+                Dim Precio As Double = PriceInDifMoneyUPS(CDbl(MyData.Rows(i).Item("sventa1").ToString), TasaProceso)
                 Db1.Rows.Add(MyData.Rows(i).Item("scode").ToString, MyData.Rows(i).Item("sdescribe").ToString, My_Formati(Precio, DecTot, 1), DevTaxNameSTR(CInt(Val(MyData.Rows(i).Item("siva").ToString))))
             Next
             lbltotal.Text = Db1.RowCount & " Servicios"

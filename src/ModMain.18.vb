@@ -250,7 +250,7 @@ Partial Module ModMain
         Dim monto As Double = 0
         If IsNumeric(ax(2)) Then monto = CDbl(ax(2))
         If monto <= 0 Then Return False
-        If ranura = 1 And UBound(ax) >= 4 AndAlso Val(ax(4)) > 0 Then monto = My_Formati(monto / CDbl(ax(4)), DecTot, 0)
+        If ranura = 1 And UBound(ax) >= 4 AndAlso IsNumeric(ax(4)) AndAlso CDbl(ax(4)) > 0 Then monto = My_Formati(monto / CDbl(ax(4)), DecTot, 0)
         Dim hecho As Boolean
         If nidalumno > 0 Then
             hecho = Saldo_AlumnosX(nidalumno, monto, ranura, "+")

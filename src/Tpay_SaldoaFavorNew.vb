@@ -41,8 +41,8 @@ Public Class Tpay_SaldoaFavorNew
             Tb = DatosVentana.Tabla("select ciafavor as s1,ciafavor1 as s2 from clientes where replace(replace(crif,'-',''),'.','')=@p0", Replace(Replace(CedulaLocal, "-", ""), ".", ""))
         End If
         If Tb.Rows.Count > 0 Then
-            SaldoPrincipal = Val(Tb.Rows(0).Item("s1").ToString)
-            SaldoSecundario = Val(Tb.Rows(0).Item("s2").ToString)
+            SaldoPrincipal = CDbl(Tb.Rows(0).Item("s1").ToString)
+            SaldoSecundario = CDbl(Tb.Rows(0).Item("s2").ToString)
         End If
         SaldoDisponible = My_Formati(SaldoPrincipal + PriceInDifMoneyUPS(SaldoSecundario, DevMonedaValorcambioDeCobroDBL(Monex1.ToString)), DecTot, 0)
     End Sub
