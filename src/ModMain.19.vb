@@ -42,6 +42,7 @@ Partial Module ModMain
         PonerTexto(HuellasTipo, vline(13))
         SerieNroUniqueA = If(vline(15) = "0", "", vline(15))
         PonerTexto(ImpFact, vline(16))
+        UsingDigInvoice = (Strings.Left(ImpFact.ToString, 15) = "Factura Digital")
         PonerTexto(tipoFact, vline(17))
         PonerTexto(NdataPrintIPFollow, vline(18))
         PonerTexto(limpreremota, vline(19))
