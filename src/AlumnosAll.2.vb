@@ -108,7 +108,9 @@ Partial Public Class AlumnosAll
     End Sub
     Private Sub SalirToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles SalirToolStripMenuItem.Click
         Me.Close()
-        Me.Dispose()
+        If TlSave.Enabled = False Then
+            Me.Dispose()
+        End If
     End Sub
 
     Private Sub NuevoClienteToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles NuevoClienteToolStripMenuItem.Click

@@ -95,6 +95,9 @@ Public Class StudentsTests
                        a.txtMomCi.Text = "V11100200"
                        a.txtMomdir.Text = "Av. Bolivar 10"
                        a.txtMomtel.Text = "0241-5550000"
+                       ' Leaving before saving is refused and keeps the window with what was typed.
+                       a.SalirToolStripMenuItem.PerformClick()
+                       Assert.False(a.IsDisposed)
                        a.TlSave.PerformClick()
                    End Sub)
             Assert.Contains("Alumno Almacenado satisfactoriamente", Ui.Mensajes())
