@@ -105,6 +105,7 @@ Partial Public Class AlumnosAll
             End Try
             Return True
         Catch ex As Exception
+            CN_Close(CoN)
             Return False
         End Try
     End Function
