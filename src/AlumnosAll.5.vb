@@ -143,7 +143,7 @@ Partial Public Class AlumnosAll
 
     Private Sub txtobserva_KeyPress(sender As Object, e As KeyPressEventArgs) Handles txtAluobserva.KeyPress
         If e.KeyChar = Chr(13) Then
-            txtDadci.Focus()
+            txtalumnacionali.Focus()
         End If
     End Sub
 
@@ -415,6 +415,7 @@ Partial Public Class AlumnosAll
                     End If
                 End If
             Catch ex As Exception
+                MsgBox(ex.Message, vbExclamation, "Imagen de producto")
             End Try
         End If
 
