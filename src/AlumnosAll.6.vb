@@ -28,7 +28,9 @@ Partial Public Class AlumnosAll
 
         ' The logo is drawn only when the file exists, in a 100x100 box at the right edge.
         If My.Computer.FileSystem.FileExists(RutaMain.ToString & EmpFolder & "Servicios\logo.png") = True Then
-            ev.Graphics.DrawImage(System.Drawing.Image.FromFile(RutaMain.ToString & EmpFolder & "Servicios\logo.png"), ev.MarginBounds.Width + 70, leftMargin, 100, 100)
+            Using logo As System.Drawing.Image = System.Drawing.Image.FromFile(RutaMain.ToString & EmpFolder & "Servicios\logo.png")
+                ev.Graphics.DrawImage(logo, ev.MarginBounds.Width + 70, leftMargin, 100, 100)
+            End Using
         End If
 
         ev.Graphics.DrawString(NombreEmpresa.ToString(), fn, Brushes.DarkBlue, topMargin, leftMargin)
@@ -138,11 +140,11 @@ Partial Public Class AlumnosAll
 
         FnPeque2 = New Font("Arial", 10, FontStyle.Bold)
 
-        ev.Graphics.DrawString(txtAlutel.Text, New Font("Arial", 10, FontStyle.Bold), Brushes.Black, topMargin + 510, leftMargin)
+        ev.Graphics.DrawString(txtAlutel.Text, New Font("Arial", 10, FontStyle.Bold), Brushes.Black, topMargin + 160, leftMargin)
         leftMargin = leftMargin + FnPeque2.GetHeight(ev.Graphics) + 5
 
         FnPeque2 = New Font("Arial", 8, FontStyle.Regular)
-        ev.Graphics.DrawString("Dirección", FnPeque2, Brushes.Black, topMargin + 160, leftMargin, sf)
+        ev.Graphics.DrawString("Dirección", FnPeque2, Brushes.Black, topMargin + 150, leftMargin, sf)
 
 
         FnPeque2 = New Font("Arial", 10, FontStyle.Bold)
@@ -175,7 +177,9 @@ Partial Public Class AlumnosAll
         ev.Graphics.DrawRectangle(Pens.Gray, topMargin + 160, leftMargin, 130, 150)
 
         If My.Computer.FileSystem.FileExists(RutaMain.ToString & EmpFolder & "Data\Fotos\" & LblIdcl.Text & ".jpg") = True Then
-            ev.Graphics.DrawImage(System.Drawing.Image.FromFile(RutaMain.ToString & EmpFolder & "Data\Fotos\" & LblIdcl.Text & ".jpg"), topMargin + 160, leftMargin, 130, 150)
+            Using foto As System.Drawing.Image = System.Drawing.Image.FromFile(RutaMain.ToString & EmpFolder & "Data\Fotos\" & LblIdcl.Text & ".jpg")
+                ev.Graphics.DrawImage(foto, topMargin + 160, leftMargin, 130, 150)
+            End Using
         End If
         ' The photo box is 150 high, so this jump plus the next step leaves room below the photo
         ' before the footer line.
@@ -232,7 +236,7 @@ Partial Public Class AlumnosAll
         MyAdapter.SelectCommand = MyCommand
         Dim Resp As DialogResult
         Dim I As Integer
-        ' Any error while reading or exporting ends the method without a message.
+        ' Any error while reading or exporting ends the method with a message.
         Try
             MyAdapter.Fill(MyData)
             If MyData.Rows.Count = 0 Then
@@ -269,10 +273,11 @@ Partial Public Class AlumnosAll
                     End If
                 End If
             Catch ex As Exception
-
+                MsgBox(ex.Message, MsgBoxStyle.Exclamation, "Exportar")
             End Try
         Catch ex As Exception
-
+            CN_Close(CoN)
+            MsgBox(ex.Message, MsgBoxStyle.Exclamation, "Alumnos")
         End Try
     End Sub
     Private Sub cmbrepresenta_SelectedIndexChanged(sender As Object, e As EventArgs) Handles cmbrepresenta.SelectedIndexChanged
