@@ -103,8 +103,9 @@ Partial Public Class AlumnosAll
         ' The label is set before any early return because SumarHistoricos builds its captions
         ' from it.
         If Me.LblMoneda.Text <> Nmoneda Then Me.LblMoneda.Text = Nmoneda
+        SumarHistoricos()
         If Not ConectaLe(Ser_localHost, UserDordaBexRoot, PassDordaBexRoot, DBGlobal) Then Return False
-        If pid = 0 Then Return False
+        If pid = 0 Then CN_Close(CoN) : Return False
 
         Me.dbg1.Columns(0).DefaultCellStyle.Format = "dd/MM/yyyy"
         ' When EF_fechas accepts this sample date, the grid shows dates month-first instead of
@@ -203,6 +204,7 @@ Partial Public Class AlumnosAll
             SumarHistoricos()
             Return ok
         Catch ex As Exception
+            CN_Close(CoN)
             Return False
         End Try
     End Function
@@ -244,32 +246,36 @@ Partial Public Class AlumnosAll
         ev.Graphics.DrawString("N. Doc.", New Font("Arial", 7, FontStyle.Bold), Brushes.Black, 300, y)
         ev.Graphics.DrawString("Hora", New Font("Arial", 7, FontStyle.Bold), Brushes.Black, 400, y)
         ev.Graphics.DrawString("Condición", New Font("Arial", 7, FontStyle.Bold), Brushes.Black, 500, y)
-        ev.Graphics.DrawString("Total " & Mone.ToString, New Font("Arial", 7, FontStyle.Bold),
+        ev.Graphics.DrawString("Total " & Me.LblMoneda.Text, New Font("Arial", 7, FontStyle.Bold),
                                     Brushes.Black, 700, y, formatoDerecha)
         ev.Graphics.DrawString("Vendedor", New Font("Arial", 7, FontStyle.Bold), Brushes.Black, 720, y)
 
         y = y + 20
 
 
+        Dim fuenteFila As New Font("Arial", 7, FontStyle.Regular)
+        Dim fuenteFila2 As New Font("Arial", 8, FontStyle.Regular)
         ' Do...Loop draws at least one row on each page before checking the bottom margin.
         Do
 
-            ev.Graphics.DrawString(Microsoft.VisualBasic.Left(dbg1.Item(0, Me.ItemsImpresos).Value, 12), New Font("Arial", 7, FontStyle.Regular),
+            ev.Graphics.DrawString(Microsoft.VisualBasic.Left(dbg1.Item(0, Me.ItemsImpresos).Value, 12), fuenteFila,
                                        Brushes.Black, 20, y)
-            ev.Graphics.DrawString(Microsoft.VisualBasic.Left(dbg1.Item(1, Me.ItemsImpresos).Value, 5), New Font("Arial", 7, FontStyle.Regular), Brushes.Black, 100, y)
-            ev.Graphics.DrawString(Microsoft.VisualBasic.Left(dbg1.Item(2, Me.ItemsImpresos).Value, 8), New Font("Arial", 7, FontStyle.Regular), Brushes.Black, 200, y)
-            ev.Graphics.DrawString(Microsoft.VisualBasic.Left(dbg1.Item(3, Me.ItemsImpresos).Value, 20), New Font("Arial", 7, FontStyle.Regular), Brushes.Black, 300, y)
-            ev.Graphics.DrawString(Microsoft.VisualBasic.Left(dbg1.Item(4, Me.ItemsImpresos).Value, 8), New Font("Arial", 7, FontStyle.Regular), Brushes.Black, 400, y)
-            ev.Graphics.DrawString(Microsoft.VisualBasic.Left(dbg1.Item(5, Me.ItemsImpresos).Value, 10), New Font("Arial", 7, FontStyle.Regular), Brushes.Black, 500, y)
-            ev.Graphics.DrawString(My_Formati(dbg1.Item(6, Me.ItemsImpresos).Value, DecTot, 1), New Font("Arial", 8, FontStyle.Regular),
+            ev.Graphics.DrawString(Microsoft.VisualBasic.Left(dbg1.Item(1, Me.ItemsImpresos).Value, 5), fuenteFila, Brushes.Black, 100, y)
+            ev.Graphics.DrawString(Microsoft.VisualBasic.Left(dbg1.Item(2, Me.ItemsImpresos).Value, 8), fuenteFila, Brushes.Black, 200, y)
+            ev.Graphics.DrawString(Microsoft.VisualBasic.Left(dbg1.Item(3, Me.ItemsImpresos).Value, 20), fuenteFila, Brushes.Black, 300, y)
+            ev.Graphics.DrawString(Microsoft.VisualBasic.Left(dbg1.Item(4, Me.ItemsImpresos).Value, 8), fuenteFila, Brushes.Black, 400, y)
+            ev.Graphics.DrawString(Microsoft.VisualBasic.Left(dbg1.Item(5, Me.ItemsImpresos).Value, 10), fuenteFila, Brushes.Black, 500, y)
+            ev.Graphics.DrawString(My_Formati(dbg1.Item(6, Me.ItemsImpresos).Value, DecTot, 1), fuenteFila2,
                                    Brushes.Black, 700, y, formatoDerecha)
-            ev.Graphics.DrawString(Microsoft.VisualBasic.Left(dbg1.Item(9, Me.ItemsImpresos).Value, 10), New Font("Arial", 7, FontStyle.Regular), Brushes.Black, 720, y)
+            ev.Graphics.DrawString(Microsoft.VisualBasic.Left(dbg1.Item(9, Me.ItemsImpresos).Value, 10), fuenteFila, Brushes.Black, 720, y)
             Me.ItemsImpresos = Me.ItemsImpresos + 1
             y = y + fuenteTitulo2.GetHeight(ev.Graphics)
         Loop While y < ev.MarginBounds.Bottom AndAlso Me.ItemsImpresos <= MaximoTotal
+        fuenteFila.Dispose()
+        fuenteFila2.Dispose()
 
         'Totales 1
-        If Me.ItemsImpresos >= MaximoTotal Then
+        If Me.ItemsImpresos > MaximoTotal Then
 
             ' The totals block is printed only on the final page. It copies the label texts, so it
             ' shows whatever SumarHistoricos last computed.
@@ -277,7 +283,7 @@ Partial Public Class AlumnosAll
             ev.Graphics.DrawLine(Pens.Gray, 20, y, 800, y)
             y = y + 5
 
-            ev.Graphics.DrawString("Totales " & Mone.ToString, New Font("Arial", 8, FontStyle.Bold), Brushes.Black, 20, y)
+            ev.Graphics.DrawString("Totales " & Me.LblMoneda.Text, New Font("Arial", 8, FontStyle.Bold), Brushes.Black, 20, y)
 
             ev.Graphics.DrawString(Me.Label66.Text, New Font("Arial", 7, FontStyle.Regular), Brushes.Black, 350, y, formatoDerecha)
             ev.Graphics.DrawString(Me.lg1.Text, New Font("Arial", 8, FontStyle.Bold), Brushes.Black, 370, y)
