@@ -131,6 +131,7 @@ Partial Public Class ControlPagoCursos
             CN_Close(CoN)
             Return False
         Catch ex As Exception
+            CN_Close(CoN)
             Return False
         End Try
 
