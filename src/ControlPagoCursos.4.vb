@@ -133,7 +133,7 @@ Partial Public Class ControlPagoCursos
         f6 = New Font("Arial", 8, FontStyle.Regular)
         ev.Graphics.DrawString("Curso", f6, Brushes.Black, left + 150, y, s)
         f16 = New Font("Arial", 9, FontStyle.Bold)
-        ev.Graphics.DrawString(lblncurso.Text.ToUpper + " " + lblrifalumno.Text, New Font("Arial", 8, FontStyle.Bold), Brushes.Black, left + 160, y)
+        ev.Graphics.DrawString(lblncurso.Text.ToUpper + " " + lblcodecurso.Text, New Font("Arial", 8, FontStyle.Bold), Brushes.Black, left + 160, y)
         y = y + f16.GetHeight(ev.Graphics)
 
 
@@ -384,7 +384,7 @@ Partial Public Class ControlPagoCursos
         f6 = New Font("Arial", 8, FontStyle.Regular)
         ev.Graphics.DrawString("Curso", f6, Brushes.Black, left + 150, y, s)
         f16 = New Font("Arial", 9, FontStyle.Bold)
-        ev.Graphics.DrawString(lblncurso.Text.ToUpper + " " + lblrifalumno.Text, New Font("Arial", 10, FontStyle.Bold), Brushes.Black, left + 160, y)
+        ev.Graphics.DrawString(lblncurso.Text.ToUpper + " " + lblcodecurso.Text, New Font("Arial", 10, FontStyle.Bold), Brushes.Black, left + 160, y)
         y = y + f16.GetHeight(ev.Graphics) + 5
 
         f6 = New Font("Arial", 8, FontStyle.Regular)
