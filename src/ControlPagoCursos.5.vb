@@ -64,8 +64,8 @@ Partial Public Class ControlPagoCursos
             pausar.lp1.Text = "Despausar Curso"
         ElseIf lblestadoalumno.Tag = "0" Then
             If lblestadoalumno.Text = "Completado" Then
-                ' A course cannot be finished while lbltotalc is below lblpag.
-                If Val(lbltotalc.Text) < Val(lblpag.Text) Then MsgBox("¡No Puede Finalizar un Curso con cuotas por Pagar!", MsgBoxStyle.Exclamation + MsgBoxStyle.OkOnly, "Procedimiento Incorrecto") : Exit Sub
+                ' A course cannot be finished while lblpag is below lbltotalc.
+                If Val(lblpag.Text) < Val(lbltotalc.Text) Then MsgBox("¡No Puede Finalizar un Curso con cuotas por Pagar!", MsgBoxStyle.Exclamation + MsgBoxStyle.OkOnly, "Procedimiento Incorrecto") : Exit Sub
                 pausar.lp1.Text = "Finalizar Curso"
             Else
                 ' A course cannot be paused while any installment is overdue.
@@ -150,8 +150,8 @@ Partial Public Class ControlPagoCursos
         Dim R As Short = MsgBox("¿Seguro que desea Aumentar 1 Periodo Adicional al Curso del Alumno actual?", MsgBoxStyle.Question + MsgBoxStyle.YesNo, "Aumentar 1 Periodo adicional")
         If R = vbNo Then Exit Sub
         ' With Option Strict Off the text plus 8 is added as numbers, so with 12 base installments
-        ' a course can grow from 18 to 19 periods but a request at 19 is refused.
-        If (Val(lbltotalc.Text) + 1) >= Val(lblcuotascurso.Text + 8) Then MsgBox("¡Ha sobrepasado el maximo de Periodos Extras a Extender!", MsgBoxStyle.OkOnly + MsgBoxStyle.Exclamation, "Maximos periodos a Extender (8) ") : Exit Sub
+        ' a course can grow from 19 to 20 periods but a request at 20 is refused.
+        If (Val(lbltotalc.Text) + 1) > Val(lblcuotascurso.Text + 8) Then MsgBox("¡Ha sobrepasado el maximo de Periodos Extras a Extender!", MsgBoxStyle.OkOnly + MsgBoxStyle.Exclamation, "Maximos periodos a Extender (8) ") : Exit Sub
         HRespA = False : Seguro(49, "Aumentando 1 Periodo Adicional al Alumno: " & lblidcl.Text & lblgalumno.Text)
         If Not HRespA Then MsgBox("Operación Prohibida", MsgBoxStyle.Exclamation + MsgBoxStyle.OkOnly, "Aumento de Periodo") : Exit Sub
         Dim Einst As New Global.Colegios.instituto

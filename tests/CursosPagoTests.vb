@@ -241,6 +241,12 @@ Public Class CursosPagoTests
         Inscripciones.ResponderClave()
         Post(Sub() c.Disminuir1PeriodoToolStripMenuItem.PerformClick())
         Assert.True(Ui.WaitFor(Function() CInt(Plan(aid)("ocuotas")) = 4), Ui.Mensajes())
+        ' The eighth extra period of the 4-period course is still allowed: 11 becomes 12.
+        TestDb.Exec("update curso_deuda set ocuotas=11 where oid=@p0", aid)
+        Ui.Run(Function() c.FindPlanCurso(CStr(aid), Curso1, 0, False))
+        Inscripciones.ResponderClave()
+        Post(Sub() c.PeriodosAdicionalesToolStripMenuItem.PerformClick())
+        Assert.True(Ui.WaitFor(Function() CInt(Plan(aid)("ocuotas")) = 12), Ui.Mensajes())
         Ui.Run(Sub() c.Close())
     End Sub
 
