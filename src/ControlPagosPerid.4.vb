@@ -16,9 +16,9 @@ Partial Public Class ControlPagosPerid
         Dim aid As String = ""
         MyCommand.Parameters.Clear()
         If buscaBy = 0 Then
-            ' Val keeps only the leading number, so "15abc" gives "aid=15;" and non-numeric text
-            ' gives "aid=0;".
-            aid = "aid=" & Val(bfind) & ";"
+            ' Val keeps only the leading number, so "15abc" gives "aid=15" and non-numeric text
+            ' gives "aid=0".
+            aid = "aid=" & Val(bfind)
         Else
             aid = "arif=@arif"
             MyCommand.Parameters.AddWithValue("@arif", bfind)
@@ -70,6 +70,7 @@ Partial Public Class ControlPagosPerid
             End If
             BuscarAlumno = OkF
         Catch ex As Exception
+            CN_Close(CoN)
             BuscarAlumno = False
         End Try
         Exit Function
