@@ -526,6 +526,7 @@ Partial Public Class ControlPagosPerid
 
                 Return True
             Else
+                CN_Close(CoN)
                 Return False
             End If
         Catch ex As Exception
