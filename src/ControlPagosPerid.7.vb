@@ -11,6 +11,7 @@ Partial Public Class ControlPagosPerid
 
         Dim fuente As New Font("Arial", 12, FontStyle.Bold)
         Dim fuente1 As New Font("Arial", 8, FontStyle.Bold)
+        Dim fuenteValor As New Font("Arial", 10, FontStyle.Bold)
         Dim Interlineado, margenes As Single
         ' Drawing starts 70 units above and left of the margin box.
         Interlineado = ev.MarginBounds.Top - 70
@@ -33,79 +34,79 @@ Partial Public Class ControlPagosPerid
         ev.Graphics.DrawString("AVISO DE COBRO", fuente, Brushes.Blue, RecEnc, Centrado)
         Interlineado += fuente.GetHeight(ev.Graphics) + 10
 
-        fuente1 = New Font("Arial", 11, FontStyle.Bold)
+        fuente1 = CambiaFuente(fuente1, New Font("Arial", 11, FontStyle.Bold))
         ev.Graphics.DrawString("   Estimado representante y/o responsable,solicitamos el pago del monto adeudado correspondiente", fuente1, Brushes.Black, margenes, Interlineado)
         Interlineado += fuente1.GetHeight(ev.Graphics) + 5
         ev.Graphics.DrawString("según estado de cuenta detallado en este aviso de cobro.", fuente1, Brushes.Black, margenes, Interlineado)
         Interlineado += fuente1.GetHeight(ev.Graphics) * 2
         ev.Graphics.DrawLine(Pens.Gray, margenes + 155, Interlineado, margenes + 155, Interlineado + 200)
-        fuente1 = New Font("Arial", 8, FontStyle.Regular)
+        fuente1 = CambiaFuente(fuente1, New Font("Arial", 8, FontStyle.Regular))
         ev.Graphics.DrawString("Nombre de Representante:", fuente1, Brushes.Black, margenes + 150, Interlineado, Izquierda)
-        fuente1 = New Font("Arial", 10, FontStyle.Bold)
-        ev.Graphics.DrawString(lblrepresentante.Text.ToUpper, New Font("Arial", 10, FontStyle.Bold), Brushes.Black, margenes + 160, Interlineado)
+        fuente1 = CambiaFuente(fuente1, New Font("Arial", 10, FontStyle.Bold))
+        ev.Graphics.DrawString(lblrepresentante.Text.ToUpper, fuenteValor, Brushes.Black, margenes + 160, Interlineado)
         Interlineado += fuente1.GetHeight(ev.Graphics) + 5
 
-        fuente1 = New Font("Arial", 8, FontStyle.Regular)
+        fuente1 = CambiaFuente(fuente1, New Font("Arial", 8, FontStyle.Regular))
         ev.Graphics.DrawString(idpais.ToString & " de Representante", fuente1, Brushes.Black, margenes + 150, Interlineado, Izquierda)
-        fuente1 = New Font("Arial", 10, FontStyle.Bold)
-        ev.Graphics.DrawString(lblci.Text.ToUpper, New Font("Arial", 10, FontStyle.Bold), Brushes.Black, margenes + 160, Interlineado)
+        fuente1 = CambiaFuente(fuente1, New Font("Arial", 10, FontStyle.Bold))
+        ev.Graphics.DrawString(lblci.Text.ToUpper, fuenteValor, Brushes.Black, margenes + 160, Interlineado)
         ev.Graphics.DrawLine(Pens.Gray, margenes + 150, Interlineado, margenes + 150, Interlineado + fuente1.GetHeight(ev.Graphics))
-        fuente1 = New Font("Arial", 8, FontStyle.Regular)
+        fuente1 = CambiaFuente(fuente1, New Font("Arial", 8, FontStyle.Regular))
         ev.Graphics.DrawString("ID", fuente1, Brushes.Black, margenes + 500, Interlineado, Izquierda)
-        fuente1 = New Font("Arial", 9, FontStyle.Bold)
-        ev.Graphics.DrawString(Lblidcl.Text.ToUpper, New Font("Arial", 10, FontStyle.Bold), Brushes.Black, margenes + 510, Interlineado)
+        fuente1 = CambiaFuente(fuente1, New Font("Arial", 9, FontStyle.Bold))
+        ev.Graphics.DrawString(Lblidcl.Text.ToUpper, fuenteValor, Brushes.Black, margenes + 510, Interlineado)
         Interlineado += fuente1.GetHeight(ev.Graphics) + 5
 
-        fuente1 = New Font("Arial", 8, FontStyle.Regular)
+        fuente1 = CambiaFuente(fuente1, New Font("Arial", 8, FontStyle.Regular))
         ev.Graphics.DrawString("Nombre del Alumno", fuente1, Brushes.Black, margenes + 150, Interlineado, Izquierda)
-        fuente1 = New Font("Arial", 9, FontStyle.Bold)
-        ev.Graphics.DrawString(lblgalumno.Text.ToUpper, New Font("Arial", 10, FontStyle.Bold), Brushes.Black, margenes + 160, Interlineado)
+        fuente1 = CambiaFuente(fuente1, New Font("Arial", 9, FontStyle.Bold))
+        ev.Graphics.DrawString(lblgalumno.Text.ToUpper, fuenteValor, Brushes.Black, margenes + 160, Interlineado)
         Interlineado += fuente1.GetHeight(ev.Graphics) + 5
 
-        fuente1 = New Font("Arial", 8, FontStyle.Regular)
+        fuente1 = CambiaFuente(fuente1, New Font("Arial", 8, FontStyle.Regular))
         ev.Graphics.DrawString(idpais.ToString & " de Alumno", fuente1, Brushes.Black, margenes + 150, Interlineado, Izquierda)
-        fuente1 = New Font("Arial", 9, FontStyle.Bold)
-        ev.Graphics.DrawString(lblrifalumno.Text, New Font("Arial", 10, FontStyle.Bold), Brushes.Black, margenes + 160, Interlineado)
+        fuente1 = CambiaFuente(fuente1, New Font("Arial", 9, FontStyle.Bold))
+        ev.Graphics.DrawString(lblrifalumno.Text, fuenteValor, Brushes.Black, margenes + 160, Interlineado)
         Interlineado += fuente1.GetHeight(ev.Graphics) + 5
 
-        fuente1 = New Font("Arial", 8, FontStyle.Regular)
+        fuente1 = CambiaFuente(fuente1, New Font("Arial", 8, FontStyle.Regular))
         ev.Graphics.DrawString("Grado " + lblsecc.Text, fuente1, Brushes.Black, margenes + 150, Interlineado, Izquierda)
-        fuente1 = New Font("Arial", 10, FontStyle.Bold)
-        ev.Graphics.DrawString(Lblgrado.Text, New Font("Arial", 10, FontStyle.Bold), Brushes.Black, margenes + 160, Interlineado)
+        fuente1 = CambiaFuente(fuente1, New Font("Arial", 10, FontStyle.Bold))
+        ev.Graphics.DrawString(Lblgrado.Text, fuenteValor, Brushes.Black, margenes + 160, Interlineado)
         Interlineado += fuente1.GetHeight(ev.Graphics) + 5
 
-        fuente1 = New Font("Arial", 8, FontStyle.Regular)
+        fuente1 = CambiaFuente(fuente1, New Font("Arial", 8, FontStyle.Regular))
         ev.Graphics.DrawString("Periodo Escolar", fuente1, Brushes.Black, margenes + 150, Interlineado, Izquierda)
-        fuente1 = New Font("Arial", 10, FontStyle.Bold)
-        ev.Graphics.DrawString(LblPeriodoActual.Text, New Font("Arial", 10, FontStyle.Bold), Brushes.Black, margenes + 160, Interlineado)
+        fuente1 = CambiaFuente(fuente1, New Font("Arial", 10, FontStyle.Bold))
+        ev.Graphics.DrawString(LblPeriodoActual.Text, fuenteValor, Brushes.Black, margenes + 160, Interlineado)
         Interlineado += fuente1.GetHeight(ev.Graphics) + 5
 
-        fuente1 = New Font("Arial", 8, FontStyle.Regular)
+        fuente1 = CambiaFuente(fuente1, New Font("Arial", 8, FontStyle.Regular))
         ev.Graphics.DrawString("Fecha de Inscripción", fuente1, Brushes.Black, margenes + 150, Interlineado, Izquierda)
-        fuente1 = New Font("Arial", 10, FontStyle.Bold)
-        ev.Graphics.DrawString(lbldesdef.Text, New Font("Arial", 10, FontStyle.Bold), Brushes.Black, margenes + 160, Interlineado)
+        fuente1 = CambiaFuente(fuente1, New Font("Arial", 10, FontStyle.Bold))
+        ev.Graphics.DrawString(lbldesdef.Text, fuenteValor, Brushes.Black, margenes + 160, Interlineado)
         Interlineado += fuente1.GetHeight(ev.Graphics) + 5
 
-        fuente1 = New Font("Arial", 8, FontStyle.Regular)
+        fuente1 = CambiaFuente(fuente1, New Font("Arial", 8, FontStyle.Regular))
         ev.Graphics.DrawString("Pagado " + DevMonedaSTR(MonedaProcesos), fuente1, Brushes.Black, margenes + 150, Interlineado, Izquierda)
-        fuente1 = New Font("Arial", 10, FontStyle.Bold)
-        ev.Graphics.DrawString(My_Formati(PriceInDifMoneyDownS(lblpagado.Text, DevMonedaValorcambioInternaDBL(DevMonedaSTR(MonedaProcesos))), DecTot, 1), New Font("Arial", 10, FontStyle.Bold), Brushes.Black, margenes + 160, Interlineado)
+        fuente1 = CambiaFuente(fuente1, New Font("Arial", 10, FontStyle.Bold))
+        ev.Graphics.DrawString(My_Formati(PriceInDifMoneyDownS(lblpagado.Text, DevMonedaValorcambioInternaDBL(DevMonedaSTR(MonedaProcesos))), DecTot, 1), fuenteValor, Brushes.Black, margenes + 160, Interlineado)
         Interlineado += fuente1.GetHeight(ev.Graphics) + 5
 
-        fuente1 = New Font("Arial", 8, FontStyle.Regular)
+        fuente1 = CambiaFuente(fuente1, New Font("Arial", 8, FontStyle.Regular))
         ev.Graphics.DrawString("Costo de Mensualidad " + DevMonedaSTR(MonedaProcesos), fuente1, Brushes.Black, margenes + 150, Interlineado, Izquierda)
-        fuente1 = New Font("Arial", 10, FontStyle.Bold)
-        ev.Graphics.DrawString("Ver control de Pago", New Font("Arial", 10, FontStyle.Bold), Brushes.Black, margenes + 160, Interlineado)
+        fuente1 = CambiaFuente(fuente1, New Font("Arial", 10, FontStyle.Bold))
+        ev.Graphics.DrawString("Ver control de Pago", fuenteValor, Brushes.Black, margenes + 160, Interlineado)
         Interlineado += fuente1.GetHeight(ev.Graphics) + 5
 
-        fuente1 = New Font("Arial", 8, FontStyle.Regular)
+        fuente1 = CambiaFuente(fuente1, New Font("Arial", 8, FontStyle.Regular))
         ev.Graphics.DrawString("Deuda Actual " + DevMonedaSTR(MonedaProcesos), fuente1, Brushes.Black, margenes + 150, Interlineado, Izquierda)
-        fuente1 = New Font("Arial", 10, FontStyle.Bold)
-        ev.Graphics.DrawString(My_Formati(PriceInDifMoneyDownS(lbldeuda.Text, DevMonedaValorcambioInternaDBL(DevMonedaSTR(MonedaProcesos))), DecTot, 1), New Font("Arial", 10, FontStyle.Bold), Brushes.Black, margenes + 160, Interlineado)
+        fuente1 = CambiaFuente(fuente1, New Font("Arial", 10, FontStyle.Bold))
+        ev.Graphics.DrawString(My_Formati(PriceInDifMoneyDownS(lbldeuda.Text, DevMonedaValorcambioInternaDBL(DevMonedaSTR(MonedaProcesos))), DecTot, 1), fuenteValor, Brushes.Black, margenes + 160, Interlineado)
         Interlineado += fuente1.GetHeight(ev.Graphics) * 2
 
         '12 meses
-        fuente1 = New Font("Arial", 10, FontStyle.Bold)
+        fuente1 = CambiaFuente(fuente1, New Font("Arial", 10, FontStyle.Bold))
         ev.Graphics.DrawString("Estado actual de mensualidades", fuente1, Brushes.Black, margenes, Interlineado)
         Interlineado += fuente1.GetHeight(ev.Graphics) + 10
 
@@ -118,7 +119,7 @@ Partial Public Class ControlPagosPerid
         For K = 1 To 12
             ev.Graphics.DrawRectangle(Pens.Gray, margenes, Interlineado, dx, dy)
             Dim MesY As Integer = Interlineado + 5
-            fuente1 = New Font("Arial", 9, FontStyle.Bold)
+            fuente1 = CambiaFuente(fuente1, New Font("Arial", 9, FontStyle.Bold))
             RecEnc = New Rectangle(margenes + 5, MesY, dx - 10, fuente.GetHeight(ev.Graphics))
             ev.Graphics.DrawString(Dev_Mes(mes), fuente1, Brushes.Blue, RecEnc, Centraltop)
             MesY += +fuente1.GetHeight(ev.Graphics) + 5
@@ -131,7 +132,7 @@ Partial Public Class ControlPagosPerid
             If IsNumeric(Datainterna(mes, 1)) Then montopen2 = Datainterna(mes, 1)
 
             RecEnc = New Rectangle(margenes + 5, MesY, dx - 10, dy - 20)
-            fuente1 = New Font("Arial", 8, FontStyle.Bold)
+            fuente1 = CambiaFuente(fuente1, New Font("Arial", 8, FontStyle.Bold))
             ' Status is decided only when ci1.Tag is "1". Otherwise every month prints PENDIENTE
             ' whatever its amounts.
             If ci1.Tag = "1" Then
@@ -157,7 +158,7 @@ Partial Public Class ControlPagosPerid
                 ev.Graphics.DrawString("PENDIENTE", fuente1, Brushes.Black, margenes + 30, MesY)
             End If
             MesY += +fuente1.GetHeight(ev.Graphics) + 15
-            fuente1 = New Font("Arial", 6, FontStyle.Regular)
+            fuente1 = CambiaFuente(fuente1, New Font("Arial", 6, FontStyle.Regular))
             ev.Graphics.DrawString("Total " + DevMonedaSTR(MonedaProcesos), fuente1, Brushes.Black, margenes + 50, MesY, Izquierda)
             ev.Graphics.DrawString(My_Formati(montopen1, DecTot, 1), fuente1, Brushes.Black, margenes + 55, MesY)
             MesY += +fuente1.GetHeight(ev.Graphics) + 2
@@ -194,13 +195,25 @@ Partial Public Class ControlPagosPerid
         ev.Graphics.DrawLine(Pens.Gray, margenes, Interlineado, ev.MarginBounds.Width + 160, Interlineado)
         Interlineado += fuente1.GetHeight(ev.Graphics)
         ' The footer sits below the bottom margin whatever height the content reached.
-        ev.Graphics.DrawString("Sistemas DordaBex - Colegios  Versión 1.0.58 Soluciones Profesionales en Software Administrativo Comercial y Especializado.  Visitenos en www.dordabex.example", New Font("Arial", 6, FontStyle.Regular), Brushes.Black, margenes, ev.MarginBounds.Bottom + 20)
+        ev.Graphics.DrawString("Sistemas DordaBex - Colegios  Versión 1.0.58 Soluciones Profesionales en Software Administrativo Comercial y Especializado.  Visitenos en www.dordabex.example", fuente1, Brushes.Black, margenes, ev.MarginBounds.Bottom + 20)
 
         ItemsImpresos = 0
+
+        fuente.Dispose()
+        fuente1.Dispose()
+        fuenteValor.Dispose()
+        Izquierda.Dispose()
+        Centrado.Dispose()
+        Centraltop.Dispose()
 
         ' The notice is always a single page.
         ev.HasMorePages = False
     End Sub
+
+    Private Shared Function CambiaFuente(ByVal anterior As Font, ByVal nueva As Font) As Font
+        anterior.Dispose()
+        Return nueva
+    End Function
 
 
     Private Sub AvisoDeCobroToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles AvisoDeCobroToolStripMenuItem.Click
