@@ -306,7 +306,7 @@ Partial Public Class ControlPagosPerid
 
         MyFormat.Alignment = StringAlignment.Far
         Dim PrintWhith As Integer = 350
-        Dim Rect1 As Rectangle = New Rectangle(DistanciaLeft, distancia, DistanciaLeft + PrintWhith, MyFont1.GetHeight(ev.Graphics))
+        Dim Rect1 As Rectangle = New Rectangle(DistanciaLeft, distancia, PrintWhith, MyFont1.GetHeight(ev.Graphics))
         ev.Graphics.DrawString("IMPORTANTE", MyFont1, Brushes.Blue, Rect1, MyFormatlTR)
         distancia += MyFont2.GetHeight(ev.Graphics) + 3
         MyFont2 = New Font("Arial", 7, FontStyle.Regular)
@@ -358,7 +358,9 @@ Partial Public Class ControlPagosPerid
         ev.Graphics.DrawString(ModMain.TelEmpresa.ToString, MyFont2, Brushes.Blue, Rect1, MyFormatlTR)
         distancia += MyFont2.GetHeight(ev.Graphics) + 3
         If My.Computer.FileSystem.FileExists(ModMain.RutaMain.ToString & ModMain.EmpFolder & "Servicios\logo.png") Then
-            ev.Graphics.DrawImage(System.Drawing.Image.FromFile(RutaMain.ToString & ModMain.EmpFolder & "Servicios\logo.png"), DistanciaLeft + desplazamiento - 50, distancia, 100, 100)
+            Using LogoImg As System.Drawing.Image = System.Drawing.Image.FromFile(RutaMain.ToString & ModMain.EmpFolder & "Servicios\logo.png")
+                ev.Graphics.DrawImage(LogoImg, DistanciaLeft + desplazamiento - 50, distancia, 100, 100)
+            End Using
             ' The cursor moves down only when the logo file exists.
             distancia += 100
         End If
