@@ -28,6 +28,7 @@ Partial Public Class ControlPagosPerid
         Dim carta As Rectangle = New Rectangle(miizquierda, Mitop, miizquierda + ancho - 20, linea)
         ev.Graphics.DrawString($"RELACION DE Pago MENSUALES", fuente1, Brushes.Blue, carta, centrado2)
         Mitop = Mitop + fuente1.GetHeight(ev.Graphics)
+        fuente2.Dispose()
         fuente2 = New Font("Arial", 7, FontStyle.Regular)
         miizquierda = ev.MarginBounds.Left - 70
         Dim anchocelda = 190
@@ -68,6 +69,8 @@ Partial Public Class ControlPagosPerid
         ' The print counter is reset and only one page is ever produced.
         ItemsImpresos = 0
         ev.HasMorePages = False
+        fuente1.Dispose()
+        fuente2.Dispose()
     End Sub
 
 #End Region
