@@ -418,11 +418,8 @@ Partial Public Class Cursos
             ev.Graphics.DrawString(Strings.Left(db2.Item(2, ItemsImpresos).Value, 60), regnew, Brushes.Black, leftMargin, ypos)
             leftMargin += 100
 
-            ev.Graphics.DrawString(db2.Item(3, ItemsImpresos).Value, regnew, Brushes.Black, leftMargin, ypos, centrar)
+            ev.Graphics.DrawString(db2.Item(4, ItemsImpresos).Value, regnew, Brushes.Black, leftMargin, ypos, centrar)
             leftMargin += 10
-
-            ev.Graphics.DrawString(Strings.Left(db2.Item(4, ItemsImpresos).Value, 25), regnew, Brushes.Black, leftMargin, ypos)
-            leftMargin += 80
 
             ev.Graphics.DrawString(Strings.Left(db2.Item(5, ItemsImpresos).Value, 25), regnew, Brushes.Black, leftMargin, ypos)
             leftMargin += 80
