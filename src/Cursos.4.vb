@@ -72,6 +72,7 @@ Partial Public Class Cursos
                 CN_Close(CoN)
                 db2.Rows.Clear()
                 lblalumnoto.Text = 0
+                lblalumnos.Text = 0
                 lblcuotasven.Text = 0
                 lblselprpagar.Text = 0
             Else
@@ -157,6 +158,12 @@ Partial Public Class Cursos
 
         Catch ex As Exception
             CN_Close(CoN)
+            db2.Rows.Clear()
+            lblalumnoto.Text = 0
+            lblalumnos.Text = MyData.Rows.Count
+            lblcuotasven.Text = 0
+            lblselprpagar.Text = 0
+            MsgBox(ex.Message, MsgBoxStyle.Exclamation, "Cuotas del Curso")
         End Try
     End Sub
 

@@ -603,6 +603,10 @@ Public Class StudentsTests
             Ui.Run(Sub() Ui.F.Cursos.ToolStripButton2.PerformClick())
             Assert.Equal(0L, CLng(TestDb.Scalar("SELECT opagprof FROM curso_deuda WHERE oid=@p0 AND ocurso='MAT1'", aid)))
             Assert.Equal(1L, CLng(TestDb.Scalar("SELECT ppstatus FROM pagoprofesores WHERE ppidalumno=@p0", aid)))
+
+            ' A course without students, opened next, shows none enrolled.
+            TestDb.Exec("INSERT INTO cursos (codcurso,ctitulo,cplanes,cperiodos,cstatus,cvence,ccupos,ccuota) VALUES ('FIS1','FISICA BASICA',0,4,0,5,20,50)")
+            Assert.Equal("0", Ui.Run(Function() If(Ui.F.Cursos.FindCurso("FIS1"), Ui.F.Cursos.lblalumnos.Text, "")))
         Finally
             Cerrar(Of Cursos)()
         End Try
