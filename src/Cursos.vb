@@ -106,9 +106,10 @@ Partial Public Class Cursos
                 CN_Close(CoN)
             End If
         Catch ex As Exception
-            ' Query errors are swallowed and the connection is closed. Any rows added before the
-            ' failure stay in the grid.
-            CN_Close(CoN)
+            ' Query errors are reported, the connection is closed and the grid and count label
+            ' are cleared.
+            CN_Close(CoN) : Me.db1.Rows.Clear() : Me.Label2.Text = ""
+            MsgBox(ex.Message, MsgBoxStyle.Exclamation)
         End Try
     End Sub
 
