@@ -127,7 +127,9 @@ Partial Public Class Facturacion
             End If
             ' DrawImage takes width then height, so NsizeLogoH is the drawn width and NsizeLogoW
             ' the drawn height.
-            ev.Graphics.DrawImage(Image.FromFile(RutaMain.ToString & EmpFolder + "Servicios\logo.png"), Ubilogoy, Corey, NsizeLogoH, NsizeLogoW)
+            Using LogoImg As Image = Image.FromFile(RutaMain.ToString & EmpFolder + "Servicios\logo.png")
+                ev.Graphics.DrawImage(LogoImg, Ubilogoy, Corey, NsizeLogoH, NsizeLogoW)
+            End Using
 
         End If
 
@@ -237,7 +239,9 @@ Partial Public Class Facturacion
             ' tam_ancho 280 the logo starts at 75.
             wlogo = (tam_ancho / 2) - 25 - (40)
 
-            ev.Graphics.DrawImage(Image.FromFile(RutaMain.ToString & EmpFolder + "Servicios\logo.png"), wlogo, corey, 130, 130)
+            Using LogoImg As Image = Image.FromFile(RutaMain.ToString & EmpFolder + "Servicios\logo.png")
+                ev.Graphics.DrawImage(LogoImg, wlogo, corey, 130, 130)
+            End Using
             ' 130 for the logo plus a 10-unit gap.
             corey = corey + 140
         End If
@@ -392,7 +396,9 @@ Partial Public Class Facturacion
 
                 Ubilogoy = ev.MarginBounds.Width + 60 - (NsizeLogoH - 100)
             End If
-            ev.Graphics.DrawImage(Image.FromFile(RutaMain.ToString & EmpFolder + "Servicios\logo.png"), Ubilogoy, Corey, NsizeLogoH, NsizeLogoW)
+            Using LogoImg As Image = Image.FromFile(RutaMain.ToString & EmpFolder + "Servicios\logo.png")
+                ev.Graphics.DrawImage(LogoImg, Ubilogoy, Corey, NsizeLogoH, NsizeLogoW)
+            End Using
         End If
         Corey = Corey + LaListaligeradeLogo
         ev.Graphics.DrawString(NombreEmpresa.ToString, MiFuenteT, Brushes.DarkBlue, Corex + logoc, Corey)
@@ -488,7 +494,9 @@ Partial Public Class Facturacion
         If My.Computer.FileSystem.FileExists(RutaMain.ToString & EmpFolder + "Servicios\logo.png") And siIMprimeLogo = 1 Then
             wlogo = (tam_ancho / 2) - 25 - (40)
 
-            ev.Graphics.DrawImage(Image.FromFile(RutaMain.ToString & EmpFolder + "Servicios\logo.png"), wlogo, corey, 130, 130)
+            Using LogoImg As Image = Image.FromFile(RutaMain.ToString & EmpFolder + "Servicios\logo.png")
+                ev.Graphics.DrawImage(LogoImg, wlogo, corey, 130, 130)
+            End Using
             corey = corey + 140
         End If
         area = (New System.Drawing.Rectangle(corex, corey, tam_ancho, MiFuenteT.GetHeight(ev.Graphics)))
@@ -550,9 +558,8 @@ Partial Public Class Facturacion
         ' When MonedaSe differs from Mone, the amounts are printed as passed, in Mone. Otherwise
         ' each amount goes through LTmonedaCH with the rate and is printed in Monex1.
         If MonedaSe.ToString <> Mone.ToString Then
-            ' The rate is stored in the field, and later calls of the other branch pick it up when
-            ' they skip their own lookup.
-            LocalVmoneda1 = DevMonedaValorcambioDeCobroDBL(MonedaSe.ToString)
+            ' The rate is kept in a local, so the field used by the other branch is not changed.
+            Dim NtasaSe As Double = DevMonedaValorcambioDeCobroDBL(MonedaSe.ToString)
             ' Each part of the breakdown is added only when its amount is above zero, so a sale
             ' with no taxable base shows no B.I. group.
             If NBasesA > 0 Then
@@ -566,12 +573,11 @@ Partial Public Class Facturacion
             End If
             ' The rate is joined with &, so it prints in the default Double format of the current
             ' culture, not rounded to DecTot like the amounts.
-            Retorno = "Total en " & Mone.ToString & " " & My_Formati(NmontoTotal, DecTot, 1) & LatextoOtrasMonedas & ", Calculado a Tasa " & laExtinacion & Mone.ToString & " " & LocalVmoneda1 & " Por " & MonedaSe.ToString
+            Retorno = "Total en " & Mone.ToString & " " & My_Formati(NmontoTotal, DecTot, 1) & LatextoOtrasMonedas & ", Calculado a Tasa " & laExtinacion & Mone.ToString & " " & NtasaSe & " Por " & MonedaSe.ToString
 
         Else
             ' LocalVmoneda1 is a field, so a nonzero rate left by an earlier call is reused here
-            ' instead of the rate of Monex1. That includes a rate the other branch stored for
-            ' MonedaSe.
+            ' instead of the rate of Monex1.
             If LocalVmoneda1 = 0 Then
                 LocalVmoneda1 = DevMonedaValorcambioDeCobroDBL(Monex1.ToString)
             End If
