@@ -68,6 +68,7 @@ Partial Public Class Facturacion
                         doc.DefaultPageSettings = pgSetup
                         printDlg.Document = doc
                         Dim result As DialogResult = printDlg.ShowDialog()
+                        printDlg.Dispose()
 
                         If result = System.Windows.Forms.DialogResult.OK Then
 
@@ -87,6 +88,7 @@ Partial Public Class Facturacion
                     Catch ex As Exception
                         ' ex.ToString includes the stack trace, not just the message.
                         MsgBox("No se puede imprimir, Error: " & ex.ToString, MsgBoxStyle.Critical, "Error de impresora")
+                        pvw.Dispose() : doc.Dispose()
                         Return False
 
                     End Try
@@ -124,6 +126,7 @@ Partial Public Class Facturacion
                         doc.DefaultPageSettings = pgSetup
                         printDlg.Document = doc
                         Dim result As DialogResult = printDlg.ShowDialog()
+                        printDlg.Dispose()
 
                         If result = System.Windows.Forms.DialogResult.OK Then
 
@@ -136,6 +139,7 @@ Partial Public Class Facturacion
 
                     Catch ex As Exception
                         MsgBox("No se puede imprimir, Error: " & ex.ToString, MsgBoxStyle.Critical, "Error de impresora")
+                        pvw.Dispose() : doc.Dispose()
                         Return False
                     End Try
                 Else
@@ -166,6 +170,7 @@ Partial Public Class Facturacion
                         doc.DefaultPageSettings = pgSetup
                         printDlg.Document = doc
                         Dim result As DialogResult = printDlg.ShowDialog()
+                        printDlg.Dispose()
 
                         If result = System.Windows.Forms.DialogResult.OK Then
 
@@ -178,6 +183,7 @@ Partial Public Class Facturacion
 
                     Catch ex As Exception
                         MsgBox("No se puede imprimir, Error: " & ex.ToString, MsgBoxStyle.Critical, "Error de impresora")
+                        pvw.Dispose() : doc.Dispose()
                         Return False
                     End Try
                 Else
@@ -200,7 +206,8 @@ Partial Public Class Facturacion
 
         End Select
 
-
+        pvw.Dispose() : doc.Dispose()
+        Return True
     End Function
 
 
