@@ -143,9 +143,9 @@ Partial Public Class Facturacion
             ItemsImpresos += 1 : ItemsActuales += 1
             Cory += anchoDescripcion
 
-        Loop Until (Cory >= ev.MarginBounds.Bottom - 85 OrElse ItemsImpresos >= maximoTotal)
+        Loop Until (Cory >= ev.MarginBounds.Bottom - 85 OrElse ItemsImpresos > maximoTotal)
 
-        If ItemsImpresos >= maximoTotal Then
+        If ItemsImpresos > maximoTotal Then
 
             ' Pads as if maxItems rows had been printed, so the totals sit at the same height
             ' whatever the row count. Example: maxItems 20, 12 rows on this page, row height 11
@@ -186,7 +186,7 @@ Partial Public Class Facturacion
             fuente = New Font("Arial", Plt_Opciones(53), FontStyle.Regular)
             ev.Graphics.DrawString("Total Exento " & MonedaSe.ToString, fuente, Brushes.Black, Plt_Opciones(82), Cory)
             fuente = New Font("Arial", Plt_Opciones(53), FontStyle.Bold)
-            ev.Graphics.DrawString(My_Formati(be, DecTot, 1), fuente, Brushes.Black, Plt_Opciones(82), Cory, Alineado)
+            ev.Graphics.DrawString(My_Formati(be, DecTot, 1), fuente, Brushes.Black, Plt_Opciones(84), Cory, Alineado)
             Cory += fuente.GetHeight(ev.Graphics) + 2
 
 
@@ -213,8 +213,9 @@ Partial Public Class Facturacion
             End If
             If b4 > 0 Then
                 fuente = New Font("Arial", Plt_Opciones(53), FontStyle.Regular)
-                ev.Graphics.DrawString("TOTAL " & DevTaxNameSTR(4) & " " & My_Formati(b4, DecTot, 1), fuente, Brushes.Black, Plt_Opciones(84), Cory)
+                ev.Graphics.DrawString("TOTAL " & DevTaxNameSTR(4) & " " & My_Formati(b4, DecTot, 1), fuente, Brushes.Black, Plt_Opciones(82), Cory)
                 fuente = New Font("Arial", Plt_Opciones(53), FontStyle.Bold)
+                Cory += fuente.GetHeight(ev.Graphics) + 2
             End If
 
             fuente = New Font("Arial", Plt_Opciones(53), FontStyle.Regular)
