@@ -73,7 +73,7 @@ Partial Public Class Facturacion
                 ' The 11 characters of "DIRECCION: " are subtracted, so on a 40-character ticket a
                 ' second line is used once the address exceeds 29 characters.
                 If Len(diri1.ToString) > CantidadCaracteres - 11 Then
-                    ev.Graphics.DrawString(Mid(diri1.ToString, 29, CantidadCaracteres), miTipoDeLetraParaImprimir, Brushes.Black, CorX, Cory)
+                    ev.Graphics.DrawString(Mid(diri1.ToString, CantidadCaracteres - 10, CantidadCaracteres), miTipoDeLetraParaImprimir, Brushes.Black, CorX, Cory)
                     Cory += miTipoDeLetraParaImprimir.GetHeight(ev.Graphics)
                 End If
             End If
@@ -147,7 +147,7 @@ Partial Public Class Facturacion
             Dim ponpor1 As String = Objtt.Item(10, ItemsImpresos).Value & "%"
             Dim Represa As String = My_Formati(LTmonedaCH(LocalVmoneda1, Objtt.Item(6, ItemsImpresos).Value, MonedaSe.ToString), DecTot, 1) & ponpor1
             ev.Graphics.DrawString(Represa, miTipoDeLetraParaImprimir, Brushes.Black, Cortexa, Cory, sf)
-            If texto.Length > li + 1 Then
+            If texto.Length > li Then
                 Cory += miTipoDeLetraParaImprimir.GetHeight(ev.Graphics)
                 ev.Graphics.DrawString(Mid(texto, li + 1, CantidadCaracteres), miTipoDeLetraParaImprimir, Brushes.Black, CorX, Cory)
             End If
@@ -159,9 +159,9 @@ Partial Public Class Facturacion
                 Exit While
             End If
         End While
-        ' When the counter has reached maximoTotal, the totals are printed and the job ends.
+        ' When the counter has passed maximoTotal, the totals are printed and the job ends.
         ' Otherwise another page is requested.
-        If Not (ItemsImpresos < maximoTotal) Then
+        If Not (ItemsImpresos <= maximoTotal) Then
             rec = New Rectangle(0, Cory, Cortexa, 5)
             If Plt_Opciones(58) = 1 Then
                 ev.Graphics.DrawLine(Pens.Black, CorX, Cory, Cortexa, Cory)
@@ -306,6 +306,7 @@ Partial Public Class Facturacion
         ' before printing starts.
         NreciboX = NroRecibo
         TemporalObject = alldata
+        Dim numeroReservado As Boolean = False
         Try
             Dim doc = New PrintDocument()
             Dim ps = New PageSettings()
@@ -317,11 +318,13 @@ Partial Public Class Facturacion
             ' doc.
             printDialog.Document = doc
             Dim Result As DialogResult = printDialog.ShowDialog()
+            printDialog.Dispose() : PPview.Dispose()
             If Result = System.Windows.Forms.DialogResult.OK Then
                 ' A new receipt number is reserved only after the user confirms the dialog, so a
                 ' cancelled dialog uses no number.
                 If NroRecibo = 0 Then
                     NreciboX = AumentarNumbers("g"c)
+                    numeroReservado = True
                 End If
                 ' The "Ticket" and "Ticket SF 40" formats use the wide layout (0); "Ticket Mini"
                 ' and "Ticket SF 30" use the narrow one (1). Any other value prints on a
@@ -344,12 +347,13 @@ Partial Public Class Facturacion
                 ' StandardPrintController prints without the default progress dialog.
                 doc.PrintController = New StandardPrintController()
                 doc.Print()
+                Return True
             End If
         Catch ex As Exception
-            ' When the number was reserved here (NroRecibo = 0), it is released again so that a
+            ' When the number was reserved here, it is released again so that a
             ' failed print does not consume it. A number passed in by the caller is left
             ' untouched.
-            If NroRecibo = 0 Then
+            If numeroReservado Then
                 Call DisminuirNumbers("g"c)
             End If
             MsgBox("No se puede imprimir, Error: " & ex.ToString, MsgBoxStyle.Critical, "Error de impresora")
