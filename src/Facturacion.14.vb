@@ -56,25 +56,31 @@ Partial Public Class Facturacion
 
         Dim corColm2 As Integer = 0
 
+        lbCPF.Dispose()
         lbCPF = New System.Drawing.Font("Arial", 10, FontStyle.Regular)
         ' In this block the caption goes on its own line and the bold value goes on the next line,
         ' indented by 20.
         ev.Graphics.DrawString(tmpdr.nombre, lbCPF, Brushes.Black, corColm2, Cory)
         Cory += lbCPF.GetHeight(ev.Graphics)
+        lbCPF.Dispose()
         lbCPF = New System.Drawing.Font("Arial", 10, FontStyle.Bold)
         ev.Graphics.DrawString(TemporalObject.nombre, lbCPF, Brushes.Black, corColm2 + 20, Cory)
         Cory += lbCPF.GetHeight(ev.Graphics) + 5
 
+        lbCPF.Dispose()
         lbCPF = New System.Drawing.Font("Arial", 10, FontStyle.Regular)
         ev.Graphics.DrawString(tmpdr.rifCedula, lbCPF, Brushes.Black, corColm2, Cory)
         Cory += lbCPF.GetHeight(ev.Graphics)
+        lbCPF.Dispose()
         lbCPF = New System.Drawing.Font("Arial", 10, FontStyle.Bold)
         ev.Graphics.DrawString(TemporalObject.rifCedula, lbCPF, Brushes.Black, corColm2 + 20, Cory)
         Cory += lbCPF.GetHeight(ev.Graphics) + 5
 
+        lbCPF.Dispose()
         lbCPF = New System.Drawing.Font("Arial", 12, FontStyle.Regular)
         ev.Graphics.DrawString(tmpdr.concepto, lbCPF, Brushes.Black, corColm2, Cory)
         Cory += lbCPF.GetHeight(ev.Graphics)
+        lbCPF.Dispose()
         lbCPF = New System.Drawing.Font("Arial", 12, FontStyle.Bold)
         ev.Graphics.DrawString(TemporalObject.concepto, lbCPF, Brushes.Black, corColm2 + 20, Cory)
         Cory += lbCPF.GetHeight(ev.Graphics) * 2
@@ -83,40 +89,52 @@ Partial Public Class Facturacion
         ' the right of it. That is 140 on the wide ticket and 95 on the narrow one.
         corColm2 = lbWidth / 2
 
+        lbCPF.Dispose()
         lbCPF = New System.Drawing.Font("Arial", 10, FontStyle.Bold)
         ev.Graphics.DrawString(tmpdr.fechaEmite, lbCPF, Brushes.Black, corColm2, Cory, sf)
+        lbCPF.Dispose()
         lbCPF = New System.Drawing.Font("Arial", 11, FontStyle.Regular)
         ev.Graphics.DrawString(TemporalObject.fechaEmite, lbCPF, Brushes.Black, corColm2 + 20, Cory)
         Cory += lbCPF.GetHeight(ev.Graphics) + 5
 
+        lbCPF.Dispose()
         lbCPF = New System.Drawing.Font("Arial", 10, FontStyle.Bold)
         ev.Graphics.DrawString(tmpdr.horaEmite, lbCPF, Brushes.Black, corColm2, Cory, sf)
+        lbCPF.Dispose()
         lbCPF = New System.Drawing.Font("Arial", 11, FontStyle.Regular)
         ev.Graphics.DrawString(TemporalObject.horaEmite, lbCPF, Brushes.Black, corColm2 + 20, Cory)
         Cory += lbCPF.GetHeight(ev.Graphics) + 5
 
+        lbCPF.Dispose()
         lbCPF = New System.Drawing.Font("Arial", 10, FontStyle.Bold)
         ev.Graphics.DrawString(tmpdr.ambitoDocumento, lbCPF, Brushes.Black, CorX, Cory)
         Cory += lbCPF.GetHeight(ev.Graphics)
+        lbCPF.Dispose()
         lbCPF = New System.Drawing.Font("Arial", 11, FontStyle.Regular)
         ev.Graphics.DrawString(TemporalObject.ambitoDocumentos, lbCPF, Brushes.Black, 20, Cory)
         Cory += lbCPF.GetHeight(ev.Graphics) + 5
 
+        lbCPF.Dispose()
         lbCPF = New System.Drawing.Font("Arial", 10, FontStyle.Bold)
         ev.Graphics.DrawString(tmpdr.numeroDocumento, lbCPF, Brushes.Black, CorX, Cory)
         Cory += lbCPF.GetHeight(ev.Graphics)
+        lbCPF.Dispose()
         lbCPF = New System.Drawing.Font("Arial", 11, FontStyle.Regular)
         ev.Graphics.DrawString(TemporalObject.numeroDocumento, lbCPF, Brushes.Black, 20, Cory)
         Cory += lbCPF.GetHeight(ev.Graphics) + 5
 
+        lbCPF.Dispose()
         lbCPF = New System.Drawing.Font("Arial", 10, FontStyle.Bold)
         ev.Graphics.DrawString(tmpdr.monedaDoc, lbCPF, Brushes.Black, corColm2, Cory, sf)
+        lbCPF.Dispose()
         lbCPF = New System.Drawing.Font("Arial", 11, FontStyle.Regular)
         ev.Graphics.DrawString(TemporalObject.monedaDoc, lbCPF, Brushes.Black, corColm2 + 20, Cory)
         Cory += lbCPF.GetHeight(ev.Graphics) + 5
 
+        lbCPF.Dispose()
         lbCPF = New System.Drawing.Font("Arial", 10, FontStyle.Bold)
         ev.Graphics.DrawString(tmpdr.tasaCambioMoneda, lbCPF, Brushes.Black, corColm2, Cory, sf)
+        lbCPF.Dispose()
         lbCPF = New System.Drawing.Font("Arial", 11, FontStyle.Regular)
         ev.Graphics.DrawString(TemporalObject.tasaCambioMoneda, lbCPF, Brushes.Black, corColm2 + 20, Cory)
         Cory += lbCPF.GetHeight(ev.Graphics) + 5
@@ -124,16 +142,20 @@ Partial Public Class Facturacion
         ' In VB a Nothing string compares equal to "", so a missing value also skips the whole row
         ' and its spacing.
         If TemporalObject.fechaInicio <> "" Then
+            lbCPF.Dispose()
             lbCPF = New System.Drawing.Font("Arial", 10, FontStyle.Bold)
             ev.Graphics.DrawString(tmpdr.fechaInicio, lbCPF, Brushes.Black, corColm2, Cory, sf)
+            lbCPF.Dispose()
             lbCPF = New System.Drawing.Font("Arial", 11, FontStyle.Regular)
             ev.Graphics.DrawString(TemporalObject.fechaInicio, lbCPF, Brushes.Black, corColm2 + 20, Cory)
             Cory += lbCPF.GetHeight(ev.Graphics) + 5
         End If
 
         If TemporalObject.totalDeudaInicial <> "" Then
+            lbCPF.Dispose()
             lbCPF = New System.Drawing.Font("Arial", 10, FontStyle.Bold)
             ev.Graphics.DrawString(tmpdr.totalDeudaInicial, lbCPF, Brushes.Black, corColm2, Cory, sf)
+            lbCPF.Dispose()
             lbCPF = New System.Drawing.Font("Arial", 11, FontStyle.Regular)
             ev.Graphics.DrawString(TemporalObject.totalDeudaInicial, lbCPF, Brushes.Black, corColm2 + 20, Cory)
             Cory += lbCPF.GetHeight(ev.Graphics) + 5
@@ -143,8 +165,10 @@ Partial Public Class Facturacion
         ' Previous payments and remaining debt use a smaller caption (8 pt) so the longer labels
         ' fit to the left of the middle.
         If TemporalObject.totalPagosPrevios <> "" Then
+            lbCPF.Dispose()
             lbCPF = New System.Drawing.Font("Arial", 8, FontStyle.Bold)
             ev.Graphics.DrawString(tmpdr.totalPagosPrevios, lbCPF, Brushes.Black, corColm2, Cory, sf)
+            lbCPF.Dispose()
             lbCPF = New System.Drawing.Font("Arial", 10, FontStyle.Regular)
             ev.Graphics.DrawString(TemporalObject.totalPagosPrevios, lbCPF, Brushes.Black, corColm2 + 20, Cory)
             Cory += lbCPF.GetHeight(ev.Graphics) + 5
@@ -152,25 +176,31 @@ Partial Public Class Facturacion
 
 
         If TemporalObject.totalRecibo <> "" Then
+            lbCPF.Dispose()
             lbCPF = New System.Drawing.Font("Arial", 10, FontStyle.Bold)
             ev.Graphics.DrawString(tmpdr.totalRecibo, lbCPF, Brushes.Black, corColm2, Cory, sf)
+            lbCPF.Dispose()
             lbCPF = New System.Drawing.Font("Arial", 11, FontStyle.Regular)
             ev.Graphics.DrawString(TemporalObject.totalRecibo, lbCPF, Brushes.Black, corColm2 + 20, Cory)
             Cory += lbCPF.GetHeight(ev.Graphics) + 5
         End If
 
         If TemporalObject.totalDeuda <> "" Then
+            lbCPF.Dispose()
             lbCPF = New System.Drawing.Font("Arial", 8, FontStyle.Bold)
             ev.Graphics.DrawString(tmpdr.totalDeuda, lbCPF, Brushes.Black, corColm2, Cory, sf)
+            lbCPF.Dispose()
             lbCPF = New System.Drawing.Font("Arial", 10, FontStyle.Regular)
             ev.Graphics.DrawString(TemporalObject.totalDeuda, lbCPF, Brushes.Black, corColm2 + 20, Cory)
             Cory += lbCPF.GetHeight(ev.Graphics) + 5
         End If
 
         If TemporalObject.listadoPagosCodif <> "" Then
+            lbCPF.Dispose()
             lbCPF = New System.Drawing.Font("Arial", 11, FontStyle.Bold)
             ev.Graphics.DrawString(tmpdr.titulodeMediosPagosCobros, lbCPF, Brushes.Black, CorX, Cory)
             Cory += lbCPF.GetHeight(ev.Graphics) + 5
+            lbCPF.Dispose()
             lbCPF = New System.Drawing.Font("Arial", 10, FontStyle.Bold)
 
             ' Payments are separated by " -!>" and fields by "|". Each field gets a centered cell
@@ -199,6 +229,7 @@ Partial Public Class Facturacion
                 ' Only the first entry stays bold, so it reads as a header row. From then on all
                 ' entries use the regular font.
                 If j = 0 Then
+                    lbCPF.Dispose()
                     lbCPF = New System.Drawing.Font("Arial", 10, FontStyle.Regular)
                 End If
                 ' This gap follows every entry. If the field count is a multiple of three, the row
@@ -216,10 +247,12 @@ Partial Public Class Facturacion
         ' listed, otherwise the last row's font.
         Cory += lbCPF.GetHeight(ev.Graphics) + 10
 
+        lbCPF.Dispose()
         lbCPF = New System.Drawing.Font("Arial", 14, FontStyle.Regular)
         ev.Graphics.DrawString(tmpdr.totalRecibo, lbCPF, Brushes.Black, corColm2, Cory)
         Cory += lbCPF.GetHeight(ev.Graphics)
 
+        lbCPF.Dispose()
         lbCPF = New System.Drawing.Font("Arial", 14, FontStyle.Bold)
         ev.Graphics.DrawString(TemporalObject.totalRecibo, lbCPF, Brushes.Black, corColm2 + 20, Cory)
         ' The grand total is printed again here, even if the conditional row above already showed
@@ -227,6 +260,7 @@ Partial Public Class Facturacion
         Cory += lbCPF.GetHeight(ev.Graphics) * 2
         '=================================================
 
+        lbCPF.Dispose()
         lbCPF = New System.Drawing.Font("Arial", 6, FontStyle.Regular)
         ev.Graphics.DrawLine(Pens.Black, CorX, Cory, lbWidth, Cory)
         Cory += lbCPF.GetHeight(ev.Graphics)
@@ -234,6 +268,8 @@ Partial Public Class Facturacion
         Cory += lbCPF.GetHeight(ev.Graphics)
         ev.Graphics.DrawString("Sistemas DordaBex - Colegios   Soluciones Profesionales en Software Administrativo Comercial y Especializado.  Visitenos en www.dordabex.example 1.0.58", lbCPF, Brushes.Gray, CorX, Cory)
         Cory += lbCPF.GetHeight(ev.Graphics)
+        lbCPF.Dispose()
+        lbTitulo.Dispose()
         ' This leaves the shared Y field at 20. Both handlers set their own start before drawing.
         Cory = 20
         ' The receipt is always one page, so anything past the page bottom is not printed.
@@ -281,93 +317,114 @@ Partial Public Class Facturacion
 
         Dim corColm2 As Integer = 0
 
+        lbCPF.Dispose()
         lbCPF = New System.Drawing.Font(LetraA, 10, FontStyle.Regular)
         ev.Graphics.DrawString(tmpdr.nombre, lbCPF, Brushes.Black, corColm2, Cory)
         Cory += lbSpace
+        lbCPF.Dispose()
         lbCPF = New System.Drawing.Font(LetraA, 10, FontStyle.Bold)
         ev.Graphics.DrawString(TemporalObject.nombre, lbCPF, Brushes.Black, corColm2 + 10, Cory)
         Cory += lbSpace
 
+        lbCPF.Dispose()
         lbCPF = New System.Drawing.Font(LetraA, 10, FontStyle.Regular)
         ev.Graphics.DrawString(tmpdr.rifCedula, lbCPF, Brushes.Black, corColm2, Cory)
         Cory += lbSpace
+        lbCPF.Dispose()
         lbCPF = New System.Drawing.Font(LetraA, 10, FontStyle.Bold)
         ev.Graphics.DrawString(TemporalObject.rifCedula, lbCPF, Brushes.Black, corColm2 + 10, Cory)
         Cory += lbSpace + 5
 
+        lbCPF.Dispose()
         lbCPF = New System.Drawing.Font(LetraA, 10, FontStyle.Regular)
         ev.Graphics.DrawString(tmpdr.concepto, lbCPF, Brushes.Black, corColm2, Cory)
         Cory += lbSpace
+        lbCPF.Dispose()
         lbCPF = New System.Drawing.Font(LetraA, 10, FontStyle.Bold)
         ev.Graphics.DrawString(TemporalObject.concepto, lbCPF, Brushes.Black, corColm2 + 10, Cory)
         Cory += lbSpace + 5
 
         corColm2 = 0
+        lbCPF.Dispose()
         lbCPF = New System.Drawing.Font(LetraA, 10, FontStyle.Bold)
         ' Caption and value share one line in this layout, joined by a single space.
         ev.Graphics.DrawString(tmpdr.fechaEmite & " " & TemporalObject.fechaEmite, lbCPF, Brushes.Black, corColm2, Cory)
         Cory += lbSpace + 5
 
+        lbCPF.Dispose()
         lbCPF = New System.Drawing.Font(LetraA, 10, FontStyle.Bold)
         ev.Graphics.DrawString(tmpdr.horaEmite & " " & TemporalObject.horaEmite, lbCPF, Brushes.Black, corColm2 + 10, Cory)
         Cory += lbSpace + 5
 
+        lbCPF.Dispose()
         lbCPF = New System.Drawing.Font(LetraA, 10, FontStyle.Bold)
         ev.Graphics.DrawString(tmpdr.ambitoDocumento, lbCPF, Brushes.Black, CorX, Cory)
         Cory += lbSpace
+        lbCPF.Dispose()
         lbCPF = New System.Drawing.Font(LetraA, 10, FontStyle.Regular)
         ev.Graphics.DrawString(TemporalObject.ambitoDocumentos, lbCPF, Brushes.Black, 20, Cory)
         Cory += lbSpace + 5
 
+        lbCPF.Dispose()
         lbCPF = New System.Drawing.Font(LetraA, 10, FontStyle.Bold)
         ev.Graphics.DrawString(tmpdr.numeroDocumento, lbCPF, Brushes.Black, CorX, Cory)
         Cory += lbSpace
+        lbCPF.Dispose()
         lbCPF = New System.Drawing.Font(LetraA, 10, FontStyle.Regular)
         ev.Graphics.DrawString(TemporalObject.numeroDocumento, lbCPF, Brushes.Black, 20, Cory)
         Cory += lbSpace + 5
 
+        lbCPF.Dispose()
         lbCPF = New System.Drawing.Font(LetraA, 10, FontStyle.Bold)
         ev.Graphics.DrawString(tmpdr.monedaDoc & " " & TemporalObject.monedaDoc, lbCPF, Brushes.Black, corColm2 + 10, Cory)
         Cory += lbSpace + 5
 
+        lbCPF.Dispose()
         lbCPF = New System.Drawing.Font(LetraA, 10, FontStyle.Bold)
         ev.Graphics.DrawString(tmpdr.tasaCambioMoneda & " " & TemporalObject.tasaCambioMoneda, lbCPF, Brushes.Black, corColm2 + 10, Cory)
         Cory += lbSpace + 5
 
         If TemporalObject.fechaInicio <> "" Then
+            lbCPF.Dispose()
             lbCPF = New System.Drawing.Font(LetraA, 10, FontStyle.Bold)
             ev.Graphics.DrawString(tmpdr.fechaInicio & " " & TemporalObject.fechaInicio, lbCPF, Brushes.Black, corColm2 + 10, Cory)
             Cory += lbSpace + 5
         End If
 
         If TemporalObject.totalDeudaInicial <> "" Then
+            lbCPF.Dispose()
             lbCPF = New System.Drawing.Font(LetraA, 10, FontStyle.Bold)
             ev.Graphics.DrawString(tmpdr.totalDeudaInicial & " " & TemporalObject.totalDeudaInicial, lbCPF, Brushes.Black, corColm2 + 10, Cory)
             Cory += lbSpace + 5
         End If
 
         If TemporalObject.totalPagosPrevios <> "" Then
+            lbCPF.Dispose()
             lbCPF = New System.Drawing.Font(LetraA, 8, FontStyle.Bold)
             ev.Graphics.DrawString(tmpdr.totalPagosPrevios & " " & TemporalObject.totalPagosPrevios, lbCPF, Brushes.Black, corColm2 + 10, Cory)
             Cory += lbSpace + 5
         End If
 
         If TemporalObject.totalRecibo <> "" Then
+            lbCPF.Dispose()
             lbCPF = New System.Drawing.Font(LetraA, 10, FontStyle.Bold)
             ev.Graphics.DrawString(tmpdr.totalRecibo & " " & TemporalObject.totalRecibo, lbCPF, Brushes.Black, corColm2 + 10, Cory)
             Cory += lbSpace + 5
         End If
 
         If TemporalObject.totalDeuda <> "" Then
+            lbCPF.Dispose()
             lbCPF = New System.Drawing.Font(LetraA, 8, FontStyle.Bold)
             ev.Graphics.DrawString(tmpdr.totalDeuda & " " & TemporalObject.totalDeuda, lbCPF, Brushes.Black, corColm2 + 10, Cory)
             Cory += lbSpace + 5
         End If
 
         If TemporalObject.listadoPagosCodif <> "" Then
+            lbCPF.Dispose()
             lbCPF = New System.Drawing.Font(LetraA, 10, FontStyle.Bold)
             ev.Graphics.DrawString(tmpdr.titulodeMediosPagosCobros, lbCPF, Brushes.Black, CorX, Cory)
             Cory += lbSpace + 5
+            lbCPF.Dispose()
             lbCPF = New System.Drawing.Font(LetraA, 10, FontStyle.Bold)
 
             ' The separators match the other layout: " -!>" between payments, "|" between fields.
@@ -389,16 +446,18 @@ Partial Public Class Facturacion
                     ev.Graphics.DrawString(Microsoft.VisualBasic.Left(anexo, corColm1), lbCPF, Brushes.Black, 0, Cory)
                     Cory += lbSpace
                     If anexo.Length > corColm1 Then
+                        Dim inicio As Integer = corColm1 + 1
                         For k As Integer = corColm1 + 1 To anexo.Length
                             Dim sarta As Integer
-                            If ncaracter = corColm1 Or k = anexo.Length Then
+                            If ncaracter = corColm1 - 1 Or k = anexo.Length Then
                                 sarta = 1
                                 ncaracter = 0
                             Else
                                 ncaracter += 1
                             End If
                             If sarta = 1 Then
-                                ev.Graphics.DrawString(Microsoft.VisualBasic.Mid(anexo, corColm1 + 1, corColm1), lbCPF, Brushes.Black, 0, Cory)
+                                ev.Graphics.DrawString(Microsoft.VisualBasic.Mid(anexo, inicio, corColm1), lbCPF, Brushes.Black, 0, Cory)
+                                inicio += corColm1
                                 Cory += lbSpace
                                 sarta = 0
                             End If
@@ -416,18 +475,22 @@ Partial Public Class Facturacion
 
         ' Extra gap before the total block, because this layout draws no separator rule.
         Cory += lbSpace + 10
+        lbCPF.Dispose()
         lbCPF = New System.Drawing.Font(LetraA, 14, FontStyle.Regular)
         ev.Graphics.DrawString(tmpdr.totalRecibo, lbCPF, Brushes.Black, corColm2, Cory)
         Cory += lbSpace
 
+        lbCPF.Dispose()
         lbCPF = New System.Drawing.Font(LetraA, 14, FontStyle.Bold)
         ev.Graphics.DrawString(TemporalObject.totalRecibo, lbCPF, Brushes.Black, corColm2 + 10, Cory)
         Cory += lbSpace * 2
         '=================================================
 
+        lbCPF.Dispose()
         lbCPF = New System.Drawing.Font(LetraA, 6, FontStyle.Regular)
         Cory += lbSpace
         ev.Graphics.DrawString(ModMain.NombreEmpresa.ToString & " - " & ModMain.RifEmpresa.ToString, lbCPF, Brushes.Gray, CorX, Cory)
+        lbCPF.Dispose()
 
         Cory = 20
         ev.HasMorePages = False
