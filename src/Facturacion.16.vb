@@ -22,6 +22,7 @@ Partial Public Class Facturacion
             pd.Document = prnXoZ
 
             Dim result As DialogResult = pd.ShowDialog
+            pd.Dispose() : prev.Dispose()
 
             If result = Windows.Forms.DialogResult.OK Then
                 If TipodePrintin = "Ticket" Then
@@ -42,6 +43,7 @@ Partial Public Class Facturacion
                 ' StandardPrintController prints without the page-progress dialog.
                 prnXoZ.PrintController = New StandardPrintController()
                 prnXoZ.Print()
+                ReporteXoZ = True
             End If
         Catch ex As Exception
             MessageBox.Show(ex.Message)
@@ -91,8 +93,10 @@ Partial Public Class Facturacion
             ' without the marker and take one line. Other rows take two lines: the label, then the
             ' value.
             If Microsoft.VisualBasic.Left(CType(Lreports.Dbh.Item(0, lineas).Value, String), 3) = "***" Then
+                fuente.Dispose()
                 fuente = New Font(strNombreEmpresa, 9, FontStyle.Bold)
                 ev.Graphics.DrawString(Microsoft.VisualBasic.Mid(CType(Lreports.Dbh.Item(0, lineas).Value, String), 4, nmtrsl), fuente, Brushes.Black, lgmareaizq, Cory)
+                fuente.Dispose()
                 fuente = New Font(strNombreEmpresa, 8, FontStyle.Regular)
             Else
                 ev.Graphics.DrawString(Microsoft.VisualBasic.Left(CType(Lreports.Dbh.Item(0, lineas).Value, String), nmtrsl), fuente, Brushes.Black, lgmareaizq, Cory)
@@ -164,13 +168,17 @@ Partial Public Class Facturacion
             '########## CONTENIDO  #############################################################################################
             For lineas = 0 To Lreports.Dbh.Rows.Count - 1
                 If Microsoft.VisualBasic.Left(CType(Lreports.Dbh.Item(0, lineas).Value, String), 3) = "***" Then
+                    fuente.Dispose()
                     fuente = New Font(strNombreEmpresa, 9, FontStyle.Bold)
                     .DrawString(Microsoft.VisualBasic.Mid(CType(Lreports.Dbh.Item(0, lineas).Value, String), 4, nmtrsl), fuente, Brushes.Black, lgmareaizq, Cory)
+                    fuente.Dispose()
                     fuente = New Font(strNombreEmpresa, 8, FontStyle.Regular)
                 Else
+                    fuente.Dispose()
                     fuente = New Font(strNombreEmpresa, 7, FontStyle.Regular)
                     .DrawString(Microsoft.VisualBasic.Left(CType(Lreports.Dbh.Item(0, lineas).Value, String), nmtrsl), fuente, Brushes.Black, lgmareaizq, Cory)
                     Cory += fuente.GetHeight(ev.Graphics)
+                    fuente.Dispose()
                     fuente = New Font(strNombreEmpresa, 8, FontStyle.Regular)
                     ' The value is right-aligned against nmtrsln rather than padded with spaces.
                     .DrawString(CType(Lreports.Dbh.Item(1, lineas).Value, String), fuente, Brushes.Black, nmtrsln, Cory, FormatoDer)
@@ -201,8 +209,9 @@ Partial Public Class Facturacion
             prnGaveta.DefaultPageSettings.PrinterSettings.PrinterName = nombreprinter
             prnGaveta.PrintController = New StandardPrintController() 'Utiliza el controlador de impresión estándar para imprimir el documento
             prnGaveta.Print()
+            GavetaByPrinter = True
         Catch ex As Exception
-
+            GavetaByPrinter = False
         End Try
 
     End Function
