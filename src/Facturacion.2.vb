@@ -257,6 +257,7 @@ Partial Public Class Facturacion
         Select Case ModelodeImpresionDoc
             Case "Forma Libre Estandar"
                 If Not VeroImprimir Then
+                    Dim copiasImpresas As Integer = 0
                     Try
                         AddHandler printDoc.PrintPage, AddressOf Flegal
                         ' "0" means a new invoice. It takes the next number and the local copy
@@ -283,12 +284,13 @@ Partial Public Class Facturacion
                             ' default controller shows.
                             printDoc.PrintController = New StandardPrintController()
                             printDoc.Print()
+                            copiasImpresas += 1
                         Next
                         Return True
                     Catch ex As Exception
-                        ' Only a number taken by AumentarNumbers is handed back. A reprint number
-                        ' came from the caller and is left alone.
-                        If nrft = "0" Then
+                        ' Only a number taken by AumentarNumbers, with no copy printed yet, is
+                        ' handed back. A reprint number came from the caller and is left alone.
+                        If nrft = "0" AndAlso copiasImpresas = 0 Then
                             DisminuirNumbers("a")
                         End If
                         MsgBox("No se puede imprimir,Error: " & ex.ToString, MsgBoxStyle.Critical, "Error de impresora")
@@ -308,6 +310,8 @@ Partial Public Class Facturacion
                         pp.Document = printDoc
                         pp.Document.DefaultPageSettings.Landscape = False
                         pp.ShowDialog()
+                        pp.Dispose()
+                        printDoc.Dispose()
                     Catch ex As Exception
                         MessageBox.Show(ex.Message)
 
@@ -318,6 +322,7 @@ Partial Public Class Facturacion
                 ' mini model, and it must be set before any page is drawn.
                 tipoTicket = 0
                 If Not VeroImprimir Then
+                    Dim copiasImpresas As Integer = 0
                     Try
                         AddHandler printDoc.PrintPage, AddressOf FlegalTicket_VE
                         If nrft = "0" Then
@@ -334,10 +339,11 @@ Partial Public Class Facturacion
                             printDoc.DefaultPageSettings.Landscape = False
                             printDoc.PrintController = New StandardPrintController()
                             printDoc.Print()
+                            copiasImpresas += 1
                         Next
                         Return True
                     Catch ex As Exception
-                        If nrft = "0" Then
+                        If nrft = "0" AndAlso copiasImpresas = 0 Then
                             DisminuirNumbers("a")
                         End If
                         MsgBox("No se puede imprimir,Error: " & ex.ToString, MsgBoxStyle.Critical, "Error de impresora")
@@ -353,6 +359,8 @@ Partial Public Class Facturacion
                         pp.Document = printDoc
                         pp.Document.DefaultPageSettings.Landscape = False
                         pp.ShowDialog()
+                        pp.Dispose()
+                        printDoc.Dispose()
                     Catch ex As Exception
                         MessageBox.Show(ex.Message)
 
@@ -361,6 +369,7 @@ Partial Public Class Facturacion
             Case "Forma Libre Ticket Mini"
                 tipoTicket = 1
                 If Not VeroImprimir Then
+                    Dim copiasImpresas As Integer = 0
                     Try
                         AddHandler printDoc.PrintPage, AddressOf FlegalTicket_VE
                         If nrft = "0" Then
@@ -377,10 +386,11 @@ Partial Public Class Facturacion
                             printDoc.DefaultPageSettings.Landscape = False
                             printDoc.PrintController = New StandardPrintController()
                             printDoc.Print()
+                            copiasImpresas += 1
                         Next
                         Return True
                     Catch ex As Exception
-                        If nrft = "0" Then
+                        If nrft = "0" AndAlso copiasImpresas = 0 Then
                             DisminuirNumbers("a")
                         End If
                         MsgBox("No se puede imprimir,Error: " & ex.ToString, MsgBoxStyle.Critical, "Error de impresora")
@@ -396,6 +406,8 @@ Partial Public Class Facturacion
                         pp.Document = printDoc
                         pp.Document.DefaultPageSettings.Landscape = False
                         pp.ShowDialog()
+                        pp.Dispose()
+                        printDoc.Dispose()
                     Catch ex As Exception
                         MessageBox.Show(ex.Message)
 
@@ -406,6 +418,7 @@ Partial Public Class Facturacion
                 ' 1 for the 30 case.
                 tipoTicket = 0
                 If Not VeroImprimir Then
+                    Dim copiasImpresas As Integer = 0
                     Try
                         AddHandler printDoc.PrintPage, AddressOf FlegalTicketSF
                         If nrft = "0" Then
@@ -422,10 +435,11 @@ Partial Public Class Facturacion
                             printDoc.DefaultPageSettings.Landscape = False
                             printDoc.PrintController = New StandardPrintController()
                             printDoc.Print()
+                            copiasImpresas += 1
                         Next
                         Return True
                     Catch ex As Exception
-                        If nrft = "0" Then
+                        If nrft = "0" AndAlso copiasImpresas = 0 Then
                             DisminuirNumbers("a")
                         End If
                         MsgBox("No se puede imprimir,Error: " & ex.ToString, MsgBoxStyle.Critical, "Error de impresora")
@@ -441,6 +455,8 @@ Partial Public Class Facturacion
                         pp.Document = printDoc
                         pp.Document.DefaultPageSettings.Landscape = False
                         pp.ShowDialog()
+                        pp.Dispose()
+                        printDoc.Dispose()
                     Catch ex As Exception
                         MessageBox.Show(ex.Message)
 
@@ -449,6 +465,7 @@ Partial Public Class Facturacion
             Case "Ticket Extendido SF 30 Car"
                 tipoTicket = 1
                 If Not VeroImprimir Then
+                    Dim copiasImpresas As Integer = 0
                     Try
                         AddHandler printDoc.PrintPage, AddressOf FlegalTicketSF
                         If nrft = "0" Then
@@ -465,10 +482,11 @@ Partial Public Class Facturacion
                             printDoc.DefaultPageSettings.Landscape = False
                             printDoc.PrintController = New StandardPrintController()
                             printDoc.Print()
+                            copiasImpresas += 1
                         Next
                         Return True
                     Catch ex As Exception
-                        If nrft = "0" Then
+                        If nrft = "0" AndAlso copiasImpresas = 0 Then
                             DisminuirNumbers("a")
                         End If
                         MsgBox("No se puede imprimir,Error: " & ex.ToString, MsgBoxStyle.Critical, "Error de impresora")
@@ -484,6 +502,8 @@ Partial Public Class Facturacion
                         pp.Document = printDoc
                         pp.Document.DefaultPageSettings.Landscape = False
                         pp.ShowDialog()
+                        pp.Dispose()
+                        printDoc.Dispose()
                     Catch ex As Exception
                         MessageBox.Show(ex.Message)
 
@@ -493,6 +513,7 @@ Partial Public Class Facturacion
             ' in the stored model names.
             Case "Forma Libre Recucida Doble"
                 If Not VeroImprimir Then
+                    Dim copiasImpresas As Integer = 0
                     Try
                         AddHandler printDoc.PrintPage, AddressOf FlegalReducidaDoble
                         If nrft = "0" Then
@@ -509,10 +530,11 @@ Partial Public Class Facturacion
                             printDoc.DefaultPageSettings.Landscape = False
                             printDoc.PrintController = New StandardPrintController()
                             printDoc.Print()
+                            copiasImpresas += 1
                         Next
                         Return True
                     Catch ex As Exception
-                        If nrft = "0" Then
+                        If nrft = "0" AndAlso copiasImpresas = 0 Then
                             DisminuirNumbers("a")
                         End If
                         MsgBox("No se puede imprimir,Error: " & ex.ToString, MsgBoxStyle.Critical, "Error de impresora")
@@ -528,6 +550,8 @@ Partial Public Class Facturacion
                         pp.Document = printDoc
                         pp.Document.DefaultPageSettings.Landscape = False
                         pp.ShowDialog()
+                        pp.Dispose()
+                        printDoc.Dispose()
                     Catch ex As Exception
                         MessageBox.Show(ex.Message)
 
@@ -577,6 +601,8 @@ Partial Public Class Facturacion
                         pp.Document = printDoc
                         pp.Document.DefaultPageSettings.Landscape = False
                         pp.ShowDialog()
+                        pp.Dispose()
+                        printDoc.Dispose()
                     Catch ex As Exception
                         MessageBox.Show(ex.Message)
 
