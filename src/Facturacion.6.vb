@@ -268,7 +268,7 @@ Partial Public Class Facturacion
 
             ' The second line holds up to Limite more characters, starting at anchoDesc+1.
             ' Text past that is not printed.
-            If (producto.Length > (anchoDesc + (1))) Then
+            If (producto.Length > anchoDesc) Then
                 Cory += pfont.GetHeight(ev.Graphics)
                 ev.Graphics.DrawString(Mid(producto, anchoDesc + 1, Limite), pfont, Brushes.Black, 0, Cory)
             End If
@@ -277,7 +277,7 @@ Partial Public Class Facturacion
         Loop Until Cory >= ev.MarginBounds.Bottom OrElse ItemsImpresos > maximoTotal
 
         'Si ya termino de imprimir todos los items pasa a lo siguiente
-        If ItemsImpresos >= maximoTotal Then
+        If ItemsImpresos > maximoTotal Then
             If Plt_Opciones(4) = 1 Then
                 pfont = New Font(ffamily, 6, FontStyle.Bold)
                 ev.Graphics.DrawString("Total Items " & ItemsImpresos, pfont, Brushes.Black, 0, Cory)
