@@ -111,7 +111,7 @@ Partial Public Class Facturacion
                 Cory += incsum
 
                 If Strings.Len(diri1.ToString) > (tamñobarra) - 11 Then
-                    ev.Graphics.DrawString(Strings.Mid(diri1.ToString, (tamñobarra) + 1, tamñobarra), printFont, Brushes.Black, 0, Cory)
+                    ev.Graphics.DrawString(Strings.Mid(diri1.ToString, (tamñobarra) - 10, tamñobarra), printFont, Brushes.Black, 0, Cory)
                     Cory += 20
                 End If
 
@@ -217,17 +217,19 @@ Partial Public Class Facturacion
             If Plt_Opciones(4) = 1 Then
                 ' The item count uses a smaller bold font, and the regular 8 pt font is restored
                 ' right after.
+                printFont.Dispose()
                 printFont = New Font(letra, 6, FontStyle.Bold)
                 ' ItemsImpresos is maximoTotal + 1 here, which is the number of rows printed.
                 ev.Graphics.DrawString("Total Items " & ItemsImpresos, printFont, Brushes.Black, 0, Cory)
                 Cory += incsum
+                printFont.Dispose()
                 printFont = New Font(letra, 8, FontStyle.Regular)
             End If
 
             If Plt_Opciones(55) = 1 Then
                 ' Every summary row uses the item layout: a label padded and cut to tamñobarra -
                 ' 21 characters, a space, then the amount right-aligned in 20 characters.
-                ev.Graphics.DrawString(Strings.Left("SUB TOTAL " & Strings.Space(tamñobarra), tamñobarra - 21) & " " & Strings.Right(Space(19) & My_Formati(LTmonedaCH(LocalVmoneda1, montoSub, MonedaSe.ToString), DecTot, 1), 20), New Font(letra, 8, FontStyle.Regular), Brushes.Black, 0, Cory)
+                ev.Graphics.DrawString(Strings.Left("SUB TOTAL " & Strings.Space(tamñobarra), tamñobarra - 21) & " " & Strings.Right(Space(19) & My_Formati(LTmonedaCH(LocalVmoneda1, montoSub, MonedaSe.ToString), DecTot, 1), 20), printFont, Brushes.Black, 0, Cory)
                 Cory += incsum
                 ev.Graphics.DrawString(Strings.Left("DESCUENTOS " & prdes1 & " % " & Strings.Space(tamñobarra), tamñobarra - 21) & " " & Strings.Right(Space(19) & My_Formati(LTmonedaCH(LocalVmoneda1, Tot_Desc1, MonedaSe.ToString), DecTot, 1), 20), printFont, Brushes.Black, 0, Cory)
                 Cory += incsum
@@ -288,6 +290,7 @@ Partial Public Class Facturacion
                     ' The 7 pt font stays in effect for the amount-in-words and payment lines
                     ' below. The note is split into two lines of tamñobarra characters, and
                     ' anything beyond twice that width is dropped.
+                    printFont.Dispose()
                     printFont = New Font("Arial", 7, FontStyle.Regular)
                     ev.Graphics.DrawString(Strings.Left(mtc, tamñobarra), printFont, Brushes.Black, 0, Cory)
                     Cory += incsum
@@ -314,8 +317,10 @@ Partial Public Class Facturacion
                 Cory += incsum
 
                 ' This bold font is also used for the custom messages that follow.
+                printFont.Dispose()
                 printFont = New Font("Arial", 8, FontStyle.Bold)
                 ev.Graphics.DrawString(FisMsgDynamic.ToString, printFont, Brushes.Black, 0, Cory)
+                Cory += incsum
             End If
 
             If MensajeEnFacturayNotas.ToString <> "" Then
@@ -325,15 +330,17 @@ Partial Public Class Facturacion
                     Dim tothc As Short = 0
                     Dim igflt As Integer
                     Dim lentoh2 As Integer = 0
+                    Dim posini As Integer = tamñobarra + 1
                     For igflt = tamñobarra + 1 To MensajeEnFacturayNotas.ToString.Length
-                        If lentoh2 = tamñobarra Or igflt = MensajeEnFacturayNotas.ToString.Length Then
+                        If lentoh2 = tamñobarra - 1 Or igflt = MensajeEnFacturayNotas.ToString.Length Then
                             tothc = 1
                             lentoh2 = 0
                         Else
                             lentoh2 = lentoh2 + 1
                         End If
                         If tothc = 1 Then
-                            ev.Graphics.DrawString(Strings.Mid(MensajeEnFacturayNotas.ToString, tamñobarra + 1, tamñobarra), printFont, Brushes.Black, 0, Cory)
+                            ev.Graphics.DrawString(Strings.Mid(MensajeEnFacturayNotas.ToString, posini, tamñobarra), printFont, Brushes.Black, 0, Cory)
+                            posini = posini + tamñobarra
                             Cory += incsum
                             tothc = 0
                         End If
@@ -385,6 +392,7 @@ Partial Public Class Facturacion
         End If
         ' The whole ticket is drawn on one page; content below the page bottom does not carry over
         ' to another page.
+        printFont.Dispose()
         ev.HasMorePages = False
     End Sub
 
