@@ -29,7 +29,10 @@ Partial Public Class Facturacion
         centrado.Alignment = StringAlignment.Far
         CorX = 0
         Dim Continua1 As Boolean = False
+        Dim inicioPagina As Integer = ItemsImpresos
+        Dim fuenteItem As New Font("Arial", CInt(Val(Plt_Opciones(48))), FontStyle.Regular)
         For k As Integer = 0 To 1
+            ItemsImpresos = inicioPagina
 
             ''encabezado
             Cory = Plt_Opciones(17) * 20
@@ -42,7 +45,7 @@ Partial Public Class Facturacion
             If Plt_Opciones(0) = 1 Then
                 Cory += saltoenc
                 Font8 = New Font("Arial", 10, FontStyle.Bold)
-                ev.Graphics.DrawString("Serie " & NserieLocal.ToString, Font8, Brushes.Black, Plt_Opciones(23), Cory, centrado)
+                ev.Graphics.DrawString("Serie " & NserieLocal.ToString, Font8, Brushes.Black, Plt_Opciones(23) + CorX, Cory, centrado)
             End If
             Cory += saltoenc
             Dim tituloDoc As String = ""
@@ -151,7 +154,7 @@ Partial Public Class Facturacion
             End If
 
             'Que el do hasta items impresos maximos
-            While ItemsActuales <> maxItems
+            While ItemsActuales < maxItems
                 ' ItemsActuales counts lines used on this page and ItemsImpresos is the Objtt row
                 ' index. The loop ends when the page is full or once the row index passes
                 ' maximoTotal.
@@ -162,16 +165,16 @@ Partial Public Class Facturacion
                 If Objtt(0, ItemsImpresos).Value > 0 Then
                     Dim voneda1 As String = ""
                     If Plt_Opciones(49) = 1 Then voneda1 = "  " & Objtt(6, ItemsImpresos).Value
-                    ev.Graphics.DrawString(Objtt(0, ItemsImpresos).Value & voneda1, New Font("Arial", CInt(Val(Plt_Opciones(48))), FontStyle.Regular), Brushes.Black, Plt_Opciones(33) + CorX, Cory, centrado)
+                    ev.Graphics.DrawString(Objtt(0, ItemsImpresos).Value & voneda1, fuenteItem, Brushes.Black, Plt_Opciones(33) + CorX, Cory, centrado)
                 End If
 
-                If Plantillado.chk2.CheckState = CheckState.Checked Then ev.Graphics.DrawString(Microsoft.VisualBasic.Left(Objtt(1, ItemsImpresos).Value, Plt_Opciones(34)), New Font("Arial", CInt(Val(Plt_Opciones(48))), FontStyle.Regular), Brushes.Black, Plt_Opciones(34) + CorX, Cory)
+                If Plantillado.chk2.CheckState = CheckState.Checked Then ev.Graphics.DrawString(Microsoft.VisualBasic.Left(Objtt(1, ItemsImpresos).Value, Plt_Opciones(34)), fuenteItem, Brushes.Black, Plt_Opciones(34) + CorX, Cory)
                 Dim Parte1 As String = Objtt(2, ItemsImpresos).Value
                 Dim parte2 As String = ""
                 ' In a grouped document each line carries the student ID and two more Objtt fields
                 ' after the description. All of it is cut together to Plt_Opciones(42) characters.
                 If OGrupo1 Then parte2 = " ID " & "(" & Objtt(14, ItemsImpresos).Value & ") " & Objtt(16, ItemsImpresos).Value & " " & Objtt(17, ItemsImpresos).Value
-                ev.Graphics.DrawString(Microsoft.VisualBasic.Left(Parte1 & parte2, Plt_Opciones(42)), New Font("Arial", CInt(Val(Plt_Opciones(48))), FontStyle.Regular), Brushes.Black, Plt_Opciones(35) + CorX, Cory)
+                ev.Graphics.DrawString(Microsoft.VisualBasic.Left(Parte1 & parte2, Plt_Opciones(42)), fuenteItem, Brushes.Black, Plt_Opciones(35) + CorX, Cory)
                 ' The wrap test looks only at Parte1, not the group suffix. A longer description
                 ' gets one extra line holding the next Plt_Opciones(42) characters, and the rest
                 ' is dropped. With a limit of 40 and 95 characters, characters 1-40 and 41-80
@@ -183,26 +186,26 @@ Partial Public Class Facturacion
                     ItemsActuales += 1
                     Cory += saltoinfent
 
-                    ev.Graphics.DrawString(Mid(Parte1, Plt_Opciones(42) + 1, CInt(Plt_Opciones(42))), New Font("Arial", CInt(Val(Plt_Opciones(48))), FontStyle.Regular), Brushes.Black, Plt_Opciones(35) + CorX, Cory)
+                    ev.Graphics.DrawString(Mid(Parte1, Plt_Opciones(42) + 1, CInt(Plt_Opciones(42))), fuenteItem, Brushes.Black, Plt_Opciones(35) + CorX, Cory)
                 End If
 
 
                 If Objtt(0, ItemsImpresos).Value > 0 Then
-                    ev.Graphics.DrawString(Format(LTmonedaCH(LocalVmoneda1, Objtt(3, ItemsImpresos).Value, MonedaSe.ToString), "#,##0.00"), New Font("Arial", CInt(Val(Plt_Opciones(48))), FontStyle.Regular), Brushes.Black, Plt_Opciones(37) + CorX, Cory, centrado) 'precio
-                    ev.Graphics.DrawString(Format(LTmonedaCH(LocalVmoneda1, Objtt(4, ItemsImpresos).Value, MonedaSe.ToString), "#,##0.00"), New Font("Arial", CInt(Val(Plt_Opciones(48))), FontStyle.Regular), Brushes.Black, Plt_Opciones(38) + CorX, Cory, centrado) 'stotal
+                    ev.Graphics.DrawString(Format(LTmonedaCH(LocalVmoneda1, Objtt(3, ItemsImpresos).Value, MonedaSe.ToString), "#,##0.00"), fuenteItem, Brushes.Black, Plt_Opciones(37) + CorX, Cory, centrado) 'precio
+                    ev.Graphics.DrawString(Format(LTmonedaCH(LocalVmoneda1, Objtt(4, ItemsImpresos).Value, MonedaSe.ToString), "#,##0.00"), fuenteItem, Brushes.Black, Plt_Opciones(38) + CorX, Cory, centrado) 'stotal
                 End If
 
                 If Plt_Opciones(32) = 1 Then
                     If Objtt(0, ItemsImpresos).Value > 0 Then
                         ' Tax codes IVA1 to IVA3 show their rate; any other code prints "(E)".
                         If Objtt(5, ItemsImpresos).Value = "IVA1" Then
-                            ev.Graphics.DrawString(Iva1, New Font("Arial", CInt(Val(Plt_Opciones(48))), FontStyle.Regular), Brushes.Black, Plt_Opciones(39) + CorX, Cory, centrado)
+                            ev.Graphics.DrawString(Iva1, fuenteItem, Brushes.Black, Plt_Opciones(39) + CorX, Cory, centrado)
                         ElseIf Objtt(5, ItemsImpresos).Value = "IVA2" Then
-                            ev.Graphics.DrawString(Iva2, New Font("Arial", CInt(Val(Plt_Opciones(48))), FontStyle.Regular), Brushes.Black, Plt_Opciones(39) + CorX, Cory, centrado)
+                            ev.Graphics.DrawString(Iva2, fuenteItem, Brushes.Black, Plt_Opciones(39) + CorX, Cory, centrado)
                         ElseIf Objtt(5, ItemsImpresos).Value = "IVA3" Then
-                            ev.Graphics.DrawString(Iva3, New Font("Arial", CInt(Val(Plt_Opciones(48))), FontStyle.Regular), Brushes.Black, Plt_Opciones(39) + CorX, Cory, centrado)
+                            ev.Graphics.DrawString(Iva3, fuenteItem, Brushes.Black, Plt_Opciones(39) + CorX, Cory, centrado)
                         Else
-                            ev.Graphics.DrawString("(E)", New Font("Arial", CInt(Val(Plt_Opciones(48))), FontStyle.Regular), Brushes.Black, Plt_Opciones(39) + CorX, Cory, centrado)
+                            ev.Graphics.DrawString("(E)", fuenteItem, Brushes.Black, Plt_Opciones(39) + CorX, Cory, centrado)
 
                         End If
 
@@ -215,9 +218,9 @@ Partial Public Class Facturacion
                 Cory += saltoinfent
             End While
             'esta en una pag anterior por lo tanto hay que cuadrar el pincel en el ultimo renglon
-            If Not ItemsImpresos < maximoTotal Then
+            If ItemsImpresos > maximoTotal Then
 
-                ' Reached once ItemsImpresos is at least maximoTotal. Skipping the unused item
+                ' Reached once ItemsImpresos has passed maximoTotal. Skipping the unused item
                 ' lines puts the totals at the same height whatever the item count: with maxItems
                 ' 20, 12 lines used and saltoinfent 16, the pen moves 8 × 16 = 128 units.
                 Cory += (maxItems - ItemsActuales) * saltoinfent
@@ -283,7 +286,7 @@ Partial Public Class Facturacion
                             corfecx = Cory
                             Dim as1 As New Font("Arial", 7, FontStyle.Bold)
                             If Plantillado.chkx5.CheckState = CheckState.Checked And Monex1.ToString <> "" Then
-                                ev.Graphics.DrawString("Total en " & Monex1.ToString & " " & My_Formati(LTmonedaCH(LocalVmoneda1, montoApagar1, Monex1.ToString), DecTot, 1), as1, Brushes.Black, Plt_Opciones(24), corfecx)
+                                ev.Graphics.DrawString("Total en " & Monex1.ToString & " " & My_Formati(LTmonedaCH(LocalVmoneda1, montoApagar1, Monex1.ToString), DecTot, 1), as1, Brushes.Black, Plt_Opciones(24) + CorX, corfecx)
                                 corfecx += 15
 
                             End If
@@ -292,7 +295,7 @@ Partial Public Class Facturacion
                                 ' The second currency takes its rate from
                                 ' DevMonedaValorcambioDeCobroDBL, while the first uses
                                 ' LocalVmoneda1.
-                                ev.Graphics.DrawString("Total en " & Monex2.ToString & " " & My_Formati(LTmonedaCH(DevMonedaValorcambioDeCobroDBL(Monex2.ToString), montoApagar1, Monex2.ToString), DecTot, 1), as1, Brushes.Black, Plt_Opciones(24), corfecx)
+                                ev.Graphics.DrawString("Total en " & Monex2.ToString & " " & My_Formati(LTmonedaCH(DevMonedaValorcambioDeCobroDBL(Monex2.ToString), montoApagar1, Monex2.ToString), DecTot, 1), as1, Brushes.Black, Plt_Opciones(24) + CorX, corfecx)
 
                             End If
 
@@ -439,7 +442,7 @@ Partial Public Class Facturacion
                 If MensajeEnFacturayNotas.ToString <> vbNullString Then
                     Dim tamano1 As Integer = 2 * saltoenc / 2
                     Cory += 2 * saltoenc
-                    If MensajeEnFacturayNotas.ToString.Length > 100 Then tamano1 = saltoenc
+                    If MensajeEnFacturayNotas.ToString.Length > 100 Then tamano1 = CInt(Math.Ceiling(ev.Graphics.MeasureString(MensajeEnFacturayNotas.ToString, New Font("Arial", 7, FontStyle.Regular), 760).Height))
                     ' The message wraps at 760 units, and Cory advances only by the box height.
                     Dim mucho As Rectangle = New Rectangle(Plt_Opciones(24) + CorX, Cory, 760, tamano1)
                     ev.Graphics.DrawString(MensajeEnFacturayNotas.ToString, New Font("Arial", 7, FontStyle.Regular), Brushes.Black, mucho, gaja)
@@ -460,13 +463,13 @@ Partial Public Class Facturacion
                         ' Centres the 200-wide barcode in the margin width plus 60: a width of 700
                         ' gives 380 - 100 = 280.
                         Dim a2 As Integer = (ev.MarginBounds.Width + 60) / 2 - (width / 2)
-                        ev.Graphics.DrawImage(ax.ReturnCodeBarCode128(PedNum1, False), CorX + a2 + CorX, Cory, width, height)
+                        ev.Graphics.DrawImage(ax.ReturnCodeBarCode128(PedNum1, False), CorX + a2, Cory, width, height)
 
                     Catch ex As Exception
                     End Try
 
                 End If
-                ' Resetting both counters makes the next copy print the items again from the first
+                ' Resetting both counters makes the next document print its items from the first
                 ' row. Cory and CorX are set again before use, at the top of the loop and at its
                 ' end.
                 ItemsImpresos = 0
@@ -480,7 +483,7 @@ Partial Public Class Facturacion
                     ev.Graphics.DrawString("Items Impresos " & ItemsActuales & ",  Continua en la siguiente página ", New Font("Arial", CInt(Val(Plt_Opciones(47))), FontStyle.Bold), Brushes.Black, Plt_Opciones(24) + CorX, Cory)
                 End If
 
-                ' ItemsImpresos is kept, so the next copy or page resumes at the first row not yet
+                ' ItemsImpresos is kept, so the next page resumes at the first row not yet
                 ' printed. Only the per-page line count restarts.
                 ItemsActuales = 0
                 Cory = 0
@@ -492,6 +495,7 @@ Partial Public Class Facturacion
             ' used for the first copy's header text.
             CorX = Plt_Opciones(23) + 20
         Next
+        fuenteItem.Dispose()
 
         ' Only the state left by the last copy (k = 1) decides whether another page is requested,
         ' because Continua1 is overwritten on each pass.

@@ -659,6 +659,31 @@ Public Class CheckoutTests
                End Sub)
     End Sub
     <Fact>
+    Public Sub FacturaReducidaDobleLlevaElUltimoRenglonALaPaginaSiguiente()
+        Programa.Iniciar()
+        ' Three lines on the "Forma Libre Recucida Doble" layout with two lines a page: both copies of
+        ' page 1 show lines 1-2, and line 3 goes on a second page.
+        Ui.Run(Sub()
+                   Dim fc As New Global.Colegios.Facturacion
+                   Dim g As New DataGridView
+                   For c = 0 To 17 : g.Columns.Add("c" & c, "") : Next
+                   For r = 1 To 3 : g.Rows.Add(1, "C" & r, "RENGLON " & r, 10, 10, "IVA1", "") : Next
+                   fc.CargarConfDefault("LE")
+                   Dim campo = Sub(n As String, v As Object) GetType(Global.Colegios.Facturacion).GetField(n, Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).SetValue(fc, v)
+                   campo("Objtt", g) : campo("maximoTotal", 2) : campo("maxItems", 2)
+                   Dim pagina = GetType(Global.Colegios.Facturacion).GetMethod("FlegalReducidaDoble", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance)
+                   Using b As New Drawing.Bitmap(850, 1100), gr = Drawing.Graphics.FromImage(b)
+                       Dim ev As New Drawing.Printing.PrintPageEventArgs(gr, New Drawing.Rectangle(100, 100, 650, 900), New Drawing.Rectangle(0, 0, 850, 1100), Nothing)
+                       pagina.Invoke(fc, {Nothing, ev})
+                       Assert.True(ev.HasMorePages)
+                       ev = New Drawing.Printing.PrintPageEventArgs(gr, New Drawing.Rectangle(100, 100, 650, 900), New Drawing.Rectangle(0, 0, 850, 1100), Nothing)
+                       pagina.Invoke(fc, {Nothing, ev})
+                       Assert.False(ev.HasMorePages)
+                   End Using
+                   Ui.F.Plantillado.Dispose()
+               End Sub)
+    End Sub
+    <Fact>
     Public Sub CuentasDeGastoSeCreanYSeEligen()
         Preparar()
         TestDb.Exec("delete from cucontable where ccdescribe='PAPELERIA DE PRUEBA'")
