@@ -297,10 +297,10 @@ SalirConf:
             Plt_Opciones(79) = 1    'DET EMAIL
             Plt_Opciones(80) = 1    'CONDI PAGO
             Plt_Opciones(81) = 1   'TIPO DE CARGO 
-            ' These copy indices 56 and 25, so they must stay after the lines that set those to 0
+            ' These copy indices 54 and 25, so they must stay after the lines that set those to 350
             ' and 600.
-            Plt_Opciones(82) = Plt_Opciones(56) 'DET NOMBRE
-            Plt_Opciones(83) = Plt_Opciones(56) 'DET DIR
+            Plt_Opciones(82) = Plt_Opciones(54) 'DET NOMBRE
+            Plt_Opciones(83) = Plt_Opciones(54) 'DET DIR
             Plt_Opciones(84) = Plt_Opciones(25) 'DET RIF
             Plt_Opciones(85) = Plt_Opciones(25) 'DET EMAIL
             Plt_Opciones(86) = 1    'CONDI PAGO
