@@ -64,8 +64,8 @@ Partial Public Class FiscalPrinters_TheFactory
                     BIO_CancelTR()
                     Return False
                 End If
-                '------------Si el nombre es mayor de 35 caracteres envia una linea mas
-                If clinti.Length > 35 Then
+                '------------Si el nombre es mayor de 34 caracteres envia una linea mas
+                If clinti.Length > 34 Then
                     ' The first name line took 34 characters, so this one continues at character
                     ' 35, upper-cased.
                     resp = Impr_thfka.SendCmd("i00" & Mid(UCase(clinti), 35, DImp))
@@ -76,7 +76,7 @@ Partial Public Class FiscalPrinters_TheFactory
                     ' Info lines are numbered from 01 by Pasos. A 60-character address goes as
                     ' "i01" with characters 1–48 and "i02" with characters 49–60.
                     resp = Impr_thfka.SendCmd("i" & Format(Pasos, "00") & Left(diri, DImp))
-                    If diri.Length > DImp + 1 Then
+                    If diri.Length > DImp Then
                         Pasos += 1
                         resp = Impr_thfka.SendCmd("i" & Format(Pasos, "00") & Mid(diri, DImp + 1, DImp))
                     End If
@@ -185,12 +185,12 @@ Partial Public Class FiscalPrinters_TheFactory
                     Dim i = 0
                     resp = Impr_thfka.SendCmd(Voucher)
 
-                    ' The item is sent once and resp is not refreshed inside the loop. When resp
-                    ' is True the loop leaves after one 60 ms pause; when False it waits 15 pauses
-                    ' (900 ms) and then cancels below.
+                    ' A refused item is sent again after each 60 ms pause, up to 15 times, and
+                    ' then the transaction is cancelled below.
                     Do
                         Thread.Sleep(60)
                         i = i + 1
+                        If resp = False Then resp = Impr_thfka.SendCmd(Voucher)
                     Loop Until resp = True Or i = 15
                     If i = 15 And resp = False Then
                         ' The amount of the rejected line is kept in TotalWorkBs.
@@ -199,6 +199,7 @@ Partial Public Class FiscalPrinters_TheFactory
                         BIO_GetReadStatus()
                         '-------------Cierra el puerto-------------------------
                         BIO_CancelTR()
+                        Return False
                     End If
 
                 End If
@@ -298,8 +299,8 @@ Partial Public Class FiscalPrinters_TheFactory
             End If
 
 
-            ' Only PFNerror decides the result; the replies to the payment command and to "199"
-            ' are not tested.
+            ' A refused payment command or "199" sets PFNerror, which decides the result.
+            If resp = False Then PFNerror = True
             If PFNerror = False Then
                 BIO_Closeport()
                 Return True
@@ -416,7 +417,7 @@ Partial Public Class FiscalPrinters_TheFactory
                 ' Pasos starts at 0 here, so the address is line "i01".
                 Pasos += 1
                 resp = Impr_thfka.SendCmd("i" & Format(Pasos, "00") & Left(diri, DImp))
-                If diri.Length > DImp + 1 Then
+                If diri.Length > DImp Then
                     Pasos += 1
                     resp = Impr_thfka.SendCmd("i" & Format(Pasos, "00") & Mid(diri, DImp + 1, DImp))
                 End If
@@ -479,6 +480,7 @@ Partial Public Class FiscalPrinters_TheFactory
                     Do
                         Thread.Sleep(60)
                         i = i + 1
+                        If resp = False Then resp = Impr_thfka.SendCmd(Voucher)
                     Loop Until resp = True Or i = 15
                     ' As in the invoice, a rejected item records its amount and cancels the
                     ' transaction.
@@ -488,6 +490,7 @@ Partial Public Class FiscalPrinters_TheFactory
                         BIO_GetReadStatus()
                         '-------------Cierra el puerto-------------------------
                         BIO_CancelTR()
+                        Return False
                     End If
 
                 End If
@@ -572,6 +575,7 @@ Partial Public Class FiscalPrinters_TheFactory
             End If
 
             ' As in the invoice, only PFNerror decides the result.
+            If resp = False Then PFNerror = True
             If PFNerror = False Then
                 BIO_Closeport()
                 Return True
