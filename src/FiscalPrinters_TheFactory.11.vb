@@ -89,10 +89,10 @@ Partial Public Class FiscalPrinters_TheFactory
             If diri <> Nothing Then
                 ' Header lines are numbered i01, i02 and so on through codproc. The address is
                 ' split into lines of at most 48 characters. A second line, holding characters 49
-                ' to 96, is added only when the address is longer than 49 characters.
+                ' to 96, is added only when the address is longer than 48 characters.
                 codproc = codproc + 1
                 estado = Impr_thfka.SendCmd("i" & Format(codproc, "00") & Left(diri, Dimc))
-                If diri.Length > Dimc + 1 Then
+                If diri.Length > Dimc Then
                     codproc = codproc + 1
                     estado = Impr_thfka.SendCmd("i" & Format(codproc, "00") & Mid(diri, Dimc + 1, Dimc))
                 End If
@@ -163,11 +163,14 @@ Partial Public Class FiscalPrinters_TheFactory
                     Do
                         Threading.Thread.Sleep(60)
                         contin = contin + 1
+                        If Not estado Then estado = Impr_thfka.SendCmd(CmdF9)
                     Loop Until estado Or contin = 15
 
                     If contin = 15 And Not estado Then
                         TotalWorkBs = Precio
                         BIO_GetReadStatus() : BIO_CancelTR()
+                        ACLPP9_LegNotaDebito = False
+                        Exit Function
                     End If
                 End If
                 ' With Fis3, characters 128 to 254 of the description go out as one extra text
@@ -232,8 +235,10 @@ Partial Public Class FiscalPrinters_TheFactory
                 System.Threading.Thread.Sleep(50)
             End If
 
+            If Not estado Then PFNerror = True
             ' When VlFlag50 is 1, "199" is sent after the payment lines.
             If VlFlag50 = 1 Then estado = Impr_thfka.SendCmd("199")
+            If Not estado Then PFNerror = True
 
             ' Only PFNerror decides the result here. The port is closed only on success.
             If Not PFNerror Then
@@ -299,14 +304,14 @@ Partial Public Class FiscalPrinters_TheFactory
                 estado = Impr_thfka.SendCmd("iS*" & Left(clinti, 40))
                 If Not estado Then BIO_CancelTR() : BIO_Legal = False : Exit Function
 
-                ' A name longer than 41 characters adds characters 41 to 80, in upper case, as
+                ' A name longer than 40 characters adds characters 41 to 80, in upper case, as
                 ' line i00.
-                If clinti.Length > Dimc + 1 Then estado = Impr_thfka.SendCmd("i" & "00" & Mid(UCase(clinti), Dimc + 1, Dimc))
+                If clinti.Length > Dimc Then estado = Impr_thfka.SendCmd("i" & "00" & Mid(UCase(clinti), Dimc + 1, Dimc))
 
                 If diri <> Nothing Then
                     codproc = codproc + 1
                     estado = Impr_thfka.SendCmd("i" & Format(codproc, "00") & Left(diri, Dimc))
-                    If diri.Length > Dimc + 1 Then
+                    If diri.Length > Dimc Then
                         codproc = codproc + 1
                         estado = Impr_thfka.SendCmd("i" & Format(codproc, "00") & Mid(diri, Dimc + 1, Dimc))
                     End If
@@ -403,11 +408,14 @@ Partial Public Class FiscalPrinters_TheFactory
                     Do
                         Threading.Thread.Sleep(60)
                         contin = contin + 1
+                        If Not estado Then estado = Impr_thfka.SendCmd(CmdF9)
                     Loop Until estado Or contin = 15
 
                     If contin = 15 And Not estado Then
                         TotalWorkBs = Precio
                         BIO_GetReadStatus() : BIO_CancelTR()
+                        BIO_Legal = False
+                        Exit Function
                     End If
                 End If
                 If Fis3 And DesPro.Length > Max Then estado = Impr_thfka.SendCmd("@" & Mid(DesPro, Max + 1, Max))
@@ -463,7 +471,9 @@ Partial Public Class FiscalPrinters_TheFactory
                 estado = BIO_MediosdePagos(det_Pago, MontosPagados, MontosPagadosDet, Mipago1, MontoApagar, NmontoIGTF)
                 System.Threading.Thread.Sleep(50)
             End If
+            If Not estado Then PFNerror = True
             If VlFlag50 = 1 Then estado = Impr_thfka.SendCmd("199")
+            If Not estado Then PFNerror = True
             If Not PFNerror Then
                 BIO_Closeport()
                 BIO_Legal = True
