@@ -82,8 +82,8 @@ Partial Public Class FiscalPrinters_TheFactory
                 j += 1
                 u = Impr_thfka.SendCmd("i" & Format(j, "00") & Left(diri, lon))
                 ' The second address line carries characters 41 to 80. It is sent only when the
-                ' address is longer than 41 characters.
-                If diri.Length > lon + 1 Then
+                ' address is longer than 40 characters.
+                If diri.Length > lon Then
                     j += 1
                     u = Impr_thfka.SendCmd("i" & Format(j, "00") & Mid(diri, lon + 1, lon))
                 End If
@@ -135,14 +135,16 @@ Partial Public Class FiscalPrinters_TheFactory
 
                     Dim sRes As Integer = 0
                     u = Impr_thfka.SendCmd(sret)
-                    Do
+                    Do Until (u) Or sRes = 15
                         Thread.Sleep(60)
                         sRes += 1
-                    Loop Until (u) Or sRes = 15
+                        u = Impr_thfka.SendCmd(sret)
+                    Loop
                     If sRes = 15 And Not u Then
                         TotalWorkBs = TotalWork
                         BIO_GetReadStatus()
                         BIO_CancelTR()
+                        Return False
                     End If
 
                 End If
@@ -219,8 +221,12 @@ Partial Public Class FiscalPrinters_TheFactory
                 u = BIO_MediosdePagos(det_Pago, MontosPagados, MontosPagadosDet, Mipago1, MontoApagar, NmontoIGTF)
                 Thread.Sleep(50)
             End If
+            If Not u Then
+                BIO_CancelTR()
+                Return False
+            End If
             If VlFlag50 = 1 Then u = Impr_thfka.SendCmd("199")
-            ' Success depends on PFNerror, not on u from the payment commands.
+            ' Once the payment commands succeed, success depends on PFNerror.
             If Not PFNerror Then
                 BIO_Closeport()
                 Return True
@@ -300,7 +306,7 @@ Partial Public Class FiscalPrinters_TheFactory
             If Not diri = Nothing Then
                 j += 1
                 u = Impr_thfka.SendCmd("i" & Format(j, "00") & Left(diri, lon))
-                If diri.Length > lon + 1 Then
+                If diri.Length > lon Then
                     j += 1
                     u = Impr_thfka.SendCmd("i" & Format(j, "00") & Mid(diri, lon + 1, lon))
                 End If
@@ -349,14 +355,16 @@ Partial Public Class FiscalPrinters_TheFactory
 
                     Dim sRes As Integer = 0
                     u = Impr_thfka.SendCmd(sret)
-                    Do
+                    Do Until (u) Or sRes = 15
                         Thread.Sleep(60)
                         sRes += 1
-                    Loop Until (u) Or sRes = 15
+                        u = Impr_thfka.SendCmd(sret)
+                    Loop
                     If sRes = 15 And Not u Then
                         TotalWorkBs = TotalWork
                         BIO_GetReadStatus()
                         BIO_CancelTR()
+                        Return False
                     End If
 
                 End If
@@ -422,6 +430,10 @@ Partial Public Class FiscalPrinters_TheFactory
             Else
                 u = BIO_MediosdePagos(det_Pago, MontosPagados, MontosPagadosDet, Mipago1, MontoApagar, NmontoIGTF)
                 Thread.Sleep(50)
+            End If
+            If Not u Then
+                BIO_CancelTR()
+                Return False
             End If
             If VlFlag50 = 1 Then u = Impr_thfka.SendCmd("199")
             If Not PFNerror Then
