@@ -6,8 +6,8 @@ Partial Public Class FiscalPrinters_TheFactory
 
     ''' <summary>
     ''' Prints an invoice. It returns True only when PFNerror is still unset after the document is
-    ''' closed. On a pending printer error, a failed send of the customer ID, name or subtotal, or
-    ''' an exception, it cancels the document and returns False.
+    ''' closed. On a pending printer error, a failed send of the customer ID, name, an item or the
+    ''' subtotal, or an exception, it cancels the document and returns False.
     ''' </summary>
     Friend Function Pantum_Legal(ByVal det_Pago As String, ByVal Obji As Object, ByVal MontoApagar As Double, _
                                  ByVal prdes As Double, ByVal Tot_Desc As Double, ByVal prRec As Double,
@@ -64,16 +64,16 @@ Partial Public Class FiscalPrinters_TheFactory
                     BIO_CancelTR()
                     Return False
                 End If
-                ' Names longer than 28 characters continue on a second line from character 28. For
+                ' Names longer than 27 characters continue on a second line from character 28. For
                 ' example, a 35-character name sends 27 characters here and then characters 28 to
                 ' 35, in upper case.
-                If clinti.Length > NRen - 13 + 1 Then
+                If clinti.Length > NRen - 13 Then
                     resp = Impr_thfka.SendCmd(CStr(Chr(105)) & CStr(Chr(48)) & CStr(Chr(48)) & Mid(UCase(clinti), NRen - 13 + 1, NRen))
                 End If
                 If diri <> Nothing Then
                     ss = ss + 1S
                     resp = Impr_thfka.SendCmd("i" & Format(ss, "00") & Strings.Left(diri, NRen))
-                    If diri.Length > NRen + 1 Then
+                    If diri.Length > NRen Then
                         ss = ss + 1S
                         resp = Impr_thfka.SendCmd("i" & Format(ss, "00") & Mid(diri, NRen + 1, NRen))
                     End If
@@ -146,17 +146,19 @@ Partial Public Class FiscalPrinters_TheFactory
                     Dim Progreso As Integer = 0
                     resp = Impr_thfka.SendCmd(comando) 'PAntum OK
 
-                    ' resp is not read again inside the loop. It ends after one 60 ms pause when
-                    ' the send succeeded, or after 15 pauses (about 0.9 s) when it failed.
+                    ' A refused item is sent again after each 60 ms pause, up to 15 times (about
+                    ' 0.9 s).
                     Do
                         Thread.Sleep(60)
                         Progreso += 1
+                        If resp = False Then resp = Impr_thfka.SendCmd(comando)
                     Loop Until resp = True Or Progreso = 15
-                    ' After this cancel the loop goes on with the next row.
+                    ' After this cancel the document is abandoned and False is returned.
                     If Progreso = 15 And resp = False Then
                         TotalWorkBs = MontoItem
                         BIO_GetReadStatus()
                         BIO_CancelTR()
+                        Return False
                     End If
                 End If
 
@@ -257,8 +259,9 @@ Partial Public Class FiscalPrinters_TheFactory
                 resp = Impr_thfka.SendCmd(CStr(Chr(49)) & CStr(Chr(57)) & CStr(Chr(57)))
             End If
 
-            ' The result depends only on PFNerror. Footer and payment sends are not checked one by
-            ' one.
+            ' A refused payment or closing command sets PFNerror, which decides the result. Footer
+            ' sends are not checked one by one.
+            If resp = False Then PFNerror = True
             If Not PFNerror Then
                 BIO_Closeport()
                 Return True
@@ -331,7 +334,7 @@ Partial Public Class FiscalPrinters_TheFactory
                 BIO_CancelTR()
                 Return False
             End If
-            If clinti.Length > NRen - 13 + 1 Then
+            If clinti.Length > NRen - 13 Then
                 resp = Impr_thfka.SendCmd(CStr(Chr(105)) & CStr(Chr(48)) & CStr(Chr(48)) & Mid(UCase(clinti), NRen - 13 + 1, NRen))
             End If
             If serialprt1 = "" Then serialprt1 = "N/A"
@@ -415,11 +418,13 @@ Partial Public Class FiscalPrinters_TheFactory
                     Do
                         Thread.Sleep(60)
                         Progreso += 1
+                        If resp = False Then resp = Impr_thfka.SendCmd(comando)
                     Loop Until resp = True Or Progreso = 15
                     If Progreso = 15 And resp = False Then
                         TotalWorkBs = MontoItem
                         BIO_GetReadStatus()
                         BIO_CancelTR()
+                        Return False
                     End If
                 End If
 
@@ -510,6 +515,7 @@ Partial Public Class FiscalPrinters_TheFactory
                 resp = Impr_thfka.SendCmd(CStr(Chr(49)) & CStr(Chr(57)) & CStr(Chr(57)))
             End If
 
+            If resp = False Then PFNerror = True
             If Not PFNerror Then
                 BIO_Closeport()
                 Return True
