@@ -61,7 +61,7 @@ Partial Public Class FiscalPrinters_TheFactory
             respuesta = Impr_thfka.SendCmd("iS*" & Left(clinti, sll - 13)) ''Razon Social
             If Not respuesta Then BIO_CancelTR() : Pantum_LegNotaDebito = False : Exit Function
             ''Segunda Linea del cliente
-            If clinti.Length > sll - 13 + 1 Then
+            If clinti.Length > sll - 13 Then
                 ' For a 50-character name, characters 1 to 27 go out with iS* and characters 28 to
                 ' 50 go out here.
                 respuesta = Impr_thfka.SendCmd("i00" & Mid(UCase(clinti), sll - 13 + 1, sll))
@@ -132,13 +132,14 @@ Partial Public Class FiscalPrinters_TheFactory
                     ' With tax code 1, price 12.5 and quantity 2, this builds "GD+112.50||2.000||"
                     ' followed by the description, cut to 127 characters.
                     CMDTORED = "G" & PrintTypeFiscal & ImpTax & ImportBS1 & "||" & sort & "||" & Left(ReemP(PrintNameTax1), camporeng) 'la cantidad siempre debe tener 3 decimales
-                    ' Waits in 60 ms steps until the single send is confirmed, at most 15 steps
+                    ' Sends again after each 60 ms step until it is confirmed, at most 15 steps
                     ' (about 0.9 s); a confirmed send leaves after the first step.
                     Dim contrpt As Integer = 0
                     respuesta = Impr_thfka.SendCmd(CMDTORED)
                     Do
                         Threading.Thread.Sleep(60)
                         contrpt += 1
+                        If respuesta = False Then respuesta = Impr_thfka.SendCmd(CMDTORED)
                     Loop Until respuesta = True Or contrpt = 15
                     ' After 15 unconfirmed waits, the line amount goes to the shared TotalWorkBs,
                     ' the status is read, and the receipt is cancelled.
@@ -146,6 +147,8 @@ Partial Public Class FiscalPrinters_TheFactory
                         TotalWorkBs = MontoTotal
                         BIO_GetReadStatus()
                         BIO_CancelTR()
+                        Pantum_LegNotaDebito = False
+                        Exit Function
                     End If
                 End If
                 ' With Fis3, up to 127 more description characters print as a comment line after
@@ -226,6 +229,7 @@ Partial Public Class FiscalPrinters_TheFactory
             End If
             ' The port is closed only on success; on error the receipt is cancelled only when the
             ' status read returns true.
+            If respuesta = False Then PFNerror = True
             If Not PFNerror Then
                 BIO_Closeport()
                 Pantum_LegNotaDebito = True
@@ -294,15 +298,15 @@ Partial Public Class FiscalPrinters_TheFactory
                 respuesta = Impr_thfka.SendCmd("iS*" & Left(clinti, sll)) ''Razon Social
                 If Not respuesta Then BIO_CancelTR() : Tas1140_Legal = False : Exit Function
                 ' The name is cut to 40 characters; characters from 41 on go to line i00.
-                If clinti.Length > sll + 1 Then
+                If clinti.Length > sll Then
                     respuesta = Impr_thfka.SendCmd("i00" & Mid(UCase(clinti), sll + 1, sll))
                 End If
                 If diri <> Nothing Then
                     iContador = iContador + 1
                     respuesta = Impr_thfka.SendCmd("i" & Format(iContador, "00") & Left(diri, sll))
-                    ' An address longer than 41 characters gets a second line starting at
+                    ' An address longer than 40 characters gets a second line starting at
                     ' character 41.
-                    If diri.Length > sll + 1 Then
+                    If diri.Length > sll Then
                         iContador = iContador + 1
                         respuesta = Impr_thfka.SendCmd("i" & Format(iContador, "00") & Mid(diri, sll + 1, sll))
                     End If
@@ -378,6 +382,7 @@ Partial Public Class FiscalPrinters_TheFactory
                     ImpTax = "0"
                 End If
                 ' Column 16 is read only when it is numeric.
+                AuxRetIVA = 0
                 If IsNumeric(i.Item(16, i0).Value) = True Then
                     AuxRetIVA = CDbl(i.Item(16, i0).Value) 'MontoDescuento
                 End If
@@ -401,11 +406,14 @@ Partial Public Class FiscalPrinters_TheFactory
                     Do
                         Threading.Thread.Sleep(10)
                         contrpt += 1
+                        If respuesta = False Then respuesta = Impr_thfka.SendCmd(CMDTORED)
                     Loop Until respuesta = True Or contrpt = 20
                     If contrpt = 20 And respuesta = False Then
                         TotalWorkBs = MontoTotal
                         BIO_GetReadStatus()
                         BIO_CancelTR()
+                        Tas1140_Legal = False
+                        Exit Function
                     End If
                 End If
                 ' A positive column-16 amount is sent as a "GP-*" right after its item, before
@@ -496,6 +504,7 @@ Partial Public Class FiscalPrinters_TheFactory
             If VlFlag50 = 1 Then
                 respuesta = Impr_thfka.SendCmd("199") 'Cerrar_Recibo
             End If
+            If respuesta = False Then PFNerror = True
             If Not PFNerror Then
                 BIO_Closeport()
                 Tas1140_Legal = True
