@@ -62,10 +62,10 @@ Partial Public Class FiscalPrinters_TheFactory
                     BIO_CancelTR()
                     Return False
                 End If
-                ' Only a name longer than 41 characters gets a second line, "i00", with characters
+                ' Only a name longer than 40 characters gets a second line, "i00", with characters
                 ' 41 to 80 in upper case. Example: with 55 characters, 1 to 40 go on "iS*" and 41
                 ' to 55 on "i00".
-                If clinti.Length > long1 + 1 Then
+                If clinti.Length > long1 Then
                     Resultado = Impr_thfka.SendCmd("i00" + Mid(UCase(clinti), long1 + 1, long1))
                 End If
                 If diri <> vbNullString Then
@@ -74,7 +74,7 @@ Partial Public Class FiscalPrinters_TheFactory
                     ' gives i01 and i02 for the address and i03 for "Tlf: ".
                     aUX += 1
                     Resultado = Impr_thfka.SendCmd("i" & Format(aUX, "00") & Strings.Left(diri, long1))
-                    If diri.Length > long1 + 1 Then
+                    If diri.Length > long1 Then
                         aUX += 1
                         Resultado = Impr_thfka.SendCmd("i" & Format(aUX, "00") & Mid(diri, long1 + 1, long1))
                     End If
@@ -173,18 +173,19 @@ Partial Public Class FiscalPrinters_TheFactory
                     Dim j As Integer = 0
                     'CADA VEZ QUE SE IMPRIMA UN PRODUCTO SE ESPERARA UN MOMENTO
                     Resultado = Impr_thfka.SendCmd(CmdStr)
-                    ' Resultado is not changed inside the loop. A True result leaves after one 60
-                    ' ms pause, and a False one waits 15 × 60 ms = 900 ms.
+                    ' A False result is sent again after each 60 ms pause, up to 15 × 60 ms = 900
+                    ' ms; a True result leaves after one pause.
                     Do
                         Thread.Sleep(60)
                         j += 1
+                        If Resultado = False Then Resultado = Impr_thfka.SendCmd(CmdStr)
                     Loop Until Resultado = True Or j = 15
-                    ' After the wait the document is cancelled, but the For loop goes on with the
-                    ' next row.
+                    ' After the wait the document is cancelled and the function returns False.
                     If j = 15 And Resultado = False Then
                         TotalWorkBs = TotalDV
                         BIO_GetReadStatus()
                         BIO_CancelTR()
+                        Return False
                     End If
                 End If
                 ' Fis3 adds characters 128 to 254 of envR as one more comment line, and anything
@@ -243,7 +244,7 @@ Partial Public Class FiscalPrinters_TheFactory
             End If
 
             ' A credit sale closes with "109", and a cash sale closes through BIO_MediosdePagos.
-            ' The returned Resultado is not tested, and only PFNerror decides the outcome.
+            ' A False Resultado sets PFNerror, and PFNerror decides the outcome.
             If Cond_pago Then
                 Resultado = Impr_thfka.SendCmd("109")
                 Thread.Sleep(200)
@@ -256,6 +257,7 @@ Partial Public Class FiscalPrinters_TheFactory
 
             ' The port is closed only on success. On failure the document is cancelled only when
             ' the status read returns True.
+            If Resultado = False Then PFNerror = True
             If PFNerror = False Then
                 BIO_Closeport()
                 Return True
@@ -337,7 +339,7 @@ Partial Public Class FiscalPrinters_TheFactory
             If diri <> vbNullString Then
                 aUX += 1
                 Resultado = Impr_thfka.SendCmd("i" & Format(aUX, "00") & Strings.Left(diri, long1))
-                If diri.Length > long1 + 1 Then
+                If diri.Length > long1 Then
                     aUX += 1
                     Resultado = Impr_thfka.SendCmd("i" & Format(aUX, "00") & Mid(diri, long1 + 1, long1))
                 End If
@@ -398,11 +400,13 @@ Partial Public Class FiscalPrinters_TheFactory
                     Do
                         Thread.Sleep(60)
                         j += 1
+                        If Resultado = False Then Resultado = Impr_thfka.SendCmd(CmdStr)
                     Loop Until Resultado = True Or j = 15
                     If j = 15 And Resultado = False Then
                         TotalWorkBs = TotalDV
                         BIO_GetReadStatus()
                         BIO_CancelTR()
+                        Return False
                     End If
                 End If
                 If Fis3 = True And envR.Length > Maxlin Then
@@ -463,6 +467,7 @@ Partial Public Class FiscalPrinters_TheFactory
                 Thread.Sleep(200)
             End If
 
+            If Resultado = False Then PFNerror = True
             If PFNerror = False Then
                 BIO_Closeport()
                 Return True
