@@ -57,7 +57,7 @@ Partial Public Class FiscalPrinters_TheFactory
                     Exit Function
                 End If
                 ' The first 27 characters (longit - 13) go here. Only when the name is longer than
-                ' 28 does the rest, from character 28, up to 40 characters and upper-cased, go to
+                ' 27 does the rest, from character 28, up to 40 characters and upper-cased, go to
                 ' line i00. A 35-character name prints 27 plus 8.
                 re = DirectCast(Impr_thfka, TfhkaCommon).SendCmd("iS*" & Left(clinti, longit - 13))
                 If re = False Then
@@ -65,16 +65,16 @@ Partial Public Class FiscalPrinters_TheFactory
                     Tas_Legal1125 = False
                     Exit Function
                 End If
-                If clinti.Length > longit - 13 + 1 Then re = DirectCast(Impr_thfka, TfhkaCommon).SendCmd("i00" & Mid(UCase(clinti), longit - 13 + 1, longit))
+                If clinti.Length > longit - 13 Then re = DirectCast(Impr_thfka, TfhkaCommon).SendCmd("i00" & Mid(UCase(clinti), longit - 13 + 1, longit))
 
                 If diri <> Nothing Then
                     Lineas += 1
                     ' Address and phone lines are numbered from 01 because i00 is used for the
                     ' name overflow.
                     re = DirectCast(Impr_thfka, TfhkaCommon).SendCmd("i" & Format(Lineas, "00") & Left(diri, longit))
-                    ' A second address line is sent only past 41 characters and carries characters
+                    ' A second address line is sent only past 40 characters and carries characters
                     ' 41 to 80; anything after that is not printed.
-                    If diri.Length > longit + 1 Then
+                    If diri.Length > longit Then
                         Lineas += 1
                         re = DirectCast(Impr_thfka, TfhkaCommon).SendCmd("i" & Format(Lineas, "00") & Mid(diri, longit + 1, longit))
                     End If
@@ -142,18 +142,19 @@ Partial Public Class FiscalPrinters_TheFactory
                     Dim com1 As String = "G" & FomFi & CStr(MiTasa) & PreciStr & "||" & CantStr & "||" & Left(ReemP(ess), vis)
                     Dim VC As Integer = 0
                     re = DirectCast(Impr_thfka, TfhkaCommon).SendCmd(com1)
-                    ' The command is sent only once, before this loop; the loop just pauses 60 ms
-                    ' per pass and, while re is False, runs all 15 passes (900 ms) before the
-                    ' check below.
+                    ' While re is False the command is sent again after each 60 ms pause, for at
+                    ' most 15 passes (900 ms) before the check below.
                     Do
                         Thread.Sleep(60)
                         VC += 1
-
+                        If re = False Then re = DirectCast(Impr_thfka, TfhkaCommon).SendCmd(com1)
                     Loop Until re = True Or VC = 15
                     If VC = 15 And re = False Then
                         TotalWorkBs = MontoT
                         BIO_GetReadStatus()
                         BIO_CancelTR()
+                        Tas_Legal1125 = False
+                        Exit Function
                     End If
 
                 End If
@@ -253,6 +254,11 @@ Partial Public Class FiscalPrinters_TheFactory
                 re = BIO_MediosdePagos(det_Pago, MontosPagados, MontosPagadosDet, Mipago1, MontoApagar, 0)
                 Thread.Sleep(200)
             End If
+            If re = False Then
+                BIO_CancelTR()
+                Tas_Legal1125 = False
+                Exit Function
+            End If
 
             ' Success depends only on PFNerror; sends whose re is not tested, such as the i-lines,
             ' do not affect it.
@@ -334,7 +340,7 @@ Partial Public Class FiscalPrinters_TheFactory
                 Tas_LegNotaCr1125 = False
                 Exit Function
             End If
-            If clinti.Length > longit - 13 + 1 Then re = DirectCast(Impr_thfka, TfhkaCommon).SendCmd("i00" & Mid(UCase(clinti), longit - 13 + 1, longit))
+            If clinti.Length > longit - 13 Then re = DirectCast(Impr_thfka, TfhkaCommon).SendCmd("i00" & Mid(UCase(clinti), longit - 13 + 1, longit))
 
             'serial de la impresora
             If serialprt1 = "" Then serialprt1 = "N/A"
@@ -414,12 +420,14 @@ Partial Public Class FiscalPrinters_TheFactory
                     Do
                         Thread.Sleep(60)
                         VC += 1
-
+                        If re = False Then re = DirectCast(Impr_thfka, TfhkaCommon).SendCmd(com1)
                     Loop Until re = True Or VC = 15
                     If VC = 15 And re = False Then
                         TotalWorkBs = MontoT
                         BIO_GetReadStatus()
                         BIO_CancelTR()
+                        Tas_LegNotaCr1125 = False
+                        Exit Function
                     End If
 
                 End If
@@ -501,6 +509,11 @@ Partial Public Class FiscalPrinters_TheFactory
                 'Efectivo
                 re = BIO_MediosdePagos(det_Pago, MontosPagados, MontosPagadosDet, Mipago1, MontoApagar, 0)
                 Thread.Sleep(200)
+            End If
+            If re = False Then
+                BIO_CancelTR()
+                Tas_LegNotaCr1125 = False
+                Exit Function
             End If
 
             If PFNerror = False Then 'Cierre de la Factura
