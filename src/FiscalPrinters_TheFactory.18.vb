@@ -40,6 +40,7 @@ Partial Public Class FiscalPrinters_TheFactory
 
             If r = False Then
                 BIO_CopiaFull = False
+                BIO_Closeport()
                 Exit Function
             End If
             ' "CLIENTE: " uses 9 columns, so the name is cut to isizes - 9. With isizes 40,
