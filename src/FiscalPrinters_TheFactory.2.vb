@@ -8,9 +8,9 @@ Partial Public Class FiscalPrinters_TheFactory
 
         ' Format "00.00" with a comma decimal separator and the comma removed turns 16 into 1600.
         ' Each rate is then preceded by 0, so 16, 8 and 0 give PT016000080000000.
-        TasaI1 = Replace(Format(t1, "00.00"), ",", "")
-        TasaI2 = Replace(Format(t2, "00.00"), ",", "")
-        TasaI3 = Replace(Format(t3, "00.00"), ",", "")
+        TasaI1 = Replace(Replace(Format(t1, "00.00"), ",", ""), ".", "")
+        TasaI2 = Replace(Replace(Format(t2, "00.00"), ",", ""), ".", "")
+        TasaI3 = Replace(Replace(Format(t3, "00.00"), ",", ""), ".", "")
         BIO_Iniciopts()
         'Comando de Programacion de Tasas Fiscales.
         Dim Resp = SendCmdToLast("PT" & 0 & TasaI1 & 0 & TasaI2 & 0 & TasaI3, 50)
@@ -46,13 +46,13 @@ Partial Public Class FiscalPrinters_TheFactory
         BIO_Iniciopts()
         Dim Resp = SendCmdToLast("PG" & fech, 50)
         System.Threading.Thread.Sleep(50)
-        ' The result depends only on the date command. Once it succeeds True is returned, and the
-        ' PF answer is not checked.
+        ' The time is only sent once the date command succeeds, and the PF answer decides the
+        ' result.
         If Resp = True Then
             'Comando que permite cambiar la Hora del Reloj Interno (HHMMSS).
             Resp = SendCmdToLast("PF" & horapar, 50)
             BIO_Closeport()
-            Return True
+            Return Resp
         Else
             BIO_Closeport()
             Return False
@@ -70,25 +70,25 @@ Partial Public Class FiscalPrinters_TheFactory
         Dim Resp = SendCmdToLast("PH01" & Left(t1, 40), 50)
 
         System.Threading.Thread.Sleep(50)
-        ' Only the PH01 answer decides whether the other lines are sent and what is returned. Each
-        ' line is cut to 40 characters.
+        ' Only the PH01 answer decides whether the other lines are sent; every line's answer
+        ' counts toward what is returned. Each line is cut to 40 characters.
         If Resp = True Then
             '02
-            Resp = SendCmdToLast("PH02" & Left(t2, 40), 50)
+            Resp = SendCmdToLast("PH02" & Left(t2, 40), 50) And Resp
             '03
-            Resp = SendCmdToLast("PH03" & Left(t3, 40), 50)
+            Resp = SendCmdToLast("PH03" & Left(t3, 40), 50) And Resp
             '04
-            Resp = SendCmdToLast("PH04" & Left(t4, 40), 50)
+            Resp = SendCmdToLast("PH04" & Left(t4, 40), 50) And Resp
             '05
-            Resp = SendCmdToLast("PH05" & Left(t5, 40), 50)
+            Resp = SendCmdToLast("PH05" & Left(t5, 40), 50) And Resp
             '06
-            Resp = SendCmdToLast("PH06" & Left(t6, 40), 50)
+            Resp = SendCmdToLast("PH06" & Left(t6, 40), 50) And Resp
             '07
-            Resp = SendCmdToLast("PH07" & Left(t7, 40), 50)
+            Resp = SendCmdToLast("PH07" & Left(t7, 40), 50) And Resp
             '08
-            Resp = SendCmdToLast("PH08" & Left(t8, 40), 50)
+            Resp = SendCmdToLast("PH08" & Left(t8, 40), 50) And Resp
             BIO_Closeport()
-            Return True
+            Return Resp
         Else
             BIO_Closeport()
             Return False
@@ -101,25 +101,25 @@ Partial Public Class FiscalPrinters_TheFactory
 
         Dim Resp = SendCmdToLast("PH91" & Left(t1, 40), 50)
         System.Threading.Thread.Sleep(50)
-        ' Footer lines PH91 to PH98 follow the header rule: only the first answer counts, and each
+        ' Footer lines PH91 to PH98 follow the header rule, and each
         ' line is cut to 40 characters.
         If Resp = True Then
-            Resp = SendCmdToLast("PH92" & Left(t2, 40), 50)
+            Resp = SendCmdToLast("PH92" & Left(t2, 40), 50) And Resp
             System.Threading.Thread.Sleep(50)
-            Resp = SendCmdToLast("PH93" & Left(t3, 40), 50)
+            Resp = SendCmdToLast("PH93" & Left(t3, 40), 50) And Resp
             System.Threading.Thread.Sleep(50)
-            Resp = SendCmdToLast("PH94" & Left(t4, 40), 50)
+            Resp = SendCmdToLast("PH94" & Left(t4, 40), 50) And Resp
             System.Threading.Thread.Sleep(50)
-            Resp = SendCmdToLast("PH95" & Left(t5, 40), 50)
+            Resp = SendCmdToLast("PH95" & Left(t5, 40), 50) And Resp
             System.Threading.Thread.Sleep(50)
-            Resp = SendCmdToLast("PH96" & Left(t6, 40), 50)
+            Resp = SendCmdToLast("PH96" & Left(t6, 40), 50) And Resp
             System.Threading.Thread.Sleep(50)
-            Resp = SendCmdToLast("PH97" & Left(t7, 40), 50)
+            Resp = SendCmdToLast("PH97" & Left(t7, 40), 50) And Resp
             System.Threading.Thread.Sleep(50)
-            Resp = SendCmdToLast("PH98" & Left(t8, 40), 50)
+            Resp = SendCmdToLast("PH98" & Left(t8, 40), 50) And Resp
 
             BIO_Closeport()
-            Return True
+            Return Resp
         Else
             BIO_Closeport()
             Return False
@@ -514,9 +514,9 @@ Partial Public Class FiscalPrinters_TheFactory
             End If
             If MontosPagados(10) > 0 Then 'Instapago
                 Dim MontoTDD As Double = MontosPagados(10)
-                If ElIGTF > 0 Then
-                    ' Same IGTF deduction as the debit line. If both index 4 and index 10 are
-                    ' positive, each is reduced by the full IGTF.
+                If ElIGTF > 0 And MontosPagados(4) <= 0 Then
+                    ' Same IGTF deduction as the debit line, applied here only when the debit
+                    ' line did not already take it.
                     MontoTDD = My_Formati(MontosPagados(10) - ElIGTF, DecTot, 0)
                 End If
                 If MontoTDD > 0 Then
@@ -603,6 +603,7 @@ Partial Public Class FiscalPrinters_TheFactory
             If Val(S6PrinterData.Bit_Slip) <> 1 Then
                 ' Only Bit_Slip equal to 1 lets printing go on. Any other state warns and stops.
                 MsgBox("¡No esta Colocado el Cheque en el Slip de Impresión!", MsgBoxStyle.Exclamation, "No esta el Cheque en el Slip")
+                BIO_Closeport()
                 Return False
             End If
 
@@ -610,6 +611,7 @@ Partial Public Class FiscalPrinters_TheFactory
             Resp = SendCmdToLast(":1", 50)
             consmlet = Resp
             If consmlet = False Then
+                BIO_Closeport()
                 Return False
             End If
 
@@ -657,6 +659,7 @@ Partial Public Class FiscalPrinters_TheFactory
 
             If Val(S6PrinterData.Bit_Slip) <> 1 Then
                 MsgBox("¡No esta Colocado el Cheque en el Slip de Impresión!", MsgBoxStyle.Exclamation, "No esta el Cheque en el Slip")
+                BIO_Closeport()
                 Return False
             End If
 
@@ -667,6 +670,7 @@ Partial Public Class FiscalPrinters_TheFactory
 
             consmlet = Resp
             If consmlet = False Then
+                BIO_Closeport()
                 Return False
             End If
 
