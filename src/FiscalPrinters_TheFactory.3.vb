@@ -17,6 +17,7 @@ Partial Public Class FiscalPrinters_TheFactory
             MsgBox("¡No esta Colocado el Cheque en el Slip de Impresión!",
                    MsgBoxStyle.Exclamation, "No esta el Cheque en el Slip")
             BIO_ChequeRead = ""
+            BIO_Closeport()
             Exit Function
         End If
 
@@ -138,6 +139,7 @@ Partial Public Class FiscalPrinters_TheFactory
             printOK = SendCmdToLast("80$" + Left("INFORME OPERADOR " & dataarr(1), isizes), 50)
 
             If printOK = False Then
+                BIO_Closeport()
                 Return False
             End If
             '+++++++++ Datos Factura +++++++++++++
@@ -337,6 +339,7 @@ Partial Public Class FiscalPrinters_TheFactory
             printOK = SendCmdToLast("80$" + Left(TituloSTR, isizes), 50)
 
             If printOK = False Then
+                BIO_Closeport()
                 Return False
             End If
             Dim i As Integer
@@ -422,6 +425,7 @@ Partial Public Class FiscalPrinters_TheFactory
         ' Comparing a String with Nothing is also True for an empty string. An empty path stops
         ' here too, and the function returns False.
         If detmon = Nothing Then
+            BIO_Closeport()
             Exit Function
         End If
 
@@ -431,6 +435,7 @@ Partial Public Class FiscalPrinters_TheFactory
 
 
             If My.Computer.FileSystem.FileExists(fileImpresos) = False Then
+                BIO_Closeport()
                 Return False
             End If
             Dim datoimp As String
@@ -456,6 +461,7 @@ Partial Public Class FiscalPrinters_TheFactory
 
             End Try
             If sbt.ToString = Nothing Then
+                BIO_Closeport()
                 Return False
             End If
             '++++++++++++++++++
@@ -463,7 +469,7 @@ Partial Public Class FiscalPrinters_TheFactory
 
             printOK = SendCmdToLast("80$   ", 50)
             If printOK = False Then
-
+                BIO_Closeport()
                 Return False
             End If
             '+++++++++ Datos Factura +++++++++++++
