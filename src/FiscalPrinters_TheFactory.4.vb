@@ -32,7 +32,7 @@ Partial Public Class FiscalPrinters_TheFactory
             prinp = alldata
 
             tmp = SendCmdToLast("80*" & Strings.Left(pr.reciboNro & Format(Val(NreciboX), "000000"), isizes))
-            If tmp = False Then Return False
+            If tmp = False Then Me.BIO_Closeport() : Return False
             SendCmdToLast("800" & Strings.Left(pr.nombre, isizes))
             SendCmdToLast("80*" & Strings.Left(prinp.nombre, isizes))
             SendCmdToLast("800" & Strings.Left(pr.rifCedula & " " & prinp.rifCedula, isizes))
@@ -88,15 +88,14 @@ Partial Public Class FiscalPrinters_TheFactory
                         If NewPay.Length > isizes Then
 
                             For ip = isizes + 1 To NewPay.Length
+                                IpCount = IpCount + 1
                                 If IpCount = isizes Or ip = NewPay.Length Then
                                     IpControl = 1
-                                    IpCount = 0
-                                Else
-                                    IpCount = IpCount + 1
                                 End If
                                 If IpControl = 1 Then
-                                    SendCmdToLast("800" & Strings.Mid(NewPay, isizes + 1, isizes))
+                                    SendCmdToLast("800" & Strings.Mid(NewPay, ip - IpCount + 1, IpCount))
                                     IpControl = 0
+                                    IpCount = 0
                                 End If
                             Next
                         End If
@@ -147,7 +146,7 @@ Partial Public Class FiscalPrinters_TheFactory
 
         Try
             tmp = SendCmdToLast("80" & "$PEDIDO #: " & npedido)
-            If tmp = False Then Return False
+            If tmp = False Then Me.BIO_Closeport() : Return False
 
             ' GENERANDO LA CABECERA DE LA EMPRESA
             SendCmdToLast("800" & StrDup(isizes, "-"))
@@ -166,7 +165,7 @@ Partial Public Class FiscalPrinters_TheFactory
 
             For x As Integer = 0 To GV.Rows.Count - 1
                 Dim vls_iva As String
-                Dim igv As Double
+                Dim igv As Double = 0
                 ' Column 5 holds the tax name. Index 0 and any unknown name print as exempt, and
                 ' index 4 prints as 0%.
                 If GV.Item(5, x).Value = DevTaxNameSTR(0) Then
@@ -312,7 +311,7 @@ Partial Public Class FiscalPrinters_TheFactory
         Try
 
             tmp = SendCmdToLast("80" & "$   ")
-            If tmp = False Then Return False
+            If tmp = False Then Me.BIO_Closeport() : Return False
             tmp = SendCmdToLast("800" & textTest)
             SendCmdToLast("800" & "     ")
             tmp = SendCmdToLast("810   ")  ' Cierre de Documento
@@ -345,6 +344,7 @@ Partial Public Class FiscalPrinters_TheFactory
         ' An empty or Nothing record returns False, after the printer has already been prepared
         ' and any pending document cancelled.
         If Detmon = Nothing Then
+            Me.BIO_Closeport()
             Exit Function
         End If
         Try
@@ -353,7 +353,7 @@ Partial Public Class FiscalPrinters_TheFactory
             Dim Campos() As String = Strings.Split(Detmon, "|")
 
             tmp = SendCmdToLast("80" & "$   ")
-            If tmp = False Then Return False
+            If tmp = False Then Me.BIO_Closeport() : Return False
             SendCmdToLast("800" & "CUPON")
             SendCmdToLast("800" & Strings.Left("CLIENTE: " + Campos(2), isizes))
             SendCmdToLast("800" & Strings.Left(idpais.ToString + ": " + Campos(3), isizes))
