@@ -202,7 +202,7 @@ Partial Public Class FiscalPrinters_TorroBex
             End If
             Return True
         Catch ex As Exception
-
+            RIGCerrarDNF()
             Return False
         End Try
 
@@ -231,6 +231,7 @@ Partial Public Class FiscalPrinters_TorroBex
             ' A VB string compared with Nothing is also true for "", so an empty detmon ends here
             ' with the default False result.
             If detmon = Nothing Then
+                RIGCerrarDNF()
                 Exit Function
             End If
             ' Split replaces the 13-slot array, so its size comes from detmon. Fewer than 10
@@ -270,7 +271,7 @@ Partial Public Class FiscalPrinters_TorroBex
             End If
             Return True
         Catch ex As Exception
-
+            RIGCerrarDNF()
             Return False
         End Try
 
