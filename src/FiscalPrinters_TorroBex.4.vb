@@ -534,8 +534,8 @@ Partial Public Class FiscalPrinters_TorroBex
             Dim LongitudRif As Integer = UBound(RifAR)
 
             ' Room for 21 fixed bytes plus the name and RIF text; UBound of each text array is its
-            ' character count.
-            Dim Dato(20 + LongitudNombre + LongitudRif) As Byte
+            ' character count, and an empty text still takes one placeholder byte.
+            Dim Dato(20 + Math.Max(LongitudNombre, 1) + Math.Max(LongitudRif, 1)) As Byte
             Dato(0) = STX
             Dato(1) = SEC
             Dato(2) = CMD
