@@ -334,9 +334,11 @@ Partial Public Class FiscalPrinters_TorroBex
                         Return False
                     End If
                 Catch ex As Exception
-                    ' An exception after the document is opened shows this message and returns
-                    ' False without calling RIGCancelDocFiscal.
+                    ' An exception after the document is opened shows this message, cancels the
+                    ' open document and returns False.
                     MsgBox("Ocurrió un Error durante la facturación," & "¡Se cancelará la Impresión!", vbCritical, "Error al facturar")
+                    RIGCancelDocFiscal()
+                    PFNerror = True
                     Return False
                 End Try
 
@@ -492,6 +494,8 @@ Partial Public Class FiscalPrinters_TorroBex
                     End If
                 Catch ex As Exception
                     MsgBox("Ocurrió un Error durante la facturación," & "¡Se cancelará la Impresión!", vbCritical, "Error al facturar")
+                    RIGCancelDocFiscal()
+                    PFNerror = True
                     Return False
                 End Try
 
