@@ -30,9 +30,9 @@ ByVal isizes As Short, ByVal itipo As Short, ByVal nota1 As String, ByVal nota2 
             ' Header lines are centred with half the spare width. For example, with isizes 40,
             ' "SENIAT" (6 chars) gets 17 leading spaces.
             i = RIGTextoNF(Space(CInt((isizes - Len(RifEmpresa.ToString)) / 2)) & RifEmpresa.ToString)
-            i = RIGTextoNF(Space(CInt((isizes - Len(Left(NombreEmpresa.ToString, isizes))) / 2)) & Left(NombreEmpresa.ToString, 78))
-            i = RIGTextoNF(Space(CInt((isizes - Len(Left(DirEmpresa.ToString, isizes))) / 2)) & Left(DirEmpresa.ToString, 78))
-            i = RIGTextoNF(Space(CInt((isizes - Len(Left(TelEmpresa.ToString, isizes))) / 2)) & Left(TelEmpresa.ToString, 78))
+            i = RIGTextoNF(Space(CInt((isizes - Len(Left(NombreEmpresa.ToString, isizes))) / 2)) & Left(NombreEmpresa.ToString, isizes))
+            i = RIGTextoNF(Space(CInt((isizes - Len(Left(DirEmpresa.ToString, isizes))) / 2)) & Left(DirEmpresa.ToString, isizes))
+            i = RIGTextoNF(Space(CInt((isizes - Len(Left(TelEmpresa.ToString, isizes))) / 2)) & Left(TelEmpresa.ToString, isizes))
             i = RIGTextoNF(" ")
             If itipo = 0 Then
                 ' "FACTURA: " (9 chars) plus the 8-digit number take 17 chars, so the number ends
@@ -72,7 +72,7 @@ ByVal isizes As Short, ByVal itipo As Short, ByVal nota1 As String, ByVal nota2 
             If clinti <> Nothing Then
                 i = RIGTextoNF("CLIENTE: " & Left(clinti, isizes - 9))
             End If
-            If clinti <> Nothing And clinti.Length > (isizes - 9) Then
+            If clinti <> Nothing AndAlso clinti.Length > (isizes - 9) Then
                 ' This line continues the name from the character where the first line stopped.
                 i = RIGTextoNF(Mid(UCase(clinti), (isizes - 9) + 1, isizes))
             End If
@@ -83,7 +83,7 @@ ByVal isizes As Short, ByVal itipo As Short, ByVal nota1 As String, ByVal nota2 
             If diri <> Nothing Then
                 i = RIGTextoNF(Left(diri, isizes))
             End If
-            If diri <> Nothing And diri.Length > isizes Then
+            If diri <> Nothing AndAlso diri.Length > isizes Then
                 i = RIGTextoNF(Mid(diri, isizes + 1, isizes))
             End If
             If tili <> Nothing Then
@@ -117,10 +117,12 @@ ByVal isizes As Short, ByVal itipo As Short, ByVal nota1 As String, ByVal nota2 
                 Else
                     porci = "(E)"
                 End If
-                ' porcDesc is declared outside the loop. A non-numeric cell keeps the previous
-                ' row's percentage.
+                ' porcDesc is declared outside the loop. A non-numeric cell sets it to zero for
+                ' this row.
                 If IsNumeric(dtg.Item(16, dgt).Value) Then
                     porcDesc = dtg.Item(16, dgt).Value
+                Else
+                    porcDesc = 0
                 End If
                 'calcula el total a pagar por linea
                 s = CDbl(dtg.Item(3, dgt).Value) - ((CDbl(dtg.Item(3, dgt).Value)) * porcDesc / 100)
