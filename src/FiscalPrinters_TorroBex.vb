@@ -38,6 +38,7 @@ Partial Public Class FiscalPrinters_TorroBex
                 Case "NP" 'No se abre puerto, se cerrara y volvera a intentarlo
                     xx = OpenPort(PFpuerto.ToString())
                     If xx = "OK" Then
+                        Yesisopne = True
                         RIGOpenPort = True
                         Exit Function
                     End If
@@ -344,8 +345,8 @@ Partial Public Class FiscalPrinters_TorroBex
                 ' within 40 columns.
                 RIGTextoNF(Left("CLIENTE: " & Left(clinti, 31), 40))
             End If
-            If clinti <> Nothing AndAlso clinti.Length > 32 Then
-                RIGTextoNF(Mid(UCase(clinti), 34, 40))
+            If clinti <> Nothing AndAlso clinti.Length > 31 Then
+                RIGTextoNF(Mid(UCase(clinti), 32, 40))
             End If
             If cii <> Nothing Then
                 RIGTextoNF(Left(IVApais.ToString & " " & cii, 30))
@@ -433,14 +434,14 @@ Partial Public Class FiscalPrinters_TorroBex
                         If stl.Length > isizes Then
 
                             For i As Integer = isizes + 1 To stl.Length
-                                If cor_ = isizes Or i = stl.Length Then
+                                If (i - isizes - 1) Mod isizes = 0 Then
                                     stp_ = 1
                                     cor_ = 0
                                 Else
                                     cor_ = cor_ + 1
                                 End If
                                 If stp_ = 1 Then
-                                    RIGTextoNF(Mid(stl, isizes + 1, isizes))
+                                    RIGTextoNF(Mid(stl, i, isizes))
                                     stp_ = 0
                                 End If
                             Next
