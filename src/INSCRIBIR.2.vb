@@ -202,9 +202,8 @@ Partial Public Class inscribir
         Dim ToTal As Double = 0
         For c = 0 To db1.Rows.Count - 1
             If IsNumeric(db1(3, c).Value) Then
-                ' Only column 3, the net unit price, is added here. The quantity in column 0 is
-                ' not applied to this total.
-                ToTal = ToTal + db1(3, c).Value
+                ' Column 3, the net unit price, is multiplied by the quantity in column 0.
+                ToTal = ToTal + db1(3, c).Value * Val(db1(0, c).Value)
             End If
         Next
         Me.txtTototrosconcep.Text = My_Formati(ToTal, DecTot, 1)

@@ -244,6 +244,8 @@ Public Class PeriodoEscolarTests
                    f.txtgr.SelectedIndex = f.txtgr.Items.IndexOf(Inscripciones.Grado1)
                    f.cmbregimen.SelectedIndex = f.cmbregimen.Items.IndexOf("Plan 2")
                    f.chmatricula.Checked = True
+                   ' An extra concept of 10 taken twice, as the Inscripciones listing hands it over.
+                   f.Addotros(2, "UNI", "UNIFORME", 10, "EXENTO")
                    For Each ch In f.TabPage1.Controls.OfType(Of CheckBox)().Where(Function(x) x.Name.StartsWith("chk"))
                        ch.Checked = (ch.Name = "chk1" Or ch.Name = "chk2")
                        If ch.Checked Then meses.Add(CInt(ch.Tag))
@@ -251,6 +253,7 @@ Public Class PeriodoEscolarTests
                End Sub)
         Assert.Equal(45.0, Ui.Run(Function() CDbl(f.lblmensualidad.Text)))
         Assert.Equal(450.0, Ui.Run(Function() CDbl(f.lbldeuda.Text)))
+        Assert.Equal(20.0, Ui.Run(Function() CDbl(f.TxtTotalOtros.Text)))
         Post(Sub() f.btninscribe.PerformClick())
         Dim pedido = Inscripciones.Cobrar(Inscripciones.Esperar(Of Global.Colegios.Pago)())
         Assert.True(Inscripciones.Dijo("Inscripción Realizada"), Ui.Mensajes())
