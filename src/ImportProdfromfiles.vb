@@ -78,7 +78,7 @@ Public Class ImportProdfromfiles
                 listinicia.SelectedItem = listinicia.Items(indexl - 1)
             Case 1 'Bajar Item
                 If indexl = listinicia.Items.Count - 1 Then Exit Sub
-                tempordena = listinicia.SelectedItem
+                tempordena = listinicia.Items(indexl)
                 listinicia.Items(indexl) = listinicia.Items(indexl + 1)
                 listinicia.Items(indexl + 1) = tempordena
                 listinicia.SelectedItem = listinicia.Items(indexl + 1)
@@ -213,7 +213,7 @@ Public Class ImportProdfromfiles
             ' The delimiter is chosen only from the last three characters of the file name. Names
             ' ending in "txt" split on tabs and anything else splits on semicolons, so a
             ' comma-separated file loads as one field per line.
-            If Microsoft.VisualBasic.Right(nfile, 3) = "txt" Then ndeli = vbTab
+            If LCase(Microsoft.VisualBasic.Right(nfile, 3)) = "txt" Then ndeli = vbTab
             While Not EOF(1)
                 myline.Length = 0
                 ' Apostrophes and double quotes are stripped from the whole line before splitting.
@@ -374,7 +374,7 @@ Public Class ImportProdfromfiles
                     fallacount += 1
                     ColorearUnaLinea(dbi1, i, Color.LightPink)
                 End If
-                If Microsoft.VisualBasic.Left(CodCliente, 6) = "FALLA-" Then fallacount += 1
+                If valposi >= 0 AndAlso Microsoft.VisualBasic.Left(Trim(dbi1.Item(valposi, i).Value), 6) = "FALLA-" Then fallacount += 1
                 valposi = DevolverVital("Nombre Cliente")
                 Dim NombreCliente As String = ""
                 If valposi >= 0 Then
@@ -480,7 +480,7 @@ Public Class ImportProdfromfiles
                     fallacount += 1
                     ColorearUnaLinea(dbi1, i, Color.LightPink)
                 End If
-                If Microsoft.VisualBasic.Left(CodProveedor, 6) = "FALLA-" Then fallacount += 1
+                If valposi >= 0 AndAlso Microsoft.VisualBasic.Left(Trim(dbi1.Item(valposi, i).Value), 6) = "FALLA-" Then fallacount += 1
                 valposi = DevolverVital("Nombre Proveedor")
                 Dim NombreProveedor As String = ""
                 If valposi >= 0 Then
@@ -572,7 +572,7 @@ Public Class ImportProdfromfiles
                     fallacount += 1
                     ColorearUnaLinea(dbi1, i, Color.LightPink)
                 End If
-                If Microsoft.VisualBasic.Left(Cedula, 6) = "FALLA-" Then fallacount += 1
+                If valposi >= 0 AndAlso Microsoft.VisualBasic.Left(Trim(dbi1.Item(valposi, i).Value), 6) = "FALLA-" Then fallacount += 1
                 valposi = DevolverVital("Nombres y Apellidos")
                 Dim NombresyApellidos As String = ""
                 If valposi >= 0 Then
@@ -729,7 +729,7 @@ Public Class ImportProdfromfiles
                         ' Same precedence for the representative: a match with the student's own
                         ' cédula wins over a match with the father's.
                         Dim Searchrepree As Integer = 0
-                        If cedularepresentante = cedulapadre Then Searchrepree = 2
+                        If cedularepresentante <> "" And cedularepresentante = cedulapadre Then Searchrepree = 2
                         If cedularepresentante = Cedula Then Searchrepree = 1
                         If CrearNuevoAlumno(0, NombresyApellidos, Cedula, Direccion, nTelefono, correo, observacion, 0, Searchpersona, SearchMadre, Searchpapa, "", 0, nombrepersona, cedulafact, "", "", "", Searchrepree, cedularepresentante, FechaNac, allergy, 0, DevSexoINT(sexo), Nacionalidad, LugarNac) Then
                             nSucess += 1
@@ -815,7 +815,7 @@ Public Class ImportProdfromfiles
                     fallacount += 1
                     ColorearUnaLinea(dbi1, i, Color.LightPink)
                 End If
-                If Microsoft.VisualBasic.Left(Cedula, 6) = "FALLA-" Then fallacount += 1
+                If valposi >= 0 AndAlso Microsoft.VisualBasic.Left(Trim(dbi1.Item(valposi, i).Value), 6) = "FALLA-" Then fallacount += 1
                 valposi = DevolverVital("Nombre Representante")
                 Dim NombresyApellidos As String = ""
                 If valposi >= 0 Then
@@ -976,7 +976,7 @@ Public Class ImportProdfromfiles
                     fallacount += 1
                     ColorearUnaLinea(dbi1, i, Color.LightPink)
                 End If
-                If Microsoft.VisualBasic.Left(Codigo, 6) = "FALLA-" Then fallacount += 1
+                If valposi >= 0 AndAlso Microsoft.VisualBasic.Left(Trim(dbi1.Item(valposi, i).Value), 6) = "FALLA-" Then fallacount += 1
                 valposi = DevolverVital("Descripción")
                 Dim Descripcion As String = ""
                 If valposi >= 0 Then

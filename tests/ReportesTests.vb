@@ -375,6 +375,19 @@ Public Class ReportesTests
         Assert.Equal("MATRICULA R", CStr(TestDb.Scalar("select sdescribe from servicios where scode='RNUEVO'")))
         Assert.Equal("YA EXISTE", CStr(TestDb.Scalar("select sdescribe from servicios where scode='RDUP'")))
         Assert.Equal(0, CInt(TestDb.Scalar("select count(*) from servicios where sdescribe='SIN CODIGO'")))
+        ' The row marked as failed, read again, is not written under the marked code.
+        Importar(Function(f) f.MnuOtrosConceptos, {"FALLA-RDUP;REPETIDO;;1;2;0"}, ".csv")
+        Assert.Equal(0, CInt(TestDb.Scalar("select count(*) from servicios where scode like 'FALLA%'")))
+        ' Moving a field down with none selected moves the first one.
+        Ui.Run(Sub()
+                   Dim f = Ui.F.ImportProdfromfiles
+                   f.MdiParent = Ui.F.Main
+                   f.Show()
+                   f.MnuOtrosConceptos.PerformClick()
+                   f.ToolStripButton3.PerformClick()
+                   Assert.Equal({"Descripción", "Código"}, f.listinicia.Items.Cast(Of String).Take(2).ToArray())
+                   f.Close()
+               End Sub)
     End Sub
 
     <Fact>
@@ -388,6 +401,8 @@ Public Class ReportesTests
         Assert.Equal(1, CInt(TestDb.Scalar("select count(*) from representantes where rnombre like 'MADRE IMPORTADA%'")))
         Assert.Empty(Importar(Function(f) f.MnuAlumnos, {"V-444;ALUMNO IMPORTADO", ";SIN CEDULA"}, ".csv"))
         Assert.Equal(1, CInt(TestDb.Scalar("select count(*) from alumnos where anombre like 'ALUMNO IMPORTADO%'")))
+        ' With neither a representative's nor a father's cédula the father is not made representative.
+        Assert.Equal(0, CInt(TestDb.Scalar("select atime from alumnos where anombre like 'ALUMNO IMPORTADO%'")))
         Assert.Equal(0, CInt(TestDb.Scalar("select count(*) from clientes where cnombre='SIN RIF'")))
     End Sub
 End Class
