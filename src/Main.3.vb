@@ -209,7 +209,7 @@ Partial Public Class Main
             TMRENVOCA.Enabled = False
         Else
             Try
-                Dim miFont As New Font(lblconfiguration.Font.ToString, CInt(TMRENVOCA.Tag), FontStyle.Bold)
+                Dim miFont As New Font(lblconfiguration.Font.Name, CInt(TMRENVOCA.Tag), FontStyle.Bold)
 
 
                 lblconfiguration.Font = miFont
@@ -274,6 +274,7 @@ Partial Public Class Main
                 MsgBox("¡Grupo de Facturas Eliminado Satisfactoriamente!", MsgBoxStyle.Information, "Eliminado Satisfactorio")
             End If
         Catch ex As Exception
+            MsgBox("¡No se pudo eliminar el Grupo de Facturas! " + ex.Message, MsgBoxStyle.Exclamation, "Grupo de Facturas Guardadas")
         End Try
 
     End Sub
