@@ -74,6 +74,8 @@ Public Class Matricular
 
         Catch ex As Exception
             CN_Close(CoN)
+            db1.Rows.Clear()
+            MsgBox("Error al buscar alumnos: " + ex.Message, MsgBoxStyle.Critical, "Error")
             resul = False
             Return resul
         End Try
