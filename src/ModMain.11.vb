@@ -23,7 +23,7 @@ Partial Module ModMain
         If Not NoModifibanco Then
             ' The mas argument is the SQL operator itself ("+" or "-"). The comma is swapped for a
             ' dot so a locale decimal comma still gives a valid SQL number. This UPDATE runs
-            ' before the ledger write, so a later file failure still leaves the balance changed.
+            ' before the ledger write, and a later file failure reverses it.
             If Not CrearVarios("UPDATE banco SET btotal = btotal " & mas & " " & Replace(valorToTal, ",", ".") & " where bid ='" & Val(quinfue) & "';", 0) Then Return False
         End If
         ' Ledger lines start with "{" and are tab-separated. The trailing 0 is added at write
@@ -43,6 +43,7 @@ Partial Module ModMain
             Return True
         Catch ex As Exception
             FileClose(fila)
+            If Not NoModifibanco Then CrearVarios("UPDATE banco SET btotal = btotal - (" & mas & " " & Replace(valorToTal, ",", ".") & ") where bid ='" & Val(quinfue) & "';", 0)
             Return False
         Finally
             FileClose(fila)
