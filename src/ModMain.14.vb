@@ -167,12 +167,16 @@ Partial Module ModMain
 
 #Region "MENSAJES EMERGENTES"
 
+    Private UltimoHelpAutoEmergente As ToolTip
+
     ''' <summary>
     ''' Ntime is in milliseconds. Any error from the tooltip is swallowed.
     ''' </summary>
     Friend Sub MensajeEmergenteTopText(Lmsg As String, Nobjet As Object, Ntime As Int32)
         Dim ctr As Object = Nobjet
         Dim HelpAuto As New ToolTip
+        If UltimoHelpAutoEmergente IsNot Nothing Then UltimoHelpAutoEmergente.Dispose()
+        UltimoHelpAutoEmergente = HelpAuto
         Try
             HelpAuto.IsBalloon = True
             HelpAuto.ToolTipIcon = ToolTipIcon.Info
@@ -472,10 +476,9 @@ Partial Module ModMain
             If Contar > 0 Then
 
                 Dim indx = 0
-                ' With two or more rows the index lies between 1 and Contar-1, so row 0 is taken
-                ' only when it is the only row.
+                ' With two or more rows the index lies between 0 and Contar-1.
                 If Contar > 1 Then
-                    indx = GenerarNumeroAleatorioEntre(1, Contar - 1)
+                    indx = GenerarNumeroAleatorioEntre(0, Contar - 1)
                 End If
 
                 ' Val yields 0 for a non-numeric id.
