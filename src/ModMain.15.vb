@@ -80,7 +80,7 @@ Partial Module ModMain
         MyCommand.Connection = CoN
         Dim CncDimeS As String
         If op = 1 Then
-            CncDimeS = "cnombre='" & MySqlHelper.EscapeString(Bfind) & "'"
+            CncDimeS = "mpnombre='" & MySqlHelper.EscapeString(Bfind) & "'"
         ElseIf op = 2 Then
             CncDimeS = Bfind
         Else
