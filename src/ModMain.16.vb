@@ -21,7 +21,10 @@ Partial Module ModMain
             If Inst_int_Ventas(nPedido, NFacturaGeneral, NControlft, "", Main.LblFecaja.Text, TipoDoc, PrepararFormatoTimeFree(Main.lblhora.Text), CInt(Val(Pago.lblidcl.Text)), Pago.LblNcliente.Text.ToUpper, Pago.TxtRif.Text.ToUpper, Pago.TxtDirv.Text, Pago.TxtTelV.Text, "", 0, CDbl(Pago.LblFinal.Text), CDbl(Pago.lblprd.Text), CDbl(Pago.lblrper.Text), CDbl(Pago.lblb1.Text), CDbl(Pago.lblb2.Text), CDbl(Pago.lblb3.Text), CDbl(Pago.lblb4.Text), CDbl(Pago.lblex.Text), CDbl(Pago.lbli1.Text), CDbl(Pago.lbli2.Text), CDbl(Pago.lbli3.Text), Iva1, Iva2, Iva3, CDbl(Pago.lblB1T.Text), CDbl(Pago.lblb2T.Text), CDbl(Pago.lblb3T.Text), CDbl(Pago.lblb4T.Text), CDbl(Pago.lblexT.Text), CDbl(Pago.lblTotalTerceros.Text), CDbl(Pago.lbldesc1.Text), CDbl(Pago.lblrecar.Text), TotalaCredito, DevMonedaValorcambioDeCobroDBL(Monex1.ToString), Condicion1, FVencimiento1, "", CInt(Val(Pago.LblIDalumno.Text)), Strings.Left(Pago.LBLNAME.Text, 80), Pago.lblgrado.Text + " - " + Pago.lblseccion.Text, "", SerialMaquinaN.ToString, 0, 0, 0, DOLADDPRE, 0, Mone.ToString, Main.LblFecaja.Text, NmontoIGTF, 0, 0, EstacionDiarioTurno, OperadorDiariodeTurno, CInt(Val(Pago.lblidterceros.Text))) Then
                 Thread.Sleep(100)
                 'guardar detalles de venta
-                If GuardaVenta_New(Pago.Db1, nPedido, TipoDoc, Main.LblFecaja.Text, CDbl(Pago.lblprd.Text), DevMonedaValorcambioDeCobroDBL(Monex1.ToString)) = False Then MsgBox("¡Ha ocurrido un error grave al guardar el documento!", MsgBoxStyle.Critical, "Error de archivo")
+                If GuardaVenta_New(Pago.Db1, nPedido, TipoDoc, Main.LblFecaja.Text, CDbl(Pago.lblprd.Text), DevMonedaValorcambioDeCobroDBL(Monex1.ToString)) = False Then
+                    MsgBox("¡Ha ocurrido un error grave al guardar el documento!", MsgBoxStyle.Critical, "Error de archivo")
+                    Return False
+                End If
 
                 If Condicion1 = "CREDITO" And FctToWho = 1 Then
                     Dim MONTODEBTTOTALDOCREDITO As Double = CDbl(Pago.LblFinal.Text)
@@ -256,7 +259,7 @@ Partial Module ModMain
             Return IsExcecute
         Catch Ex As Exception
 
-            Return False
+            Return True
         End Try
     End Function
     Friend Function GetLasInsertID(ByVal NombreTabal As String) As Integer
