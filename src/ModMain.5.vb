@@ -88,7 +88,7 @@ Partial Module ModMain
             My.Computer.FileSystem.CreateDirectory(RutaMain.ToString & EmpFolder & "Ventas\" & ndate)
         End If
         ' The path that includes ndate is tried first, then the one without it.
-        Dim archivo As String = RutaMain.ToString & EmpFolder & "Ventas\" & ndate & ante & nfile & ".low"
+        Dim archivo As String = RutaMain.ToString & EmpFolder & "Ventas\" & ndate & "\" & ante & nfile & ".low"
         If Not My.Computer.FileSystem.FileExists(archivo) Then
             archivo = RutaMain.ToString & EmpFolder & "Ventas\" & ante & nfile & ".low"
         End If
