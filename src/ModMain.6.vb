@@ -352,6 +352,8 @@ Partial Module ModMain
                 End If
 
                 Y = CrearVarios("Update alumnos Set " & camp & "=" & PrepararMontosDBLparaDB(monto_ax) & NEOif, 0)
+            Else
+                CN_Close(CoN)
             End If
             Return Y
         Catch ex As Exception
@@ -408,6 +410,8 @@ Partial Module ModMain
                 End If
 
                 Y = CrearVarios("Update clientes Set " & camp & "=" & PrepararMontosDBLparaDB(monto_ax) & NEOif, 0)
+            Else
+                CN_Close(CoN)
             End If
             Return Y
         Catch ex As Exception
