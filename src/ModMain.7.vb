@@ -41,13 +41,13 @@ ByVal observacionesDetalle As String) As Boolean
           "lmonedeuda,ltotaldeuda,ltotalpagado,ltasacambio,lstatus,lidvendedor,lfechapagoultima,lidcaja,loperador," &
           "lobservaciones,lvinculo) " &
           "VALUES(" & tipoDeuda & "," & idCliente & "," & pedidoNro & "," &
-           itipodoc & ",'" & Microsoft.VisualBasic.Left(nroDoc.Replace("'", ""), 50) & "','" &
+           itipodoc & ",'" & MySqlHelper.EscapeString(Microsoft.VisualBasic.Left(nroDoc.Replace("'", ""), 50)) & "','" &
            FechaFormatedYMD(fechaEmite) & "','" & FechaFormatedYMD(fechaVence) & "'," & monedaDeuda & "," & PrepararMontosDBLparaDB(TotalDeuda) & "," & PrepararMontosDBLparaDB(TotalPagado) & "," & PrepararMontosDBLparaDB(TasaCambioV) & "," &
-          lstatus & "," & idvendedor & ",'" & FechaFormatedYMD(fechaUltimoPago) & "'," & idCaja & ",'" & Microsoft.VisualBasic.Left(NombreOperador.Replace("'", ""), 50) & "','" & Microsoft.VisualBasic.Left(observacionesDetalle.Replace("'", ""), 30) & "'," & CampoVacioINt & ")"
+          lstatus & "," & idvendedor & ",'" & FechaFormatedYMD(fechaUltimoPago) & "'," & idCaja & ",'" & MySqlHelper.EscapeString(Microsoft.VisualBasic.Left(NombreOperador.Replace("'", ""), 50)) & "','" & MySqlHelper.EscapeString(Microsoft.VisualBasic.Left(observacionesDetalle.Replace("'", ""), 30)) & "'," & CampoVacioINt & ")"
         Else
-            cSQL = "UPDATE deudacustomerlist Set lidtipodeuda=" & tipoDeuda & ",lidcliente=" & idCliente & ",lpedidodoc=" & pedidoNro & ",ltipodoc=" & itipodoc & ",ldocnumber='" & Microsoft.VisualBasic.Left(nroDoc.Replace("'", ""), 50) &
+            cSQL = "UPDATE deudacustomerlist Set lidtipodeuda=" & tipoDeuda & ",lidcliente=" & idCliente & ",lpedidodoc=" & pedidoNro & ",ltipodoc=" & itipodoc & ",ldocnumber='" & MySqlHelper.EscapeString(Microsoft.VisualBasic.Left(nroDoc.Replace("'", ""), 50)) &
             "',lfecha='" & FechaFormatedYMD(fechaEmite) & "',lfechavence='" & FechaFormatedYMD(fechaVence) & "',lmonedeuda=" & monedaDeuda & ",ltotaldeuda=" & PrepararMontosDBLparaDB(TotalDeuda) & ",ltotalpagado=" & PrepararMontosDBLparaDB(TotalPagado) & ",ltasacambio=" & PrepararMontosDBLparaDB(TasaCambioV) &
-            ",lstatus=" & lstatus & ",lidvendedor=" & idvendedor & ",lfechapagoultima='" & FechaFormatedYMD(fechaUltimoPago) & "',lidcaja=" & idCaja & ",loperador='" & Microsoft.VisualBasic.Left(NombreOperador.Replace("'", ""), 50) & "',lobservaciones='" & Microsoft.VisualBasic.Left(observacionesDetalle.Replace("'", ""), 30) & "',lvinculo=" & CampoVacioINt & " WHERE lyo=" & idCuenta
+            ",lstatus=" & lstatus & ",lidvendedor=" & idvendedor & ",lfechapagoultima='" & FechaFormatedYMD(fechaUltimoPago) & "',lidcaja=" & idCaja & ",loperador='" & MySqlHelper.EscapeString(Microsoft.VisualBasic.Left(NombreOperador.Replace("'", ""), 50)) & "',lobservaciones='" & MySqlHelper.EscapeString(Microsoft.VisualBasic.Left(observacionesDetalle.Replace("'", ""), 30)) & "',lvinculo=" & CampoVacioINt & " WHERE lyo=" & idCuenta
         End If
         Dim qcCheck As Boolean = CrearVarios(cSQL, 1)
         Return qcCheck
@@ -132,16 +132,16 @@ ByVal fechaUltimoPago As String, ByVal idCaja As Integer, ByVal NombreOperador A
           "lmonedeuda,ltotaldeuda,ltotalpagado,ltasacambio,lstatus,lidreferencia,lfechapagoultima,lidcaja,loperador," &
           "lobservaciones,lvinculo) " &
           "VALUES(" & tipoDeuda & "," & idCliente & "," & pedidoNro & "," &
-           itipodoc & ",'" & Microsoft.VisualBasic.Left(nroDoc.Replace("'", ""), 50) & "','" &
+           itipodoc & ",'" & MySqlHelper.EscapeString(Microsoft.VisualBasic.Left(nroDoc.Replace("'", ""), 50)) & "','" &
            FechaFormatedYMD(fechaEmite) & "','" & FechaFormatedYMD(fechaVence) & "'," & monedaDeuda & "," & PrepararMontosDBLparaDB(TotalDeuda) & "," & PrepararMontosDBLparaDB(TotalPagado) & "," & PrepararMontosDBLparaDB(TasaCambioV) & "," &
-          lstatus & "," & idReferenciaCompraVenta & ",'" & FechaFormatedYMD(fechaUltimoPago) & "'," & idCaja & ",'" & Microsoft.VisualBasic.Left(NombreOperador.Replace("'", ""), 50) & "','" & Microsoft.VisualBasic.Left(observacionesDetalle.Replace("'", ""), 30) & "'," & CampoVacioINt & ")"
+          lstatus & "," & idReferenciaCompraVenta & ",'" & FechaFormatedYMD(fechaUltimoPago) & "'," & idCaja & ",'" & MySqlHelper.EscapeString(Microsoft.VisualBasic.Left(NombreOperador.Replace("'", ""), 50)) & "','" & MySqlHelper.EscapeString(Microsoft.VisualBasic.Left(observacionesDetalle.Replace("'", ""), 30)) & "'," & CampoVacioINt & ")"
         Else
             ' Unlike the customer version, this UPDATE never writes ltotalpagado, so editing a
             ' supplier debt keeps the amount already paid and the TotalPagado argument only takes
             ' effect on INSERT.
-            cSQL = "UPDATE deudasupplierlist Set lidtipodeuda=" & tipoDeuda & ",lidcliente=" & idCliente & ",lpedidodoc=" & pedidoNro & ",ltipodoc=" & itipodoc & ",ldocnumber='" & Microsoft.VisualBasic.Left(nroDoc.Replace("'", ""), 50) &
+            cSQL = "UPDATE deudasupplierlist Set lidtipodeuda=" & tipoDeuda & ",lidcliente=" & idCliente & ",lpedidodoc=" & pedidoNro & ",ltipodoc=" & itipodoc & ",ldocnumber='" & MySqlHelper.EscapeString(Microsoft.VisualBasic.Left(nroDoc.Replace("'", ""), 50)) &
             "',lfecha='" & FechaFormatedYMD(fechaEmite) & "',lfechavence='" & FechaFormatedYMD(fechaVence) & "',lmonedeuda=" & monedaDeuda & ",ltotaldeuda=" & PrepararMontosDBLparaDB(TotalDeuda) & ",ltasacambio=" & PrepararMontosDBLparaDB(TasaCambioV) &
-            ",lstatus=" & lstatus & ",lidreferencia=" & idReferenciaCompraVenta & ",lfechapagoultima='" & FechaFormatedYMD(fechaUltimoPago) & "',lidcaja=" & idCaja & ",loperador='" & Microsoft.VisualBasic.Left(NombreOperador.Replace("'", ""), 50) & "',lobservaciones='" & Microsoft.VisualBasic.Left(observacionesDetalle.Replace("'", ""), 30) & "',lvinculo=" & CampoVacioINt & " WHERE lyo=" & idCuenta
+            ",lstatus=" & lstatus & ",lidreferencia=" & idReferenciaCompraVenta & ",lfechapagoultima='" & FechaFormatedYMD(fechaUltimoPago) & "',lidcaja=" & idCaja & ",loperador='" & MySqlHelper.EscapeString(Microsoft.VisualBasic.Left(NombreOperador.Replace("'", ""), 50)) & "',lobservaciones='" & MySqlHelper.EscapeString(Microsoft.VisualBasic.Left(observacionesDetalle.Replace("'", ""), 30)) & "',lvinculo=" & CampoVacioINt & " WHERE lyo=" & idCuenta
         End If
         Dim qcCheck As Boolean = CrearVarios(cSQL, 1)
         Return qcCheck
@@ -267,7 +267,7 @@ ByVal fechaUltimoPago As String, ByVal idCaja As Integer, ByVal NombreOperador A
 
 
     Friend Function VerificarSiHayPagosVinculadosaReferencia(ByVal Nrefe As Integer) As Boolean
-        If Not ConectaLe(Ser_localHost, UserD3xDRoot, PassD3xDRoot, DBGlobal) Then Return False
+        If Not ConectaLe(Ser_localHost, UserD3xDRoot, PassD3xDRoot, DBGlobal) Then Return True
         MyData = New DataTable
         MyCommand.Connection = CoN
         ' Any paysinvoice row with this pedidodoc counts as a linked payment.
@@ -283,14 +283,14 @@ ByVal fechaUltimoPago As String, ByVal idCaja As Integer, ByVal NombreOperador A
             Return resp
         Catch ex As Exception
             CN_Close(CoN)
-            ' Nothing converts to False in a Boolean function, so a query error looks the same as
-            ' having no linked payments.
-            Return Nothing
+            ' A query error is reported as having linked payments, so the debt is not treated as
+            ' free to change.
+            Return True
         End Try
     End Function
     ''' <summary>
     ''' This returns True if the document has any non-'ANULADO' row in peislr, pivva or retmcpal. An
-    ''' id of 0 or less, a missing row or an error all give False.
+    ''' id of 0 or less or a missing row gives False; an error gives True.
     ''' </summary>
     Friend Function VerificarSiHayRetencionesVinculadosaReferencia(ByVal iddocmento As Integer) As Boolean
         Dim CC As Integer = 0
@@ -339,7 +339,7 @@ ByVal fechaUltimoPago As String, ByVal idCaja As Integer, ByVal NombreOperador A
             End If
             Return resp
         Catch ex As Exception
-            Return False
+            Return True
         End Try
     End Function
 

@@ -391,6 +391,9 @@ Public Class MainWindowsTests
                    M.Inst_CrearEditarDeudaClientexDocs(0, 0, idcl, 0, 0, "FCT-7001", "31/12/2019", "15/01/2020", 0, 300, 100, 0, 0, 0, "", 0, "", 0, "")
                    M.Inst_CrearEditarDeudaClientexDocs(0, 0, idcl, 0, 0, "FCT-7002", "31/12/2019", "15/01/2020", 0, 50, 50, 0, 0, 0, "", 0, "", 0, "")
                End Sub)
+        ' A document number ending in a backslash is stored as given.
+        Assert.True(Ui.Run(Function() M.Inst_CrearEditarDeudaClientexDocs(0, 0, idcl, 0, 0, "FCT-7003\", "31/12/2019", "15/01/2020", 0, 50, 50, 0, 0, 0, "", 0, "", 0, "")))
+        Assert.Equal(1, CInt(TestDb.Scalar("select count(*) from deudacustomerlist where ldocnumber=@p0", "FCT-7003\")))
         Dim c = Abrir(Of Cuenta)(Function() Ui.F.Main.CToolStripMenuItem)
         Dim filas = Ui.Run(Function() c.db1.Rows.Cast(Of DataGridViewRow).Where(Function(r) CStr(r.Cells(1).Value) = CStr(idcl)).Select(Function(r) CStr(r.Cells(2).Value) & "|" & CStr(r.Cells(3).Value) & "|" & CStr(r.Cells(8).Value)).ToArray())
         Assert.Equal({"CLIENTE A CREDITO|FCT-7001|" & M.My_Formati(200, M.DecTot, 1)}, filas)
