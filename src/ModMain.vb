@@ -316,7 +316,7 @@ Partial Module ModMain
         ' indexes 0 to 14 with values and empty strings from 15 upward, so PSDBM and PDFRE read as
         ' empty.
         arr3Z = Split(arr_(MyActiva) & Pass_, "/~/")
-        If UBound(arr3Z) > 13 Then
+        If UBound(arr3Z) > 15 Then
             ' Fields 5, 14 and 15 are stored encrypted and are decrypted here. The others are
             ' taken as plain text after their KEY= prefix is removed.
             AsiggDats(Replace(arr3Z(1), "NAME=", ""), Replace(arr3Z(3), "SERVER=", ""), Replace(arr3Z(4), "DBASE=", ""),

@@ -165,6 +165,16 @@ Public Class ModulosTests
         Assert.Equal("Base1\", M.EmpFolder)
         Assert.Equal("Colegio de Prueba", M.fantasia.ToString)
         Assert.EndsWith("\", M.RutaMain.ToString)
+        ' A block of only 12 lines (up to PATH5) is not used: the settings stay as they are.
+        Dim ini = Path.Combine(TestDb.ProgramFolder, "Center", "eLoad.ini")
+        Dim guardado = File.ReadAllBytes(ini)
+        Try
+            File.WriteAllLines(ini, File.ReadAllLines(ini).Take(12).Concat({"[/EMP]"}))
+            Assert.True(Ui.Run(Function() M.LeerInicio()))
+            Assert.Equal(TestDb.Name, M.DBGlobal)
+        Finally
+            File.WriteAllBytes(ini, guardado)
+        End Try
         ' The Main title and status bar carry the institution and the server.
         Ui.Run(Sub()
                    Assert.StartsWith(M.SoftName, Ui.F.Main.Text)
