@@ -12,6 +12,9 @@ Partial Public Class Pago
         MyAdapter.SelectCommand = MyCommand
         Try
             MyAdapter.Fill(MyData)
+            For Each r As DataGridViewRow In DbPagos.Rows
+                If TypeOf r.Cells(0).Value Is Image Then CType(r.Cells(0).Value, Image).Dispose()
+            Next
             DbPagos.Rows.Clear()
             If MyData.Rows.Count > 0 Then
                 Dim I As Integer
@@ -62,7 +65,9 @@ Partial Public Class Pago
                         If My.Computer.FileSystem.FileExists(imgtdb) = False Then
                             imgtdb = ImgTOtherIdefault
                         End If
-                        DbPagos.Rows(DbPagos.RowCount - 1).Cells(0).Value = Image.FromFile(imgtdb)
+                        Using imgFile As Image = Image.FromFile(imgtdb)
+                            DbPagos.Rows(DbPagos.RowCount - 1).Cells(0).Value = New Bitmap(imgFile)
+                        End Using
                     Catch ex As Exception
                         DbPagos.Rows(DbPagos.RowCount - 1).Cells(0).Value = Nothing
                     End Try
@@ -77,6 +82,7 @@ Partial Public Class Pago
 
         Catch ex As Exception
             CN_Close(CoN)
+            MsgBox("No se pudieron cargar todos los pagos: " & ex.Message, MsgBoxStyle.Critical, "Pagos")
         End Try
     End Sub
 
