@@ -86,7 +86,9 @@ Partial Public Class Pago
             If My.Computer.FileSystem.FileExists(Rutaimage) = False Then
                 Rutaimage = rutaImgDefault
             End If
-            DbPagos.Rows(DbPagos.RowCount - 1).Cells(0).Value = System.Drawing.Image.FromFile(Rutaimage)
+            Using imgFile As Image = System.Drawing.Image.FromFile(Rutaimage)
+                DbPagos.Rows(DbPagos.RowCount - 1).Cells(0).Value = New Bitmap(imgFile)
+            End Using
         Catch ex As Exception
             DbPagos.Rows(DbPagos.RowCount - 1).Cells(0).Value = Nothing
         End Try
@@ -381,6 +383,7 @@ Partial Public Class Pago
 
         Catch ex As Exception
             CN_Close(CoN)
+            MsgBox(ex.Message, MsgBoxStyle.Exclamation, "Error al buscar")
         End Try
 
     End Sub
@@ -411,6 +414,8 @@ Partial Public Class Pago
 
         Catch ex As Exception
             CN_Close(CoN)
+            SumaSaldosafav()
+            MsgBox(ex.Message, MsgBoxStyle.Exclamation, "Error al buscar saldos a favor")
         End Try
 
     End Sub
