@@ -122,7 +122,7 @@ Partial Public Class Pagos
 
         If acepta = True Then
             'pasa
-        ElseIf e.KeyChar >= "c" And e.KeyChar <= "z" Then
+        ElseIf e.KeyChar >= "a" And e.KeyChar <= "z" Then
         ElseIf e.KeyChar >= "A" And e.KeyChar <= "Z" Then
 
         Else
