@@ -23,8 +23,8 @@ Partial Public Class Pagos
             lblfinal.Text, lblprd.Text, 0, lblbase1.Text, lblbase2.Text, lblbase3.Text, 0, 0, lblex.Text, lbliva1.Text, lbliva2.Text, lbliva3.Text, 0, Iva1, Iva2, Iva3, Iva4, 0, lbldcto.Text, 0, TotalaCredito, Vmonexa1, Vmonexa2, Condicion1, FVencimiento1, "", Val(lblIDClienteAFacturar.Text), LBLNAME.Text, "", "", SerialMaquinaN.ToString, 0, 0, detalle1, Val(detalle2), 0, SerialfiscalGaveta, 0, Mone.ToString, Main.LblFecaja.Text, NmontoIGTF, 0) Then
             ' The invoice number, control number, date, hour and client just inserted are used to
             ' read back the consecutive that links every following record to this sale.
-            Consecutivo = Get_NumberPedido(NFacturaGeneral, NControlft, "", Main.LblFecaja.Text, "FCT", Main.lblhora.Text, Val(lblIDClienteAFacturar.Text))
-            Result = GuardaVenta_New(db1, Consecutivo, "FCT", Main.LblFecaja.Text)
+            Consecutivo = Get_NumberPedido(NFacturaGeneral, NControlft, "", Main.LblFecaja.Text, TipoDoc, Main.lblhora.Text, Val(lblIDClienteAFacturar.Text))
+            Result = GuardaVenta_New(db1, Consecutivo, TipoDoc, Main.LblFecaja.Text)
 
             Dim strdescrizz As String
             ' For example, invoice 120, RIF "J123" and name "RODRIGUEZ" give " Factura (120)
@@ -140,7 +140,7 @@ Partial Public Class Pagos
         If Continuar1 = True Then
             ' The invoice total in lblfinal is added to the accumulated purchases and also stored
             ' as the last purchase. CDbl throws if lblfinal does not hold a number.
-            If Module1.CrearVarios("Update clientes Set ccompras=ccompras + " & PrepararMontosDBLparaDB(CDbl(lblfinal.Text)) & ",cfechaulcompra='" & FechaFormatedYMD(Main.LblFecaja.Text) & "',cultimacompra=" & PrepararMontosDBLparaDB(CDbl(lblfinal.Text)) & " where replace(crif,'-','') ='" & MySqlHelper.EscapeString(ClienteARIF1) & "';", 0) Then
+            If Module1.CrearVarios("Update clientes Set ccompras=ccompras + " & PrepararMontosDBLparaDB(CDbl(lblfinal.Text)) & ",cfechaulcompra='" & FechaFormatedYMD(Main.LblFecaja.Text) & "',cultimacompra=" & PrepararMontosDBLparaDB(CDbl(lblfinal.Text)) & " where replace(replace(crif,'-',''),'.','') ='" & MySqlHelper.EscapeString(ClienteARIF1) & "';", 0) Then
                 salida = True
             End If
         End If
