@@ -233,6 +233,7 @@ Partial Public Class Pagos
             lbltotalotr.Text = My_Formati(CDbl(lbltotalsuma.Text) + xgtfc, DecTot, 1)
             lblfinal.Text = lbltotalotr.Text
         Catch ex As Exception
+            Errores_locales(Err.Number, ex.Message, "Calculando totales de pago")
         End Try
 
     End Sub
