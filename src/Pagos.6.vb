@@ -497,6 +497,10 @@ Partial Public Class Pagos
 
     End Sub
     Private Sub AlternarPagoExactoPagoMultipleToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles AlternarPagoExactoPagoMultipleToolStripMenuItem.Click
+        If AlertadePagoPrevio = 1 Then
+            MsgBox("¡Existe un pago previo aprovado no se pueden cambiar las formas de pago!", MsgBoxStyle.Exclamation, "Medios de pagos aprobados parcialmente")
+            Exit Sub
+        End If
         If rbexacto.Checked = True Then
             rbmultiple.Checked = True
         Else
