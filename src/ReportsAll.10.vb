@@ -292,7 +292,7 @@ Partial Public Class ReportsAll
                     nTotSaldo = nTotImport - nTotpay
                     ' Cell order must match the columns built above: six leading cells, then
                     ' owed/paid pairs in period order, then the three totals.
-                    Lreports.Dbh.Rows.Add(MyData.Rows(i)("pid").ToString, "", "", "", "", Val(MyData.Rows(i)("pidgrado").ToString), My_Formati(iTotImport(0), DecTot, 1), My_Formati(iPay(0), DecTot, 1), My_Formati(iTotImport(1), DecTot, 1), My_Formati(iPay(1), DecTot, 1), My_Formati(iTotImport(2), DecTot, 1), My_Formati(iPay(2), DecTot, 1), My_Formati(iTotImport(3), DecTot, 1), My_Formati(iPay(3), DecTot, 1), My_Formati(iTotImport(4), DecTot, 1), My_Formati(iPay(4), DecTot, 1), My_Formati(iTotImport(5), DecTot, 1), My_Formati(iPay(5), DecTot, 1), My_Formati(iTotImport(6), DecTot, 1), My_Formati(iPay(6), DecTot, 1), My_Formati(iTotImport(7), DecTot, 1), My_Formati(iPay(7), DecTot, 1), My_Formati(iTotImport(8), DecTot, 1), My_Formati(iPay(8), DecTot, 1), My_Formati(iTotImport(9), DecTot, 1), My_Formati(iPay(9), DecTot, 1), My_Formati(iTotImport(10), DecTot, 1), My_Formati(iPay(10), DecTot, 1), My_Formati(iTotImport(11), DecTot, 1), My_Formati(iPay(11), DecTot, 1), My_Formati(nTotImport, DecTot, 1), My_Formati(nTotpay, DecTot, 1), My_Formati(nTotSaldo, DecTot, 1))
+                    Lreports.Dbh.Rows.Add(MyData.Rows(i)("pid").ToString, "", "", "", Val(MyData.Rows(i)("psecc").ToString), Val(MyData.Rows(i)("pidgrado").ToString), My_Formati(iTotImport(0), DecTot, 1), My_Formati(iPay(0), DecTot, 1), My_Formati(iTotImport(1), DecTot, 1), My_Formati(iPay(1), DecTot, 1), My_Formati(iTotImport(2), DecTot, 1), My_Formati(iPay(2), DecTot, 1), My_Formati(iTotImport(3), DecTot, 1), My_Formati(iPay(3), DecTot, 1), My_Formati(iTotImport(4), DecTot, 1), My_Formati(iPay(4), DecTot, 1), My_Formati(iTotImport(5), DecTot, 1), My_Formati(iPay(5), DecTot, 1), My_Formati(iTotImport(6), DecTot, 1), My_Formati(iPay(6), DecTot, 1), My_Formati(iTotImport(7), DecTot, 1), My_Formati(iPay(7), DecTot, 1), My_Formati(iTotImport(8), DecTot, 1), My_Formati(iPay(8), DecTot, 1), My_Formati(iTotImport(9), DecTot, 1), My_Formati(iPay(9), DecTot, 1), My_Formati(iTotImport(10), DecTot, 1), My_Formati(iPay(10), DecTot, 1), My_Formati(iTotImport(11), DecTot, 1), My_Formati(iPay(11), DecTot, 1), My_Formati(nTotImport, DecTot, 1), My_Formati(nTotpay, DecTot, 1), My_Formati(nTotSaldo, DecTot, 1))
                 Next
                 Call CN_Close(CoN)
                 RellenardatosReport_PagosPerio()
@@ -308,7 +308,7 @@ Partial Public Class ReportsAll
         End Try
     End Function
     ''' <summary>
-    ''' Fills the blank text cells from the ids in columns 0, 5 and 6. A zero or non-numeric id, or
+    ''' Fills the blank text cells from the ids in columns 0, 5 and 4. A zero or non-numeric id, or
     ''' an empty lookup, leaves the default text.
     ''' </summary>
     Public Sub RellenardatosReport_PagosPerio()
@@ -337,8 +337,8 @@ Partial Public Class ReportsAll
                     sGrado = aDatos2(0)
                 End If
             End If
-            Dim codaula As Integer = Val(Lreports.Dbh.Item(6, i).Value)
-            If codgrado > 0 Then
+            Dim codaula As Integer = Val(Lreports.Dbh.Item(4, i).Value)
+            If codaula > 0 Then
                 Dim nAula = GetAulaDatosbyID(codaula)
                 If nAula <> "" Then
                     Dim aDatos2 = Split(nAula, "|")

@@ -86,10 +86,13 @@ Public Class ReportesTests
     Public Sub GradosPagosDelPeriodo()
         Programa.Iniciar()
         TestDb.Exec("insert into pdeuda_per(pid,pperiodo,pidgrado,psecc,im9,m9,im10,m10,mstatus) values(9004,'2031-2032',1,1,120,120,120,60,0)")
+        TestDb.Exec("insert ignore into aulas(codaula,seccion) values(1,'A')")
         Assert.True(Ui.Run(Function() New Global.Colegios.ReportsAll().Report_PagosPerio(0, "2031-2032", 0)))
         Assert.Equal(1, Filas())
         Assert.Equal(33, Ui.Run(Function() Ui.F.Lreports.Dbh.Columns.Count))
         Assert.Equal({Fm(240), Fm(180), Fm(60)}, {Celda(30, 0), Celda(31, 0), Celda(32, 0)})
+        ' The section is the classroom of psecc.
+        Assert.Equal(CStr(TestDb.Scalar("select seccion from aulas where codaula=1")), Celda(4, 0))
     End Sub
 
     <Fact>
