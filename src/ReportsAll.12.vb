@@ -83,13 +83,13 @@ Partial Public Class ReportsAll
         Lreports.lblp3.Text = My_Formati((Mdo(1)), DecTot, 1)
         ' The average rate is the converted total divided by the currency units. For example, 100
         ' units converting to 3650 give 36.5.
-        promJ = Mdo(1) / Mdo(0)
+        promJ = If(Mdo(0) <> 0, Mdo(1) / Mdo(0), 0)
         Lreports.lblp4.Text = My_Formati(promJ, DecTot, 1)
 
         Lreports.lblp6.Text = (Mdo(5))
         Lreports.lblp7.Text = My_Formati(Mdo(3), DecTot, 1)
         Lreports.lblp8.Text = My_Formati(Mdo(4), DecTot, 1)
-        promJ = Mdo(4) / Mdo(3)
+        promJ = If(Mdo(3) <> 0, Mdo(4) / Mdo(3), 0)
         Lreports.lblp9.Text = My_Formati(promJ, DecTot, 1)
 
         ' The operation count includes both entries and exits. The currency total is entries minus
@@ -97,7 +97,7 @@ Partial Public Class ReportsAll
         Lreports.lblp10.Text = (Mdo(2) + Mdo(5))
         Lreports.lblp11.Text = My_Formati(Mdo(0) - Mdo(3), DecTot, 1)
         Lreports.lblp12.Text = My_Formati(Mdo(1) - Mdo(4), DecTot, 1)
-        promJ = (Mdo(1) + Mdo(4)) / (Mdo(0) - Mdo(3))
+        promJ = (Mdo(1) - Mdo(4)) / (Mdo(0) - Mdo(3))
         Lreports.lblp13.Text = My_Formati(promJ, DecTot, 1)
     End Sub
     Private Sub sumaInformeServicios()
