@@ -200,10 +200,10 @@ Partial Public Class ReportsAll
                 End Select
                 Dim itc As Double = 0.0
                 ' Commission is computed only when both values are numeric and positive, otherwise
-                ' it stays 0. For example, field 17 = 5 and field 8 = 200 gives 1000.
+                ' it stays 0. For example, field 17 = 5 and field 8 = 200 gives 10.
                 If IsNumeric(arrayM(17)) And IsNumeric(arrayM(8)) Then
                     If CDbl(arrayM(17)) > 0 And CDbl(arrayM(8)) > 0 Then
-                        itc = My_Formati(CDbl(arrayM(17)) * CDbl(arrayM(8)), ModMain.DecTot, 0)
+                        itc = My_Formati(CDbl(arrayM(17)) * CDbl(arrayM(8)) / 100, ModMain.DecTot, 0)
                     End If
                 End If
                 Lreports.Dbh.Rows.Add(arrayM(0), arrayM(1), arrayM(2), arrayM(3), arrayM(4), arrayM(5), arrayM(6), arrayM(7), My_Formati(CDbl(arrayM(8)), ModMain.DecTot, 1), My_Formati(CDbl(arrayM(9)), ModMain.DecTot, 1), arrayM(10), arrayM(11), arrayM(12), arrayM(13), arrayM(14), arrayM(15), arrayM(16), arrayM(17), My_Formati(itc, ModMain.DecTot, 1), My_Formati(CDbl(arrayM(18)), ModMain.DecTot, 1))
@@ -275,7 +275,7 @@ Partial Public Class ReportsAll
                 Dim itc As Double = 0.0
                 If IsNumeric(arrayM(17)) And IsNumeric(arrayM(8)) Then
                     If CDbl(arrayM(17)) > 0 And CDbl(arrayM(8)) > 0 Then
-                        itc = My_Formati(CDbl(arrayM(17)) * CDbl(arrayM(8)), ModMain.DecTot, 0)
+                        itc = My_Formati(CDbl(arrayM(17)) * CDbl(arrayM(8)) / 100, ModMain.DecTot, 0)
                     End If
                 End If
                 ' Column 18 receives the Double itc directly here, while the sales report passes
