@@ -131,27 +131,31 @@ Partial Public Class ReportsAll
                     If MyData.Rows.Count > 0 Then
                         Dim irecor As Integer = 0
                         For irecor = 0 To MyData.Rows.Count - 1
-                            ' Each row overwrites these variables. After the loop they hold the
-                            ' last row read, which with idate descending is the earliest date in
-                            ' the range. The rate used below and in the expenses fallback comes
-                            ' from that row as well.
+                            ' Each row overwrites the opening values and the rate. After the loop
+                            ' they hold the last row read, which with idate descending is the
+                            ' earliest date in the range. The closing values come from the first
+                            ' row, the latest date, and the movements are summed over all rows.
+                            ' The rate used below and in the expenses fallback comes from the
+                            ' earliest row as well.
                             dolar_cambio = CDbl(MyData.Rows(irecor).Item("itasacambio").ToString())
                             istarinvd = CDbl(MyData.Rows(irecor).Item("istarinv").ToString())
                             istarinv_qty = CDbl(MyData.Rows(irecor).Item("istarinv_qty").ToString())
-                            ifinalinv = CDbl(MyData.Rows(irecor).Item("ifinalinv").ToString())
-                            ifinalinv_qty = CDbl(MyData.Rows(irecor).Item("ifinalinv_qty").ToString())
-                            iininv = CDbl(MyData.Rows(irecor).Item("iininv").ToString())
-                            iininv_qty = CDbl(MyData.Rows(irecor).Item("iininv_qty").ToString())
-                            ioutvinv = CDbl(MyData.Rows(irecor).Item("ioutvinv").ToString())
-                            ioutvinv_qty = CDbl(MyData.Rows(irecor).Item("ioutvinv_qty").ToString())
-                            ioutajinv = CDbl(MyData.Rows(irecor).Item("ioutajinv").ToString())
-                            ioutajinv_qty = CDbl(MyData.Rows(irecor).Item("ioutajinv_qty").ToString())
-                            iinprodinv = CDbl(MyData.Rows(irecor).Item("iinprodinv").ToString())
-                            iinprodinv_qty = CDbl(MyData.Rows(irecor).Item("iinprodinv_qty").ToString())
-                            ioutprodinv = CDbl(MyData.Rows(irecor).Item("ioutprodinv").ToString())
-                            ioutprodinv_qty = CDbl(MyData.Rows(irecor).Item("ioutprodinv_qty").ToString())
-                            isendsuc = CDbl(MyData.Rows(irecor).Item("isendsuc").ToString())
-                            isendsuc_qty = CDbl(MyData.Rows(irecor).Item("isendsuc_qty").ToString())
+                            If irecor = 0 Then
+                                ifinalinv = CDbl(MyData.Rows(irecor).Item("ifinalinv").ToString())
+                                ifinalinv_qty = CDbl(MyData.Rows(irecor).Item("ifinalinv_qty").ToString())
+                            End If
+                            iininv += CDbl(MyData.Rows(irecor).Item("iininv").ToString())
+                            iininv_qty += CDbl(MyData.Rows(irecor).Item("iininv_qty").ToString())
+                            ioutvinv += CDbl(MyData.Rows(irecor).Item("ioutvinv").ToString())
+                            ioutvinv_qty += CDbl(MyData.Rows(irecor).Item("ioutvinv_qty").ToString())
+                            ioutajinv += CDbl(MyData.Rows(irecor).Item("ioutajinv").ToString())
+                            ioutajinv_qty += CDbl(MyData.Rows(irecor).Item("ioutajinv_qty").ToString())
+                            iinprodinv += CDbl(MyData.Rows(irecor).Item("iinprodinv").ToString())
+                            iinprodinv_qty += CDbl(MyData.Rows(irecor).Item("iinprodinv_qty").ToString())
+                            ioutprodinv += CDbl(MyData.Rows(irecor).Item("ioutprodinv").ToString())
+                            ioutprodinv_qty += CDbl(MyData.Rows(irecor).Item("ioutprodinv_qty").ToString())
+                            isendsuc += CDbl(MyData.Rows(irecor).Item("isendsuc").ToString())
+                            isendsuc_qty += CDbl(MyData.Rows(irecor).Item("isendsuc_qty").ToString())
                         Next
                         ' errordeinv being True here means inventory rows were found, which is
                         ' what the display block below tests.
@@ -207,7 +211,7 @@ Partial Public Class ReportsAll
                 If ValueD > 0 Then
                     ValueD_QTY = PriceInDifMoneyDownS(ValueD, dolar_cambio)
                     If ntipo = 0 Then
-                        .Dbh.Rows.Add(New String() {"Costo de Salidas por Producción", My_Formati(ValueD, DecTot, 1), My_Formati(ValueD_QTY, DecTot, 1)})
+                        .Dbh.Rows.Add(New String() {"Costo de Salidas por Envíos a Sucursales", My_Formati(ValueD, DecTot, 1), My_Formati(ValueD_QTY, DecTot, 1)})
                     End If
                 End If
                 ' Closing cost is always listed when data exists, even when it is zero.

@@ -204,6 +204,20 @@ Public Class ReportesTests
     End Sub
 
     <Fact>
+    Public Sub GerencialDeSaldosDelMes()
+        Programa.Iniciar()
+        TestDb.Exec("insert into iestainvent(idate,istarinv,iininv,ioutvinv,isendsuc,ifinalinv,itasacambio) values('2019-11-01',1000,200,100,0,1100,40),('2019-11-02',1100,80,30,20,1130,40)")
+        Correr("Mes", New Date(2019, 11, 10), 7, 62)
+        ' Opening of the first day, movements of every day, closing of the last day.
+        Dim p = Pares()
+        Assert.Contains("Costo de Inventario Inicial=" & Fm(1000), p)
+        Assert.Contains("Costo de Ingresos por Compras y Ajustes=" & Fm(280), p)
+        Assert.Contains("Costo de Salidas por Ventas=" & Fm(130), p)
+        Assert.Contains("Costo de Salidas por Envíos a Sucursales=" & Fm(20), p)
+        Assert.Contains("Costo de Inventario Final=" & Fm(1130), p)
+    End Sub
+
+    <Fact>
     Public Sub DocumentosConIGTF()
         Programa.Iniciar()
         Dim d As New Date(2031, 4, 8)
