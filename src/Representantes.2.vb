@@ -43,6 +43,6 @@ Partial Public Class Representantes
     End Sub
     Private Sub SalirToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles SalirToolStripMenuItem.Click
         Me.Close()
-        MyBase.Dispose()
+        If Me.TlSave.Enabled = False Then MyBase.Dispose()
     End Sub
 End Class
