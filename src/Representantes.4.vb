@@ -28,7 +28,11 @@ Partial Public Class Representantes
         sf.Alignment = StringAlignment.Far
 
         ' The logo is drawn only when the file exists in the company folder.
-        If My.Computer.FileSystem.FileExists(RutaMain.ToString & EmpFolder & "Servicios\logo.png") Then ev.Graphics.DrawImage(Image.FromFile(RutaMain.ToString & EmpFolder & "Servicios\logo.png"), ev.MarginBounds.Width + 70, yPos, 100, 100)
+        If My.Computer.FileSystem.FileExists(RutaMain.ToString & EmpFolder & "Servicios\logo.png") Then
+            Using logo As Image = Image.FromFile(RutaMain.ToString & EmpFolder & "Servicios\logo.png")
+                ev.Graphics.DrawImage(logo, ev.MarginBounds.Width + 70, yPos, 100, 100)
+            End Using
+        End If
 
         ev.Graphics.DrawString(NombreEmpresa.ToString, PrintFont, System.Drawing.Brushes.DarkBlue, xPos, yPos) : yPos += PrintFont.GetHeight(ev.Graphics)
         ' yPos is not advanced here, so the date is drawn right-aligned on the same row as the
@@ -75,7 +79,7 @@ Partial Public Class Representantes
         PrintFongDatas = New Font("Arial", 8, FontStyle.Regular)
         ev.Graphics.DrawString("Teléfono Representante ", PrintFongDatas, System.Drawing.Brushes.Black, xPos + 150, yPos, sf)
         PrintFongDatas = New Font("Arial", 10, FontStyle.Bold)
-        ev.Graphics.DrawString(txtMomtel.Text, New Font("Arial", 10, FontStyle.Bold), System.Drawing.Brushes.Black, xPos + 510, yPos) : yPos += PrintFongDatas.GetHeight(ev.Graphics) + 5
+        ev.Graphics.DrawString(txtMomtel.Text, New Font("Arial", 10, FontStyle.Bold), System.Drawing.Brushes.Black, xPos + 160, yPos) : yPos += PrintFongDatas.GetHeight(ev.Graphics) + 5
 
         PrintFongDatas = New Font("Arial", 8, FontStyle.Regular)
         ev.Graphics.DrawString("Fecha de Nacimiento", PrintFongDatas, System.Drawing.Brushes.Black, xPos + 150, yPos, sf)
