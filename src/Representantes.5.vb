@@ -28,12 +28,13 @@ Partial Public Class Representantes
         If LblMoneda.Text <> Nmoneda Then
             LblMoneda.Text = Nmoneda
         End If
+        SumarHistoricos()
         If Not ConectaLe(Ser_localHost, UserDordaBexRoot, PassDordaBexRoot, DBGlobal) Then
             Return False
         End If
         ' With no guardian selected the headers are rebuilt but no rows are loaded, and the
         ' function returns False.
-        If pid = 0 Then Exit Function
+        If pid = 0 Then CN_Close(CoN) : Exit Function
         dbg1.Columns(0).DefaultCellStyle.Format = "dd/MM/yyyy"
         If EF_fechas("28/01/2013") Then
             dbg1.Columns(0).DefaultCellStyle.Format = "MM/dd/yyyy"
@@ -125,6 +126,7 @@ Partial Public Class Representantes
             ' True only when the query returned at least one row.
             Return Found
         Catch ex As Exception
+            CN_Close(CoN)
             Return False
         End Try
     End Function
@@ -160,33 +162,37 @@ Partial Public Class Representantes
         ev.Graphics.DrawString("N. Doc.", New Font("Arial", 7, FontStyle.Bold), Brushes.Black, 300, vMargen)
         ev.Graphics.DrawString("Hora", New Font("Arial", 7, FontStyle.Bold), Brushes.Black, 400, vMargen)
         ev.Graphics.DrawString("Condición", New Font("Arial", 7, FontStyle.Bold), Brushes.Black, 500, vMargen)
-        ev.Graphics.DrawString("Total " & Mone.ToString, New Font("Arial", 7, FontStyle.Bold), Brushes.Black, 700, vMargen, EsDerecha)
+        ev.Graphics.DrawString("Total " & LblMoneda.Text, New Font("Arial", 7, FontStyle.Bold), Brushes.Black, 700, vMargen, EsDerecha)
         ev.Graphics.DrawString("Vendedor", New Font("Arial", 7, FontStyle.Bold), Brushes.Black, 720, vMargen)
         vMargen += 20
+        Dim FilaFont As New Font("Arial", 7, FontStyle.Regular)
+        Dim FilaFont2 As New Font("Arial", 8, FontStyle.Regular)
         ' The loop draws at least one row per page. It continues while there is vertical space and
         ' ItemsImpresos has not passed the last row index MaximoTotal.
         Do
-            ev.Graphics.DrawString(Strings.Left(dbg1.Item(0, ItemsImpresos).Value, 12), New Font("Arial", 7, FontStyle.Regular), Brushes.Black, 20, vMargen)
-            ev.Graphics.DrawString(Strings.Left(dbg1.Item(1, ItemsImpresos).Value, 5), New Font("Arial", 7, FontStyle.Regular), Brushes.Black, 100, vMargen)
-            ev.Graphics.DrawString(Strings.Left(dbg1.Item(2, ItemsImpresos).Value, 8), New Font("Arial", 7, FontStyle.Regular), Brushes.Black, 200, vMargen)
-            ev.Graphics.DrawString(Strings.Left(dbg1.Item(3, ItemsImpresos).Value, 20), New Font("Arial", 7, FontStyle.Regular), Brushes.Black, 300, vMargen)
-            ev.Graphics.DrawString(Strings.Left(dbg1.Item(4, ItemsImpresos).Value, 8), New Font("Arial", 7, FontStyle.Regular), Brushes.Black, 400, vMargen)
-            ev.Graphics.DrawString(Strings.Left(dbg1.Item(5, ItemsImpresos).Value, 10), New Font("Arial", 7, FontStyle.Regular), Brushes.Black, 500, vMargen)
+            ev.Graphics.DrawString(Strings.Left(dbg1.Item(0, ItemsImpresos).Value, 12), FilaFont, Brushes.Black, 20, vMargen)
+            ev.Graphics.DrawString(Strings.Left(dbg1.Item(1, ItemsImpresos).Value, 5), FilaFont, Brushes.Black, 100, vMargen)
+            ev.Graphics.DrawString(Strings.Left(dbg1.Item(2, ItemsImpresos).Value, 8), FilaFont, Brushes.Black, 200, vMargen)
+            ev.Graphics.DrawString(Strings.Left(dbg1.Item(3, ItemsImpresos).Value, 20), FilaFont, Brushes.Black, 300, vMargen)
+            ev.Graphics.DrawString(Strings.Left(dbg1.Item(4, ItemsImpresos).Value, 8), FilaFont, Brushes.Black, 400, vMargen)
+            ev.Graphics.DrawString(Strings.Left(dbg1.Item(5, ItemsImpresos).Value, 10), FilaFont, Brushes.Black, 500, vMargen)
             ' Column 6 holds formatted text, which is parsed back to a number and formatted again
             ' for the page.
             p1 = dbg1.Item(6, ItemsImpresos).Value
             X = p1
-            ev.Graphics.DrawString(My_Formati(X, DecTot, 1), New Font("Arial", 8, FontStyle.Regular), Brushes.Black, 700, vMargen, EsDerecha)
-            ev.Graphics.DrawString(Strings.Left(dbg1.Item(9, ItemsImpresos).Value, 10), New Font("Arial", 7, FontStyle.Regular), Brushes.Black, 720, vMargen)
+            ev.Graphics.DrawString(My_Formati(X, DecTot, 1), FilaFont2, Brushes.Black, 700, vMargen, EsDerecha)
+            ev.Graphics.DrawString(Strings.Left(dbg1.Item(9, ItemsImpresos).Value, 10), FilaFont, Brushes.Black, 720, vMargen)
             ItemsImpresos += 1
             vMargen = vMargen + SubTitBold.GetHeight(ev.Graphics)
         Loop While vMargen < ev.MarginBounds.Bottom AndAlso ItemsImpresos <= MaximoTotal
+        FilaFont.Dispose()
+        FilaFont2.Dispose()
         ' The totals block is drawn only on the page where the last row is printed.
         If Not (ItemsImpresos <= MaximoTotal) Then
             vMargen += 15
             ev.Graphics.DrawLine(Pens.Gray, 20, vMargen, 800, vMargen)
             vMargen += 5
-            ev.Graphics.DrawString("Totales " & Mone.ToString, New Font("Arial", 8, FontStyle.Bold), Brushes.Black, 20, vMargen)
+            ev.Graphics.DrawString("Totales " & LblMoneda.Text, New Font("Arial", 8, FontStyle.Bold), Brushes.Black, 20, vMargen)
             ev.Graphics.DrawString(lf1.Text, New Font("Arial", 7, FontStyle.Regular), Brushes.Black, 350, vMargen, EsDerecha)
             ev.Graphics.DrawString(lg1.Text, New Font("Arial", 8, FontStyle.Bold), Brushes.Black, 370, vMargen)
             ev.Graphics.DrawString(lf2.Text, New Font("Arial", 7, FontStyle.Regular), Brushes.Black, 630, vMargen, EsDerecha)
