@@ -181,6 +181,7 @@ Partial Public Class Facturacion
         ' This is the index of the last grid row, not the row count. A grid with 12 rows gives 11.
         maximoTotal = Objtt.Rows.Count - 1
         Dim pd1 As New PrintDocument
+        Dim copiasImpresas As Integer = 0
         ' The model name must match a case label exactly, spelling included. Any other value
         ' prints nothing, takes no number and returns False.
         Select Case ModelodeImpresionDoc
@@ -188,8 +189,8 @@ Partial Public Class Facturacion
                 Try
                     AddHandler pd1.PrintPage, AddressOf Flegal
                     ' The counter is advanced only for a new note (nrft = "0"). The Catch below
-                    ' rolls it back under the same condition, so a reused number never changes the
-                    ' counter.
+                    ' rolls it back under the same condition while no copy is printed yet, so a
+                    ' reused number never changes the counter.
                     If nrft = "0" Then
                         NCreditoGeneral = AumentarNumbers("b")
                         Localcopias = ncopias1
@@ -209,10 +210,11 @@ Partial Public Class Facturacion
                         ' Forms shows by default.
                         pd1.PrintController = New StandardPrintController
                         pd1.Print()
+                        copiasImpresas += 1
                     Next
                     Return True
                 Catch ex As Exception
-                    If nrft = "0" Then
+                    If nrft = "0" AndAlso copiasImpresas = 0 Then
                         DisminuirNumbers("b")
                     End If
                     ' ex.ToString puts the full exception text, stack trace included, in the
@@ -239,10 +241,11 @@ Partial Public Class Facturacion
                         End If
                         pd1.PrintController = New StandardPrintController
                         pd1.Print()
+                        copiasImpresas += 1
                     Next
                     Return True
                 Catch ex As Exception
-                    If nrft = "0" Then
+                    If nrft = "0" AndAlso copiasImpresas = 0 Then
                         DisminuirNumbers("b")
                     End If
                     MsgBox("No se puede imprimir,Error: " & ex.ToString, MsgBoxStyle.Critical, "Error de impresora")
@@ -266,10 +269,11 @@ Partial Public Class Facturacion
                         End If
                         pd1.PrintController = New StandardPrintController
                         pd1.Print()
+                        copiasImpresas += 1
                     Next
                     Return True
                 Catch ex As Exception
-                    If nrft = "0" Then
+                    If nrft = "0" AndAlso copiasImpresas = 0 Then
                         DisminuirNumbers("b")
                     End If
                     MsgBox("No se puede imprimir,Error: " & ex.ToString, MsgBoxStyle.Critical, "Error de impresora")
@@ -294,10 +298,11 @@ Partial Public Class Facturacion
                         End If
                         pd1.PrintController = New StandardPrintController
                         pd1.Print()
+                        copiasImpresas += 1
                     Next
                     Return True
                 Catch ex As Exception
-                    If nrft = "0" Then
+                    If nrft = "0" AndAlso copiasImpresas = 0 Then
                         DisminuirNumbers("b")
                     End If
                     MsgBox("No se puede imprimir,Error: " & ex.ToString, MsgBoxStyle.Critical, "Error de impresora")
@@ -320,10 +325,11 @@ Partial Public Class Facturacion
                         End If
                         pd1.PrintController = New StandardPrintController
                         pd1.Print()
+                        copiasImpresas += 1
                     Next
                     Return True
                 Catch ex As Exception
-                    If nrft = "0" Then
+                    If nrft = "0" AndAlso copiasImpresas = 0 Then
                         DisminuirNumbers("b")
                     End If
                     MsgBox("No se puede imprimir,Error: " & ex.ToString, MsgBoxStyle.Critical, "Error de impresora")
@@ -347,10 +353,11 @@ Partial Public Class Facturacion
                         pd1.DefaultPageSettings.Landscape = False
                         pd1.PrintController = New StandardPrintController
                         pd1.Print()
+                        copiasImpresas += 1
                     Next
                     Return True
                 Catch ex As Exception
-                    If nrft = "0" Then
+                    If nrft = "0" AndAlso copiasImpresas = 0 Then
                         DisminuirNumbers("b")
                     End If
                     MsgBox("No se puede imprimir,Error: " & ex.ToString, MsgBoxStyle.Critical, "Error de impresora")
