@@ -190,6 +190,7 @@ Partial Public Class Facturacion
         ' A new document is made on each call, so each handler is attached once and all copies
         ' reuse it.
         Dim doc As New Printing.PrintDocument()
+        Dim copiasImpresas As Integer = 0
         ' Model names must match exactly, spelling included. Any other value prints nothing and
         ' draws no number, and the function returns False, the Boolean default.
         Select Case ModelodeImpresionDoc
@@ -220,13 +221,14 @@ Partial Public Class Facturacion
                         ' PrintDocument shows by default.
                         doc.PrintController = New Printing.StandardPrintController
                         doc.Print()
+                        copiasImpresas += 1
                     Next
 
                     Return True
                 Catch ex As Exception
-                    ' Only a number drawn locally is given back here. A number passed in through
-                    ' nrft is left as it is.
-                    If nrft = "0" Then
+                    ' Only a number drawn locally, with no copy printed yet, is given back here. A
+                    ' number passed in through nrft is left as it is.
+                    If nrft = "0" AndAlso copiasImpresas = 0 Then
                         DisminuirNumbers("c"c)
                     End If
                     MsgBox("No se puede imprimir,Error: " + ex.ToString, MsgBoxStyle.Critical, "Error de impresora")
@@ -251,11 +253,12 @@ Partial Public Class Facturacion
                         End If
                         doc.PrintController = New Printing.StandardPrintController
                         doc.Print()
+                        copiasImpresas += 1
                     Next
 
                     Return True
                 Catch ex As Exception
-                    If nrft = "0" Then
+                    If nrft = "0" AndAlso copiasImpresas = 0 Then
                         DisminuirNumbers("c"c)
                     End If
                     MsgBox("No se puede imprimir,Error: " + ex.ToString, MsgBoxStyle.Critical, "Error de impresora")
@@ -278,11 +281,12 @@ Partial Public Class Facturacion
                         End If
                         doc.PrintController = New Printing.StandardPrintController
                         doc.Print()
+                        copiasImpresas += 1
                     Next
 
                     Return True
                 Catch ex As Exception
-                    If nrft = "0" Then
+                    If nrft = "0" AndAlso copiasImpresas = 0 Then
                         DisminuirNumbers("c"c)
                     End If
                     MsgBox("No se puede imprimir,Error: " + ex.ToString, MsgBoxStyle.Critical, "Error de impresora")
@@ -306,11 +310,12 @@ Partial Public Class Facturacion
                         End If
                         doc.PrintController = New Printing.StandardPrintController
                         doc.Print()
+                        copiasImpresas += 1
                     Next
 
                     Return True
                 Catch ex As Exception
-                    If nrft = "0" Then
+                    If nrft = "0" AndAlso copiasImpresas = 0 Then
                         DisminuirNumbers("c"c)
                     End If
                     MsgBox("No se puede imprimir,Error: " + ex.ToString, MsgBoxStyle.Critical, "Error de impresora")
@@ -333,11 +338,12 @@ Partial Public Class Facturacion
                         End If
                         doc.PrintController = New Printing.StandardPrintController
                         doc.Print()
+                        copiasImpresas += 1
                     Next
 
                     Return True
                 Catch ex As Exception
-                    If nrft = "0" Then
+                    If nrft = "0" AndAlso copiasImpresas = 0 Then
                         DisminuirNumbers("c"c)
                     End If
                     MsgBox("No se puede imprimir,Error: " + ex.ToString, MsgBoxStyle.Critical, "Error de impresora")
@@ -362,10 +368,11 @@ Partial Public Class Facturacion
                         doc.DefaultPageSettings.Landscape = False
                         doc.PrintController = New Printing.StandardPrintController
                         doc.Print()
+                        copiasImpresas += 1
                     Next
                     Return True
                 Catch ex As Exception
-                    If nrft = "0" Then
+                    If nrft = "0" AndAlso copiasImpresas = 0 Then
                         DisminuirNumbers("c"c)
                     End If
                     MsgBox("No se puede imprimir,Error: " + ex.ToString, MsgBoxStyle.Critical, "Error de impresora")
