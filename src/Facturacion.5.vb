@@ -171,9 +171,10 @@ Partial Public Class Facturacion
 
         ' ItemsActuales counts rows used on this page, including wrapped second lines.
         ' ItemsImpresos counts items printed across all pages and indexes the rows of Objtt.
-        Do While ItemsActuales <> maxItems
+        Dim fuenteItem As New Font("Arial", CInt(Val(Plt_Opciones(48))), FontStyle.Regular)
+        Do While ItemsActuales < maxItems
             ' Rows are read while ItemsImpresos is at most maximoTotal. The test below then treats
-            ' reaching maximoTotal as the last page.
+            ' passing maximoTotal as the last page.
             If ItemsImpresos > maximoTotal Then Exit Do
             ' Rows with a quantity of zero or less print only code and description, with no
             ' quantity, prices or tax column.
@@ -184,10 +185,10 @@ Partial Public Class Facturacion
                     Larde = "  " & Objtt(6, ItemsImpresos).Value
                 End If
 
-                ev.Graphics.DrawString(Objtt(0, ItemsImpresos).Value & Larde, New Font("Arial", CInt(Val(Plt_Opciones(48))), FontStyle.Regular), Brushes.Black, Plt_Opciones(33), Cory, stringFormat)
+                ev.Graphics.DrawString(Objtt(0, ItemsImpresos).Value & Larde, fuenteItem, Brushes.Black, Plt_Opciones(33), Cory, stringFormat)
 
             End If
-            If Plantillado.chk2.CheckState = CheckState.Checked Then ev.Graphics.DrawString(Microsoft.VisualBasic.Left(Objtt(1, ItemsImpresos).Value, Plt_Opciones(34)), New Font("Arial", CInt(Val(Plt_Opciones(48))), FontStyle.Regular), Brushes.Black, Plt_Opciones(34), Cory)
+            If Plantillado.chk2.CheckState = CheckState.Checked Then ev.Graphics.DrawString(Microsoft.VisualBasic.Left(Objtt(1, ItemsImpresos).Value, Plt_Opciones(34)), fuenteItem, Brushes.Black, Plt_Opciones(34), Cory)
 
             Dim Cade As String = Objtt(2, ItemsImpresos).Value
 
@@ -196,7 +197,7 @@ Partial Public Class Facturacion
                 alumID = " ID (" & Objtt(14, ItemsImpresos).Value & ") " & Objtt(16, ItemsImpresos).Value & " " & Objtt(17, ItemsImpresos).Value
             End If
 
-            ev.Graphics.DrawString(Microsoft.VisualBasic.Left(Cade & alumID, Plt_Opciones(42)), New Font("Arial", CInt(Val(Plt_Opciones(48))), FontStyle.Regular), Brushes.Black, Plt_Opciones(35), Cory)
+            ev.Graphics.DrawString(Microsoft.VisualBasic.Left(Cade & alumID, Plt_Opciones(42)), fuenteItem, Brushes.Black, Plt_Opciones(35), Cory)
 
             ' Only the plain description length decides wrapping; the appended student ID does not
             ' count. The extra ItemsActuales step makes the second line use a page row. Only one
@@ -205,11 +206,11 @@ Partial Public Class Facturacion
             If Len(Objtt(2, ItemsImpresos).Value) > Plt_Opciones(42) Then
                 ItemsActuales += 1
                 Cory += Inteli1
-                ev.Graphics.DrawString(Mid(Cade, Plt_Opciones(42) + 1, Plt_Opciones(42)), New Font("Arial", CInt(Val(Plt_Opciones(48))), FontStyle.Regular), Brushes.Black, Plt_Opciones(35), Cory)
+                ev.Graphics.DrawString(Mid(Cade, Plt_Opciones(42) + 1, Plt_Opciones(42)), fuenteItem, Brushes.Black, Plt_Opciones(35), Cory)
             End If
             If Objtt(0, ItemsImpresos).Value > 0 Then
-                ev.Graphics.DrawString(Format(LTmonedaCH(LocalVmoneda1, Objtt(3, ItemsImpresos).Value, MonedaSe.ToString), "#,##0.00"), New Font("Arial", CInt(Val(Plt_Opciones(48))), FontStyle.Regular), Brushes.Black, Plt_Opciones(37), Cory, stringFormat)
-                ev.Graphics.DrawString(Format(LTmonedaCH(LocalVmoneda1, Objtt(4, ItemsImpresos).Value, MonedaSe.ToString), "#,##0.00"), New Font("Arial", CInt(Val(Plt_Opciones(48))), FontStyle.Regular), Brushes.Black, Plt_Opciones(38), Cory, stringFormat)
+                ev.Graphics.DrawString(Format(LTmonedaCH(LocalVmoneda1, Objtt(3, ItemsImpresos).Value, MonedaSe.ToString), "#,##0.00"), fuenteItem, Brushes.Black, Plt_Opciones(37), Cory, stringFormat)
+                ev.Graphics.DrawString(Format(LTmonedaCH(LocalVmoneda1, Objtt(4, ItemsImpresos).Value, MonedaSe.ToString), "#,##0.00"), fuenteItem, Brushes.Black, Plt_Opciones(38), Cory, stringFormat)
 
             End If
 
@@ -219,13 +220,13 @@ Partial Public Class Facturacion
                     ' Only the codes IVA1 to IVA3 show a rate. Any other tax code on a priced row
                     ' prints "(E)".
                     If Objtt(5, ItemsImpresos).Value = "IVA1" Then
-                        ev.Graphics.DrawString(Iva1, New Font("Arial", CInt(Val(Plt_Opciones(48))), FontStyle.Regular), Brushes.Black, Plt_Opciones(39), Cory, stringFormat)
+                        ev.Graphics.DrawString(Iva1, fuenteItem, Brushes.Black, Plt_Opciones(39), Cory, stringFormat)
                     ElseIf Objtt(5, ItemsImpresos).Value = "IVA2" Then
-                        ev.Graphics.DrawString(Iva2, New Font("Arial", CInt(Val(Plt_Opciones(48))), FontStyle.Regular), Brushes.Black, Plt_Opciones(39), Cory, stringFormat)
+                        ev.Graphics.DrawString(Iva2, fuenteItem, Brushes.Black, Plt_Opciones(39), Cory, stringFormat)
                     ElseIf Objtt(5, ItemsImpresos).Value = "IVA3" Then
-                        ev.Graphics.DrawString(Iva3, New Font("Arial", CInt(Val(Plt_Opciones(48))), FontStyle.Regular), Brushes.Black, Plt_Opciones(39), Cory, stringFormat)
+                        ev.Graphics.DrawString(Iva3, fuenteItem, Brushes.Black, Plt_Opciones(39), Cory, stringFormat)
                     Else
-                        ev.Graphics.DrawString("(E)", New Font("Arial", CInt(Val(Plt_Opciones(48))), FontStyle.Regular), Brushes.Black, Plt_Opciones(39), Cory, stringFormat)
+                        ev.Graphics.DrawString("(E)", fuenteItem, Brushes.Black, Plt_Opciones(39), Cory, stringFormat)
                     End If
 
                 End If
@@ -235,11 +236,12 @@ Partial Public Class Facturacion
             ItemsActuales += 1
             Cory += Inteli1
         Loop
+        fuenteItem.Dispose()
 
 
         ' Last-page branch. Only this branch prints totals and legends and resets the counters.
         ' Every earlier page gets only the continuation line.
-        If ItemsImpresos >= maximoTotal Then
+        If ItemsImpresos > maximoTotal Then
 
             ' Advances past the unused rows so the totals start at the same height whatever the
             ' item count. For example, maxItems 20, 7 rows used and Inteli1 15 add 195.
