@@ -61,7 +61,7 @@ Partial Public Class FiscalPrinters_TheFactory
 
                 ' The continuation line starts at character 48 of the name and takes up to 56
                 ' characters.
-                If clinti.Length > qw - 9 + 1 Then
+                If clinti.Length > qw - 9 Then
                     k = k + 1
                     ss = "i" & Format(k, "00") & Mid(UCase(clinti), qw - 9 + 1, qw)
                     t = Impr_thfka.SendCmd(ss)
@@ -72,7 +72,7 @@ Partial Public Class FiscalPrinters_TheFactory
                     t = Impr_thfka.SendCmd(ss)
 
                     ' The continuation line starts at character 57 of the address.
-                    If diri.Length > qw + 1 Then
+                    If diri.Length > qw Then
                         k = k + 1
                         ss = "i" & Format(k, "00") & Mid(diri, qw + 1, qw)
                         t = Impr_thfka.SendCmd(ss)
@@ -185,6 +185,7 @@ Partial Public Class FiscalPrinters_TheFactory
                     Do
                         Threading.Thread.Sleep(60)
                         j = j + 1
+                        If t = False Then t = Impr_thfka.SendCmd(Producto)
                     Loop Until t Or j = 15
 
 
@@ -192,6 +193,7 @@ Partial Public Class FiscalPrinters_TheFactory
                         TotalWorkBs = tot_Lin
                         BIO_GetReadStatus()
                         BIO_CancelTR()
+                        Return False
                     End If
                 End If
 
@@ -260,6 +262,7 @@ Partial Public Class FiscalPrinters_TheFactory
                 t = BIO_MediosdePagos(det_Pago, MontosPagados, MontosPagadosDet, Mipago1, MontoApagar, 0)
                 Threading.Thread.Sleep(50)
             End If
+            If t = False Then PFNerror = True
             ' Only PFNerror decides the result, and the port is closed only on success.
             If PFNerror = False Then
                 BIO_Closeport()
@@ -330,7 +333,7 @@ Partial Public Class FiscalPrinters_TheFactory
                     Return False
                 End If
 
-                If clinti.Length > qw - 9 + 1 Then
+                If clinti.Length > qw - 9 Then
                     k = k + 1
                     ss = "i" & Format(k, "00") & Mid(UCase(clinti), qw - 9 + 1, qw)
                     t = Impr_thfka.SendCmd(ss)
@@ -340,7 +343,7 @@ Partial Public Class FiscalPrinters_TheFactory
                     ss = "i" & Format(k, "00") & Left(diri, qw)
                     t = Impr_thfka.SendCmd(ss)
 
-                    If diri.Length > qw + 1 Then
+                    If diri.Length > qw Then
                         k = k + 1
                         ss = "i" & Format(k, "00") & Mid(diri, qw + 1, qw)
                         t = Impr_thfka.SendCmd(ss)
@@ -414,12 +417,14 @@ Partial Public Class FiscalPrinters_TheFactory
                     Do
                         Threading.Thread.Sleep(60)
                         j = j + 1
+                        If t = False Then t = Impr_thfka.SendCmd(Producto)
                     Loop Until t Or j = 15
 
                     If j = 15 And t = False Then
                         TotalWorkBs = tot_Lin
                         BIO_GetReadStatus()
                         BIO_CancelTR()
+                        Return False
                     End If
                 End If
 
@@ -476,6 +481,7 @@ Partial Public Class FiscalPrinters_TheFactory
                 t = BIO_MediosdePagos(det_Pago, MontosPagados, MontosPagadosDet, Mipago1, MontoApagar, 0)
                 Threading.Thread.Sleep(50)
             End If
+            If t = False Then PFNerror = True
             If PFNerror = False Then
                 BIO_Closeport()
                 Return True
