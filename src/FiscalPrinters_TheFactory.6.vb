@@ -57,14 +57,14 @@ Partial Public Class FiscalPrinters_TheFactory
                 bw = Impr_thfka.SendCmd("i" & Format(LinesCount, "00") & Microsoft.VisualBasic.Left("CLIENTE: " & Microsoft.VisualBasic.Left(UCase(clinti), LineLengt - 9), LineLengt))
                 If Not bw Then Call BIO_CancelTR() : Return False
                 ' The rest of the name starts at character 48, right after the 47 already printed.
-                If clinti.Length > LineLengt - 9 + 1 Then
+                If clinti.Length > LineLengt - 9 Then
                     LinesCount += 1
                     bw = Impr_thfka.SendCmd("i" & Format(LinesCount, "00") & Mid(UCase(clinti), LineLengt - 9 + 1, LineLengt))
                 End If
                 If diri <> Nothing Then
                     LinesCount += 1
                     bw = Impr_thfka.SendCmd("i" & Format(LinesCount, "00") & Microsoft.VisualBasic.Left(diri, LineLengt))
-                    If diri.Length > LineLengt + 1 Then
+                    If diri.Length > LineLengt Then
                         LinesCount += 1
                         bw = Impr_thfka.SendCmd("i" & Format(LinesCount, "00") & Mid(diri, LineLengt + 1, LineLengt))
                     End If
@@ -152,12 +152,14 @@ Partial Public Class FiscalPrinters_TheFactory
                     Do
                         Threading.Thread.Sleep(60)
                         IRec += 1
+                        If Not bw Then bw = Impr_thfka.SendCmd(Linea)
                     Loop Until bw = True Or IRec = 15
 
                     If IRec = 15 And bw = False Then
                         TotalWorkBs = montoItem
                         Call BIO_GetReadStatus()
                         Call BIO_CancelTR()
+                        Return False
                     End If
                 Else
                     bw = Impr_thfka.SendCmd("@" & Microsoft.VisualBasic.Left(DescItem, Wdesc_itm))
@@ -227,6 +229,7 @@ Partial Public Class FiscalPrinters_TheFactory
                 Threading.Thread.Sleep(50)
             End If
             '***************************************************
+            If Not bw Then PFNerror = True
             If Not PFNerror Then
                 ' The port is closed only on success. On failure the receipt is cancelled only if
                 ' BIO_GetReadStatus returns True.
@@ -282,14 +285,14 @@ Partial Public Class FiscalPrinters_TheFactory
                 LinesCount += 1
                 bw = Impr_thfka.SendCmd("i" & Format(LinesCount, "00") & Microsoft.VisualBasic.Left("CLIENTE: " & Microsoft.VisualBasic.Left(UCase(clinti), LineLengt - 9), LineLengt))
                 If Not bw Then Call BIO_CancelTR() : Return False
-                If clinti.Length > LineLengt - 9 + 1 Then
+                If clinti.Length > LineLengt - 9 Then
                     LinesCount += 1
                     bw = Impr_thfka.SendCmd("i" & Format(LinesCount, "00") & Mid(UCase(clinti), LineLengt - 9 + 1, LineLengt))
                 End If
                 If diri <> Nothing Then
                     LinesCount += 1
                     bw = Impr_thfka.SendCmd("i" & Format(LinesCount, "00") & Microsoft.VisualBasic.Left(diri, LineLengt))
-                    If diri.Length > LineLengt + 1 Then
+                    If diri.Length > LineLengt Then
                         LinesCount += 1
                         bw = Impr_thfka.SendCmd("i" & Format(LinesCount, "00") & Mid(diri, LineLengt + 1, LineLengt))
                     End If
@@ -347,12 +350,14 @@ Partial Public Class FiscalPrinters_TheFactory
                     Do
                         Threading.Thread.Sleep(60)
                         IRec += 1
+                        If Not bw Then bw = Impr_thfka.SendCmd(Linea)
                     Loop Until bw = True Or IRec = 15
 
                     If IRec = 15 And bw = False Then
                         TotalWorkBs = montoItem
                         Call BIO_GetReadStatus()
                         Call BIO_CancelTR()
+                        Return False
                     End If
                 Else
                     bw = Impr_thfka.SendCmd("@" & Microsoft.VisualBasic.Left(DescItem, Wdesc_itm))
@@ -412,6 +417,7 @@ Partial Public Class FiscalPrinters_TheFactory
                 Threading.Thread.Sleep(50)
             End If
             '***************************************************
+            If Not bw Then PFNerror = True
             If Not PFNerror Then
                 Call BIO_Closeport()
                 Return True
