@@ -80,7 +80,7 @@ Partial Public Class FiscalPrinters_TheFactory
                     Return False
                 End If
 
-                If clinti.Length > Longr - 9 + 1 Then
+                If clinti.Length > Longr - 9 Then
                     LineaMsg = LineaMsg + 1
                     ' The continuation starts at character 48, the first one not printed above. A
                     ' 70-character name prints 47 characters here and 23 on the next line.
@@ -92,7 +92,7 @@ Partial Public Class FiscalPrinters_TheFactory
                 If Not (diri = Nothing) Then
                     LineaMsg = LineaMsg + 1
                     Respuesta = Impr_thfka.SendCmd("i" & Format(LineaMsg, "00") & Left(diri, Longr))
-                    If diri.Length > Longr + 1 Then
+                    If diri.Length > Longr Then
                         LineaMsg = LineaMsg + 1
                         ' The address continues from character 57, after the 56 already printed.
                         Respuesta = Impr_thfka.SendCmd("i" & Format(LineaMsg, "00") & Mid(diri, Longr + 1, Longr))
@@ -182,17 +182,19 @@ Partial Public Class FiscalPrinters_TheFactory
                     Dim vez As Integer = 0
 
                     Respuesta = Impr_thfka.SendCmd(Cad1)
-                    ' A send that succeeds passes after one 60 ms pause. A failed one waits 15
-                    ' pauses, 900 ms, before the loop goes on.
+                    ' A send that succeeds passes after one 60 ms pause. A failed one is sent again
+                    ' after each pause, for up to 15 pauses (900 ms).
                     Do
                         System.Threading.Thread.Sleep(60) 'pause 0,060 segundo 
                         vez = vez + 1
+                        If Not Respuesta Then Respuesta = Impr_thfka.SendCmd(Cad1)
                     Loop Until Respuesta = True Or vez = 15
 
                     If vez = 15 And Respuesta = False Then
                         TotalWorkBs = TotalLinea
                         BIO_GetReadStatus()
                         BIO_CancelTR()
+                        Return False
                     End If
 
                 End If
@@ -261,8 +263,9 @@ Partial Public Class FiscalPrinters_TheFactory
                 'FinmediodePago
             End If
 
-            ' The outcome rests on PFNerror alone. The result of the payment or credit command is
-            ' not part of it, and the port is closed only on the True path.
+            ' The outcome rests on PFNerror, which a refused payment or credit command sets, and
+            ' the port is closed only on the True path.
+            If Not Respuesta Then PFNerror = True
             If Not PFNerror Then 'TodoOk
                 BIO_Closeport()
                 Return True
@@ -347,7 +350,7 @@ Partial Public Class FiscalPrinters_TheFactory
                     Return False
                 End If
 
-                If clinti.Length > Longr - 9 + 1 Then
+                If clinti.Length > Longr - 9 Then
                     LineaMsg = LineaMsg + 1
                     Respuesta = Impr_thfka.SendCmd("i" & Format(LineaMsg, "00") & Mid(UCase(clinti), Longr - 9 + 1, Longr))
                 End If
@@ -355,7 +358,7 @@ Partial Public Class FiscalPrinters_TheFactory
                 If Not (diri = Nothing) Then
                     LineaMsg = LineaMsg + 1
                     Respuesta = Impr_thfka.SendCmd("i" & Format(LineaMsg, "00") & Left(diri, Longr))
-                    If diri.Length > Longr + 1 Then
+                    If diri.Length > Longr Then
                         LineaMsg = LineaMsg + 1
                         Respuesta = Impr_thfka.SendCmd("i" & Format(LineaMsg, "00") & Mid(diri, Longr + 1, Longr))
                     End If
@@ -420,12 +423,14 @@ Partial Public Class FiscalPrinters_TheFactory
                     Do
                         System.Threading.Thread.Sleep(60) 'pause 0,060 segundo 
                         vez = vez + 1
+                        If Not Respuesta Then Respuesta = Impr_thfka.SendCmd(Cad1)
                     Loop Until Respuesta = True Or vez = 15
 
                     If vez = 15 And Respuesta = False Then
                         TotalWorkBs = TotalLinea
                         BIO_GetReadStatus()
                         BIO_CancelTR()
+                        Return False
                     End If
 
                 End If
@@ -481,6 +486,7 @@ Partial Public Class FiscalPrinters_TheFactory
                 'FinmediodePago
             End If
 
+            If Not Respuesta Then PFNerror = True
             If Not PFNerror Then 'TodoOk
                 BIO_Closeport()
                 Return True
