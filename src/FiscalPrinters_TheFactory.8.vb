@@ -62,7 +62,7 @@ Partial Public Class FiscalPrinters_TheFactory
                 If diri <> Nothing Then
                     iby += CShort(1)
                     u = Impr_thfka.SendCmd("i" & Microsoft.VisualBasic.Format(iby, "00") & Microsoft.VisualBasic.Left(diri, lmax))
-                    If diri.Length > lmax + 1 Then
+                    If diri.Length > lmax Then
                         iby += CShort(1)
                         u = Impr_thfka.SendCmd("i" & Microsoft.VisualBasic.Format(iby, "00") & Mid(diri, lmax + 1, lmax))
                     End If
@@ -154,16 +154,18 @@ Partial Public Class FiscalPrinters_TheFactory
                     Dim cms As String = s & Mdespacho & mcantidad & Microsoft.VisualBasic.Left(ReemP(mcoment), mlargo)
                     Dim qq As Integer = 0
                     u = Impr_thfka.SendCmd(cms)
-                    ' u is not re-read inside this loop, so it only pauses: 60 ms after an
-                    ' accepted line and 900 ms (15 × 60) after a rejected one.
+                    ' A rejected line is sent again after each pause: 60 ms after an accepted
+                    ' line and at most 900 ms (15 × 60) for a rejected one.
                     Do
                         System.Threading.Thread.Sleep(60)
                         qq += 1
+                        If u = False Then u = Impr_thfka.SendCmd(cms)
                     Loop Until (u = True Or qq = 15)
                     If qq = 15 And u = False Then
                         TotalWorkBs = iprec2
                         BIO_GetReadStatus()
                         BIO_CancelTR()
+                        Return False
                     End If
                 End If
                 ' With Fis3, characters 41 to 80 of the text go out as a "@" comment line.
@@ -237,6 +239,7 @@ Partial Public Class FiscalPrinters_TheFactory
                 Threading.Thread.Sleep(50)
             End If
             '    ####################################
+            If u = False Then PFNerror = True
             If PFNerror = False Then
                 BIO_Closeport()
                 Return True
@@ -319,7 +322,7 @@ Partial Public Class FiscalPrinters_TheFactory
             If diri <> Nothing Then
                 iby += CShort(1)
                 u = Impr_thfka.SendCmd("i" & Microsoft.VisualBasic.Format(iby, "00") & Microsoft.VisualBasic.Left(diri, lmax))
-                If diri.Length > lmax + 1 Then
+                If diri.Length > lmax Then
                     iby += CShort(1)
                     u = Impr_thfka.SendCmd("i" & Microsoft.VisualBasic.Format(iby, "00") & Mid(diri, lmax + 1, lmax))
                 End If
@@ -368,11 +371,13 @@ Partial Public Class FiscalPrinters_TheFactory
                     Do
                         System.Threading.Thread.Sleep(60)
                         qq += 1
+                        If u = False Then u = Impr_thfka.SendCmd(cms)
                     Loop Until (u = True Or qq = 15)
                     If qq = 15 And u = False Then
                         TotalWorkBs = iprec2
                         BIO_GetReadStatus()
                         BIO_CancelTR()
+                        Return False
                     End If
                 End If
                 If Fis3 = True And mcoment.Length > largonota Then
@@ -437,6 +442,7 @@ Partial Public Class FiscalPrinters_TheFactory
                 Threading.Thread.Sleep(50)
             End If
             '    ####################################
+            If u = False Then PFNerror = True
             If PFNerror = False Then
                 BIO_Closeport()
                 Return True
