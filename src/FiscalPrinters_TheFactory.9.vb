@@ -43,7 +43,7 @@ Partial Public Class FiscalPrinters_TheFactory
                     BIO_CancelTR()
                     Return 0
                 End If
-                If clinti.Length > cliLargo - 9 + 1 Then
+                If clinti.Length > cliLargo - 9 Then
                     impa += 1
                     marca = Impr_thfka.SendCmd("i" & Format(impa, "00") & Mid(UCase(clinti), cliLargo - 9 + 1, cliLargo))
                 End If
@@ -52,7 +52,7 @@ Partial Public Class FiscalPrinters_TheFactory
                     impa += 1
                     marca = Impr_thfka.SendCmd("i" & Format(impa, "00") & Left(transpi, cliLargo))
                     ' The second address line is only sent when SItamPapel is 0.
-                    If transpi.Length > cliLargo + 1 And SItamPapel = 0 Then
+                    If transpi.Length > cliLargo And SItamPapel = 0 Then
                         impa += 1
                         marca = Impr_thfka.SendCmd("i" & Format(impa, "00") & Mid(transpi, cliLargo + 1, cliLargo))
                     End If
@@ -147,16 +147,18 @@ Partial Public Class FiscalPrinters_TheFactory
                     Dim contt As Integer
                     contt = 0
                     marca = Impr_thfka.SendCmd(linfact)
-                    ' marca does not change inside this loop. A successful send pauses once for 60
-                    ' ms, and a failed one waits 15 × 60 ms = 900 ms before the next row.
+                    ' A failed send is repeated after each pause. A successful send pauses once for
+                    ' 60 ms, and a failed one is tried for 15 × 60 ms = 900 ms.
                     Do
                         Threading.Thread.Sleep(60)
                         contt += 1
+                        If Not marca Then marca = Impr_thfka.SendCmd(linfact)
                     Loop Until marca Or contt = 15
                     If contt = 15 And Not marca Then
                         TotalWorkBs = montoimpU
                         BIO_GetReadStatus()
                         BIO_CancelTR()
+                        Return 0
                     End If
                 End If
                 ' With Fis3, a description longer than 39 characters continues on an "@" line from
@@ -227,6 +229,7 @@ Partial Public Class FiscalPrinters_TheFactory
                 marca = BIO_MediosdePagos(det_Pago, MontosPagados, MontosPagadosDet, Mipago1, MontoApagar, 0)
                 System.Threading.Thread.Sleep(50)
             End If
+            If Not marca Then PFNerror = True
             ' Only a clean run closes the port. On error, the receipt is cancelled only if the
             ' read status still reports a problem.
             If Not PFNerror Then
@@ -290,7 +293,7 @@ Partial Public Class FiscalPrinters_TheFactory
                     BIO_CancelTR()
                     Return 0
                 End If
-                If clinti.Length > cliLargo - 9 + 1 Then
+                If clinti.Length > cliLargo - 9 Then
                     impa += 1
                     marca = Impr_thfka.SendCmd("i" & Format(impa, "00") & Mid(UCase(clinti), cliLargo - 9 + 1, cliLargo))
                 End If
@@ -298,7 +301,7 @@ Partial Public Class FiscalPrinters_TheFactory
                     transpi = diri + " " + tili
                     impa += 1
                     marca = Impr_thfka.SendCmd("i" & Format(impa, "00") & Left(transpi, cliLargo))
-                    If transpi.Length > cliLargo + 1 And SItamPapel = 0 Then
+                    If transpi.Length > cliLargo And SItamPapel = 0 Then
                         impa += 1
                         marca = Impr_thfka.SendCmd("i" & Format(impa, "00") & Mid(transpi, cliLargo + 1, cliLargo))
                     End If
@@ -367,11 +370,13 @@ Partial Public Class FiscalPrinters_TheFactory
                     Do
                         Threading.Thread.Sleep(60)
                         contt += 1
+                        If Not marca Then marca = Impr_thfka.SendCmd(linfact)
                     Loop Until marca Or contt = 15
                     If contt = 15 And Not marca Then
                         TotalWorkBs = montoimpU
                         BIO_GetReadStatus()
                         BIO_CancelTR()
+                        Return 0
                     End If
                 End If
             Next
@@ -423,6 +428,7 @@ Partial Public Class FiscalPrinters_TheFactory
                 marca = BIO_MediosdePagos(det_Pago, MontosPagados, MontosPagadosDet, Mipago1, MontoApagar, 0)
                 System.Threading.Thread.Sleep(50)
             End If
+            If Not marca Then PFNerror = True
             If Not PFNerror Then
                 BIO_Closeport()
                 Return 1
