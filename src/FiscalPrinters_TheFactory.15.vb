@@ -68,7 +68,7 @@ Partial Public Class FiscalPrinters_TheFactory
                 Resp = Impr_thfka.SendCmd("i" & Format(Lini, "00") & Microsoft.VisualBasic.Left(diri, AnchoLinAlt))
                 ' The second address line carries characters 41 to 80. Anything past 80 characters
                 ' is not printed.
-                If diri.Length > AnchoLinAlt + 1 Then
+                If diri.Length > AnchoLinAlt Then
                     Lini += 1
                     Resp = Impr_thfka.SendCmd("i" & Format(Lini, "00") & Mid(diri, AnchoLinAlt + 1, AnchoLinAlt))
                 End If
@@ -105,7 +105,7 @@ Partial Public Class FiscalPrinters_TheFactory
                 Else
                     IvaAp = "0"
                 End If
-                Dim monto50ps As Double
+                Dim monto50ps As Double = 0
                 If IsNumeric(dgLinDev.Item(16, i).Value) Then
                     monto50ps = dgLinDev.Item(16, i).Value
                 End If
@@ -129,16 +129,18 @@ Partial Public Class FiscalPrinters_TheFactory
                     Dim Comand = "G" & Nota & IvaAp & PreStr & "||" & CantStr & "||" & Microsoft.VisualBasic.Left(ReemP(TextoFin), AnchoLin)
                     Dim ii As Integer = 0
                     Resp = Impr_thfka.SendCmd(Comand)
-                    ' SendCmd is called once before the loop, so the loop only waits. If the
-                    ' command was accepted, it sleeps once (15 ms). Otherwise it sleeps 20 times,
-                    ' 300 ms in all, and then reads status and cancels.
+                    ' A refused command is sent again after each 15 ms sleep. If the command was
+                    ' accepted, it sleeps once (15 ms). Otherwise it tries 20 times, 300 ms of
+                    ' sleep in all, and then reads status and cancels.
                     Do
                         Threading.Thread.Sleep(15) 'retardo
                         ii = ii + 1
+                        If Resp = False Then Resp = Impr_thfka.SendCmd(Comand)
                     Loop Until Resp = True Or ii = 20
                     If ii = 20 And Resp = False Then
                         TotalWorkBs = MtotalLin
                         BIO_GetReadStatus() : BIO_CancelTR()
+                        Return False
                     End If
                 End If
                 ' The line discount is sent right after its item, which is the order the printer
@@ -225,6 +227,7 @@ Partial Public Class FiscalPrinters_TheFactory
             If VlFlag50 = 1 Then
                 Resp = Impr_thfka.SendCmd("199")
             End If
+            If Resp = False Then PFNerror = True
             ' PFNerror may have been set by any earlier step. Only a run that ends with it False
             ' closes the port and reports success.
             If PFNerror = False Then
@@ -301,7 +304,7 @@ Partial Public Class FiscalPrinters_TheFactory
             If diri <> Nothing Then
                 Lini += 1
                 Resp = Impr_thfka.SendCmd("i" & Format(Lini, "00") & Microsoft.VisualBasic.Left(diri, AnchoLinAlt))
-                If diri.Length > AnchoLinAlt + 1 Then
+                If diri.Length > AnchoLinAlt Then
                     Lini += 1
                     Resp = Impr_thfka.SendCmd("i" & Format(Lini, "00") & Mid(diri, AnchoLinAlt + 1, AnchoLinAlt))
                 End If
@@ -336,7 +339,7 @@ Partial Public Class FiscalPrinters_TheFactory
                 Else
                     IvaAp = "0"
                 End If
-                Dim monto50ps As Double
+                Dim monto50ps As Double = 0
                 If IsNumeric(dgLinDev.Item(16, i).Value) Then
                     monto50ps = dgLinDev.Item(16, i).Value
                 End If
@@ -355,16 +358,18 @@ Partial Public Class FiscalPrinters_TheFactory
                     Dim Comand = "G" & Nota & IvaAp & PreStr & "||" & CantStr & "||" & Microsoft.VisualBasic.Left(ReemP(TextoFin), AnchoLin)
                     Dim ii As Integer = 0
                     Resp = Impr_thfka.SendCmd(Comand)
-                    ' The wait works as in the credit note but is longer. An accepted command
-                    ' costs one 60 ms sleep, and a refused one costs 15 sleeps, 900 ms in all,
-                    ' before status is read and the document cancelled.
+                    ' The retry works as in the credit note but is longer. An accepted command
+                    ' costs one 60 ms sleep, and a refused one is sent again for 15 sleeps, 900 ms
+                    ' in all, before status is read and the document cancelled.
                     Do
                         Threading.Thread.Sleep(60) 'retardo 
                         ii = ii + 1
+                        If Resp = False Then Resp = Impr_thfka.SendCmd(Comand)
                     Loop Until Resp = True Or ii = 15 ' un máximo de espera
                     If ii = 15 And Resp = False Then
                         TotalWorkBs = MtotalLin
                         BIO_GetReadStatus() : BIO_CancelTR()
+                        Return False
                     End If
                 End If
 
@@ -442,6 +447,7 @@ Partial Public Class FiscalPrinters_TheFactory
             If VlFlag50 = 1 Then
                 Resp = Impr_thfka.SendCmd("199")
             End If
+            If Resp = False Then PFNerror = True
             If PFNerror = False Then
                 BIO_Closeport() : Tas1140_LegNotaDebito = True : Exit Function
             Else
