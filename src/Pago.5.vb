@@ -261,8 +261,8 @@ Partial Public Class Pago
         Dim b3TNPrice As Double = 0
         Dim b4TNPrice As Double = 0
         Dim exTNPrice As Double = 0
-        ' Any exception falls into the empty Catch. Labels written before the failure keep their
-        ' new values, and later ones keep their old values.
+        ' Any exception falls into the Catch, which only logs it. Labels written before the
+        ' failure keep their new values, and later ones keep their old values.
         Try
             Dim B1 As Integer
             For B1 = 0 To Db1.Rows.Count - 1 Step 1
@@ -443,6 +443,7 @@ Partial Public Class Pago
 
 
         Catch ex As Exception
+            Errores_locales(Err.Number, ex.Message, "Calculando totales de pago")
         End Try
     End Sub
     Public Sub ValidarDatosINfo()
