@@ -127,6 +127,7 @@ Partial Public Class ReportsAll
                     Dim i As Integer
                     For i = 0 To MyData.Rows.Count - 1
                         Dim ftotalTrans As Double = CDbl(MyData.Rows(i).Item("fespec").ToString)
+                        Dim ftotalDoc As Double = CDbl(MyData.Rows(i).Item("ftotal").ToString)
                         ' Amounts are already in the local currency when Mone is requested, so no
                         ' conversion is done.
                         If Nmoneda <> Mone.ToString Then
@@ -149,6 +150,9 @@ Partial Public Class ReportsAll
                                 ' gives a base of 100.
                                 ftotalTrans = CDbl(My_Formati(ftotalTrans / DividirTb, DecTot, 0))
                             End If
+                            If Not ftotalDoc = 0 Then
+                                ftotalDoc = CDbl(My_Formati(ftotalDoc / DividirTb, DecTot, 0))
+                            End If
                         End If
                         Dim totalIGTF As Double = 0
                         If Not ftotalTrans = 0 Then
@@ -164,7 +168,7 @@ Partial Public Class ReportsAll
                         If controlrow Then
                             Lreports.Dbh.Rows.Add(FechaFormatedCustomFromYMD(MyData.Rows(i).Item("fdate").ToString), MyData.Rows(i).Item("fpedid").ToString, MyData.Rows(i).Item("ftipo").ToString, MyData.Rows(i).Item("fnumero").ToString,
                                                   MyData.Rows(i).Item("fclienten").ToString, MyData.Rows(i).Item("fclienterif").ToString, MyData.Rows(i).Item("fcondicion").ToString,
-                              My_Formati(CDbl(MyData.Rows(i).Item("ftotal").ToString), DecTot, 1), My_Formati(ftotalTrans, DecTot, 1), My_Formati(totalIGTF, DecTot, 1))
+                              My_Formati(ftotalDoc, DecTot, 1), My_Formati(ftotalTrans, DecTot, 1), My_Formati(totalIGTF, DecTot, 1))
                         End If
                     Next
                     Suma_DIGTF(Nmoneda)
