@@ -177,8 +177,10 @@ Partial Public Class ReportsAll
             End If
         Catch ex As Exception
             ' Any bad line, such as a non-numeric amount, stops the read here. Rows already added
-            ' stay in the grid and SumaRepTrMoney is skipped.
+            ' are cleared and the error text is shown in lblmor.
             FileClose(1)
+            Lreports.Dbh.Rows.Clear()
+            Lreports.lblmor.Text = ex.Message
             Return False
 		End Try
 		
