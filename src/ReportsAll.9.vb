@@ -113,12 +113,12 @@ Partial Public Class ReportsAll
                     x1(21) = x(22)
                     x1(22) = x(23)
                     x1(23) = x(24)
-                    x1(24) = x(25)
-                    x1(25) = x(26)
-                    x1(26) = x(27)
-                    x1(27) = x(28)
-                    x1(28) = x(29)
-                    x1(29) = x(30)
+                    If UBound(x) >= 25 Then x1(24) = x(25)
+                    If UBound(x) >= 26 Then x1(25) = x(26)
+                    If UBound(x) >= 27 Then x1(26) = x(27)
+                    If UBound(x) >= 28 Then x1(27) = x(28)
+                    If UBound(x) >= 29 Then x1(28) = x(29)
+                    If UBound(x) >= 30 Then x1(29) = x(30)
                 Else
                     x1 = x
                 End If
@@ -140,9 +140,9 @@ Partial Public Class ReportsAll
                 ' Fields 25 to 27 may be missing or not numeric and then count as 0. Fields 5 to
                 ' 24 are converted directly, so a non-numeric value there goes to Catch and the
                 ' function returns False.
-                If IsNumeric(x1(25)) Then ib = CDbl(x1(25))
-                If IsNumeric(x1(26)) Then ie = CDbl(x1(26))
-                If IsNumeric(x1(27)) Then id = CDbl(x1(27))
+                If UBound(x1) >= 25 AndAlso IsNumeric(x1(25)) Then ib = CDbl(x1(25))
+                If UBound(x1) >= 26 AndAlso IsNumeric(x1(26)) Then ie = CDbl(x1(26))
+                If UBound(x1) >= 27 AndAlso IsNumeric(x1(27)) Then id = CDbl(x1(27))
 
                 ' The argument order must follow the column order. x1(1) goes to the date, x1(4)
                 ' to the concept, and x1(5) to x1(24) fill columns 2 to 21. x1(0) goes to the
@@ -317,6 +317,7 @@ Partial Public Class ReportsAll
                     Dim ss() As String
                     ss = Split(Mid(s, 2), "ø")
                     If UBound(ss) > 10 Then
+                        If UBound(ss) < 15 Then ReDim Preserve ss(15)
                         ' The "x21" and "x22" prefixes let the caller tell detail lines apart from
                         ' the other lines.
                         Strx = Strx & "x21|" & ss(0) & "|" & ss(1) & "|" & ss(2) & "|" & ss(3) & "|" & ss(4) & "|" & ss(5) & "|" & ss(6) &

@@ -244,6 +244,19 @@ Public Class ReportesTests
     End Sub
 
     <Fact>
+    Public Sub DineroPorEquipoConLineasSinLosCamposOpcionales()
+        Programa.Iniciar()
+        Dim d As New Date(2031, 9, 9)
+        ' Fields 25 to 27 (mobile payments) are missing on both lines; the first carries the "**" mark.
+        Dim montos = String.Join("|", Enumerable.Repeat("0", 19))
+        File.WriteAllLines(Carpeta("Servicios") & "rpfullallxf10_09-09-2031.Res", {"X**|S|09/09/2031|CAJA1|OPERADOR1|Cobro|100|" & montos,
+                                                                                  "XS|09/09/2031|CAJA1|OPERADOR1|Pago|50|" & montos})
+        Correr("Día", d, 8, 83)
+        Assert.Equal(2, Filas())
+        Assert.Equal({"Cobro", Fm(100), Fm(0)}, {Celda(1, 0), Celda(2, 0), Celda(23, 0)})
+    End Sub
+
+    <Fact>
     Public Sub ListadoEnPdfConLogo()
         Programa.Iniciar()
         Using b As New Drawing.Bitmap(40, 40)
