@@ -234,6 +234,7 @@ Partial Public Class Representantes
             Return ok
         Catch ex As Exception
             CN_Close(CoN)
+            MsgBox(ex.Message, vbCritical + vbOKOnly, "Representantes")
             Return False
         End Try
 
