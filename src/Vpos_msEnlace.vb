@@ -313,23 +313,25 @@ Public Class Vpos_msEnlace
             End Using
             ' HttpWebRequest.GetResponse throws WebException for error statuses; any exception in
             ' this block returns the MComFail reply from PreparaErrorXY.
-            Dim respuesta As Net.WebResponse = solicitud.GetResponse()
-            Dim answer As String = ""
-            Dim sc As Integer = CType(respuesta, Net.HttpWebResponse).StatusCode
+            Using respuesta As Net.WebResponse = solicitud.GetResponse()
+                Dim answer As String = ""
+                Dim sc As Integer = CType(respuesta, Net.HttpWebResponse).StatusCode
 
-            If sc = 200 Then
-                Dim sr As System.IO.StreamReader = New System.IO.StreamReader(respuesta.GetResponseStream())
-                Dim cadena As String = sr.ReadToEnd
-                answer = cadena
-            ElseIf sc = 102 Then
-                PreparaErrorXY(3)
-            ElseIf sc = 403 Then
-                PreparaErrorXY(2)
-            End If
+                If sc = 200 Then
+                    Using sr As System.IO.StreamReader = New System.IO.StreamReader(respuesta.GetResponseStream())
+                        Dim cadena As String = sr.ReadToEnd
+                        answer = cadena
+                    End Using
+                ElseIf sc = 102 Then
+                    PreparaErrorXY(3)
+                ElseIf sc = 403 Then
+                    PreparaErrorXY(2)
+                End If
 
-            ' For any status other than 200 the answer stays empty, which AdministraResultado and
-            ' VerificarStatus both treat as failure.
-            Return answer
+                ' For any status other than 200 the answer stays empty, which AdministraResultado and
+                ' VerificarStatus both treat as failure.
+                Return answer
+            End Using
         Catch ex As Exception
             Return PreparaErrorXY(1)
         End Try
@@ -444,7 +446,7 @@ Public Class Vpos_msEnlace
                 Else
                     Lanswer = Compra_Tarjetas(CarDat(1), lacedul)
                 End If
-                Dim Lanswerr() As String = Split(Lanswer, "|")
+                Dim Lanswerr() As String = Split(Lanswer + "|||", "|")
                 If Lanswerr(0) = "200" Then
                     Lokops = Lokops + 1
                     ' Lanswerr indexes are the pair positions from AdministraResultado: pair 25
@@ -597,13 +599,13 @@ Public Class Vpos_msEnlace
             PrintLine(1, "x")
             PrintLine(1, "x")
             FileClose(1)
+            Return True
         Catch ex As Exception
+            Return False
         Finally
             FileClose(1)
         End Try
-#Disable Warning BC42105 ' La función no devuelve un valor en todas las rutas de código
     End Function
-#Enable Warning BC42105 ' La función no devuelve un valor en todas las rutas de código
 
     Friend Function AbreConfIniciaVpos() As Boolean
         Dim alm As String = RutaLocal.ToString + "clmalm1.dat"
