@@ -338,6 +338,7 @@ Partial Public Class act_deuda
             ' ListBox1.Items(0) on an empty list.
             If MyData.Rows.Count = 0 Then
                 ListBox1.Items.Clear()
+                CN_Close(CoN)
             Else
                 Dim i As Integer
                 ' This is the last row index, not the row count. With 5 rows the loop runs 0 to 4.
