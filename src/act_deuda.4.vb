@@ -253,6 +253,7 @@ Partial Public Class act_deuda
                     CN_Close(CoN)
                     Return True
                 Catch ex As Exception
+                    CN_Close(CoN)
                     clearBut()
                     Return False
                 End Try
