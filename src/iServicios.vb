@@ -43,6 +43,7 @@ Public Class iServicios
             End Try
 
         Catch ex As Exception
+            MsgBox("¡Error al cargar el listado!" & vbNewLine & ex.Message, MsgBoxStyle.Critical, "Error de data")
             CN_Close(CoN)
         Finally
             CN_Close(CoN)
@@ -65,7 +66,9 @@ Public Class iServicios
         cory = 20
         ev.Graphics.DrawString(NombreEmpresa.ToString, New Font("Arial", 12, FontStyle.Bold), Brushes.Blue, 20, cory)
         If My.Computer.FileSystem.FileExists(RutaMain.ToString & EmpFolder & "Servicios\logo.png") Then
-            ev.Graphics.DrawImage(Image.FromFile(RutaMain.ToString & EmpFolder & "Servicios\logo.png"), 700, cory, 100, 100)
+            Using logo As Image = Image.FromFile(RutaMain.ToString & EmpFolder & "Servicios\logo.png")
+                ev.Graphics.DrawImage(logo, 700, cory, 100, 100)
+            End Using
         End If
         cory = cory + 20
         ev.Graphics.DrawString(idpais.ToString & " " & RifEmpresa.ToString, New Font("Arial", 8, FontStyle.Regular), Brushes.Black, 20, cory)
@@ -143,6 +146,7 @@ Public Class iServicios
             Catch ex As Exception
                 MsgBox("¡Error al buscar servicios!" & vbNewLine & ex.Message, MsgBoxStyle.Critical, "Error de data")
                 CN_Close(CoN)
+                Exit Sub
             End Try
             If MyData.Rows.Count = 0 Then
                 bcod = MsgBox("¡El Código de Servicio (" & bfind.ToUpper & ") No Existe!" & vbNewLine & "¿Desea crear este Servicio?", MsgBoxStyle.Question + MsgBoxStyle.YesNo, "Crear Servicio ")
@@ -393,6 +397,7 @@ Public Class iServicios
                 PrintLine(1, CStr(jj + 1) & vbTab & MyData.Rows(jj).Item("Scode").ToString & vbTab & MyData.Rows(jj).Item("sdescribe").ToString & vbTab & MyData.Rows(jj).Item("sextras").ToString & vbTab & Replace(MyData.Rows(jj).Item("scosto").ToString, ".", ",") & vbTab & Replace(MyData.Rows(jj).Item("sventa1").ToString, ".", ",") & vbTab & Replace(MyData.Rows(jj).Item("ssalidasx").ToString, ".", ",") & vbTab & Replace(MyData.Rows(jj).Item("stotalsalidas").ToString, ".", ",") & vbTab & CStr(0))
             Next jj
             FileClose(1)
+            CN_Close(CoN)
             MsgBox("¡Exportado satisfactoriamente!", MsgBoxStyle.Information, "Exportar")
         Catch ex As Exception
             CN_Close(CoN)
@@ -420,7 +425,7 @@ Public Class iServicios
             NewPassword = Replace(NewPassword, "'", "")
             txtcode.Tag = txtcode.Text
             If CrearVarios("update servicios set scode ='" & MySql.Data.MySqlClient.MySqlHelper.EscapeString(Trim(Strings.Left(NewPassword, 15))) & "' where scode ='" & MySql.Data.MySqlClient.MySqlHelper.EscapeString(CStr(txtcode.Tag)) & "'", 0) = True Then
-                FindServicio(NewPassword)
+                FindServicio(Trim(Strings.Left(NewPassword, 15)))
                 MsgBox("¡Código Cambiado!", MsgBoxStyle.Information, "Servicio Modificado")
                 txtsearch.Clear()
                 txtcode.Tag = ""
@@ -490,6 +495,9 @@ Public Class iServicios
         If IsNumeric(txtcosto.Text) = False Then
             txtcosto.Text = 0
         End If
+        If IsNumeric(txtpr1.Text) = False Then
+            txtpr1.Text = 0
+        End If
         ' GUARDAR
         If esnuevo = 1 Then
             If CrearOtrosConceptos(0, txtcode.Text, txtdescribe.Text, txtextras.Text, txtcosto.Text, txtprecio1.Text, txtpr1.Text, DevTaxNameINT(cmbiva.Text)) = True Then
@@ -501,7 +509,7 @@ Public Class iServicios
 
             End If
         Else
-            If CrearVarios("UPDATE servicios SET sdescribe ='" & MySql.Data.MySqlClient.MySqlHelper.EscapeString(Replace(txtdescribe.Text, "'", "")) & "',sextras ='" & MySql.Data.MySqlClient.MySqlHelper.EscapeString(Replace(txtextras.Text, "'", "")) & "',scosto =" & Replace(txtcosto.Text, ",", ".") & ",sventa1 =" & Replace(txtprecio1.Text, ",", ".") & ",sporc1 =" & Replace(txtpr1.Text, ",", ".") & ",siva =" & DevTaxNameINT(cmbiva.Text) & " WHERE scode ='" & MySql.Data.MySqlClient.MySqlHelper.EscapeString(txtcode.Text) & "' ;", 0) = True Then
+            If CrearVarios("UPDATE servicios SET sdescribe ='" & MySql.Data.MySqlClient.MySqlHelper.EscapeString(Replace(txtdescribe.Text, "'", "")) & "',sextras ='" & MySql.Data.MySqlClient.MySqlHelper.EscapeString(Replace(txtextras.Text, "'", "") & "") & "',scosto =" & Replace(txtcosto.Text, ",", ".") & ",sventa1 =" & Replace(txtprecio1.Text, ",", ".") & ",sporc1 =" & Replace(txtpr1.Text, ",", ".") & ",siva =" & DevTaxNameINT(cmbiva.Text) & " WHERE scode ='" & MySql.Data.MySqlClient.MySqlHelper.EscapeString(txtcode.Text) & "' ;", 0) = True Then
                 MsgBox("Producto (" & txtcode.Text & ") Modificado Satisfactoriamente", MsgBoxStyle.Information, "Producto Guardado")
                 Inv_bloqCotroles(True, 0)
                 toton = False

@@ -599,6 +599,14 @@ Public Class CheckoutTests
         Assert.Equal("TRANSPORTE ESCOLAR", r.Rows(0)("sdescribe"))
         Assert.Equal(35.0, CDbl(r.Rows(0)("sventa1")))
         Assert.False(Ui.Run(Function() f.tlsalvar.Enabled))
+        ' Modified with the percentage box left empty, the new price is saved.
+        Ui.Run(Sub()
+                   f.ModificarYAgregarToolStripMenuItem.PerformClick()
+                   f.txtpr1.Text = ""
+                   f.txtprecio1.Text = "40"
+                   f.tlsalvar.PerformClick()
+               End Sub)
+        Assert.Equal(40.0, CDbl(TestDb.Scalar("select sventa1 from servicios where scode='SRV77'")))
         Ui.Run(Sub() f.Close())
     End Sub
 
