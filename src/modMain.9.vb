@@ -175,8 +175,10 @@ Partial Module ModMain
         End If
         Return False
     End Function
+    Private TopTextTip As ToolTip
     Friend Sub TopText(ByVal msg As String, ByVal lug As Object, Optional ByVal als As Integer = 0)
-        Dim ToltipInfo As New ToolTip()
+        If TopTextTip Is Nothing Then TopTextTip = New ToolTip()
+        Dim ToltipInfo As ToolTip = TopTextTip
         ToltipInfo.ShowAlways = True
         Try
             ToltipInfo.IsBalloon = True
