@@ -145,6 +145,7 @@ Partial Public Class setup
             ListarEstacionesAll(cmbEquipoDefault)
         Catch ex As Exception
             CN_Close(CoN)
+            MsgBox(ex.Message, MsgBoxStyle.Critical, "Error")
         End Try
 
     End Sub
