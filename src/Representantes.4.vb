@@ -232,6 +232,7 @@ Partial Public Class Representantes
     End Sub
     Private Sub Db1_Click(sender As Object, e As EventArgs) Handles Db1.Click
         ' Slrow records the selected row for Actua_alumnos.
+        If Db1.CurrentRow Is Nothing Then Exit Sub
         Slrow = Db1.CurrentRow.Index
     End Sub
 

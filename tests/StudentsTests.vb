@@ -228,6 +228,8 @@ Public Class StudentsTests
                    End Sub)
             Assert.Contains("Representante Almacenado satisfactoriamente", Ui.Mensajes())
             Dim rid = CInt(TestDb.Scalar("SELECT rid FROM representantes WHERE rnombre='Elena Castro'"))
+            ' A click on her empty student grid does nothing.
+            Ui.Run(Sub() Invocar(Ui.F.Representantes, "Db1_Click", EventArgs.Empty))
 
             Ui.Run(Sub()
                        Dim r = Ui.F.Representantes
