@@ -284,6 +284,7 @@ Partial Public Class AlumnosAll
             Return done
         Catch ex As Exception
             CN_Close(CoN)
+            MsgBox(ex.Message, vbCritical + vbOKOnly, "Alumnos")
             Return False
         End Try
     End Function
@@ -359,6 +360,7 @@ Partial Public Class AlumnosAll
             Return done
         Catch ex As Exception
             CN_Close(CoN)
+            MsgBox(ex.Message, vbCritical + vbOKOnly, "Alumnos")
             Return False
         End Try
     End Function
