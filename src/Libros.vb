@@ -3,7 +3,7 @@
 ''' date1/date2, cmbmoving ("Mes"/"Rango") and cmbmodo, then PreparoCriterio and Mostrardato fill the
 ''' sales book and lblp*; EjecutarOrdenes fills the purchase book, elblp* and the summary. With Tag
 ''' "Reporte remoto" the caller has already done the first two and Load leaves them alone.
-''' The totals hold plain numbers (no group separators): ReportsAll.4 reads them with CDbl.
+''' The totals hold plain numbers (no group separators): ReportsAll.Gerencial reads them with CDbl.
 ''' </summary>
 Public Class Libros
     Private fDesde As Date = Today
