@@ -13,7 +13,7 @@ Public Class Espreports
     ''' Runs the queries behind the receivables, security and operator-log sections. Several of them
     ''' leave their rows in Lreports.Dbh and do not return them.
     ''' </summary>
-    Dim aloma As New ReportsAll
+    Dim Informes As New ReportsAll
     'Object para siempre
     Dim VirtualGrid As New DataGridView
     ''' <summary>
@@ -115,7 +115,7 @@ Public Class Espreports
         End If
         ' On True, the list fills Lreports.Dbh, which is read below. When no list is built, the
         ' overdue block is left out of the page.
-        If aloma.Rep_ClientesCtasPorCobrar_List(1) Then
+        If Informes.Rep_ClientesCtasPorCobrar_List(1) Then
             n.PrintHTM("<br />Existen Documentos Vencidos por Cobrar a Clientes", "span", 3, True, "<br />")
             n.PrintHTM("Existen " & Lreports.Dbh.RowCount & " Documentos con fecha vencimiento superior a la fecha de hoy!", "span", 2, True, "<br />")
 
@@ -502,7 +502,7 @@ Public Class Espreports
     Public Function RepWeb_ctasPorCobrar() As String
         ' Each call runs the query again and refills Lreports.Dbh. It does not reuse what
         ' RepNoticiasfind loaded.
-        If aloma.Rep_ClientesCtasPorCobrar_List(1) = False Then Return ""
+        If Informes.Rep_ClientesCtasPorCobrar_List(1) = False Then Return ""
         If Lreports.Dbh.RowCount = 0 Then Return ""
         Dim texto As System.Text.StringBuilder = New System.Text.StringBuilder
         'Este reporte va solo si el total por cobrar es mayor que cero
@@ -549,7 +549,7 @@ Public Class Espreports
         ' First argument: month and year as "MMyyyy". Month 3 gives "03" followed by the year.
         ' Second argument: the day as "dd/MM/yyyy", built by hand so it does not depend on the
         ' culture.
-        If aloma.Inf_Seguridad(Format(DHoy.Month, "00") & DHoy.Year, Format(DHoy.Day, "00") & "/" & Format(DHoy.Month, "00") & "/" & DHoy.Year, "") = False Then Return ""
+        If Informes.Inf_Seguridad(Format(DHoy.Month, "00") & DHoy.Year, Format(DHoy.Day, "00") & "/" & Format(DHoy.Month, "00") & "/" & DHoy.Year, "") = False Then Return ""
         If Lreports.Dbh.RowCount = 0 Then Return ""
         Dim texs As System.Text.StringBuilder = New System.Text.StringBuilder
         texs.Length = 0
@@ -591,10 +591,10 @@ Public Class Espreports
         ' "UBound > 0" test below therefore needs at least one vbCrLf in the returned text before
         ' a section is printed. The trailing empty element after the last vbCrLf fails the
         ' per-line "UBound(back) > 0" test and is skipped.
-        Dim x0Q As String() = Split(aloma.GetUserTransSess(nuserlo & nequipol, ndate), vbCrLf)
+        Dim x0Q As String() = Split(Informes.GetUserTransSess(nuserlo & nequipol, ndate), vbCrLf)
         ' The transaction query is keyed by user and machine joined together. The cash-count and
         ' other-payment queries use the user alone.
-        Dim x1 As String() = Split(aloma.GetUserCuadreCaja(nuserlo, ndate), vbCrLf)
+        Dim x1 As String() = Split(Informes.GetUserCuadreCaja(nuserlo, ndate), vbCrLf)
         ' The label text is converted to Date with the current culture, so it must hold a date
         ' that culture can read or the conversion raises an error.
         Dim fechas As Date = Main.LblFecaja.Text
@@ -604,10 +604,10 @@ Public Class Espreports
         ' The last argument chooses the kind of payment, as used by the sections below: 0 gives
         ' transfers (x2), 1 cheques (x3), 2 other currencies (x4) and 3 mobile payments (x5). All
         ' four sections are printed, in the order x2, x5, x4, x3.
-        Dim x2 As String() = Split(aloma.GetUserOtherPay(nuserlo, fechacuadre1, ndate, 0), vbCrLf)
-        Dim x3 As String() = Split(aloma.GetUserOtherPay(nuserlo, fechacuadre1, ndate, 1), vbCrLf)
-        Dim x4 As String() = Split(aloma.GetUserOtherPay(nuserlo, fechacuadre1, ndate, 2), vbCrLf)
-        Dim x5 As String() = Split(aloma.GetUserOtherPay(nuserlo, fechacuadre1, ndate, 3), vbCrLf)
+        Dim x2 As String() = Split(Informes.GetUserOtherPay(nuserlo, fechacuadre1, ndate, 0), vbCrLf)
+        Dim x3 As String() = Split(Informes.GetUserOtherPay(nuserlo, fechacuadre1, ndate, 1), vbCrLf)
+        Dim x4 As String() = Split(Informes.GetUserOtherPay(nuserlo, fechacuadre1, ndate, 2), vbCrLf)
+        Dim x5 As String() = Split(Informes.GetUserOtherPay(nuserlo, fechacuadre1, ndate, 3), vbCrLf)
         'Se preparara un HTML de todo
         Dim n As New HTM_print
 

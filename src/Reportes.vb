@@ -8,7 +8,7 @@ Public Class Reportes
     ''' <summary>
     ''' Every report query in AMake_ProcessStar goes through this one instance.
     ''' </summary>
-    Private Aloma As New ReportsAll
+    Private Informes As New ReportsAll
     ''' <summary>
     ''' Friend so the picker dialogs opened in AMake_ProcessStar can write their choice here. It is
     ''' cleared before each dialog, so an empty value afterward means nothing was chosen.
@@ -198,7 +198,7 @@ Public Class Reportes
             ' not padded.
             Dim perio As String = Format(fecha1.Day, "00") & "-" & Format(fecha1.Month, "00") & "-" & fecha1.Year
             Dim perioFin As String = Format(fecha2.Day, "00") & "-" & Format(fecha2.Month, "00") & "-" & fecha2.Year
-            If Not Aloma.Inf_InscribeGrado(perio, perioFin) Then
+            If Not Informes.Inf_InscribeGrado(perio, perioFin) Then
                 Return False
             End If
             Lreports.lbltitulor.Text = lbltitulo.Text
@@ -208,7 +208,7 @@ Public Class Reportes
             Return True
         ElseIf key1 = 2 Then ' Listado de Inscripciones Realizadas en Cursos
             searchquery = Format(fecha1.Day, "00") & "-" & Format(fecha1.Month, "00") & "-" & fecha1.Year
-            If Not Aloma.InformeInscribeCursos(searchquery, 0) Then
+            If Not Informes.InformeInscribeCursos(searchquery, 0) Then
                 Return False
             End If
             Lreports.lbltitulor.Text = lbltitulo.Text
@@ -217,7 +217,7 @@ Public Class Reportes
             Lreports.Show()
             Return True
         ElseIf key1 = 3 Then ' Listado General de Alumnos
-            If Not Aloma.Inf_AlumnosTodos() Then
+            If Not Informes.Inf_AlumnosTodos() Then
                 Return False
             End If
             Lreports.lbltitulor.Text = lbltitulo.Text
@@ -239,7 +239,7 @@ Public Class Reportes
             End If
             ' Type 1 with a classroom id. Key 5 uses type 0 with id 0, and key 12 uses type 2 with
             ' a grade id.
-            If Not Aloma.Report_DeudasPeriodosAulasGrado(Val(lblanswer.Text), Now_periodo.ToString, 1) Then
+            If Not Informes.Report_DeudasPeriodosAulasGrado(Val(lblanswer.Text), Now_periodo.ToString, 1) Then
                 Return False
             End If
             Lreports.lbltitulor.Text = lbltitulo.Text & " Aula # " & lblanswer.Text
@@ -250,7 +250,7 @@ Public Class Reportes
         ElseIf key1 = 5 Then ' Listado de Deudas Pendientes por GRADOS
             ' Uses the current Now_periodo without asking; key 12 asks for the period through
             ' PeriodoChangeSet.
-            If Not Aloma.Report_DeudasPeriodosAulasGrado(0, Now_periodo.ToString, 0) Then
+            If Not Informes.Report_DeudasPeriodosAulasGrado(0, Now_periodo.ToString, 0) Then
                 Return False
             End If
             Lreports.lbltitulor.Text = lbltitulo.Text
@@ -263,7 +263,7 @@ Public Class Reportes
             ' Fin_del_Mes gives the end of the same month.
             Dim fechaorui = Format(fecha1.Day, "00") & "-" & Format(fecha1.Month, "00") & "-" & fecha1.Year
             Dim fechafin As String = Fin_del_Mes(fechaorui)
-            If Not Aloma.Inf_InscribeGrado(fechaorui, fechafin) Then
+            If Not Informes.Inf_InscribeGrado(fechaorui, fechafin) Then
                 Return False
             End If
             Lreports.lbltitulor.Text = lbltitulo.Text
@@ -274,7 +274,7 @@ Public Class Reportes
         ElseIf key1 = 7 Then ' Listado de Inscripciones Realizadas en Cursos mes
             ' For courses, Mes mode passes MM/yyyy with flag 1, while the daily key 2 passes
             ' dd-MM-yyyy with flag 0.
-            If Not Aloma.InformeInscribeCursos(Format(fecha1.Month, "00") & "/" & fecha1.Year, 1) Then
+            If Not Informes.InformeInscribeCursos(Format(fecha1.Month, "00") & "/" & fecha1.Year, 1) Then
                 Return False
             End If
             Lreports.lbltitulor.Text = lbltitulo.Text
@@ -317,7 +317,7 @@ Public Class Reportes
             Yumanyitemp = ""
             PeriodoChangeSet.ShowDialog()
             If Yumanyitemp = "" Then Yumanyitemp = Now_periodo.ToString
-            If Not Aloma.Report_PagosPerio(Val(lblanswer.Text), Yumanyitemp, 1) Then
+            If Not Informes.Report_PagosPerio(Val(lblanswer.Text), Yumanyitemp, 1) Then
                 Return False
             End If
             Lreports.lbltitulor.Text = lbltitulo.Text & " Aula # " & lblanswer.Text
@@ -358,7 +358,7 @@ Public Class Reportes
             Yumanyitemp = ""
             PeriodoChangeSet.ShowDialog()
             If Yumanyitemp = "" Then Yumanyitemp = Now_periodo.ToString
-            If Not Aloma.Report_PagosPerio(0, Yumanyitemp, 0) Then
+            If Not Informes.Report_PagosPerio(0, Yumanyitemp, 0) Then
                 Return False
             End If
             Lreports.lbltitulor.Text = lbltitulo.Text
@@ -380,7 +380,7 @@ Public Class Reportes
             Yumanyitemp = ""
             PeriodoChangeSet.ShowDialog()
             If Yumanyitemp = "" Then Yumanyitemp = Now_periodo.ToString()
-            If Not Aloma.Report_DeudasPeriodosAulasGrado(Val(lblanswer.Text), Yumanyitemp, 2) Then Return False
+            If Not Informes.Report_DeudasPeriodosAulasGrado(Val(lblanswer.Text), Yumanyitemp, 2) Then Return False
             Lreports.lbltitulor.Text = lbltitulo.Text & " Grado ID # " & lblanswer.Text & " " & lblanswer.Tag
             Lreports.MdiParent = Main
             Lreports.Label1.Text = "3"
@@ -391,7 +391,7 @@ Public Class Reportes
             PeriodoChangeSet.ShowDialog()
             If Yumanyitemp = "" Then Yumanyitemp = Now_periodo.ToString
             ' Val of the month only passes on the month number; the year is not sent.
-            If Not Aloma.Report_AlumnosConDeudas(Yumanyitemp, Val(fecha1.Month)) Then Return False
+            If Not Informes.Report_AlumnosConDeudas(Yumanyitemp, Val(fecha1.Month)) Then Return False
             Lreports.lbltitulor.Text = lbltitulo.Text & " Aula # " & lblanswer.Text
             Lreports.MdiParent = Main
             Lreports.Label1.Text = "3"
@@ -400,7 +400,7 @@ Public Class Reportes
         ElseIf key1 = 14 Then ' Reservas del Mes
             ' Period as MMyyyy with no separator: month 3 gives "03" followed by the year. Keys
             ' 25, 68, 72 and 73 build the same form.
-            If Not Aloma.Inf_ReservasInscribe(Format(fecha1.Month, "00") & fecha1.Year) Then
+            If Not Informes.Inf_ReservasInscribe(Format(fecha1.Month, "00") & fecha1.Year) Then
                 Return False
             End If
             Lreports.lbltitulor.Text = lbltitulo.Text
@@ -492,7 +492,7 @@ Public Class Reportes
             Libros.Show()
             Return True
         ElseIf key1 = 25 Then ' Seguridad de un mes
-            If Not Aloma.Inf_Seguridad(Format(fecha1.Month, "00") & fecha1.Year, "", "") Then Return False
+            If Not Informes.Inf_Seguridad(Format(fecha1.Month, "00") & fecha1.Year, "", "") Then Return False
             Lreports.lbltitulor.Text = lbltitulo.Text
             Lreports.MdiParent = Main
             Lreports.Label1.Text = "11"
@@ -532,7 +532,7 @@ Public Class Reportes
             ' date instead.
             searchquery = Format(fecha1.Month, "00") & "-" & fecha1.Year
             Dim fecha1or = Format(fecha1.Day, "00") & "/" & Format(fecha1.Month, "00") & "/" & fecha1.Year
-            If Not Aloma.Inf_de_ServiciosCTRLS(searchquery, fecha1or, 0) Then
+            If Not Informes.Inf_de_ServiciosCTRLS(searchquery, fecha1or, 0) Then
                 Return False
             End If
             Lreports.lbltitulor.Text = lbltitulo.Text
@@ -543,7 +543,7 @@ Public Class Reportes
         ElseIf key1 = 51 Then ' Servicios de Transporte Cerrados solo del mes
             searchquery = Format(fecha1.Month, "00") & "-" & fecha1.Year
             Dim fecha1or = Format(fecha1.Day, "00") & "/" & Format(fecha1.Month, "00") & "/" & fecha1.Year
-            If Not Aloma.Inf_de_ServiciosCTRLS(searchquery, fecha1or, 2) Then
+            If Not Informes.Inf_de_ServiciosCTRLS(searchquery, fecha1or, 2) Then
                 Return False
             End If
             Lreports.lbltitulor.Text = lbltitulo.Text
@@ -553,7 +553,7 @@ Public Class Reportes
             Return True
         ElseIf key1 = 53 Then ' Servicios de Transporte Asignados SOLO DEL MES
             searchquery = Format(fecha1.Month, "00") & "-" & fecha1.Year
-            If Not Aloma.Inf_de_ServiciosCTRLS(searchquery, "", 0) Then
+            If Not Informes.Inf_de_ServiciosCTRLS(searchquery, "", 0) Then
                 Return False
             End If
             Lreports.lbltitulor.Text = lbltitulo.Text
@@ -563,7 +563,7 @@ Public Class Reportes
             Return True
         ElseIf key1 = 56 Then ' Reporte Administrativo Gerencial Resumido
             Dim fechaorui = Format(fecha1.Day, "00") & "-" & Format(fecha1.Month, "00") & "-" & fecha1.Year
-            If Not Aloma.Inf_PreparaGerenAdmin(fechaorui) Then
+            If Not Informes.Inf_PreparaGerenAdmin(fechaorui) Then
                 Return False
             End If
             Lreports.lbltitulor.Text = lbltitulo.Text
@@ -572,14 +572,14 @@ Public Class Reportes
             Lreports.Show()
             Return True
         ElseIf key1 = 57 Then ' Listado de Cheques Recibidos del mes
-            If Not Aloma.Inf_ChequesInt(Format(fecha1.Month, "00") & "-" & fecha1.Year, 0) Then Return False
+            If Not Informes.Inf_ChequesInt(Format(fecha1.Month, "00") & "-" & fecha1.Year, 0) Then Return False
             Lreports.lbltitulor.Text = lbltitulo.Text
             Lreports.MdiParent = Main
             Lreports.Label1.Text = "6"
             Lreports.Show()
             Return True
         ElseIf key1 = 58 Then ' Listado de los Cheques emitidos
-            If Not Aloma.Inf_ChequesInt(Format(fecha1.Month, "00") & "-" & fecha1.Year, 1) Then Return False
+            If Not Informes.Inf_ChequesInt(Format(fecha1.Month, "00") & "-" & fecha1.Year, 1) Then Return False
             Lreports.lbltitulor.Text = lbltitulo.Text
             Lreports.MdiParent = Main
             Lreports.Label1.Text = "6"
@@ -588,7 +588,7 @@ Public Class Reportes
         ElseIf key1 = 62 Then ' Reporte Administrativo Gerencial de Saldos del mes
             Dim fechaorui = Format(fecha1.Day, "00") & "-" & Format(fecha1.Month, "00") & "-" & fecha1.Year
             ' Key 62 passes 0 and key 63 passes 1, both with the same dd-MM-yyyy date.
-            If Not Aloma.Inf_PreparaGerenAdmiSaldos(0, fechaorui) Then
+            If Not Informes.Inf_PreparaGerenAdmiSaldos(0, fechaorui) Then
                 Return False
             End If
             Lreports.lbltitulor.Text = lbltitulo.Text
@@ -598,7 +598,7 @@ Public Class Reportes
             Return True
         ElseIf key1 = 63 Then ' Reporte Administrativo Gerencial de Saldos del día
             Dim fechaorui = Format(fecha1.Day, "00") & "-" & Format(fecha1.Month, "00") & "-" & fecha1.Year
-            If Not Aloma.Inf_PreparaGerenAdmiSaldos(1, fechaorui) Then
+            If Not Informes.Inf_PreparaGerenAdmiSaldos(1, fechaorui) Then
                 Return False
             End If
             Lreports.lbltitulor.Text = lbltitulo.Text
@@ -607,7 +607,7 @@ Public Class Reportes
             Lreports.Show()
             Return True
         ElseIf key1 = 64 Then ' Entradas y Salidas de Otras Monedas del mes
-            If Not Aloma.Inf_EspecialesAll(Format(fecha1.Month, "00") & "-" & fecha1.Year, "") Then
+            If Not Informes.Inf_EspecialesAll(Format(fecha1.Month, "00") & "-" & fecha1.Year, "") Then
                 Return False
             End If
             Lreports.lbltitulor.Text = lbltitulo.Text
@@ -617,7 +617,7 @@ Public Class Reportes
             Return True
         ElseIf key1 = 66 Then ' Entradas y Salidas de Otras Monedas del día
             ' Key 64 passes an empty second argument for the whole month; here the day narrows it.
-            If Not Aloma.Inf_EspecialesAll(Format(fecha1.Month, "00") & "-" & fecha1.Year, Format(fecha1.Day, "00") & "/" & Format(fecha1.Month, "00") & "/" & fecha1.Year) Then
+            If Not Informes.Inf_EspecialesAll(Format(fecha1.Month, "00") & "-" & fecha1.Year, Format(fecha1.Day, "00") & "/" & Format(fecha1.Month, "00") & "/" & fecha1.Year) Then
                 Return False
             End If
             Lreports.lbltitulor.Text = lbltitulo.Text
@@ -628,7 +628,7 @@ Public Class Reportes
         ElseIf key1 = 68 Then ' Seguridad de un día
             ' Key 25 passes an empty day for the whole month; here the day is passed as
             ' dd/MM/yyyy.
-            If Not Aloma.Inf_Seguridad(Format(fecha1.Month, "00") & fecha1.Year, Format(fecha1.Day, "00") & "/" & Format(fecha1.Month, "00") & "/" & fecha1.Year, "") Then Return False
+            If Not Informes.Inf_Seguridad(Format(fecha1.Month, "00") & fecha1.Year, Format(fecha1.Day, "00") & "/" & Format(fecha1.Month, "00") & "/" & fecha1.Year, "") Then Return False
             Lreports.lbltitulor.Text = lbltitulo.Text
             Lreports.MdiParent = Main
             Lreports.Label1.Text = "11"
@@ -642,7 +642,7 @@ Public Class Reportes
                 listasimple.ShowDialog()
             End If
             If Yumanyitemp <> "" Then
-                If Not Aloma.Inf_Seguridad(Format(fecha1.Month, "00") & fecha1.Year, Format(fecha1.Day, "00") & "/" & Format(fecha1.Month, "00") & "/" & fecha1.Year, Yumanyitemp) Then Return False
+                If Not Informes.Inf_Seguridad(Format(fecha1.Month, "00") & fecha1.Year, Format(fecha1.Day, "00") & "/" & Format(fecha1.Month, "00") & "/" & fecha1.Year, Yumanyitemp) Then Return False
                 Lreports.lbltitulor.Text = lbltitulo.Text
                 Lreports.MdiParent = Main
                 Lreports.Label1.Text = "11"
@@ -659,7 +659,7 @@ Public Class Reportes
                 listasimple.ShowDialog()
             End If
             If Yumanyitemp <> "" Then
-                If Not Aloma.Inf_Seguridad(Format(fecha1.Month, "00") & fecha1.Year, "", Yumanyitemp) Then Return False
+                If Not Informes.Inf_Seguridad(Format(fecha1.Month, "00") & fecha1.Year, "", Yumanyitemp) Then Return False
                 Lreports.lbltitulor.Text = lbltitulo.Text
                 Lreports.MdiParent = Main
                 Lreports.Label1.Text = "11"
@@ -675,7 +675,7 @@ Public Class Reportes
             ' fecha2, which Mes mode has already set to the month end.
             Dim fecha1or = "01" & "/" & Format(fecha1.Month, "00") & "/" & fecha1.Year
             Dim fecha2or As String = Fin_del_Mes(fecha2)
-            If Not Aloma.Rep_XZ(fecha1or, fecha2or, "", "", Mone.ToString) Then Return False
+            If Not Informes.Rep_XZ(fecha1or, fecha2or, "", "", Mone.ToString) Then Return False
             Lreports.lbltitulor.Text = lbltitulo.Text
             Lreports.MdiParent = Main
             Lreports.Label1.Text = "28"
@@ -684,7 +684,7 @@ Public Class Reportes
         ElseIf key1 = 75 Then ' Caja por POR VENTAS estilo Z
             Dim fecha1or = Format(fecha1.Day, "00") & "/" & Format(fecha1.Month, "00") & "/" & fecha1.Year
             Dim fecha2or = Format(fecha2.Day, "00") & "/" & Format(fecha2.Month, "00") & "/" & fecha2.Year
-            If Not Aloma.Rep_XZ(fecha1or, fecha2or, "", "", Mone.ToString) Then Return False
+            If Not Informes.Rep_XZ(fecha1or, fecha2or, "", "", Mone.ToString) Then Return False
             Lreports.lbltitulor.Text = lbltitulo.Text
             Lreports.MdiParent = Main
             Lreports.Label1.Text = "28"
@@ -692,7 +692,7 @@ Public Class Reportes
             Return True
         ElseIf key1 = 78 Then ' Informe de entradas y salidas en efectivo de las Cajas
             searchquery = Format(fecha1.Month, "00") & "-" & fecha1.Year
-            If Not Aloma.Inf_RepTranscajasMoney(searchquery, "") Then Return False
+            If Not Informes.Inf_RepTranscajasMoney(searchquery, "") Then Return False
             Lreports.lbltitulor.Text = lbltitulo.Text
             Lreports.MdiParent = Main
             Lreports.Label1.Text = 30
@@ -701,7 +701,7 @@ Public Class Reportes
         ElseIf key1 = 79 Then ' Informe de entradas y salidas en efectivo de las Cajas
             Dim fecha1or = Format(fecha1.Day, "00") & "/" & Format(fecha1.Month, "00") & "/" & fecha1.Year
             searchquery = Format(fecha1.Month, "00") & "-" & fecha1.Year
-            If Not Aloma.Inf_RepTranscajasMoney(searchquery, fecha1or) Then Return False
+            If Not Informes.Inf_RepTranscajasMoney(searchquery, fecha1or) Then Return False
             Lreports.lbltitulor.Text = lbltitulo.Text
             Lreports.MdiParent = Main
             Lreports.Label1.Text = 30
@@ -712,7 +712,7 @@ Public Class Reportes
             PeriodoChangeSet.ShowDialog()
             If Yumanyitemp = "" Then Yumanyitemp = Now_periodo.ToString
             ' The ToMonth form adds fecha1's month number, 1 to 12, as the third argument.
-            If Not Aloma.Report_DeudasPeriodosAulasGradoToMonth(0, Yumanyitemp, Val(fecha1.Month), 0) Then Return False
+            If Not Informes.Report_DeudasPeriodosAulasGradoToMonth(0, Yumanyitemp, Val(fecha1.Month), 0) Then Return False
             Lreports.lbltitulor.Text = lbltitulo.Text
             Lreports.MdiParent = Main
             Lreports.Label1.Text = "3"
@@ -730,7 +730,7 @@ Public Class Reportes
             Yumanyitemp = ""
             PeriodoChangeSet.ShowDialog()
             If Yumanyitemp = "" Then Yumanyitemp = Now_periodo.ToString()
-            If Not Aloma.Report_DeudasPeriodosAulasGradoToMonth(Val(lblanswer.Text), Yumanyitemp, Val(fecha1.Month), 2) Then Return False
+            If Not Informes.Report_DeudasPeriodosAulasGradoToMonth(Val(lblanswer.Text), Yumanyitemp, Val(fecha1.Month), 2) Then Return False
             Lreports.lbltitulor.Text = lbltitulo.Text & " Grado ID # " & lblanswer.Text & " " & lblanswer.Tag
             Lreports.MdiParent = Main
             Lreports.Label1.Text = "3"
@@ -747,7 +747,7 @@ Public Class Reportes
             Yumanyitemp = ""
             PeriodoChangeSet.ShowDialog()
             If Yumanyitemp = "" Then Yumanyitemp = Now_periodo.ToString()
-            If Not Aloma.Report_DeudasPeriodosAulasGradoToMonth(Val(lblanswer.Text), Yumanyitemp, Val(fecha1.Month), 1) Then Return False
+            If Not Informes.Report_DeudasPeriodosAulasGradoToMonth(Val(lblanswer.Text), Yumanyitemp, Val(fecha1.Month), 1) Then Return False
             Lreports.lbltitulor.Text = lbltitulo.Text & " Aula # " & lblanswer.Text
             Lreports.MdiParent = Main
             Lreports.Label1.Text = "3"
@@ -767,7 +767,7 @@ Public Class Reportes
             End If
             If dual Then
                 Dim fechaorui = Format(fecha1.Day, "00") & "-" & Format(fecha1.Month, "00") & "-" & fecha1.Year
-                If Not Aloma.Inf_RepVitacoPorCajasUserMoneyI(fechaorui, Yumanyitemp, 0) Then
+                If Not Informes.Inf_RepVitacoPorCajasUserMoneyI(fechaorui, Yumanyitemp, 0) Then
                     Return False
                 End If
                 Lreports.lbltitulor.Text = lbltitulo.Text & " " & Yumanyitemp
@@ -793,7 +793,7 @@ Public Class Reportes
             End If
             If dual Then
                 Dim fechaorui = Format(fecha1.Day, "00") & "-" & Format(fecha1.Month, "00") & "-" & fecha1.Year
-                If Not Aloma.Inf_RepVitacoPorCajasUserMoneyI(fechaorui, Yumanyitemp, 1) Then
+                If Not Informes.Inf_RepVitacoPorCajasUserMoneyI(fechaorui, Yumanyitemp, 1) Then
                     Return False
                 End If
                 Lreports.lbltitulor.Text = lbltitulo.Text & " " & Yumanyitemp
@@ -820,7 +820,7 @@ Public Class Reportes
                 Dim fechaorui = Format(fecha1.Day, "00") & "-" & Format(fecha1.Month, "00") & "-" & fecha1.Year
                 ' If the query fails, this branch falls through to the final Return False and
                 ' shows no message of its own.
-                If Aloma.Inf_RepVitacoPorCajasUserMoneyI(fechaorui, Yumanyitemp, 0) Then
+                If Informes.Inf_RepVitacoPorCajasUserMoneyI(fechaorui, Yumanyitemp, 0) Then
                     ' Positional summary of 25 pipe-separated fields: "Histórico", the date, lblp4
                     ' through lblp19, a literal 0, lblp20 through lblp22, then lblp1 through
                     ' lblp3. VitacoradeUsuario gets it as one string, so adding, dropping or
@@ -863,7 +863,7 @@ Public Class Reportes
             Return False
         ElseIf key1 = 86 Then ' Informe de Tasas Utilizadas en Documentos por Monedas
             searchquery = Format(fecha1.Month, "00") & "-" & fecha1.Year
-            If Not Aloma.Inf_RepTasasChange(searchquery, "") Then Return False
+            If Not Informes.Inf_RepTasasChange(searchquery, "") Then Return False
             Lreports.lbltitulor.Text = lbltitulo.Text
             Lreports.MdiParent = Main
             Lreports.Label1.Text = 32
@@ -872,7 +872,7 @@ Public Class Reportes
         ElseIf key1 = 87 Then ' Informe de Cambios en la Tasa de Cambio Oficial
             searchquery = Format(fecha1.Month, "00") & "-" & fecha1.Year
             Dim fecha1or = Format(fecha1.Day, "00") & "/" & Format(fecha1.Month, "00") & "/" & fecha1.Year
-            If Not Aloma.Inf_RepTasasChange(searchquery, fecha1or) Then Return False
+            If Not Informes.Inf_RepTasasChange(searchquery, fecha1or) Then Return False
             Lreports.lbltitulor.Text = lbltitulo.Text
             Lreports.MdiParent = Main
             Lreports.Label1.Text = 32
@@ -881,7 +881,7 @@ Public Class Reportes
         ElseIf key1 = 103 Then ' Informe de Descuentos Generales
             Dim fecha1or = Format(fecha1.Day, "00") & "/" & Format(fecha1.Month, "00") & "/" & fecha1.Year
             Dim fecha2or = Format(fecha2.Day, "00") & "/" & Format(fecha2.Month, "00") & "/" & fecha2.Year
-            If Not Aloma.Inf_ReporteDescuentosGral(fecha1or, fecha2or, 0) Then Return False
+            If Not Informes.Inf_ReporteDescuentosGral(fecha1or, fecha2or, 0) Then Return False
             Lreports.lbltitulor.Text = lbltitulo.Text
             Lreports.MdiParent = Main
             Lreports.Label1.Text = 33
@@ -894,7 +894,7 @@ Public Class Reportes
             If listasimple.PrepararListados(12) Then listasimple.ShowDialog()
             If Yumanyitemp <> "" Then
                 searchquery = Format(fecha1.Month, "00") & "-" & fecha1.Year
-                If Not Aloma.Inf_RepPayOtherListUser(searchquery, Yumanyitemp, "", 0) Then Return False
+                If Not Informes.Inf_RepPayOtherListUser(searchquery, Yumanyitemp, "", 0) Then Return False
                 Lreports.lbltitulor.Text = lbltitulo.Text & " " & Yumanyitemp
                 Lreports.MdiParent = Main
                 Lreports.Label1.Text = 20
@@ -910,7 +910,7 @@ Public Class Reportes
             If listasimple.PrepararListados(12) Then listasimple.ShowDialog()
             If Yumanyitemp <> "" Then
                 searchquery = Format(fecha1.Month, "00") & "-" & fecha1.Year
-                If Not Aloma.Inf_RepPayOtherListUser(searchquery, Yumanyitemp, "", 1) Then Return False
+                If Not Informes.Inf_RepPayOtherListUser(searchquery, Yumanyitemp, "", 1) Then Return False
                 Lreports.lbltitulor.Text = lbltitulo.Text & " " & Yumanyitemp
                 Lreports.MdiParent = Main
                 Lreports.Label1.Text = 20
@@ -926,7 +926,7 @@ Public Class Reportes
             If listasimple.PrepararListados(12) Then listasimple.ShowDialog()
             If Yumanyitemp <> "" Then
                 searchquery = Format(fecha1.Month, "00") & "-" & fecha1.Year
-                If Not Aloma.Inf_RepPayOtherListUser(searchquery, Yumanyitemp, "", 2) Then Return False
+                If Not Informes.Inf_RepPayOtherListUser(searchquery, Yumanyitemp, "", 2) Then Return False
                 Lreports.lbltitulor.Text = lbltitulo.Text & " " & Yumanyitemp
                 Lreports.MdiParent = Main
                 Lreports.Label1.Text = 20
@@ -944,7 +944,7 @@ Public Class Reportes
                 searchquery = Format(fecha1.Month, "00") & "-" & fecha1.Year
                 Dim fecha1or = Format(fecha1.Day, "00") & "/" & Format(fecha1.Month, "00") & "/" & fecha1.Year ' transformar la fecha
                 ' Keys 91, 92 and 93 repeat 88 to 90 with the day added as the third argument.
-                If Not Aloma.Inf_RepPayOtherListUser(searchquery, Yumanyitemp, fecha1or, 0) Then Return False
+                If Not Informes.Inf_RepPayOtherListUser(searchquery, Yumanyitemp, fecha1or, 0) Then Return False
                 Lreports.lbltitulor.Text = lbltitulo.Text & " " & Yumanyitemp
                 Lreports.MdiParent = Main
                 Lreports.Label1.Text = 20
@@ -961,7 +961,7 @@ Public Class Reportes
             If Yumanyitemp <> "" Then
                 searchquery = Format(fecha1.Month, "00") & "-" & fecha1.Year
                 Dim fecha1or = Format(fecha1.Day, "00") & "/" & Format(fecha1.Month, "00") & "/" & fecha1.Year ' transformar la fecha
-                If Not Aloma.Inf_RepPayOtherListUser(searchquery, Yumanyitemp, fecha1or, 1) Then Return False
+                If Not Informes.Inf_RepPayOtherListUser(searchquery, Yumanyitemp, fecha1or, 1) Then Return False
                 Lreports.lbltitulor.Text = lbltitulo.Text & " " & Yumanyitemp
                 Lreports.MdiParent = Main
                 Lreports.Label1.Text = 20
@@ -978,7 +978,7 @@ Public Class Reportes
             If Yumanyitemp <> "" Then
                 searchquery = Format(fecha1.Month, "00") & "-" & fecha1.Year
                 Dim fecha1or = Format(fecha1.Day, "00") & "/" & Format(fecha1.Month, "00") & "/" & fecha1.Year ' transformar la fecha
-                If Not Aloma.Inf_RepPayOtherListUser(searchquery, Yumanyitemp, fecha1or, 2) Then Return False
+                If Not Informes.Inf_RepPayOtherListUser(searchquery, Yumanyitemp, fecha1or, 2) Then Return False
                 Lreports.lbltitulor.Text = lbltitulo.Text & " " & Yumanyitemp
                 Lreports.MdiParent = Main
                 Lreports.Label1.Text = 20
@@ -991,7 +991,7 @@ Public Class Reportes
             End If
         ElseIf key1 = 94 Then ' Clientes con deudas y Saldos a favor
             ' No date argument, so the chosen period has no effect on this report.
-            If Not Aloma.Rep_ClientesAll_List(3) Then Return False
+            If Not Informes.Rep_ClientesAll_List(3) Then Return False
             Lreports.lbltitulor.Text = lbltitulo.Text
             Lreports.MdiParent = Main
             Lreports.Label1.Text = "36"
@@ -1000,7 +1000,7 @@ Public Class Reportes
         ElseIf key1 = 95 Then ' Documentos con IGTF
             Dim fecha1or = Format(fecha1.Day, "00") & "/" & Format(fecha1.Month, "00") & "/" & fecha1.Year
             Dim fecha2or = Format(fecha2.Day, "00") & "/" & Format(fecha2.Month, "00") & "/" & fecha2.Year
-            If Not Aloma.Inf_ReporteDocsIGTF(fecha1or, fecha2or, Mone.ToString) Then Return False
+            If Not Informes.Inf_ReporteDocsIGTF(fecha1or, fecha2or, Mone.ToString) Then Return False
             Lreports.lbltitulor.Text = lbltitulo.Text
             Lreports.MdiParent = Main
             Lreports.Label1.Text = "38"
@@ -1010,7 +1010,7 @@ Public Class Reportes
             Dim fecha1or = Format(fecha1.Day, "00") & "-" & Format(fecha1.Month, "00") & "-" & fecha1.Year
             Dim fecha2or = Format(fecha2.Day, "00") & "-" & Format(fecha2.Month, "00") & "-" & fecha2.Year
             ' Uses date2 as the end. In Mes mode SiSeleccionar has set it to the month end.
-            If Not Aloma.Rep_ReportedeProductosAndServicesVendidosInDoc(fecha1or, fecha2or, "", Mone.ToString) Then Return False
+            If Not Informes.Rep_ReportedeProductosAndServicesVendidosInDoc(fecha1or, fecha2or, "", Mone.ToString) Then Return False
             Lreports.lbltitulor.Text = lbltitulo.Text
             Lreports.MdiParent = Main
             Lreports.Label1.Text = "39"
@@ -1019,7 +1019,7 @@ Public Class Reportes
         ElseIf key1 = 97 Then ' Exploración de todos los Operadores
             Dim vita As New Espreports
             Dim fechaorui = Format(fecha1.Day, "00") & "-" & Format(fecha1.Month, "00") & "-" & fecha1.Year
-            If Aloma.Inf_RepVitacoPorCajasUserMoneyI(fechaorui, "", 0) Then
+            If Informes.Inf_RepVitacoPorCajasUserMoneyI(fechaorui, "", 0) Then
                 ' Same 25-field layout as key 85; a change to one must be made to both.
                 Dim resumen As String = "Histórico" & "|" & fechaorui & _
                 "|" & Lreports.lblp4.Text & _
@@ -1055,7 +1055,7 @@ Public Class Reportes
             ' The period code is month & year & "1" with no zero padding: month 3 gives "3" plus
             ' the year plus "1", and month 11 gives "11" plus the year plus "1". Most other keys
             ' pad the month to two digits.
-            If Not Aloma.Inf_TrazasLog(fecha1.Month & fecha1.Year & "1", "", "") Then Return False
+            If Not Informes.Inf_TrazasLog(fecha1.Month & fecha1.Year & "1", "", "") Then Return False
             Lreports.lbltitulor.Text = lbltitulo.Text
             Lreports.MdiParent = Main
             Lreports.Label1.Text = "48"
@@ -1063,7 +1063,7 @@ Public Class Reportes
             Return True
         ElseIf key1 = 99 Then ' Trazas de Procesos del día
             Dim fecha1or = Format(fecha1.Day, "00") & "/" & Format(fecha1.Month, "00") & "/" & fecha1.Year
-            If Not Aloma.Inf_TrazasLog(fecha1.Month & fecha1.Year & "1", fecha1or, "") Then Return False
+            If Not Informes.Inf_TrazasLog(fecha1.Month & fecha1.Year & "1", fecha1or, "") Then Return False
             Lreports.lbltitulor.Text = lbltitulo.Text
             Lreports.MdiParent = Main
             Lreports.Label1.Text = "48"
@@ -1071,7 +1071,7 @@ Public Class Reportes
             Return True
         ElseIf key1 = 100 Then ' Auditoría de Cambios importantes
             ' Same unpadded month form as key 98.
-            If Not Aloma.Inf_auditoriadeCambios(fecha1.Month & fecha1.Year & "1") Then Return False
+            If Not Informes.Inf_auditoriadeCambios(fecha1.Month & fecha1.Year & "1") Then Return False
             Lreports.lbltitulor.Text = lbltitulo.Text
             Lreports.MdiParent = Main
             Lreports.Label1.Text = "48"
@@ -1080,14 +1080,14 @@ Public Class Reportes
         ElseIf key1 = 101 Then ' Auditoría de Validación de Base de Datos
             ' CStr formats the date with the current culture, unlike the fixed dd-MM-yyyy strings
             ' the other keys build.
-            If Not Aloma.Inf_auditoriaBaseDatosOutside(CStr(fecha1), CStr(fecha2)) Then Return False
+            If Not Informes.Inf_auditoriaBaseDatosOutside(CStr(fecha1), CStr(fecha2)) Then Return False
             Lreports.lbltitulor.Text = lbltitulo.Text
             Lreports.MdiParent = Main
             Lreports.Label1.Text = "49"
             Lreports.Show()
             Return True
         ElseIf key1 = 102 Then ' Errores Criticos con Impresoras y Dispositivos
-            If Not Aloma.Inf_auditoriaBaseDatosOutsideCriticos(CStr(fecha1), CStr(fecha2)) Then Return False
+            If Not Informes.Inf_auditoriaBaseDatosOutsideCriticos(CStr(fecha1), CStr(fecha2)) Then Return False
             Lreports.lbltitulor.Text = lbltitulo.Text
             Lreports.MdiParent = Main
             Lreports.Label1.Text = "49"
