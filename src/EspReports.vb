@@ -8,7 +8,7 @@ Public Class Espreports
     ''' In the code shown here, this is used only to get payment category names through
     ''' DevCategoriaMedioPagoSTR.
     ''' </summary>
-    Dim amores As New Prod_listados
+    Dim ListadosProd As New Prod_listados
     ''' <summary>
     ''' Runs the queries behind the receivables, security and operator-log sections. Several of them
     ''' leave their rows in Lreports.Dbh and do not return them.
@@ -842,75 +842,75 @@ Public Class Espreports
             If importacion0 > 0 Then
                 importacion1 = importacion0
                 importacion4 += importacion0
-                n.PrintHTM("<tr><td>" & ih + 1 & "</td><td align=" & "'left'" & ">" & amores.DevCategoriaMedioPagoSTR(1) & "</td><td align=" & "'left'" & ">" & Mone.ToString() & "</td><td align=" & "'right'" & ">" & My_Formati(importacion0, DecTot, 1) & "</td></tr>", "", 0, False, "")
+                n.PrintHTM("<tr><td>" & ih + 1 & "</td><td align=" & "'left'" & ">" & ListadosProd.DevCategoriaMedioPagoSTR(1) & "</td><td align=" & "'left'" & ">" & Mone.ToString() & "</td><td align=" & "'right'" & ">" & My_Formati(importacion0, DecTot, 1) & "</td></tr>", "", 0, False, "")
                 ih += 1
             End If
             If IsNumeric(back1(3)) = True Then importacion0 = CDbl(back1(3))
             If importacion0 > 0 Then
                 importacion2 = importacion0
                 importacion5 += importacion0
-                n.PrintHTM("<tr><td>" & ih + 1 & "</td><td align=" & "'left'" & ">" & amores.DevCategoriaMedioPagoSTR(1) & "</td><td align=" & "'left'" & ">" & Monex1.ToString() & "</td><td align=" & "'right'" & ">" & My_Formati(importacion0, DecTot, 1) & "</td></tr>", "", 0, False, "")
+                n.PrintHTM("<tr><td>" & ih + 1 & "</td><td align=" & "'left'" & ">" & ListadosProd.DevCategoriaMedioPagoSTR(1) & "</td><td align=" & "'left'" & ">" & Monex1.ToString() & "</td><td align=" & "'right'" & ">" & My_Formati(importacion0, DecTot, 1) & "</td></tr>", "", 0, False, "")
                 ih += 1
             End If
             If IsNumeric(back1(4)) = True Then importacion0 = CDbl(back1(4))
             If importacion0 > 0 Then
                 importacion3 = importacion0
                 importacion6 += importacion0
-                n.PrintHTM("<tr><td>" & ih + 1 & "</td><td align=" & "'left'" & ">" & amores.DevCategoriaMedioPagoSTR(1) & "</td><td align=" & "'left'" & ">" & Monex2.ToString() & "</td><td align=" & "'right'" & ">" & My_Formati(importacion0, DecTot, 1) & "</td></tr>", "", 0, False, "")
+                n.PrintHTM("<tr><td>" & ih + 1 & "</td><td align=" & "'left'" & ">" & ListadosProd.DevCategoriaMedioPagoSTR(1) & "</td><td align=" & "'left'" & ">" & Monex2.ToString() & "</td><td align=" & "'right'" & ">" & My_Formati(importacion0, DecTot, 1) & "</td></tr>", "", 0, False, "")
                 ih += 1
             End If
             If IsNumeric(back1(5)) = True Then importacion0 = CDbl(back1(5))
             If importacion0 > 0 Then
                 importacion4 += importacion0
-                n.PrintHTM("<tr><td>" & ih + 1 & "</td><td align=" & "'left'" & ">" & amores.DevCategoriaMedioPagoSTR(2) & "</td><td align=" & "'left'" & ">" & Mone.ToString() & "</td><td align=" & "'right'" & ">" & My_Formati(importacion0, DecTot, 1) & "</td></tr>", "", 0, False, "")
+                n.PrintHTM("<tr><td>" & ih + 1 & "</td><td align=" & "'left'" & ">" & ListadosProd.DevCategoriaMedioPagoSTR(2) & "</td><td align=" & "'left'" & ">" & Mone.ToString() & "</td><td align=" & "'right'" & ">" & My_Formati(importacion0, DecTot, 1) & "</td></tr>", "", 0, False, "")
                 ih += 1
             End If
             If IsNumeric(back1(6)) = True Then importacion0 = CDbl(back1(6))
             If importacion0 > 0 Then
                 importacion5 += importacion0
-                n.PrintHTM("<tr><td>" & ih + 1 & "</td><td align=" & "'left'" & ">" & amores.DevCategoriaMedioPagoSTR(2) & "</td><td align=" & "'left'" & ">" & Monex1.ToString() & "</td><td align=" & "'right'" & ">" & My_Formati(importacion0, DecTot, 1) & "</td></tr>", "", 0, False, "")
+                n.PrintHTM("<tr><td>" & ih + 1 & "</td><td align=" & "'left'" & ">" & ListadosProd.DevCategoriaMedioPagoSTR(2) & "</td><td align=" & "'left'" & ">" & Monex1.ToString() & "</td><td align=" & "'right'" & ">" & My_Formati(importacion0, DecTot, 1) & "</td></tr>", "", 0, False, "")
                 ih += 1
             End If
             If IsNumeric(back1(7)) = True Then importacion0 = CDbl(back1(7))
             If importacion0 > 0 Then
                 importacion6 += importacion0
-                n.PrintHTM("<tr><td>" & ih + 1 & "</td><td align=" & "'left'" & ">" & amores.DevCategoriaMedioPagoSTR(2) & "</td><td align=" & "'left'" & ">" & Monex2.ToString() & "</td><td align=" & "'right'" & ">" & My_Formati(importacion0, DecTot, 1) & "</td></tr>", "", 0, False, "")
+                n.PrintHTM("<tr><td>" & ih + 1 & "</td><td align=" & "'left'" & ">" & ListadosProd.DevCategoriaMedioPagoSTR(2) & "</td><td align=" & "'left'" & ">" & Monex2.ToString() & "</td><td align=" & "'right'" & ">" & My_Formati(importacion0, DecTot, 1) & "</td></tr>", "", 0, False, "")
                 ih += 1
             End If
             If IsNumeric(back1(8)) = True Then importacion0 = CDbl(back1(8))
             If importacion0 > 0 Then
                 importacion4 += importacion0
-                n.PrintHTM("<tr><td>" & ih + 1 & "</td><td align=" & "'left'" & ">" & amores.DevCategoriaMedioPagoSTR(3) & "</td><td align=" & "'left'" & ">" & Mone.ToString() & "</td><td align=" & "'right'" & ">" & My_Formati(importacion0, DecTot, 1) & "</td></tr>", "", 0, False, "")
+                n.PrintHTM("<tr><td>" & ih + 1 & "</td><td align=" & "'left'" & ">" & ListadosProd.DevCategoriaMedioPagoSTR(3) & "</td><td align=" & "'left'" & ">" & Mone.ToString() & "</td><td align=" & "'right'" & ">" & My_Formati(importacion0, DecTot, 1) & "</td></tr>", "", 0, False, "")
                 ih += 1
             End If
             If IsNumeric(back1(9)) = True Then importacion0 = CDbl(back1(9))
             If importacion0 > 0 Then
                 importacion5 += importacion0
-                n.PrintHTM("<tr><td>" & ih + 1 & "</td><td align=" & "'left'" & ">" & amores.DevCategoriaMedioPagoSTR(3) & "</td><td align=" & "'left'" & ">" & Monex1.ToString() & "</td><td align=" & "'right'" & ">" & My_Formati(importacion0, DecTot, 1) & "</td></tr>", "", 0, False, "")
+                n.PrintHTM("<tr><td>" & ih + 1 & "</td><td align=" & "'left'" & ">" & ListadosProd.DevCategoriaMedioPagoSTR(3) & "</td><td align=" & "'left'" & ">" & Monex1.ToString() & "</td><td align=" & "'right'" & ">" & My_Formati(importacion0, DecTot, 1) & "</td></tr>", "", 0, False, "")
                 ih += 1
             End If
             If IsNumeric(back1(10)) = True Then importacion0 = CDbl(back1(10))
             If importacion0 > 0 Then
                 importacion6 += importacion0
-                n.PrintHTM("<tr><td>" & ih + 1 & "</td><td align=" & "'left'" & ">" & amores.DevCategoriaMedioPagoSTR(3) & "</td><td align=" & "'left'" & ">" & Monex2.ToString() & "</td><td align=" & "'right'" & ">" & My_Formati(importacion0, DecTot, 1) & "</td></tr>", "", 0, False, "")
+                n.PrintHTM("<tr><td>" & ih + 1 & "</td><td align=" & "'left'" & ">" & ListadosProd.DevCategoriaMedioPagoSTR(3) & "</td><td align=" & "'left'" & ">" & Monex2.ToString() & "</td><td align=" & "'right'" & ">" & My_Formati(importacion0, DecTot, 1) & "</td></tr>", "", 0, False, "")
                 ih += 1
             End If
             If IsNumeric(back1(11)) = True Then importacion0 = CDbl(back1(11))
             If importacion0 > 0 Then
                 importacion4 += importacion0
-                n.PrintHTM("<tr><td>" & ih + 1 & "</td><td align=" & "'left'" & ">" & amores.DevCategoriaMedioPagoSTR(4) & "</td><td align=" & "'left'" & ">" & Mone.ToString() & "</td><td align=" & "'right'" & ">" & My_Formati(importacion0, DecTot, 1) & "</td></tr>", "", 0, False, "")
+                n.PrintHTM("<tr><td>" & ih + 1 & "</td><td align=" & "'left'" & ">" & ListadosProd.DevCategoriaMedioPagoSTR(4) & "</td><td align=" & "'left'" & ">" & Mone.ToString() & "</td><td align=" & "'right'" & ">" & My_Formati(importacion0, DecTot, 1) & "</td></tr>", "", 0, False, "")
                 ih += 1
             End If
             If IsNumeric(back1(12)) = True Then importacion0 = CDbl(back1(12))
             If importacion0 > 0 Then
                 importacion5 += importacion0
-                n.PrintHTM("<tr><td>" & ih + 1 & "</td><td align=" & "'left'" & ">" & amores.DevCategoriaMedioPagoSTR(4) & "</td><td align=" & "'left'" & ">" & Monex1.ToString() & "</td><td align=" & "'right'" & ">" & My_Formati(importacion0, DecTot, 1) & "</td></tr>", "", 0, False, "")
+                n.PrintHTM("<tr><td>" & ih + 1 & "</td><td align=" & "'left'" & ">" & ListadosProd.DevCategoriaMedioPagoSTR(4) & "</td><td align=" & "'left'" & ">" & Monex1.ToString() & "</td><td align=" & "'right'" & ">" & My_Formati(importacion0, DecTot, 1) & "</td></tr>", "", 0, False, "")
                 ih += 1
             End If
             If IsNumeric(back1(13)) = True Then importacion0 = CDbl(back1(13))
             If importacion0 > 0 Then
                 importacion6 += importacion0
-                n.PrintHTM("<tr><td>" & ih + 1 & "</td><td align=" & "'left'" & ">" & amores.DevCategoriaMedioPagoSTR(4) & "</td><td align=" & "'left'" & ">" & Monex2.ToString() & "</td><td align=" & "'right'" & ">" & My_Formati(importacion0, DecTot, 1) & "</td></tr>", "", 0, False, "")
+                n.PrintHTM("<tr><td>" & ih + 1 & "</td><td align=" & "'left'" & ">" & ListadosProd.DevCategoriaMedioPagoSTR(4) & "</td><td align=" & "'left'" & ">" & Monex2.ToString() & "</td><td align=" & "'right'" & ">" & My_Formati(importacion0, DecTot, 1) & "</td></tr>", "", 0, False, "")
                 ih += 1
             End If
             ' Fields 19 to 21 are listed under category 4 again and add to the same per-currency
@@ -918,44 +918,44 @@ Public Class Espreports
             If IsNumeric(back1(19)) = True Then importacion0 = CDbl(back1(19))
             If importacion0 > 0 Then
                 importacion4 += importacion0
-                n.PrintHTM("<tr><td>" & ih + 1 & "</td><td align=" & "'left'" & ">" & amores.DevCategoriaMedioPagoSTR(4) & "</td><td align=" & "'left'" & ">" & Mone.ToString() & "</td><td align=" & "'right'" & ">" & My_Formati(importacion0, DecTot, 1) & "</td></tr>", "", 0, False, "")
+                n.PrintHTM("<tr><td>" & ih + 1 & "</td><td align=" & "'left'" & ">" & ListadosProd.DevCategoriaMedioPagoSTR(4) & "</td><td align=" & "'left'" & ">" & Mone.ToString() & "</td><td align=" & "'right'" & ">" & My_Formati(importacion0, DecTot, 1) & "</td></tr>", "", 0, False, "")
                 ih += 1
             End If
             If IsNumeric(back1(20)) = True Then importacion0 = CDbl(back1(20))
             If importacion0 > 0 Then
                 importacion5 += importacion0
-                n.PrintHTM("<tr><td>" & ih + 1 & "</td><td align=" & "'left'" & ">" & amores.DevCategoriaMedioPagoSTR(4) & "</td><td align=" & "'left'" & ">" & Monex1.ToString() & "</td><td align=" & "'right'" & ">" & My_Formati(importacion0, DecTot, 1) & "</td></tr>", "", 0, False, "")
+                n.PrintHTM("<tr><td>" & ih + 1 & "</td><td align=" & "'left'" & ">" & ListadosProd.DevCategoriaMedioPagoSTR(4) & "</td><td align=" & "'left'" & ">" & Monex1.ToString() & "</td><td align=" & "'right'" & ">" & My_Formati(importacion0, DecTot, 1) & "</td></tr>", "", 0, False, "")
                 ih += 1
             End If
             If IsNumeric(back1(21)) = True Then importacion0 = CDbl(back1(21))
             If importacion0 > 0 Then
                 importacion6 += importacion0
-                n.PrintHTM("<tr><td>" & ih + 1 & "</td><td align=" & "'left'" & ">" & amores.DevCategoriaMedioPagoSTR(4) & "</td><td align=" & "'left'" & ">" & Monex2.ToString() & "</td><td align=" & "'right'" & ">" & My_Formati(importacion0, DecTot, 1) & "</td></tr>", "", 0, False, "")
+                n.PrintHTM("<tr><td>" & ih + 1 & "</td><td align=" & "'left'" & ">" & ListadosProd.DevCategoriaMedioPagoSTR(4) & "</td><td align=" & "'left'" & ">" & Monex2.ToString() & "</td><td align=" & "'right'" & ">" & My_Formati(importacion0, DecTot, 1) & "</td></tr>", "", 0, False, "")
                 ih += 1
             End If
 
             If IsNumeric(back1(14)) = True Then importacion0 = CDbl(back1(14))
             If importacion0 > 0 Then
                 importacion4 += importacion0
-                n.PrintHTM("<tr><td>" & ih + 1 & "</td><td align=" & "'left'" & ">" & amores.DevCategoriaMedioPagoSTR(0) & "</td><td align=" & "'left'" & ">" & Mone.ToString() & "</td><td align=" & "'right'" & ">" & My_Formati(importacion0, DecTot, 1) & "</td></tr>", "", 0, False, "")
+                n.PrintHTM("<tr><td>" & ih + 1 & "</td><td align=" & "'left'" & ">" & ListadosProd.DevCategoriaMedioPagoSTR(0) & "</td><td align=" & "'left'" & ">" & Mone.ToString() & "</td><td align=" & "'right'" & ">" & My_Formati(importacion0, DecTot, 1) & "</td></tr>", "", 0, False, "")
                 ih += 1
             End If
             If IsNumeric(back1(15)) = True Then importacion0 = CDbl(back1(15))
             If importacion0 > 0 Then
                 importacion4 += importacion0
-                n.PrintHTM("<tr><td>" & ih + 1 & "</td><td align=" & "'left'" & ">" & amores.DevCategoriaMedioPagoSTR(5) & "</td><td align=" & "'left'" & ">" & Mone.ToString() & "</td><td align=" & "'right'" & ">" & My_Formati(importacion0, DecTot, 1) & "</td></tr>", "", 0, False, "")
+                n.PrintHTM("<tr><td>" & ih + 1 & "</td><td align=" & "'left'" & ">" & ListadosProd.DevCategoriaMedioPagoSTR(5) & "</td><td align=" & "'left'" & ">" & Mone.ToString() & "</td><td align=" & "'right'" & ">" & My_Formati(importacion0, DecTot, 1) & "</td></tr>", "", 0, False, "")
                 ih += 1
             End If
             If IsNumeric(back1(16)) = True Then importacion0 = CDbl(back1(16))
             If importacion0 > 0 Then
                 importacion4 += importacion0
-                n.PrintHTM("<tr><td>" & ih + 1 & "</td><td align=" & "'left'" & ">" & amores.DevCategoriaMedioPagoSTR(6) & "</td><td align=" & "'left'" & ">" & Mone.ToString() & "</td><td align=" & "'right'" & ">" & My_Formati(importacion0, DecTot, 1) & "</td></tr>", "", 0, False, "")
+                n.PrintHTM("<tr><td>" & ih + 1 & "</td><td align=" & "'left'" & ">" & ListadosProd.DevCategoriaMedioPagoSTR(6) & "</td><td align=" & "'left'" & ">" & Mone.ToString() & "</td><td align=" & "'right'" & ">" & My_Formati(importacion0, DecTot, 1) & "</td></tr>", "", 0, False, "")
                 ih += 1
             End If
             If IsNumeric(back1(17)) = True Then importacion0 = CDbl(back1(17))
             If importacion0 > 0 Then
                 importacion4 += importacion0
-                n.PrintHTM("<tr><td>" & ih + 1 & "</td><td align=" & "'left'" & ">" & amores.DevCategoriaMedioPagoSTR(7) & "</td><td align=" & "'left'" & ">" & Mone.ToString() & "</td><td align=" & "'right'" & ">" & My_Formati(importacion0, DecTot, 1) & "</td></tr>", "", 0, False, "")
+                n.PrintHTM("<tr><td>" & ih + 1 & "</td><td align=" & "'left'" & ">" & ListadosProd.DevCategoriaMedioPagoSTR(7) & "</td><td align=" & "'left'" & ">" & Mone.ToString() & "</td><td align=" & "'right'" & ">" & My_Formati(importacion0, DecTot, 1) & "</td></tr>", "", 0, False, "")
                 ih += 1
             End If
 
@@ -1291,42 +1291,42 @@ Public Class Espreports
                             xmonto = backX(1)
                         End If
                         If xmonto > 0 Then
-                            n.PrintHTM("<tr><td>" & xdi + 1 & "</td><td align=" & "'left'" & ">" & amores.DevCategoriaMedioPagoSTR(1) & "</td><td align=" & "'left'" & ">" & Mone.ToString() & "</td><td align=" & "'right'" & ">" & My_Formati(xmonto, DecTot, 1) & "</td></tr>", "", 0, False, "")
+                            n.PrintHTM("<tr><td>" & xdi + 1 & "</td><td align=" & "'left'" & ">" & ListadosProd.DevCategoriaMedioPagoSTR(1) & "</td><td align=" & "'left'" & ">" & Mone.ToString() & "</td><td align=" & "'right'" & ">" & My_Formati(xmonto, DecTot, 1) & "</td></tr>", "", 0, False, "")
                             xdi += 1
                         End If
                         If IsNumeric(backX(2)) = True Then
                             xmonto = backX(2)
                         End If
                         If xmonto > 0 Then
-                            n.PrintHTM("<tr><td>" & xdi + 1 & "</td><td align=" & "'left'" & ">" & amores.DevCategoriaMedioPagoSTR(1) & "</td><td align=" & "'left'" & ">" & Monex1.ToString() & "</td><td align=" & "'right'" & ">" & My_Formati(xmonto, DecTot, 1) & "</td></tr>", "", 0, False, "")
+                            n.PrintHTM("<tr><td>" & xdi + 1 & "</td><td align=" & "'left'" & ">" & ListadosProd.DevCategoriaMedioPagoSTR(1) & "</td><td align=" & "'left'" & ">" & Monex1.ToString() & "</td><td align=" & "'right'" & ">" & My_Formati(xmonto, DecTot, 1) & "</td></tr>", "", 0, False, "")
                             xdi += 1
                         End If
                         If IsNumeric(backX(3)) = True Then
                             xmonto = backX(3)
                         End If
                         If xmonto > 0 Then
-                            n.PrintHTM("<tr><td>" & xdi + 1 & "</td><td align=" & "'left'" & ">" & amores.DevCategoriaMedioPagoSTR(1) & "</td><td align=" & "'left'" & ">" & Monex2.ToString() & "</td><td align=" & "'right'" & ">" & My_Formati(xmonto, DecTot, 1) & "</td></tr>", "", 0, False, "")
+                            n.PrintHTM("<tr><td>" & xdi + 1 & "</td><td align=" & "'left'" & ">" & ListadosProd.DevCategoriaMedioPagoSTR(1) & "</td><td align=" & "'left'" & ">" & Monex2.ToString() & "</td><td align=" & "'right'" & ">" & My_Formati(xmonto, DecTot, 1) & "</td></tr>", "", 0, False, "")
                             xdi += 1
                         End If
                         If IsNumeric(backX(4)) = True Then
                             xmonto = backX(4)
                         End If
                         If xmonto > 0 Then
-                            n.PrintHTM("<tr><td>" & xdi + 1 & "</td><td align=" & "'left'" & ">" & amores.DevCategoriaMedioPagoSTR(2) & "</td><td align=" & "'left'" & ">" & Mone.ToString() & "</td><td align=" & "'right'" & ">" & My_Formati(xmonto, DecTot, 1) & "</td></tr>", "", 0, False, "")
+                            n.PrintHTM("<tr><td>" & xdi + 1 & "</td><td align=" & "'left'" & ">" & ListadosProd.DevCategoriaMedioPagoSTR(2) & "</td><td align=" & "'left'" & ">" & Mone.ToString() & "</td><td align=" & "'right'" & ">" & My_Formati(xmonto, DecTot, 1) & "</td></tr>", "", 0, False, "")
                             xdi += 1
                         End If
                         If IsNumeric(backX(5)) = True Then
                             xmonto = backX(5)
                         End If
                         If xmonto > 0 Then
-                            n.PrintHTM("<tr><td>" & xdi + 1 & "</td><td align=" & "'left'" & ">" & amores.DevCategoriaMedioPagoSTR(2) & "</td><td align=" & "'left'" & ">" & Monex1.ToString() & "</td><td align=" & "'right'" & ">" & My_Formati(xmonto, DecTot, 1) & "</td></tr>", "", 0, False, "")
+                            n.PrintHTM("<tr><td>" & xdi + 1 & "</td><td align=" & "'left'" & ">" & ListadosProd.DevCategoriaMedioPagoSTR(2) & "</td><td align=" & "'left'" & ">" & Monex1.ToString() & "</td><td align=" & "'right'" & ">" & My_Formati(xmonto, DecTot, 1) & "</td></tr>", "", 0, False, "")
                             xdi += 1
                         End If
                         If IsNumeric(backX(6)) = True Then
                             xmonto = backX(6)
                         End If
                         If xmonto > 0 Then
-                            n.PrintHTM("<tr><td>" & xdi + 1 & "</td><td align=" & "'left'" & ">" & amores.DevCategoriaMedioPagoSTR(2) & "</td><td align=" & "'left'" & ">" & Monex2.ToString() & "</td><td align=" & "'right'" & ">" & My_Formati(xmonto, DecTot, 1) & "</td></tr>", "", 0, False, "")
+                            n.PrintHTM("<tr><td>" & xdi + 1 & "</td><td align=" & "'left'" & ">" & ListadosProd.DevCategoriaMedioPagoSTR(2) & "</td><td align=" & "'left'" & ">" & Monex2.ToString() & "</td><td align=" & "'right'" & ">" & My_Formati(xmonto, DecTot, 1) & "</td></tr>", "", 0, False, "")
                             xdi += 1
                         End If
 
@@ -1334,21 +1334,21 @@ Public Class Espreports
                             xmonto = backX(7)
                         End If
                         If xmonto > 0 Then
-                            n.PrintHTM("<tr><td>" & xdi + 1 & "</td><td align=" & "'left'" & ">" & amores.DevCategoriaMedioPagoSTR(3) & "</td><td align=" & "'left'" & ">" & Mone.ToString() & "</td><td align=" & "'right'" & ">" & My_Formati(xmonto, DecTot, 1) & "</td></tr>", "", 0, False, "")
+                            n.PrintHTM("<tr><td>" & xdi + 1 & "</td><td align=" & "'left'" & ">" & ListadosProd.DevCategoriaMedioPagoSTR(3) & "</td><td align=" & "'left'" & ">" & Mone.ToString() & "</td><td align=" & "'right'" & ">" & My_Formati(xmonto, DecTot, 1) & "</td></tr>", "", 0, False, "")
                             xdi += 1
                         End If
                         If IsNumeric(backX(8)) = True Then
                             xmonto = backX(8)
                         End If
                         If xmonto > 0 Then
-                            n.PrintHTM("<tr><td>" & xdi + 1 & "</td><td align=" & "'left'" & ">" & amores.DevCategoriaMedioPagoSTR(3) & "</td><td align=" & "'left'" & ">" & Monex1.ToString() & "</td><td align=" & "'right'" & ">" & My_Formati(xmonto, DecTot, 1) & "</td></tr>", "", 0, False, "")
+                            n.PrintHTM("<tr><td>" & xdi + 1 & "</td><td align=" & "'left'" & ">" & ListadosProd.DevCategoriaMedioPagoSTR(3) & "</td><td align=" & "'left'" & ">" & Monex1.ToString() & "</td><td align=" & "'right'" & ">" & My_Formati(xmonto, DecTot, 1) & "</td></tr>", "", 0, False, "")
                             xdi += 1
                         End If
                         If IsNumeric(backX(9)) = True Then
                             xmonto = backX(9)
                         End If
                         If xmonto > 0 Then
-                            n.PrintHTM("<tr><td>" & xdi + 1 & "</td><td align=" & "'left'" & ">" & amores.DevCategoriaMedioPagoSTR(3) & "</td><td align=" & "'left'" & ">" & Monex2.ToString() & "</td><td align=" & "'right'" & ">" & My_Formati(xmonto, DecTot, 1) & "</td></tr>", "", 0, False, "")
+                            n.PrintHTM("<tr><td>" & xdi + 1 & "</td><td align=" & "'left'" & ">" & ListadosProd.DevCategoriaMedioPagoSTR(3) & "</td><td align=" & "'left'" & ">" & Monex2.ToString() & "</td><td align=" & "'right'" & ">" & My_Formati(xmonto, DecTot, 1) & "</td></tr>", "", 0, False, "")
                             xdi += 1
                         End If
 
@@ -1356,21 +1356,21 @@ Public Class Espreports
                             xmonto = backX(10)
                         End If
                         If xmonto > 0 Then
-                            n.PrintHTM("<tr><td>" & xdi + 1 & "</td><td align=" & "'left'" & ">" & amores.DevCategoriaMedioPagoSTR(4) & "</td><td align=" & "'left'" & ">" & Mone.ToString() & "</td><td align=" & "'right'" & ">" & My_Formati(xmonto, DecTot, 1) & "</td></tr>", "", 0, False, "")
+                            n.PrintHTM("<tr><td>" & xdi + 1 & "</td><td align=" & "'left'" & ">" & ListadosProd.DevCategoriaMedioPagoSTR(4) & "</td><td align=" & "'left'" & ">" & Mone.ToString() & "</td><td align=" & "'right'" & ">" & My_Formati(xmonto, DecTot, 1) & "</td></tr>", "", 0, False, "")
                             xdi += 1
                         End If
                         If IsNumeric(backX(11)) = True Then
                             xmonto = backX(11)
                         End If
                         If xmonto > 0 Then
-                            n.PrintHTM("<tr><td>" & xdi + 1 & "</td><td align=" & "'left'" & ">" & amores.DevCategoriaMedioPagoSTR(4) & "</td><td align=" & "'left'" & ">" & Monex1.ToString() & "</td><td align=" & "'right'" & ">" & My_Formati(xmonto, DecTot, 1) & "</td></tr>", "", 0, False, "")
+                            n.PrintHTM("<tr><td>" & xdi + 1 & "</td><td align=" & "'left'" & ">" & ListadosProd.DevCategoriaMedioPagoSTR(4) & "</td><td align=" & "'left'" & ">" & Monex1.ToString() & "</td><td align=" & "'right'" & ">" & My_Formati(xmonto, DecTot, 1) & "</td></tr>", "", 0, False, "")
                             xdi += 1
                         End If
                         If IsNumeric(backX(12)) = True Then
                             xmonto = backX(12)
                         End If
                         If xmonto > 0 Then
-                            n.PrintHTM("<tr><td>" & xdi + 1 & "</td><td align=" & "'left'" & ">" & amores.DevCategoriaMedioPagoSTR(4) & "</td><td align=" & "'left'" & ">" & Monex2.ToString() & "</td><td align=" & "'right'" & ">" & My_Formati(xmonto, DecTot, 1) & "</td></tr>", "", 0, False, "")
+                            n.PrintHTM("<tr><td>" & xdi + 1 & "</td><td align=" & "'left'" & ">" & ListadosProd.DevCategoriaMedioPagoSTR(4) & "</td><td align=" & "'left'" & ">" & Monex2.ToString() & "</td><td align=" & "'right'" & ">" & My_Formati(xmonto, DecTot, 1) & "</td></tr>", "", 0, False, "")
                             xdi += 1
                         End If
 
@@ -1378,28 +1378,28 @@ Public Class Espreports
                             xmonto = backX(13)
                         End If
                         If xmonto > 0 Then
-                            n.PrintHTM("<tr><td>" & xdi + 1 & "</td><td align=" & "'left'" & ">" & amores.DevCategoriaMedioPagoSTR(0) & "</td><td align=" & "'left'" & ">" & Mone.ToString() & "</td><td align=" & "'right'" & ">" & My_Formati(xmonto, DecTot, 1) & "</td></tr>", "", 0, False, "")
+                            n.PrintHTM("<tr><td>" & xdi + 1 & "</td><td align=" & "'left'" & ">" & ListadosProd.DevCategoriaMedioPagoSTR(0) & "</td><td align=" & "'left'" & ">" & Mone.ToString() & "</td><td align=" & "'right'" & ">" & My_Formati(xmonto, DecTot, 1) & "</td></tr>", "", 0, False, "")
                             xdi += 1
                         End If
                         If IsNumeric(backX(14)) = True Then
                             xmonto = backX(14)
                         End If
                         If xmonto > 0 Then
-                            n.PrintHTM("<tr><td>" & xdi + 1 & "</td><td align=" & "'left'" & ">" & amores.DevCategoriaMedioPagoSTR(5) & "</td><td align=" & "'left'" & ">" & Monex1.ToString() & "</td><td align=" & "'right'" & ">" & My_Formati(xmonto, DecTot, 1) & "</td></tr>", "", 0, False, "")
+                            n.PrintHTM("<tr><td>" & xdi + 1 & "</td><td align=" & "'left'" & ">" & ListadosProd.DevCategoriaMedioPagoSTR(5) & "</td><td align=" & "'left'" & ">" & Monex1.ToString() & "</td><td align=" & "'right'" & ">" & My_Formati(xmonto, DecTot, 1) & "</td></tr>", "", 0, False, "")
                             xdi += 1
                         End If
                         If IsNumeric(backX(15)) = True Then
                             xmonto = backX(15)
                         End If
                         If xmonto > 0 Then
-                            n.PrintHTM("<tr><td>" & xdi + 1 & "</td><td align=" & "'left'" & ">" & amores.DevCategoriaMedioPagoSTR(6) & "</td><td align=" & "'left'" & ">" & Monex2.ToString() & "</td><td align=" & "'right'" & ">" & My_Formati(xmonto, DecTot, 1) & "</td></tr>", "", 0, False, "")
+                            n.PrintHTM("<tr><td>" & xdi + 1 & "</td><td align=" & "'left'" & ">" & ListadosProd.DevCategoriaMedioPagoSTR(6) & "</td><td align=" & "'left'" & ">" & Monex2.ToString() & "</td><td align=" & "'right'" & ">" & My_Formati(xmonto, DecTot, 1) & "</td></tr>", "", 0, False, "")
                             xdi += 1
                         End If
                         If IsNumeric(backX(16)) = True Then
                             xmonto = backX(16)
                         End If
                         If xmonto > 0 Then
-                            n.PrintHTM("<tr><td>" & xdi + 1 & "</td><td align=" & "'left'" & ">" & amores.DevCategoriaMedioPagoSTR(7) & "</td><td align=" & "'left'" & ">" & Monex2.ToString() & "</td><td align=" & "'right'" & ">" & My_Formati(xmonto, DecTot, 1) & "</td></tr>", "", 0, False, "")
+                            n.PrintHTM("<tr><td>" & xdi + 1 & "</td><td align=" & "'left'" & ">" & ListadosProd.DevCategoriaMedioPagoSTR(7) & "</td><td align=" & "'left'" & ">" & Monex2.ToString() & "</td><td align=" & "'right'" & ">" & My_Formati(xmonto, DecTot, 1) & "</td></tr>", "", 0, False, "")
                             xdi += 1
                         End If
                         ' xdi counts only the rows printed, that is, the amounts above zero.
