@@ -591,7 +591,7 @@ Public Class Espreports
         ' "UBound > 0" test below therefore needs at least one vbCrLf in the returned text before
         ' a section is printed. The trailing empty element after the last vbCrLf fails the
         ' per-line "UBound(back) > 0" test and is skipped.
-        Dim x0Q As String() = Split(Informes.GetUserTransSess(nuserlo & nequipol, ndate), vbCrLf)
+        Dim x0 As String() = Split(Informes.GetUserTransSess(nuserlo & nequipol, ndate), vbCrLf)
         ' The transaction query is keyed by user and machine joined together. The cash-count and
         ' other-payment queries use the user alone.
         Dim x1 As String() = Split(Informes.GetUserCuadreCaja(nuserlo, ndate), vbCrLf)
@@ -634,15 +634,15 @@ Public Class Espreports
             n.PrintHTM("Fondos de Caja", "span", 1, False, "<br />")
             'DESCRIMINACION DE SALDOS EN CAJA
             '----------------------------------
-            Dim duedboq As Double = 0
+            Dim totalFondos As Double = 0
             ' Fields that are not numeric are skipped in this sum.
-            If IsNumeric(back1(22)) = True Then duedboq += CDbl(back1(22))
-            If IsNumeric(back1(23)) = True Then duedboq += CDbl(back1(23))
-            If IsNumeric(back1(24)) = True Then duedboq += CDbl(back1(24))
+            If IsNumeric(back1(22)) = True Then totalFondos += CDbl(back1(22))
+            If IsNumeric(back1(23)) = True Then totalFondos += CDbl(back1(23))
+            If IsNumeric(back1(24)) = True Then totalFondos += CDbl(back1(24))
 
             ' The funds table is printed only when the three funds add up to more than zero.
             ' Otherwise a single "no funds" line is printed.
-            If duedboq > 0 Then
+            If totalFondos > 0 Then
                 n.PrintHTM("<table width=auto border='1'>", "", 0, False, "")
                 Dim texto As String = "<th bgcolor='#CCCCCC' scope='col'>#</th>" &
                                         "<th bgcolor='#CCCCCC' scope='col'>Concepto</th>" &
@@ -766,7 +766,7 @@ Public Class Espreports
         n.PrintHTM("Transacciones de Operador", "span", 1, False, "<br />")
         'DESCRIMINACION DE TRANSACCIONES NORMALES
         '----------------------------------------------------
-        If UBound(x0Q) > 0 Then
+        If UBound(x0) > 0 Then
             n.PrintHTM("<table width=auto border='1'>", "", 0, False, "")
             n.PrintHTM("<tr><th bgcolor='" & "#D0DFDF" & "'" & "  scope='col'>" & "#" & "</th><th bgcolor='" & "#D0DFDF" & "'" & " align='left' scope='col'>" & "Concepto" & "</th><th bgcolor='" & "#D0DFDF" & "'" & " align='left' scope='col'>" & "Moneda" & "</th><th bgcolor='" & "#D0DFDF" & "'" & " align='right' scope='col'>" & "Ingresos" & "</th><th bgcolor='" & "#D0DFDF" & "'" & " align='right' scope='col'>" & "Egresos" & "</th></tr>", "", 0, False, "")
             Dim j As Integer
@@ -779,8 +779,8 @@ Public Class Espreports
             Dim noperaciones As Integer = 0
             ' The row number shown is j + 1 over all lines, including skipped ones, while
             ' noperaciones counts only the lines actually printed.
-            For j = 0 To UBound(x0Q)
-                Dim back As String() = Split(x0Q(j), "|")
+            For j = 0 To UBound(x0)
+                Dim back As String() = Split(x0(j), "|")
                 If UBound(back) > 0 Then
                     Dim importaciones As Double = 0
                     Dim importacione2 As Double = 0
