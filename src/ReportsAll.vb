@@ -239,7 +239,7 @@ Partial Public Class ReportsAll
         Dim DateRank1 As String = "fdate BETWEEN '" & FechaFormatedYMD(Fecha1) & "' and '" & FechaFormatedYMD(Fecha2) & "'"
         MyData = New DataTable
         MyCommand.Connection = CoN
-        Dim Addison As Boolean = False
+        Dim hayDatos As Boolean = False
         Dim NcodeCliente As String = ""
         ' MyCommand is shared across reports, so leftover parameters are cleared here; otherwise
         ' an earlier @rifcliente would stay on the command.
@@ -260,12 +260,12 @@ Partial Public Class ReportsAll
                 Next
             End If
             CN_Close(CoN)
-            If slectList1.Rows.Count > 0 Then Addison = True
+            If slectList1.Rows.Count > 0 Then hayDatos = True
         Catch ex As Exception
             CN_Close(CoN)
             Return False
         End Try
-        If Not Addison Then
+        If Not hayDatos Then
             Return False
         Else
             For i = 0 To slectList1.Rows.Count - 1
