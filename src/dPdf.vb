@@ -106,7 +106,7 @@ Public Class dPdf
             Dim ImSz = 20
             ' The logo is drawn only when ImpPres is not "Tipo 1" and logo.png exists in the
             ' company's Servicios folder. A missing file silently keeps the narrower right margin.
-            If ImpPres.ToString.ToString <> "Tipo 1" Then
+            If ImpPres.ToString <> "Tipo 1" Then
                 If My.Computer.FileSystem.FileExists(RutaMain.ToString & EmpFolder & "Servicios\logo.png") Then
                     Dim logo As iTextSharp.text.Image = iTextSharp.text.Image.GetInstance(RutaMain.ToString & EmpFolder & "Servicios\logo.png")
                     ' The logo occupies 510 to 580 horizontally and 722 to 792 vertically. ImSz is
@@ -371,7 +371,7 @@ Public Class dPdf
                     cb.SetColorFill(iTextSharp.text.BaseColor.BLUE)
                     cb.SetFontAndSize(baseFont_normal, 14)
                     cb.ShowTextAligned(PdfContentByte.ALIGN_LEFT, NombreEmpresa.ToString(), TextPos, Nps, 0)
-                    If ImpPres.ToString.ToString <> "Tipo 1" Then
+                    If ImpPres.ToString <> "Tipo 1" Then
                         If My.Computer.FileSystem.FileExists(RutaMain.ToString & EmpFolder & "Servicios\logo.png") Then
                             Dim logo As iTextSharp.text.Image = iTextSharp.text.Image.GetInstance(RutaMain.ToString & EmpFolder & "Servicios\logo.png")
                             logo.SetAbsolutePosition(WidthPage - 85, Nps - 60)
@@ -864,7 +864,7 @@ Public Class dPdf
             ' The right margin is 40 points without a logo and 100 with one. The logo sits 10
             ' points further left here than on the fiscal documents.
             Dim ImSz = 40
-            If ImpPres.ToString.ToString <> "Tipo 1" Then
+            If ImpPres.ToString <> "Tipo 1" Then
                 If My.Computer.FileSystem.FileExists(RutaMain.ToString & EmpFolder & "Servicios\logo.png") Then
                     Dim logo As iTextSharp.text.Image = iTextSharp.text.Image.GetInstance(RutaMain.ToString & EmpFolder & "Servicios\logo.png")
                     logo.SetAbsolutePosition(WidthPage - 95, Nps - 60)
@@ -943,7 +943,7 @@ Public Class dPdf
                     cb.SetFontAndSize(baseFont_normal, 14)
                     cb.ShowTextAligned(PdfContentByte.ALIGN_LEFT, NombreEmpresa.ToString(), TextPos, Nps, 0)
 
-                    If ImpPres.ToString.ToString <> "Tipo 1" Then
+                    If ImpPres.ToString <> "Tipo 1" Then
                         If My.Computer.FileSystem.FileExists(RutaMain.ToString & EmpFolder & "Servicios\logo.png") Then
                             Dim logo As iTextSharp.text.Image = iTextSharp.text.Image.GetInstance(RutaMain.ToString & EmpFolder & "Servicios\logo.png")
                             logo.SetAbsolutePosition(WidthPage - 95, Nps - 60)
@@ -1072,7 +1072,7 @@ Public Class dPdf
             cb.SetFontAndSize(baseFont_normal, 14)
             cb.ShowTextAligned(PdfContentByte.ALIGN_LEFT, NombreEmpresa.ToString(), TextPos, Nps, 0)
             Dim ImSz = 20
-            If ImpPres.ToString.ToString <> "Tipo 1" Then
+            If ImpPres.ToString <> "Tipo 1" Then
                 If My.Computer.FileSystem.FileExists(RutaMain.ToString & EmpFolder & "Servicios\logo.png") Then
                     Dim logo As iTextSharp.text.Image = iTextSharp.text.Image.GetInstance(RutaMain.ToString & EmpFolder & "Servicios\logo.png")
                     logo.SetAbsolutePosition(WidthPage - 85, Nps - 60)
@@ -1207,7 +1207,7 @@ Public Class dPdf
                     cb.SetFontAndSize(baseFont_normal, 14)
                     cb.ShowTextAligned(PdfContentByte.ALIGN_LEFT, NombreEmpresa.ToString(), TextPos, Nps, 0)
                     ImSz = 20
-                    If ImpPres.ToString.ToString <> "Tipo 1" Then
+                    If ImpPres.ToString <> "Tipo 1" Then
                         If My.Computer.FileSystem.FileExists(RutaMain.ToString & EmpFolder & "Servicios\logo.png") Then
                             Dim logo As iTextSharp.text.Image = iTextSharp.text.Image.GetInstance(RutaMain.ToString & EmpFolder & "Servicios\logo.png")
                             logo.SetAbsolutePosition(WidthPage - 85, Nps - 60)
@@ -1485,7 +1485,7 @@ Public Class dPdf
             cb.SetFontAndSize(baseFont_normal, 14)
             cb.ShowTextAligned(PdfContentByte.ALIGN_LEFT, NombreEmpresa.ToString(), TextPos, Nps, 0)
             Dim ImSz = 20
-            If ImpPres.ToString.ToString <> "Tipo 1" Then
+            If ImpPres.ToString <> "Tipo 1" Then
                 If My.Computer.FileSystem.FileExists(RutaMain.ToString & EmpFolder & "Servicios\logo.png") Then
                     Dim logo As iTextSharp.text.Image = iTextSharp.text.Image.GetInstance(RutaMain.ToString & EmpFolder & "Servicios\logo.png")
                     logo.SetAbsolutePosition(WidthPage - 85, Nps - 60)
