@@ -26,7 +26,7 @@ Public Class PeriodoChangeSet
 
     Private Sub Button1_Click(sender As Object, e As EventArgs) Handles Button1.Click
         ' The label, not the combo, supplies the chosen period.
-        Reportes.Yumanyitemp = lblelperiodo1.Text
+        Reportes.ValorElegido = lblelperiodo1.Text
         Me.Close()
         Me.Dispose()
     End Sub

@@ -13,7 +13,7 @@ Public Class Reportes
     ''' Friend so the picker dialogs opened in AMake_ProcessStar can write their choice here. It is
     ''' cleared before each dialog, so an empty value afterward means nothing was chosen.
     ''' </summary>
-    Friend Yumanyitemp As String = "" ' guarda string temporal
+    Friend ValorElegido As String = "" ' guarda string temporal
     ''' <summary>
     ''' 0 when the form is opened normally; PrepararEntorno sets another value.
     ''' </summary>
@@ -311,13 +311,13 @@ Public Class Reportes
                 ' no selecciono el aula
                 Return False
             End If
-            ' PeriodoChangeSet returns its choice in Yumanyitemp. Clearing it first means an empty
+            ' PeriodoChangeSet returns its choice in ValorElegido. Clearing it first means an empty
             ' value after the dialog is read as no pick, and the current Now_periodo is used
             ' instead.
-            Yumanyitemp = ""
+            ValorElegido = ""
             PeriodoChangeSet.ShowDialog()
-            If Yumanyitemp = "" Then Yumanyitemp = Now_periodo.ToString
-            If Not Informes.Report_PagosPerio(Val(lblanswer.Text), Yumanyitemp, 1) Then
+            If ValorElegido = "" Then ValorElegido = Now_periodo.ToString
+            If Not Informes.Report_PagosPerio(Val(lblanswer.Text), ValorElegido, 1) Then
                 Return False
             End If
             Lreports.lbltitulor.Text = lbltitulo.Text & " Aula # " & lblanswer.Text
@@ -355,10 +355,10 @@ Public Class Reportes
                 Return False
             End If
         ElseIf key1 = 11 Then ' Listado Todos de Pago del Periodo
-            Yumanyitemp = ""
+            ValorElegido = ""
             PeriodoChangeSet.ShowDialog()
-            If Yumanyitemp = "" Then Yumanyitemp = Now_periodo.ToString
-            If Not Informes.Report_PagosPerio(0, Yumanyitemp, 0) Then
+            If ValorElegido = "" Then ValorElegido = Now_periodo.ToString
+            If Not Informes.Report_PagosPerio(0, ValorElegido, 0) Then
                 Return False
             End If
             Lreports.lbltitulor.Text = lbltitulo.Text
@@ -377,21 +377,21 @@ Public Class Reportes
                 Return False
             End If
             ' pregunta de cuatas debe seleccionar al periodo
-            Yumanyitemp = ""
+            ValorElegido = ""
             PeriodoChangeSet.ShowDialog()
-            If Yumanyitemp = "" Then Yumanyitemp = Now_periodo.ToString()
-            If Not Informes.Report_DeudasPeriodosAulasGrado(Val(lblanswer.Text), Yumanyitemp, 2) Then Return False
+            If ValorElegido = "" Then ValorElegido = Now_periodo.ToString()
+            If Not Informes.Report_DeudasPeriodosAulasGrado(Val(lblanswer.Text), ValorElegido, 2) Then Return False
             Lreports.lbltitulor.Text = lbltitulo.Text & " Grado ID # " & lblanswer.Text & " " & lblanswer.Tag
             Lreports.MdiParent = Main
             Lreports.Label1.Text = "3"
             Lreports.Show()
             Return True
         ElseIf key1 = 13 Then ' Listado de Deudas Pendientes por MES
-            Yumanyitemp = ""
+            ValorElegido = ""
             PeriodoChangeSet.ShowDialog()
-            If Yumanyitemp = "" Then Yumanyitemp = Now_periodo.ToString
+            If ValorElegido = "" Then ValorElegido = Now_periodo.ToString
             ' Val of the month only passes on the month number; the year is not sent.
-            If Not Informes.Report_AlumnosConDeudas(Yumanyitemp, Val(fecha1.Month)) Then Return False
+            If Not Informes.Report_AlumnosConDeudas(ValorElegido, Val(fecha1.Month)) Then Return False
             Lreports.lbltitulor.Text = lbltitulo.Text & " Aula # " & lblanswer.Text
             Lreports.MdiParent = Main
             Lreports.Label1.Text = "3"
@@ -635,14 +635,14 @@ Public Class Reportes
             Lreports.Show()
             Return True
         ElseIf key1 = 72 Then ' Seguridad de un USUARIO
-            ' listasimple returns the chosen user in Yumanyitemp. If PrepararListados returns
-            ' False no dialog opens, Yumanyitemp stays empty, and the error branch runs.
-            Yumanyitemp = ""
+            ' listasimple returns the chosen user in ValorElegido. If PrepararListados returns
+            ' False no dialog opens, ValorElegido stays empty, and the error branch runs.
+            ValorElegido = ""
             If listasimple.PrepararListados(12) Then
                 listasimple.ShowDialog()
             End If
-            If Yumanyitemp <> "" Then
-                If Not Informes.Inf_Seguridad(Format(fecha1.Month, "00") & fecha1.Year, Format(fecha1.Day, "00") & "/" & Format(fecha1.Month, "00") & "/" & fecha1.Year, Yumanyitemp) Then Return False
+            If ValorElegido <> "" Then
+                If Not Informes.Inf_Seguridad(Format(fecha1.Month, "00") & fecha1.Year, Format(fecha1.Day, "00") & "/" & Format(fecha1.Month, "00") & "/" & fecha1.Year, ValorElegido) Then Return False
                 Lreports.lbltitulor.Text = lbltitulo.Text
                 Lreports.MdiParent = Main
                 Lreports.Label1.Text = "11"
@@ -654,12 +654,12 @@ Public Class Reportes
                 Return False
             End If
         ElseIf key1 = 73 Then ' Seguridad de un USUARIO o Dispositivo
-            Yumanyitemp = ""
+            ValorElegido = ""
             If listasimple.PrepararListados(12) Then
                 listasimple.ShowDialog()
             End If
-            If Yumanyitemp <> "" Then
-                If Not Informes.Inf_Seguridad(Format(fecha1.Month, "00") & fecha1.Year, "", Yumanyitemp) Then Return False
+            If ValorElegido <> "" Then
+                If Not Informes.Inf_Seguridad(Format(fecha1.Month, "00") & fecha1.Year, "", ValorElegido) Then Return False
                 Lreports.lbltitulor.Text = lbltitulo.Text
                 Lreports.MdiParent = Main
                 Lreports.Label1.Text = "11"
@@ -708,11 +708,11 @@ Public Class Reportes
             Lreports.Show()
             Return True
         ElseIf key1 = 80 Then ' Listado de Deudas Pendientes por MES
-            Yumanyitemp = ""
+            ValorElegido = ""
             PeriodoChangeSet.ShowDialog()
-            If Yumanyitemp = "" Then Yumanyitemp = Now_periodo.ToString
+            If ValorElegido = "" Then ValorElegido = Now_periodo.ToString
             ' The ToMonth form adds fecha1's month number, 1 to 12, as the third argument.
-            If Not Informes.Report_DeudasPeriodosAulasGradoToMonth(0, Yumanyitemp, Val(fecha1.Month), 0) Then Return False
+            If Not Informes.Report_DeudasPeriodosAulasGradoToMonth(0, ValorElegido, Val(fecha1.Month), 0) Then Return False
             Lreports.lbltitulor.Text = lbltitulo.Text
             Lreports.MdiParent = Main
             Lreports.Label1.Text = "3"
@@ -727,10 +727,10 @@ Public Class Reportes
                 Return False
             End If
             ' pregunta de cuatas debe seleccionar al periodo
-            Yumanyitemp = ""
+            ValorElegido = ""
             PeriodoChangeSet.ShowDialog()
-            If Yumanyitemp = "" Then Yumanyitemp = Now_periodo.ToString()
-            If Not Informes.Report_DeudasPeriodosAulasGradoToMonth(Val(lblanswer.Text), Yumanyitemp, Val(fecha1.Month), 2) Then Return False
+            If ValorElegido = "" Then ValorElegido = Now_periodo.ToString()
+            If Not Informes.Report_DeudasPeriodosAulasGradoToMonth(Val(lblanswer.Text), ValorElegido, Val(fecha1.Month), 2) Then Return False
             Lreports.lbltitulor.Text = lbltitulo.Text & " Grado ID # " & lblanswer.Text & " " & lblanswer.Tag
             Lreports.MdiParent = Main
             Lreports.Label1.Text = "3"
@@ -744,10 +744,10 @@ Public Class Reportes
                 ' no selecciono el aula
                 Return False
             End If
-            Yumanyitemp = ""
+            ValorElegido = ""
             PeriodoChangeSet.ShowDialog()
-            If Yumanyitemp = "" Then Yumanyitemp = Now_periodo.ToString()
-            If Not Informes.Report_DeudasPeriodosAulasGradoToMonth(Val(lblanswer.Text), Yumanyitemp, Val(fecha1.Month), 1) Then Return False
+            If ValorElegido = "" Then ValorElegido = Now_periodo.ToString()
+            If Not Informes.Report_DeudasPeriodosAulasGradoToMonth(Val(lblanswer.Text), ValorElegido, Val(fecha1.Month), 1) Then Return False
             Lreports.lbltitulor.Text = lbltitulo.Text & " Aula # " & lblanswer.Text
             Lreports.MdiParent = Main
             Lreports.Label1.Text = "3"
@@ -755,22 +755,22 @@ Public Class Reportes
             Return True
         ElseIf key1 = 83 Then ' Informe Vitacora
             Dim dual As Boolean = True
-            Yumanyitemp = ""
+            ValorElegido = ""
             ' The picker appears only when OperaStar is set. Without OperaStar, or when
             ' PrepararListados returns False, dual stays True and the report runs with an empty
             ' user filter.
             If OperaStar Then
                 If listasimple.PrepararListados(12) Then
                     listasimple.ShowDialog()
-                    If Yumanyitemp = "" Then dual = False
+                    If ValorElegido = "" Then dual = False
                 End If
             End If
             If dual Then
                 Dim fechaorui = Format(fecha1.Day, "00") & "-" & Format(fecha1.Month, "00") & "-" & fecha1.Year
-                If Not Informes.Inf_RepVitacoPorCajasUserMoneyI(fechaorui, Yumanyitemp, 0) Then
+                If Not Informes.Inf_RepVitacoPorCajasUserMoneyI(fechaorui, ValorElegido, 0) Then
                     Return False
                 End If
-                Lreports.lbltitulor.Text = lbltitulo.Text & " " & Yumanyitemp
+                Lreports.lbltitulor.Text = lbltitulo.Text & " " & ValorElegido
                 Lreports.MdiParent = Main
                 Lreports.Label1.Text = 30
                 Lreports.Show()
@@ -783,20 +783,20 @@ Public Class Reportes
 
         ElseIf key1 = 84 Then ' Informe Vitacora
             Dim dual As Boolean = True
-            Yumanyitemp = ""
+            ValorElegido = ""
             If OperaStar Then
                 ' This key uses list 9; keys 83 and 85 use list 12.
                 If listasimple.PrepararListados(9) Then
                     listasimple.ShowDialog()
-                    If Yumanyitemp = "" Then dual = False
+                    If ValorElegido = "" Then dual = False
                 End If
             End If
             If dual Then
                 Dim fechaorui = Format(fecha1.Day, "00") & "-" & Format(fecha1.Month, "00") & "-" & fecha1.Year
-                If Not Informes.Inf_RepVitacoPorCajasUserMoneyI(fechaorui, Yumanyitemp, 1) Then
+                If Not Informes.Inf_RepVitacoPorCajasUserMoneyI(fechaorui, ValorElegido, 1) Then
                     Return False
                 End If
-                Lreports.lbltitulor.Text = lbltitulo.Text & " " & Yumanyitemp
+                Lreports.lbltitulor.Text = lbltitulo.Text & " " & ValorElegido
                 Lreports.MdiParent = Main
                 Lreports.Label1.Text = 30
                 Lreports.Show()
@@ -808,11 +808,11 @@ Public Class Reportes
             End If
         ElseIf key1 = 85 Then ' Informe Vitacora de Operador
             Dim dual As Boolean = True
-            Yumanyitemp = ""
+            ValorElegido = ""
             If OperaStar Then
                 If listasimple.PrepararListados(12) Then
                     listasimple.ShowDialog()
-                    If Yumanyitemp = "" Then dual = False
+                    If ValorElegido = "" Then dual = False
                 End If
             End If
             If dual Then
@@ -820,7 +820,7 @@ Public Class Reportes
                 Dim fechaorui = Format(fecha1.Day, "00") & "-" & Format(fecha1.Month, "00") & "-" & fecha1.Year
                 ' If the query fails, this branch falls through to the final Return False and
                 ' shows no message of its own.
-                If Informes.Inf_RepVitacoPorCajasUserMoneyI(fechaorui, Yumanyitemp, 0) Then
+                If Informes.Inf_RepVitacoPorCajasUserMoneyI(fechaorui, ValorElegido, 0) Then
                     ' Positional summary of 25 pipe-separated fields: "Histórico", the date, lblp4
                     ' through lblp19, a literal 0, lblp20 through lblp22, then lblp1 through
                     ' lblp3. VitacoradeUsuario gets it as one string, so adding, dropping or
@@ -853,7 +853,7 @@ Public Class Reportes
                "|" & Lreports.lblp3.Text
                     ' The date is passed as dd/MM/yyyy, so "05-03-" plus the year becomes "05/03/"
                     ' plus the year. The chosen user goes in as both of the first two arguments.
-                    vita.VitacoradeUsuario(Yumanyitemp, Yumanyitemp, Replace(fechaorui, "-", "/"), resumen)  ' fecha unica
+                    vita.VitacoradeUsuario(ValorElegido, ValorElegido, Replace(fechaorui, "-", "/"), resumen)  ' fecha unica
                     Return True
                 End If
             Else
@@ -888,14 +888,14 @@ Public Class Reportes
             Lreports.Show()
             Return True
         ElseIf key1 = 88 Then ' Otros Pagos por Usuario
-            Yumanyitemp = ""
+            ValorElegido = ""
             ' Keys 88, 89 and 90 share this shape for the month and differ only in the last
             ' argument: 0, 1 or 2.
             If listasimple.PrepararListados(12) Then listasimple.ShowDialog()
-            If Yumanyitemp <> "" Then
+            If ValorElegido <> "" Then
                 searchquery = Format(fecha1.Month, "00") & "-" & fecha1.Year
-                If Not Informes.Inf_RepPayOtherListUser(searchquery, Yumanyitemp, "", 0) Then Return False
-                Lreports.lbltitulor.Text = lbltitulo.Text & " " & Yumanyitemp
+                If Not Informes.Inf_RepPayOtherListUser(searchquery, ValorElegido, "", 0) Then Return False
+                Lreports.lbltitulor.Text = lbltitulo.Text & " " & ValorElegido
                 Lreports.MdiParent = Main
                 Lreports.Label1.Text = 20
                 Lreports.Show()
@@ -906,12 +906,12 @@ Public Class Reportes
                 Return False
             End If
         ElseIf key1 = 89 Then ' de Otros Pagos realizados por el usuario
-            Yumanyitemp = ""
+            ValorElegido = ""
             If listasimple.PrepararListados(12) Then listasimple.ShowDialog()
-            If Yumanyitemp <> "" Then
+            If ValorElegido <> "" Then
                 searchquery = Format(fecha1.Month, "00") & "-" & fecha1.Year
-                If Not Informes.Inf_RepPayOtherListUser(searchquery, Yumanyitemp, "", 1) Then Return False
-                Lreports.lbltitulor.Text = lbltitulo.Text & " " & Yumanyitemp
+                If Not Informes.Inf_RepPayOtherListUser(searchquery, ValorElegido, "", 1) Then Return False
+                Lreports.lbltitulor.Text = lbltitulo.Text & " " & ValorElegido
                 Lreports.MdiParent = Main
                 Lreports.Label1.Text = 20
                 Lreports.Show()
@@ -922,12 +922,12 @@ Public Class Reportes
                 Return False
             End If
         ElseIf key1 = 90 Then ' de Pagos en Cheque recibidos 
-            Yumanyitemp = ""
+            ValorElegido = ""
             If listasimple.PrepararListados(12) Then listasimple.ShowDialog()
-            If Yumanyitemp <> "" Then
+            If ValorElegido <> "" Then
                 searchquery = Format(fecha1.Month, "00") & "-" & fecha1.Year
-                If Not Informes.Inf_RepPayOtherListUser(searchquery, Yumanyitemp, "", 2) Then Return False
-                Lreports.lbltitulor.Text = lbltitulo.Text & " " & Yumanyitemp
+                If Not Informes.Inf_RepPayOtherListUser(searchquery, ValorElegido, "", 2) Then Return False
+                Lreports.lbltitulor.Text = lbltitulo.Text & " " & ValorElegido
                 Lreports.MdiParent = Main
                 Lreports.Label1.Text = 20
                 Lreports.Show()
@@ -938,14 +938,14 @@ Public Class Reportes
                 Return False
             End If
         ElseIf key1 = 91 Then ' Otros Pagos por Usuario Y Dia
-            Yumanyitemp = ""
+            ValorElegido = ""
             If listasimple.PrepararListados(12) Then listasimple.ShowDialog()
-            If Yumanyitemp <> "" Then
+            If ValorElegido <> "" Then
                 searchquery = Format(fecha1.Month, "00") & "-" & fecha1.Year
                 Dim fecha1or = Format(fecha1.Day, "00") & "/" & Format(fecha1.Month, "00") & "/" & fecha1.Year ' transformar la fecha
                 ' Keys 91, 92 and 93 repeat 88 to 90 with the day added as the third argument.
-                If Not Informes.Inf_RepPayOtherListUser(searchquery, Yumanyitemp, fecha1or, 0) Then Return False
-                Lreports.lbltitulor.Text = lbltitulo.Text & " " & Yumanyitemp
+                If Not Informes.Inf_RepPayOtherListUser(searchquery, ValorElegido, fecha1or, 0) Then Return False
+                Lreports.lbltitulor.Text = lbltitulo.Text & " " & ValorElegido
                 Lreports.MdiParent = Main
                 Lreports.Label1.Text = 20
                 Lreports.Show()
@@ -956,13 +956,13 @@ Public Class Reportes
                 Return False
             End If
         ElseIf key1 = 92 Then ' de Otros Pagos realizados por el usuario Y Dia
-            Yumanyitemp = ""
+            ValorElegido = ""
             If listasimple.PrepararListados(12) Then listasimple.ShowDialog()
-            If Yumanyitemp <> "" Then
+            If ValorElegido <> "" Then
                 searchquery = Format(fecha1.Month, "00") & "-" & fecha1.Year
                 Dim fecha1or = Format(fecha1.Day, "00") & "/" & Format(fecha1.Month, "00") & "/" & fecha1.Year ' transformar la fecha
-                If Not Informes.Inf_RepPayOtherListUser(searchquery, Yumanyitemp, fecha1or, 1) Then Return False
-                Lreports.lbltitulor.Text = lbltitulo.Text & " " & Yumanyitemp
+                If Not Informes.Inf_RepPayOtherListUser(searchquery, ValorElegido, fecha1or, 1) Then Return False
+                Lreports.lbltitulor.Text = lbltitulo.Text & " " & ValorElegido
                 Lreports.MdiParent = Main
                 Lreports.Label1.Text = 20
                 Lreports.Show()
@@ -973,13 +973,13 @@ Public Class Reportes
                 Return False
             End If
         ElseIf key1 = 93 Then ' de Pagos en Cheque recibidos Y Dia
-            Yumanyitemp = ""
+            ValorElegido = ""
             If listasimple.PrepararListados(12) Then listasimple.ShowDialog()
-            If Yumanyitemp <> "" Then
+            If ValorElegido <> "" Then
                 searchquery = Format(fecha1.Month, "00") & "-" & fecha1.Year
                 Dim fecha1or = Format(fecha1.Day, "00") & "/" & Format(fecha1.Month, "00") & "/" & fecha1.Year ' transformar la fecha
-                If Not Informes.Inf_RepPayOtherListUser(searchquery, Yumanyitemp, fecha1or, 2) Then Return False
-                Lreports.lbltitulor.Text = lbltitulo.Text & " " & Yumanyitemp
+                If Not Informes.Inf_RepPayOtherListUser(searchquery, ValorElegido, fecha1or, 2) Then Return False
+                Lreports.lbltitulor.Text = lbltitulo.Text & " " & ValorElegido
                 Lreports.MdiParent = Main
                 Lreports.Label1.Text = 20
                 Lreports.Show()

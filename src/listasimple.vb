@@ -1,6 +1,6 @@
 ''' <summary>
 ''' Picker for the reports: PrepararListados(12) lists the users, 9 the stations. The pick goes to
-''' Reportes.Yumanyitemp; Cancel leaves it as the caller set it.
+''' Reportes.ValorElegido; Cancel leaves it as the caller set it.
 ''' </summary>
 Public Class listasimple
 
@@ -29,7 +29,7 @@ Public Class listasimple
 
     Private Sub Elegir()
         If lst1.SelectedIndex < 0 Then Exit Sub
-        Reportes.Yumanyitemp = lst1.SelectedItem.ToString
+        Reportes.ValorElegido = lst1.SelectedItem.ToString
         Me.DialogResult = DialogResult.OK
         Me.Close()
     End Sub
