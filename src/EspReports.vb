@@ -25,9 +25,7 @@ Public Class Espreports
     Public Sub PreparaVirtualGrid(ByVal ilo As Integer)
         VirtualGrid.Columns.Clear()
         Dim k As Integer
-        Dim u As Integer
-        u = ilo
-        For k = 0 To u
+        For k = 0 To ilo
             ' The column name is k turned into text ("0", "1", …), and the header is "list" plus
             ' that number.
             VirtualGrid.Columns.Add(k, "list" & k)
