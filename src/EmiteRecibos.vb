@@ -3,7 +3,7 @@
 ''' con Facturacion.RecibosAll.
 ''' </summary>
 Public Class EmiteRecibos
-    Private ReadOnly Esther As New Prod_listados
+    Private ReadOnly ListadosProd As New Prod_listados
 
     Private Sub EmiteRecibos_Load(sender As Object, e As EventArgs) Handles MyBase.Load
         lblconcepto.Text = CStr(lblconcepto.Tag)

@@ -124,11 +124,11 @@ Partial Public Class Facturacion
         ' 1 adds the category 2 text, then Mone, then "150.5/ ". The amount is formatted by
         ' Double's default ToString.
         If iValorPagoMontos(0) > 0 Then
-            MontosPagos1.Append(Esther.DevCategoriaMedioPagoSTR(1) & " " & Mone.ToString & " " & iValorPagoMontos(0) & "/ ")
+            MontosPagos1.Append(ListadosProd.DevCategoriaMedioPagoSTR(1) & " " & Mone.ToString & " " & iValorPagoMontos(0) & "/ ")
         End If
         Dim ioUT2 As String
         If iValorPagoMontos(1) > 0 Then
-            MontosPagos1.Append(Esther.DevCategoriaMedioPagoSTR(2) & " " & Mone.ToString & " " & iValorPagoMontos(1) & "/ ")
+            MontosPagos1.Append(ListadosProd.DevCategoriaMedioPagoSTR(2) & " " & Mone.ToString & " " & iValorPagoMontos(1) & "/ ")
             ioUT2 = " "
             ' A detail string is used only when it is longer than one character. A Nothing detail
             ' in a slot with a positive amount throws here.
@@ -138,7 +138,7 @@ Partial Public Class Facturacion
         End If
         Dim ioUT3 As String
         If iValorPagoMontos(2) > 0 Then
-            MontosPagos1.Append(Esther.DevCategoriaMedioPagoSTR(3) & " " & Mone.ToString & " " & iValorPagoMontos(2) & "/ ")
+            MontosPagos1.Append(ListadosProd.DevCategoriaMedioPagoSTR(3) & " " & Mone.ToString & " " & iValorPagoMontos(2) & "/ ")
             ioUT3 = " "
             If iValorPagoDetalles(2).Length > 1 Then
                 ioUT3 = " (" & iValorPagoDetalles(2) & ")"
@@ -146,7 +146,7 @@ Partial Public Class Facturacion
         End If
         Dim ioUT4 As String
         If iValorPagoMontos(3) > 0 Then
-            MontosPagos1.Append(Esther.DevCategoriaMedioPagoSTR(4) & " " & Mone.ToString & " " & iValorPagoMontos(3) & "/ ")
+            MontosPagos1.Append(ListadosProd.DevCategoriaMedioPagoSTR(4) & " " & Mone.ToString & " " & iValorPagoMontos(3) & "/ ")
             ioUT4 = " "
             If iValorPagoDetalles(3).Length > 1 Then
                 ioUT4 = " (" & iValorPagoDetalles(3) & ")"
@@ -155,7 +155,7 @@ Partial Public Class Facturacion
         Dim ioUT5 As String
         If iValorPagoMontos(4) > 0 Then
             ' Slot 4 maps to category 10, not 5.
-            MontosPagos1.Append(Esther.DevCategoriaMedioPagoSTR(10) & " " & Mone.ToString & " " & iValorPagoMontos(4) & "/ ")
+            MontosPagos1.Append(ListadosProd.DevCategoriaMedioPagoSTR(10) & " " & Mone.ToString & " " & iValorPagoMontos(4) & "/ ")
             ioUT5 = " "
             If iValorPagoDetalles(4).Length > 1 Then
                 ioUT5 = " (" & iValorPagoDetalles(4) & ")"
@@ -164,7 +164,7 @@ Partial Public Class Facturacion
         Dim ioUT6 As String
         If iValorPagoMontos(5) > 0 Then
             ' Slots 5 and 6 map to categories 6 and 5, the reverse of their order.
-            MontosPagos1.Append(Esther.DevCategoriaMedioPagoSTR(6) & " " & Mone.ToString & " " & iValorPagoMontos(5) & "/ ")
+            MontosPagos1.Append(ListadosProd.DevCategoriaMedioPagoSTR(6) & " " & Mone.ToString & " " & iValorPagoMontos(5) & "/ ")
             ioUT6 = " "
             If iValorPagoDetalles(5).Length > 1 Then
                 ioUT6 = " (" & iValorPagoDetalles(5) & ")"
@@ -172,7 +172,7 @@ Partial Public Class Facturacion
         End If
         Dim ioUT7 As String
         If iValorPagoMontos(6) > 0 Then
-            MontosPagos1.Append(Esther.DevCategoriaMedioPagoSTR(5) & " " & Mone.ToString & " " & iValorPagoMontos(6) & "/ ")
+            MontosPagos1.Append(ListadosProd.DevCategoriaMedioPagoSTR(5) & " " & Mone.ToString & " " & iValorPagoMontos(6) & "/ ")
             ioUT7 = " "
             If iValorPagoDetalles(6).Length > 1 Then
                 ioUT7 = " (" & iValorPagoDetalles(6) & ")"
@@ -180,7 +180,7 @@ Partial Public Class Facturacion
         End If
         Dim ioUT8 As String
         If iValorPagoMontos(7) > 0 Then
-            MontosPagos1.Append(Esther.DevCategoriaMedioPagoSTR(7) & " " & Mone.ToString & " " & iValorPagoMontos(7) & "/ ")
+            MontosPagos1.Append(ListadosProd.DevCategoriaMedioPagoSTR(7) & " " & Mone.ToString & " " & iValorPagoMontos(7) & "/ ")
             ioUT8 = " "
             If iValorPagoDetalles(7).Length > 1 Then
                 ioUT8 = " (" & iValorPagoDetalles(7) & ")"
@@ -190,7 +190,7 @@ Partial Public Class Facturacion
         Dim ioUT10 As String
         If iValorPagoMontos(9) > 0 Then
             ' Slot 9 uses category 4, the same text as slot 3.
-            MontosPagos1.Append(Esther.DevCategoriaMedioPagoSTR(4) & " " & Mone.ToString & " " & iValorPagoMontos(9) & "/ ")
+            MontosPagos1.Append(ListadosProd.DevCategoriaMedioPagoSTR(4) & " " & Mone.ToString & " " & iValorPagoMontos(9) & "/ ")
             ioUT10 = " "
             If iValorPagoDetalles(9).Length > 1 Then
                 ioUT10 = " (" & iValorPagoDetalles(9) & ")"
@@ -200,7 +200,7 @@ Partial Public Class Facturacion
         Dim ioUT11 As String
         If iValorPagoMontos(10) > 0 Then
             ' Slot 10 uses category 10, the same text as slot 4.
-            MontosPagos1.Append(Esther.DevCategoriaMedioPagoSTR(10) & " " & Mone.ToString & " " & iValorPagoMontos(10) & "/ ")
+            MontosPagos1.Append(ListadosProd.DevCategoriaMedioPagoSTR(10) & " " & Mone.ToString & " " & iValorPagoMontos(10) & "/ ")
             ioUT11 = " "
             If iValorPagoDetalles(10).Length > 1 Then
                 ioUT11 = " (" & iValorPagoDetalles(10) & ")"

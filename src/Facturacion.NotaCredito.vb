@@ -95,50 +95,50 @@ Partial Public Class Facturacion
         ' Nothing. Each positive amount adds "category currency amount/ ". For example, 150.5 in
         ' slot 0 adds "<category 1> <Mone> 150.5/ ".
         If iValorPagoMontos(0) > 0 Then
-            MontosPagos1.Append(Esther.DevCategoriaMedioPagoSTR(1) & " " & Mone.ToString & " " & iValorPagoMontos(0) & "/ ")
+            MontosPagos1.Append(ListadosProd.DevCategoriaMedioPagoSTR(1) & " " & Mone.ToString & " " & iValorPagoMontos(0) & "/ ")
         End If
         If iValorPagoMontos(1) > 0 Then
-            MontosPagos1.Append(Esther.DevCategoriaMedioPagoSTR(2) & " " & Mone.ToString & " " & iValorPagoMontos(1) & "/ ")
+            MontosPagos1.Append(ListadosProd.DevCategoriaMedioPagoSTR(2) & " " & Mone.ToString & " " & iValorPagoMontos(1) & "/ ")
             Dim Si_Detalles As String = " "
             If iValorPagoDetalles(1).Length > 1 Then Si_Detalles = " (" & iValorPagoDetalles(1) & ")"
         End If
         If iValorPagoMontos(2) > 0 Then
-            MontosPagos1.Append(Esther.DevCategoriaMedioPagoSTR(3) & " " & Mone.ToString & " " & iValorPagoMontos(2) & "/ ")
+            MontosPagos1.Append(ListadosProd.DevCategoriaMedioPagoSTR(3) & " " & Mone.ToString & " " & iValorPagoMontos(2) & "/ ")
             Dim Si_Detalles1 As String = " "
             If iValorPagoDetalles(2).Length > 1 Then Si_Detalles1 = " (" & iValorPagoDetalles(2) & ")"
         End If
         If iValorPagoMontos(3) > 0 Then
-            MontosPagos1.Append(Esther.DevCategoriaMedioPagoSTR(4) & " " & Mone.ToString & " " & iValorPagoMontos(3) & "/ ")
+            MontosPagos1.Append(ListadosProd.DevCategoriaMedioPagoSTR(4) & " " & Mone.ToString & " " & iValorPagoMontos(3) & "/ ")
             Dim Si_Detalles2 As String = " "
             If iValorPagoDetalles(3).Length > 1 Then Si_Detalles2 = " (" & iValorPagoDetalles(3) & ")"
         End If
         If iValorPagoMontos(4) > 0 Then
-            MontosPagos1.Append(Esther.DevCategoriaMedioPagoSTR(10) & " " & Mone.ToString & " " & iValorPagoMontos(4) & "/ ")
+            MontosPagos1.Append(ListadosProd.DevCategoriaMedioPagoSTR(10) & " " & Mone.ToString & " " & iValorPagoMontos(4) & "/ ")
             Dim Si_Detalles3 As String = " "
             If iValorPagoDetalles(4).Length > 1 Then Si_Detalles3 = " (" & iValorPagoDetalles(4) & ")"
         End If
         If iValorPagoMontos(5) > 0 Then
-            MontosPagos1.Append(Esther.DevCategoriaMedioPagoSTR(6) & " " & Mone.ToString & " " & iValorPagoMontos(5) & "/ ")
+            MontosPagos1.Append(ListadosProd.DevCategoriaMedioPagoSTR(6) & " " & Mone.ToString & " " & iValorPagoMontos(5) & "/ ")
             Dim Si_Detalles4 As String = " "
             If iValorPagoDetalles(5).Length > 1 Then Si_Detalles4 = " (" & iValorPagoDetalles(5) & ")"
         End If
         If iValorPagoMontos(6) > 0 Then
-            MontosPagos1.Append(Esther.DevCategoriaMedioPagoSTR(5) & " " & Mone.ToString & " " & iValorPagoMontos(6) & "/ ")
+            MontosPagos1.Append(ListadosProd.DevCategoriaMedioPagoSTR(5) & " " & Mone.ToString & " " & iValorPagoMontos(6) & "/ ")
             Dim Si_Detalles5 As String = " "
             If iValorPagoDetalles(6).Length > 1 Then Si_Detalles5 = " (" & iValorPagoDetalles(6) & ")"
         End If
         If iValorPagoMontos(7) > 0 Then
-            MontosPagos1.Append(Esther.DevCategoriaMedioPagoSTR(7) & " " & Mone.ToString & " " & iValorPagoMontos(7) & "/ ")
+            MontosPagos1.Append(ListadosProd.DevCategoriaMedioPagoSTR(7) & " " & Mone.ToString & " " & iValorPagoMontos(7) & "/ ")
             Dim Si_Detalles6 As String = " "
             If iValorPagoDetalles(7).Length > 1 Then Si_Detalles6 = " (" & iValorPagoDetalles(7) & ")"
         End If
         If iValorPagoMontos(9) > 0 Then
-            MontosPagos1.Append(Esther.DevCategoriaMedioPagoSTR(4) & " " & Mone.ToString & " " & iValorPagoMontos(9) & "/ ")
+            MontosPagos1.Append(ListadosProd.DevCategoriaMedioPagoSTR(4) & " " & Mone.ToString & " " & iValorPagoMontos(9) & "/ ")
             Dim Si_Detalles7 As String = " "
             If iValorPagoDetalles(9).Length > 1 Then Si_Detalles7 = " (" & iValorPagoDetalles(9) & ")"
         End If
         If iValorPagoMontos(10) > 0 Then
-            MontosPagos1.Append(Esther.DevCategoriaMedioPagoSTR(10) & " " & Mone.ToString & " " & iValorPagoMontos(10) & "/ ")
+            MontosPagos1.Append(ListadosProd.DevCategoriaMedioPagoSTR(10) & " " & Mone.ToString & " " & iValorPagoMontos(10) & "/ ")
             Dim Si_Detalles8 As String = " "
             If iValorPagoDetalles(10).Length > 1 Then Si_Detalles8 = " (" & iValorPagoDetalles(10) & ")"
         End If

@@ -81,10 +81,10 @@ Partial Public Class Facturacion
         ' and "150.5/ ". CStr follows the current culture, so the decimal separator may print as a
         ' comma.
         If iValorPagoMontos(0) > 0.0 Then
-            MontosPagos1.Append(Esther.DevCategoriaMedioPagoSTR(1) + " " + ModMain.Mone.ToString + " " + CStr(iValorPagoMontos(0)) + "/ ")
+            MontosPagos1.Append(ListadosProd.DevCategoriaMedioPagoSTR(1) + " " + ModMain.Mone.ToString + " " + CStr(iValorPagoMontos(0)) + "/ ")
         End If
         If iValorPagoMontos(1) > 0.0 Then
-            MontosPagos1.Append(Esther.DevCategoriaMedioPagoSTR(2) + " " + ModMain.Mone.ToString + " " + CStr(iValorPagoMontos(1)) + "/ ")
+            MontosPagos1.Append(ListadosProd.DevCategoriaMedioPagoSTR(2) + " " + ModMain.Mone.ToString + " " + CStr(iValorPagoMontos(1)) + "/ ")
             Dim iDeta As String = " "
             ' A detail string is read only when its amount is above zero, and then it must not be
             ' Nothing, or Length throws.
@@ -93,14 +93,14 @@ Partial Public Class Facturacion
             End If
         End If
         If iValorPagoMontos(2) > 0.0 Then
-            MontosPagos1.Append(Esther.DevCategoriaMedioPagoSTR(3) + " " + ModMain.Mone.ToString + " " + CStr(iValorPagoMontos(2)) + "/ ")
+            MontosPagos1.Append(ListadosProd.DevCategoriaMedioPagoSTR(3) + " " + ModMain.Mone.ToString + " " + CStr(iValorPagoMontos(2)) + "/ ")
             Dim iDeta As String = " "
             If iValorPagoDetalles(2).Length > 1 Then
                 iDeta = " (" + iValorPagoDetalles(2) + ")"
             End If
         End If
         If iValorPagoMontos(3) > 0.0 Then
-            MontosPagos1.Append(Esther.DevCategoriaMedioPagoSTR(4) + " " + ModMain.Mone.ToString + " " + CStr(iValorPagoMontos(3)) + "/ ")
+            MontosPagos1.Append(ListadosProd.DevCategoriaMedioPagoSTR(4) + " " + ModMain.Mone.ToString + " " + CStr(iValorPagoMontos(3)) + "/ ")
             Dim iDeta As String = " "
             If iValorPagoDetalles(3).Length > 1 Then
                 iDeta = " (" + iValorPagoDetalles(3) + ")"
@@ -109,42 +109,42 @@ Partial Public Class Facturacion
         ' Index 4 prints category 10, like index 10. Index 9 prints category 4, like index 3.
         ' Indexes 5 and 6 map to categories 6 and 5.
         If iValorPagoMontos(4) > 0.0 Then
-            MontosPagos1.Append(Esther.DevCategoriaMedioPagoSTR(10) + " " + ModMain.Mone.ToString + " " + CStr(iValorPagoMontos(4)) + "/ ")
+            MontosPagos1.Append(ListadosProd.DevCategoriaMedioPagoSTR(10) + " " + ModMain.Mone.ToString + " " + CStr(iValorPagoMontos(4)) + "/ ")
             Dim iDeta As String = " "
             If iValorPagoDetalles(4).Length > 1 Then
                 iDeta = " (" + iValorPagoDetalles(4) + ")"
             End If
         End If
         If iValorPagoMontos(5) > 0.0 Then
-            MontosPagos1.Append(Esther.DevCategoriaMedioPagoSTR(6) + " " + ModMain.Mone.ToString + " " + CStr(iValorPagoMontos(5)) + "/ ")
+            MontosPagos1.Append(ListadosProd.DevCategoriaMedioPagoSTR(6) + " " + ModMain.Mone.ToString + " " + CStr(iValorPagoMontos(5)) + "/ ")
             Dim iDeta As String = " "
             If iValorPagoDetalles(5).Length > 1 Then
                 iDeta = " (" + iValorPagoDetalles(5) + ")"
             End If
         End If
         If iValorPagoMontos(6) > 0.0 Then
-            MontosPagos1.Append(Esther.DevCategoriaMedioPagoSTR(5) + " " + ModMain.Mone.ToString + " " + CStr(iValorPagoMontos(6)) + "/ ")
+            MontosPagos1.Append(ListadosProd.DevCategoriaMedioPagoSTR(5) + " " + ModMain.Mone.ToString + " " + CStr(iValorPagoMontos(6)) + "/ ")
             Dim iDeta As String = " "
             If iValorPagoDetalles(6).Length > 1 Then
                 iDeta = " (" + iValorPagoDetalles(6) + ")"
             End If
         End If
         If iValorPagoMontos(7) > 0.0 Then
-            MontosPagos1.Append(Esther.DevCategoriaMedioPagoSTR(7) + " " + ModMain.Mone.ToString + " " + CStr(iValorPagoMontos(7)) + "/ ")
+            MontosPagos1.Append(ListadosProd.DevCategoriaMedioPagoSTR(7) + " " + ModMain.Mone.ToString + " " + CStr(iValorPagoMontos(7)) + "/ ")
             Dim iDeta As String = " "
             If iValorPagoDetalles(7).Length > 1 Then
                 iDeta = " (" + iValorPagoDetalles(7) + ")"
             End If
         End If
         If iValorPagoMontos(9) > 0.0 Then
-            MontosPagos1.Append(Esther.DevCategoriaMedioPagoSTR(4) + " " + ModMain.Mone.ToString + " " + CStr(iValorPagoMontos(9)) + "/ ")
+            MontosPagos1.Append(ListadosProd.DevCategoriaMedioPagoSTR(4) + " " + ModMain.Mone.ToString + " " + CStr(iValorPagoMontos(9)) + "/ ")
             Dim iDeta As String = " "
             If iValorPagoDetalles(9).Length > 1 Then
                 iDeta = " (" + iValorPagoDetalles(9) + ")"
             End If
         End If
         If iValorPagoMontos(10) > 0.0 Then
-            MontosPagos1.Append(Esther.DevCategoriaMedioPagoSTR(10) + " " + ModMain.Mone.ToString + " " + CStr(iValorPagoMontos(10)) + "/ ")
+            MontosPagos1.Append(ListadosProd.DevCategoriaMedioPagoSTR(10) + " " + ModMain.Mone.ToString + " " + CStr(iValorPagoMontos(10)) + "/ ")
             Dim iDeta As String = " "
             If iValorPagoDetalles(10).Length > 1 Then
                 iDeta = " (" + iValorPagoDetalles(10) + ")"

@@ -53,7 +53,7 @@ Partial Public Class Facturacion
     Dim PorActual, lineamaxima, linea As Integer
     Dim final As Boolean
     Dim tipoTicket, page1 As Integer
-    Dim Esther As New Prod_listados
+    Dim ListadosProd As New Prod_listados
     Private Cuufe1 As String = ""
     ''' <summary>
     ''' Upper bounds, not counts: 91 option slots (0 to 90) and 4 data slots (0 to 3).

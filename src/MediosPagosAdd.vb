@@ -17,7 +17,7 @@ Public Class MediosPagosAdd
     ''' </summary>
     Private fechaDelPagoRef As String = Main.LblFecaja.Text
     Private idbankpropio As Integer = 0
-    Private ReadOnly Esther As New Prod_listados()
+    Private ReadOnly ListadosProd As New Prod_listados()
     Dim sTipoDocumento As Byte = 0
     Private NoPermiteMontoSuperior As Boolean
     Private CategoriaPaysToNegar1 As Byte = 0
@@ -194,7 +194,7 @@ Public Class MediosPagosAdd
                         ' InformarPago read them by index. Column 5 gets mpdigitalfisico, column
                         ' 13 gets the gateway id and column 17 gets mppredefine, which
                         ' InformarPago sends to the gateway as Codifor.
-                        Db1.Rows.Add(Nothing, concepto, monedaMPname, Esther.DevCategoriaMedioPagoSTR(tipoMP), idcode, Isdigital, Val(MyData.Rows(cuenta)("mpnacinternac").ToString), Val(MyData.Rows(cuenta)("mpemiteorecibe").ToString), Val(MyData.Rows(cuenta)("mpsobreretntipo").ToString), CDbl(MyData.Rows(cuenta)("mpretencionporcent").ToString), Val(MyData.Rows(cuenta)("mpdecimales").ToString), Val(MyData.Rows(cuenta)("mpbancario").ToString), Val(MyData.Rows(cuenta)("mpidbanco").ToString), Val(MyData.Rows(cuenta)("mpidpasarela").ToString), Sicobraigtf, "", "", tipoMpRecord)
+                        Db1.Rows.Add(Nothing, concepto, monedaMPname, ListadosProd.DevCategoriaMedioPagoSTR(tipoMP), idcode, Isdigital, Val(MyData.Rows(cuenta)("mpnacinternac").ToString), Val(MyData.Rows(cuenta)("mpemiteorecibe").ToString), Val(MyData.Rows(cuenta)("mpsobreretntipo").ToString), CDbl(MyData.Rows(cuenta)("mpretencionporcent").ToString), Val(MyData.Rows(cuenta)("mpdecimales").ToString), Val(MyData.Rows(cuenta)("mpbancario").ToString), Val(MyData.Rows(cuenta)("mpidbanco").ToString), Val(MyData.Rows(cuenta)("mpidpasarela").ToString), Sicobraigtf, "", "", tipoMpRecord)
                         Db1.Rows(Db1.RowCount - 1).Height = 60
                         ' Each method's image comes from ppayp plus its code, with the default
                         ' image used when that file is missing. If the image fails to load, the
@@ -229,7 +229,7 @@ Public Class MediosPagosAdd
     Private Sub LlenarSaldoaFavor(ByVal tiposPagoas As Byte)
         Try
             Dim idcode As Byte = 0
-            Dim concepto As String = Esther.DevCategoriaMedioPagoSTR(5)
+            Dim concepto As String = ListadosProd.DevCategoriaMedioPagoSTR(5)
             Dim tipoMP As Byte = 5
             Dim monedaMP As Byte = 0
             Dim monedaMPname As String = Mone.ToString
@@ -240,7 +240,7 @@ Public Class MediosPagosAdd
             If Confieguras = True Then
                 Sicobraigtf = 1
             End If
-            Db1.Rows.Add(Nothing, concepto, monedaMPname, Esther.DevCategoriaMedioPagoSTR(tipoMP), idcode, Isdigital, 0, tiposPagoas, 0, 0, DecTot, 0, 0, 0, Sicobraigtf, "", "", monedaMP)
+            Db1.Rows.Add(Nothing, concepto, monedaMPname, ListadosProd.DevCategoriaMedioPagoSTR(tipoMP), idcode, Isdigital, 0, tiposPagoas, 0, 0, DecTot, 0, 0, 0, Sicobraigtf, "", "", monedaMP)
             Db1.Rows(Db1.RowCount - 1).Height = 60
             Dim url As String = RutaMain.ToString & EmpFolder & "Servicios\ppayp" & idcode & ".png"
             Dim urllocal As String = RutaLocal.ToString & "Others\xidefault.png"
@@ -270,7 +270,7 @@ Public Class MediosPagosAdd
             Dim saldoDol As Double = divicionBsDolPeso(1)
             Dim saldoPeso As Double = divicionBsDolPeso(2)
             Dim idcode As Byte = 0
-            Dim concepto As String = Esther.DevCategoriaMedioPagoSTR(12)
+            Dim concepto As String = ListadosProd.DevCategoriaMedioPagoSTR(12)
             Dim tipoMP As Byte = 12
             Dim monedaMP As Byte = 0
             Dim monedaMPname As String = Mone.ToString
@@ -285,7 +285,7 @@ Public Class MediosPagosAdd
             ' calls this sub.
             Dim tForma As Byte = 2
             If saldoBs > 0 Or saldoDol > 0 Or saldoPeso > 0 Then
-                Db1.Rows.Add(Nothing, concepto, monedaMPname, Esther.DevCategoriaMedioPagoSTR(tipoMP), idcode, Isdigital, 0, tForma, 0, 0, DecTot, 0, 0, 0, Sicobraigtf, "", "", monedaMP)
+                Db1.Rows.Add(Nothing, concepto, monedaMPname, ListadosProd.DevCategoriaMedioPagoSTR(tipoMP), idcode, Isdigital, 0, tForma, 0, 0, DecTot, 0, 0, 0, Sicobraigtf, "", "", monedaMP)
             Else
                 Exit Sub
             End If
@@ -397,7 +397,7 @@ Public Class MediosPagosAdd
         MontoPagadoOtraMOneda = MontoPagado
         ' The category is read back from its display text, so DevCategoriaMedioPagoSTR and
         ' DevCategoriaMedioPagoBYTE must stay inverse to each other.
-        Dim TipodeMedioaVincular As Byte = Esther.DevCategoriaMedioPagoBYTE(Db1.Item(3, slrow).Value)
+        Dim TipodeMedioaVincular As Byte = ListadosProd.DevCategoriaMedioPagoBYTE(Db1.Item(3, slrow).Value)
         Dim codiddemediopago As Byte = Val(Db1.Item(4, slrow).Value)
         nMonedaOriginal = Db1.Item(2, slrow).Value
         nMonedaOriginalID = DevMonedaID(nMonedaOriginal)
@@ -506,7 +506,7 @@ Public Class MediosPagosAdd
                 ' lblaction chooses which calling form's labels are added up to give the document
                 ' amount.
                 Dim montonew As Double = PreparaCalculosDocs(retTipoRete, Val(lblaction.Text))
-                Dim CategoriaPg As String = Esther.DevTiporetenSTR(retTipoRete)
+                Dim CategoriaPg As String = ListadosProd.DevTiporetenSTR(retTipoRete)
                 Tpay_Docs.SetInfoData(categoriatitULO, categoriatitULO, CategoriaPg, nMonedaOriginal, montonew, porctRete, CajaAbierta)
                 Tpay_Docs.ShowDialog()
                 If MontoPagado > 0 Then
@@ -674,7 +674,7 @@ Public Class MediosPagosAdd
         If ModoRobot = 1 Then
             If Db1.RowCount > 0 Then
                 For i As Integer = 0 To Db1.RowCount - 1
-                    If Db1.Item(3, i).Value = Esther.DevCategoriaMedioPagoSTR(1) Then
+                    If Db1.Item(3, i).Value = ListadosProd.DevCategoriaMedioPagoSTR(1) Then
                         Db1.Rows(i).Selected = True
                         slrow = i
                         Me.Refresh()

@@ -7,7 +7,7 @@ Imports MySql.Data.MySqlClient
 ''' </summary>
 Public Class MediosPagosConf
 
-    Private ReadOnly Esther As New Prod_listados()
+    Private ReadOnly ListadosProd As New Prod_listados()
     ''' <summary>Editable categories, in the order the setup tab lists them.</summary>
     Private ReadOnly CategoriasEditables() As Integer = {1, 4, 2, 3, 6, 7, 9, 8}
     Dim DatosMedios As New DataTable
@@ -28,7 +28,7 @@ Public Class MediosPagosConf
         Db1.Columns(4).Width = 70
         cmbcategoria.Items.Clear()
         For Each k As Integer In CategoriasEditables
-            cmbcategoria.Items.Add(Esther.DevCategoriaMedioPagoSTR(k))
+            cmbcategoria.Items.Add(ListadosProd.DevCategoriaMedioPagoSTR(k))
         Next
         cmbmoneda.Items.Clear()
         IdMonedas.Clear()
@@ -62,7 +62,7 @@ Public Class MediosPagosConf
             MyAdapter.Fill(MyData)
             DatosMedios = MyData
             For Each fila As DataRow In MyData.Rows
-                Db1.Rows.Add(fila("mpidcode").ToString, fila("mpnombre").ToString, Esther.DevCategoriaMedioPagoSTR(Val(fila("mptipo").ToString)),
+                Db1.Rows.Add(fila("mpidcode").ToString, fila("mpnombre").ToString, ListadosProd.DevCategoriaMedioPagoSTR(Val(fila("mptipo").ToString)),
                              DevMonedaSTR(Val(fila("mpmoneda").ToString)), fila("mpposicion").ToString)
             Next
             CN_Close(CoN)
@@ -99,7 +99,7 @@ Public Class MediosPagosConf
             If Val(fila("mpidcode").ToString) = nid Then
                 lblid.Text = nid
                 txtnombre.Text = fila("mpnombre").ToString
-                cmbcategoria.Text = Esther.DevCategoriaMedioPagoSTR(Val(fila("mptipo").ToString))
+                cmbcategoria.Text = ListadosProd.DevCategoriaMedioPagoSTR(Val(fila("mptipo").ToString))
                 cmbmoneda.SelectedIndex = Math.Max(0, IdMonedas.IndexOf(CInt(Val(fila("mpmoneda").ToString))))
                 cmbemite.SelectedIndex = Math.Min(2, Math.Max(0, CInt(Val(fila("mpemiteorecibe").ToString))))
                 cmbretencion.SelectedIndex = Math.Min(3, Math.Max(0, CInt(Val(fila("mpsobreretntipo").ToString))))
@@ -132,7 +132,7 @@ Public Class MediosPagosConf
         End If
         Return CrearVariosParam(nsql,
             "@nombre", Trim(txtnombre.Text),
-            "@tipo", CInt(Esther.DevCategoriaMedioPagoBYTE(cmbcategoria.Text)),
+            "@tipo", CInt(ListadosProd.DevCategoriaMedioPagoBYTE(cmbcategoria.Text)),
             "@moneda", IdMonedas(Math.Max(0, cmbmoneda.SelectedIndex)),
             "@emite", cmbemite.SelectedIndex,
             "@posicion", CInt(nuposicion.Value),

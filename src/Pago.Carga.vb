@@ -47,7 +47,7 @@ Partial Public Class Pago
                     DbPagos.Rows.Add(New Object() {Nothing, sdeta, smoneda,
                                                               dte & My_Formati(smontob, DecTot, 1), dte & My_Formati(smontoa, DecTot, 1),
                                                               sref, sidvinccpay, Val(MyData.Rows(I)("sidpayme").ToString), Val(MyData.Rows(I)("sidped").ToString),
-                                                              Esther.DevCategoriaMedioPagoSTR(stipopago), My_Formati(stcambio, DecTot, 1), sdatepayme, stime_reg,
+                                                              ListadosProd.DevCategoriaMedioPagoSTR(stipopago), My_Formati(stcambio, DecTot, 1), sdatepayme, stime_reg,
                                                               Val(MyData.Rows(I)("sidbank").ToString), sdebehaber,
                                                               CBool(MyData.Rows(I)("sstatuspayme").ToString), CBool(MyData.Rows(I)("sambito").ToString), sdatepay,
                                                               Val(MyData.Rows(I)("sidbankget").ToString), MyData.Rows(I)("sphone").ToString, MyData.Rows(I)("sdetb").ToString, scontar, Val(MyData.Rows(I)("sfree").ToString),

@@ -72,7 +72,7 @@ Partial Public Class Pago
 
         Me.DbPagos.Rows.Add(Nothing, nom1, Mone.ToString _
                      , simboloMone & My_Formati(mongo, DecTot, 1), simboloMone & My_Formati(mongo, DecTot, 1) _
-                      , 1083, 0, nDesc, Val(LblPedidoE.Tag), Esther.DevCategoriaMedioPagoSTR(whatsMediotype) _
+                      , 1083, 0, nDesc, Val(LblPedidoE.Tag), ListadosProd.DevCategoriaMedioPagoSTR(whatsMediotype) _
                       , My_Formati(adicionalBS, DecTot, 1), Main.LblFecaja.Text, Main.lblhora.Text, 0, barra _
                       , False, False, Main.LblFecaja.Text, 0, "", Main.LblFecaja.Text, 0, 0, False, 0)
 

@@ -13,7 +13,7 @@ Partial Public Class Pago
     'Required by the Windows Form Designer
 
     Dim Nlimit As Integer = 0
-    Private ReadOnly Esther As New Prod_listados
+    Private ReadOnly ListadosProd As New Prod_listados
     Dim Sipalivvoscobro As Boolean = False
     Dim LaTipoMone As Integer = 0
     Friend AlertadePagoPrevio As Byte = 0

@@ -123,7 +123,7 @@ Partial Public Class Pagos
         ClienteARIF1 = Replace(ClienteARIF1, "-", "")
         RecibeDatos1 = ObtenerDatosdeClientes(ClienteARIF1, 1)
         If RecibeDatos1 = "" Then
-            If CrearClienteNuevo(0, ClienteARIF1, Trim(txtnombrecaja.Text.ToUpper), txtdircaja.Text, "", "", "", txttelcaja.Text, txtemail.Text.ToLower, "", 1, 0, "", "", 0, 0, lblfinal.Text, lblfinal.Text, Main.LblFecaja.Text, Main.LblFecaja.Text, "", "", "", 0, 0, 0, 0, 0, esther.DevContribuyeINT(cmbcontribuye.Text), esther.DevIdentificaINT(cmbidentifica.Text), esther.DevjuridicoINT(cmbjuridica.Text), lblextradatos.Text, "") Then
+            If CrearClienteNuevo(0, ClienteARIF1, Trim(txtnombrecaja.Text.ToUpper), txtdircaja.Text, "", "", "", txttelcaja.Text, txtemail.Text.ToLower, "", 1, 0, "", "", 0, 0, lblfinal.Text, lblfinal.Text, Main.LblFecaja.Text, Main.LblFecaja.Text, "", "", "", 0, 0, 0, 0, 0, ListadosProd.DevContribuyeINT(cmbcontribuye.Text), ListadosProd.DevIdentificaINT(cmbidentifica.Text), ListadosProd.DevjuridicoINT(cmbjuridica.Text), lblextradatos.Text, "") Then
                 ''MANDA A BUSCAR EL CLIENTE QUE CREO!
                 DatosClienteaFacturar = Split(ObtenerDatosdeClientes(ClienteARIF1, 1), "|")
                 ' Field 0 of the pipe-separated customer record is its id.
@@ -208,9 +208,9 @@ Partial Public Class Pagos
                     txtemail.Text = MyData.Rows(0)("remail").ToString
                     ' Representative and pupil rows have no fiscal classification columns, so the
                     ' combos take the entries for code 0.
-                    cmbjuridica.Text = esther.DevJuridicoSTR(0)
-                    cmbidentifica.Text = esther.DevIdentificaSTR(0)
-                    cmbcontribuye.Text = esther.DevContribuyeSTR(0)
+                    cmbjuridica.Text = ListadosProd.DevJuridicoSTR(0)
+                    cmbidentifica.Text = ListadosProd.DevIdentificaSTR(0)
+                    cmbcontribuye.Text = ListadosProd.DevContribuyeSTR(0)
                 ElseIf donde = "Cliente" Then
                     txtnombrecaja.Text = MyData.Rows(0)("cnombre").ToString.ToUpper
                     lblIDClienteAFacturar.Text = MyData.Rows(0)("Cid").ToString.ToUpper
@@ -224,9 +224,9 @@ Partial Public Class Pagos
                     ' give 380.
                     txtlimite.Text = My_Formati(Reemplazardecimales(MyData.Rows(0)("cpagado").ToString) - Reemplazardecimales(MyData.Rows(0)("cdeuda").ToString), DecTot, 0)
                     txtemail.Text = MyData.Rows(0)("ccorreo").ToString
-                    cmbjuridica.Text = esther.DevJuridicoSTR(Val(MyData.Rows(0)("cjuridic").ToString))
-                    cmbidentifica.Text = esther.DevIdentificaSTR(Val(MyData.Rows(0)("cidentifica").ToString))
-                    cmbcontribuye.Text = esther.DevContribuyeSTR(Val(MyData.Rows(0)("ccontribuy").ToString))
+                    cmbjuridica.Text = ListadosProd.DevJuridicoSTR(Val(MyData.Rows(0)("cjuridic").ToString))
+                    cmbidentifica.Text = ListadosProd.DevIdentificaSTR(Val(MyData.Rows(0)("cidentifica").ToString))
+                    cmbcontribuye.Text = ListadosProd.DevContribuyeSTR(Val(MyData.Rows(0)("ccontribuy").ToString))
 
                 ElseIf donde = "Alumno" Then
                     txtnombrecaja.Text = MyData.Rows(0)("anombre").ToString.ToUpper
@@ -235,9 +235,9 @@ Partial Public Class Pagos
                     txtdircaja.Text = MyData.Rows(0)("adir").ToString
                     txttelcaja.Text = MyData.Rows(0)("atel").ToString
                     txtemail.Text = MyData.Rows(0)("aemail").ToString
-                    cmbjuridica.Text = esther.DevJuridicoSTR(0)
-                    cmbidentifica.Text = esther.DevIdentificaSTR(0)
-                    cmbcontribuye.Text = esther.DevContribuyeSTR(0)
+                    cmbjuridica.Text = ListadosProd.DevJuridicoSTR(0)
+                    cmbidentifica.Text = ListadosProd.DevIdentificaSTR(0)
+                    cmbcontribuye.Text = ListadosProd.DevContribuyeSTR(0)
                 End If
             End If
             ' The connection is closed before BuscarSaldoFavorAlumno, which opens its own through
@@ -299,9 +299,9 @@ Partial Public Class Pagos
         btnsaldo.Enabled = False
         lbltotalafavor.Enabled = False
         txtemail.Text = ""
-        If cmbjuridica.Text = "" Then cmbjuridica.Text = esther.DevJuridicoSTR(0)
-        If cmbidentifica.Text = "" Then cmbidentifica.Text = esther.DevIdentificaSTR(0)
-        If cmbcontribuye.Text = "" Then cmbcontribuye.Text = esther.DevContribuyeSTR(0)
+        If cmbjuridica.Text = "" Then cmbjuridica.Text = ListadosProd.DevJuridicoSTR(0)
+        If cmbidentifica.Text = "" Then cmbidentifica.Text = ListadosProd.DevIdentificaSTR(0)
+        If cmbcontribuye.Text = "" Then cmbcontribuye.Text = ListadosProd.DevContribuyeSTR(0)
         lblafav1.Text = 0
         lblafav2.Text = 0
         lblafav3.Text = 0

@@ -18,11 +18,11 @@ Partial Public Class Pagos
                 lblcash.Text = lblfinal.Text
                 ' The ilo codes differ from the DevMedioPagoSTR indices: cash is ilo 0 with index
                 ' 1, while ilo 7 uses index 6, ilo 8 uses 4 and ilo 11 uses 5.
-                lblpgo.Text = esther.DevMedioPagoSTR(1)
+                lblpgo.Text = ListadosProd.DevMedioPagoSTR(1)
             ElseIf ilo = 1 Then
                 FuncionesEspecialesByCountry()
                 lbltdebit.Text = lblfinal.Text
-                lblpgo.Text = esther.DevMedioPagoSTR(2)
+                lblpgo.Text = ListadosProd.DevMedioPagoSTR(2)
                 ' Debit and credit share Tpay_CardsAll. The first argument is 0 here and 1 for
                 ' credit, and the third is 1 in exact mode and 0 in partial mode.
                 Tpay_CardsAll.SerieAccionesLocales(0, 0, 1, lblfinal.Text, lblpagado.Text, lbldet_tdebit.Text, 0, Val(lblsienlaceVpos.Text), DevMonedaValorcambioDeCobroDBL(ModMain.Monex1.ToString))
@@ -30,7 +30,7 @@ Partial Public Class Pagos
             ElseIf ilo = 2 Then
                 FuncionesEspecialesByCountry()
                 lbltcredit.Text = lblfinal.Text
-                lblpgo.Text = esther.DevMedioPagoSTR(3)
+                lblpgo.Text = ListadosProd.DevMedioPagoSTR(3)
                 Tpay_CardsAll.SerieAccionesLocales(1, 0, 1, lblfinal.Text, lblpagado.Text, lbldet_tcredit.Text, 0, Val(lblsienlaceVpos.Text), DevMonedaValorcambioDeCobroDBL(ModMain.Monex1.ToString))
                 Tpay_CardsAll.ShowDialog()
             ElseIf ilo = 6 Then
@@ -44,38 +44,38 @@ Partial Public Class Pagos
                     If CDbl(lblafavorA.Text) >= CDbl(lblfinal.Text) Then
                         lblafav1.Text = lblfinal.Text
                     Else
-                        SaldoaFavAll.GetInfoPaid(ilo, 0, False, "", lblafavorA.Text, lblafavorB.Text, 0, esther.DevMedioPagoSTR(7))
+                        SaldoaFavAll.GetInfoPaid(ilo, 0, False, "", lblafavorA.Text, lblafavorB.Text, 0, ListadosProd.DevMedioPagoSTR(7))
                         SaldoaFavAll.ShowDialog()
                     End If
-                    lblpgo.Text = esther.DevMedioPagoSTR(7)
+                    lblpgo.Text = ListadosProd.DevMedioPagoSTR(7)
                 Else
                     MsgBox("¡No hay suficiente saldo a Favor para cubrir todo el pago!", MsgBoxStyle.Exclamation, "Saldo a Favor inferior al total en " & Mone.ToString)
                 End If
             ElseIf ilo = 7 Then
                 FuncionesEspecialesByCountry()
                 lblcheque.Text = lblfinal.Text
-                lblpgo.Text = esther.DevMedioPagoSTR(6)
+                lblpgo.Text = ListadosProd.DevMedioPagoSTR(6)
                 tpay_cheque.SerieAccionesLocales(0, 1, lblfinal.Text, lblpagado.Text, lbldet_cheques.Text)
                 tpay_cheque.ShowDialog()
             ElseIf ilo = 8 Then
                 FuncionesEspecialesByCountry()
                 lblotros.Text = lblfinal.Text
-                lblpgo.Text = esther.DevMedioPagoSTR(4)
+                lblpgo.Text = ListadosProd.DevMedioPagoSTR(4)
                 tpay_others.SerieAcciLocalDepTrans(Me.Name, 0, 1, lblfinal.Text, lblpagado.Text, 0, lbldet_otrnacional.Text, "", Val(lblsienlaceVpos.Text), DevMonedaValorcambioDeCobroDBL(ModMain.Monex1.ToString))
                 tpay_others.ShowDialog()
             ElseIf ilo = 9 Then
                 FuncionesEspecialesByCountry()
-                lblpgo.Text = esther.DevMedioPagoSTR(8)
+                lblpgo.Text = ListadosProd.DevMedioPagoSTR(8)
                 lblreteniva.Text = lblfinal.Text
             ElseIf ilo = 10 Then
                 FuncionesEspecialesByCountry()
                 lblpmovil.Text = lblfinal.Text
-                lblpgo.Text = esther.DevMedioPagoSTR(9)
+                lblpgo.Text = ListadosProd.DevMedioPagoSTR(9)
                 Tpay_pmovil.SerieAccionesLocales(0, 1, lblfinal.Text, lblpagado.Text, lbldet_pmovil.Text, 0, Val(lblsienlaceVpos.Text), DevMonedaValorcambioDeCobroDBL(ModMain.Monex1.ToString))
                 Tpay_pmovil.ShowDialog()
             ElseIf ilo = 11 Then
                 FuncionesEspecialesByCountry()
-                lblpgo.Text = esther.DevMedioPagoSTR(5)
+                lblpgo.Text = ListadosProd.DevMedioPagoSTR(5)
                 lblespecial.Text = lblfinal.Text
                 ' For ilo 11 and 12, CheckIGTF runs before the dialog in exact mode and after it
                 ' in partial mode.
@@ -84,7 +84,7 @@ Partial Public Class Pagos
                 tpay_moneydif.ShowDialog()
             ElseIf ilo = 12 Then
                 FuncionesEspecialesByCountry()
-                lblpgo.Text = esther.DevMedioPagoSTR(12)
+                lblpgo.Text = ListadosProd.DevMedioPagoSTR(12)
                 lblinternacional.Text = lblfinal.Text
                 CheckIGTF()
                 tpay_others.SerieAcciLocalDepTrans(Me.Name, 1, 1, lblfinal.Text, lblpagado.Text, 0, lbldet_internacional.Text, "", Val(lblsienlaceVpos.Text), DevMonedaValorcambioDeCobroDBL(ModMain.Monex1.ToString))
@@ -94,9 +94,9 @@ Partial Public Class Pagos
 
             ' In partial mode each dialog takes one method's share, and lblpgo starts as index 10,
             ' the same text SumaPagos shows for several methods.
-            lblpgo.Text = esther.DevMedioPagoSTR(10)
+            lblpgo.Text = ListadosProd.DevMedioPagoSTR(10)
             If ilo = 0 Then
-                checkpaid.GetInfoPaid(ilo, 0, False, "", lblcash.Text, esther.DevMedioPagoSTR(1), 0)
+                checkpaid.GetInfoPaid(ilo, 0, False, "", lblcash.Text, ListadosProd.DevMedioPagoSTR(1), 0)
                 checkpaid.ShowDialog()
             ElseIf ilo = 1 Then   'tarj debito
                 Tpay_CardsAll.SerieAccionesLocales(0, 0, 0, lblfinal.Text, lblpagado.Text, lbldet_tdebit.Text, 0, Val(lblsienlaceVpos.Text), DevMonedaValorcambioDeCobroDBL(ModMain.Monex1.ToString))
@@ -105,30 +105,30 @@ Partial Public Class Pagos
                 Tpay_CardsAll.SerieAccionesLocales(1, 0, 0, lblfinal.Text, lblpagado.Text, lbldet_tcredit.Text, 0, Val(lblsienlaceVpos.Text), DevMonedaValorcambioDeCobroDBL(ModMain.Monex1.ToString))
                 Tpay_CardsAll.ShowDialog()
             ElseIf ilo = 6 Then
-                SaldoaFavAll.GetInfoPaid(ilo, 0, False, "", lblafavorA.Text, lblafavorB.Text, 0, esther.DevMedioPagoSTR(7))
+                SaldoaFavAll.GetInfoPaid(ilo, 0, False, "", lblafavorA.Text, lblafavorB.Text, 0, ListadosProd.DevMedioPagoSTR(7))
                 SaldoaFavAll.ShowDialog()
             ElseIf ilo = 7 Then 'cheques
-                lblpgo.Text = esther.DevMedioPagoSTR(6)
+                lblpgo.Text = ListadosProd.DevMedioPagoSTR(6)
                 tpay_cheque.SerieAccionesLocales(0, 0, lblfinal.Text, lblpagado.Text, lbldet_cheques.Text)
                 tpay_cheque.ShowDialog()
             ElseIf ilo = 8 Then
-                lblpgo.Text = esther.DevMedioPagoSTR(4)
+                lblpgo.Text = ListadosProd.DevMedioPagoSTR(4)
                 ' Here the current lblotros amount is passed in, where exact mode passes 0.
                 tpay_others.SerieAcciLocalDepTrans(Me.Name, 0, 0, lblfinal.Text, lblpagado.Text, lblotros.Text, lbldet_otrnacional.Text, "", Val(lblsienlaceVpos.Text), DevMonedaValorcambioDeCobroDBL(ModMain.Monex1.ToString))
                 tpay_others.ShowDialog()
             ElseIf ilo = 9 Then
-                checkpaid.GetInfoPaid(ilo, 0, False, lblreteniva.Tag, lblreteniva.Text, esther.DevMedioPagoSTR(8), 0)
+                checkpaid.GetInfoPaid(ilo, 0, False, lblreteniva.Tag, lblreteniva.Text, ListadosProd.DevMedioPagoSTR(8), 0)
                 checkpaid.ShowDialog()
             ElseIf ilo = 10 Then
                 Tpay_pmovil.SerieAccionesLocales(0, 0, lblfinal.Text, lblpagado.Text, lbldet_pmovil.Text, 0, Val(lblsienlaceVpos.Text), DevMonedaValorcambioDeCobroDBL(ModMain.Monex1.ToString))
                 Tpay_pmovil.ShowDialog()
             ElseIf ilo = 11 Then
-                lblpgo.Text = esther.DevMedioPagoSTR(5)
+                lblpgo.Text = ListadosProd.DevMedioPagoSTR(5)
                 tpay_moneydif.SerieAcciLocalDepTrans(0, 0, lblfinal.Text, lblpagado.Text, lbldet_especial.Text, 0)
                 tpay_moneydif.ShowDialog()
                 CheckIGTF()
             ElseIf ilo = 12 Then
-                lblpgo.Text = esther.DevMedioPagoSTR(12)
+                lblpgo.Text = ListadosProd.DevMedioPagoSTR(12)
                 ' The current lblinternacional amount is passed in, where exact mode passes 0.
                 tpay_others.SerieAcciLocalDepTrans(Me.Name, 1, 0, lblfinal.Text, lblpagado.Text, lblinternacional.Text, lbldet_internacional.Text, "", Val(lblsienlaceVpos.Text), DevMonedaValorcambioDeCobroDBL(ModMain.Monex1.ToString))
                 tpay_others.ShowDialog()
@@ -228,59 +228,59 @@ Partial Public Class Pagos
             ' Comparing Text with 0 converts the text to a number, so a label holding non-numeric
             ' text throws here.
             If lblcash.Text > 0 Then
-                lblpgo.Text = esther.DevMedioPagoSTR(1) : pxx = pxx + 1
+                lblpgo.Text = ListadosProd.DevMedioPagoSTR(1) : pxx = pxx + 1
             End If
             If lbltdebit.Text > 0 Then
-                lblpgo.Text = esther.DevMedioPagoSTR(2) : pxx = pxx + 1
+                lblpgo.Text = ListadosProd.DevMedioPagoSTR(2) : pxx = pxx + 1
             End If
             If lbltcredit.Text > 0 Then
-                lblpgo.Text = esther.DevMedioPagoSTR(3) : pxx = pxx + 1
+                lblpgo.Text = ListadosProd.DevMedioPagoSTR(3) : pxx = pxx + 1
             End If
             If lblotros.Text > 0 Then
-                lblpgo.Text = esther.DevMedioPagoSTR(4) : pxx = pxx + 1
+                lblpgo.Text = ListadosProd.DevMedioPagoSTR(4) : pxx = pxx + 1
 
             End If
             If lblinternacional.Text > 0 Then
-                lblpgo.Text = esther.DevMedioPagoSTR(12) : pxx = pxx + 1
+                lblpgo.Text = ListadosProd.DevMedioPagoSTR(12) : pxx = pxx + 1
             End If
             If lblespecial.Text > 0 Then
-                lblpgo.Text = esther.DevMedioPagoSTR(5) : pxx = pxx + 1
+                lblpgo.Text = ListadosProd.DevMedioPagoSTR(5) : pxx = pxx + 1
             End If
             If lblcheque.Text > 0 Then
-                lblpgo.Text = esther.DevMedioPagoSTR(6) : pxx = pxx + 1
+                lblpgo.Text = ListadosProd.DevMedioPagoSTR(6) : pxx = pxx + 1
             End If
             If lblutilizado.Text > 0 Then
-                lblpgo.Text = esther.DevMedioPagoSTR(7) : pxx = pxx + 1
+                lblpgo.Text = ListadosProd.DevMedioPagoSTR(7) : pxx = pxx + 1
             End If
             If lblpmovil.Text > 0 Then
-                lblpgo.Text = esther.DevMedioPagoSTR(9) : pxx = pxx + 1
+                lblpgo.Text = ListadosProd.DevMedioPagoSTR(9) : pxx = pxx + 1
             End If
             If lblpayprev.Text > 0 Then
                 ' lblpayprev and lblutilizado both map to index 7, but each adds to pxx, so having
                 ' both shows index 10.
-                lblpgo.Text = esther.DevMedioPagoSTR(7) : pxx = pxx + 1
+                lblpgo.Text = ListadosProd.DevMedioPagoSTR(7) : pxx = pxx + 1
             End If
 
 
             If lblreteniva.Text > 0 Then
-                lblpgo.Text = esther.DevMedioPagoSTR(8) : pxx = pxx + 1
+                lblpgo.Text = ListadosProd.DevMedioPagoSTR(8) : pxx = pxx + 1
             End If
 
             ' With exactly one method, lblpgo keeps that method's text. None shows index 20 in
             ' red, and several show index 10.
             If pxx = 0 Then
-                lblpgo.Text = esther.DevMedioPagoSTR(20) : lblpgo.BackColor = Color.Red
+                lblpgo.Text = ListadosProd.DevMedioPagoSTR(20) : lblpgo.BackColor = Color.Red
             ElseIf pxx > 1 Then
-                lblpgo.Text = esther.DevMedioPagoSTR(10)
+                lblpgo.Text = ListadosProd.DevMedioPagoSTR(10)
             End If
         Else
             ClearPagos()
-            lblpgo.Text = esther.DevMedioPagoSTR(0)
+            lblpgo.Text = ListadosProd.DevMedioPagoSTR(0)
 
             pict1.Image = My.Resources.accept
         End If
 
-        lblpgo.Tag = esther.DevMedioPagpINT(lblpgo.Text)
+        lblpgo.Tag = ListadosProd.DevMedioPagpINT(lblpgo.Text)
         ' Withheld tax and lblpayprev count as paid. lbltotigtf is not part of this sum.
         Dim tot As Double = CDbl(lblcash.Text) + CDbl(lbltdebit.Text) + CDbl(lbltcredit.Text) + CDbl(lblutilizado.Text) + CDbl(lblpayprev.Text) + CDbl(lblcheque.Text) + CDbl(lblotros.Text) + CDbl(lblreteniva.Text) + CDbl(lblespecial.Text) + CDbl(lblpmovil.Text) + CDbl(lblinternacional.Text)
         lblpagado.Text = My_Formati(tot, DecTot, 1)

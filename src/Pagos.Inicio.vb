@@ -12,7 +12,7 @@ Partial Public Class Pagos
 
     Dim nlimit As Integer = 0
 
-    Dim esther As Prod_listados = New Prod_listados
+    Dim ListadosProd As Prod_listados = New Prod_listados
 
     Dim sipalivvoscobro As Boolean = False
     Dim sieditar As Boolean = False 'bandera para saber si estoy editando o consultando

@@ -279,31 +279,31 @@ Partial Public Class Pagos
 
     Public Sub RellenarBotonesText()
 
-        btncash.Text = esther.DevMedioPagoSTR(1)
-        btnespecial.Text = esther.DevMedioPagoSTR(5)
-        btnothers.Text = esther.DevMedioPagoSTR(4)
-        btnpmovil.Text = esther.DevMedioPagoSTR(9)
-        btndebit.Text = esther.DevMedioPagoSTR(2)
-        btnvisa.Text = esther.DevMedioPagoSTR(3)
-        btncheque.Text = esther.DevMedioPagoSTR(6)
-        btnsaldo.Text = esther.DevMedioPagoSTR(7)
-        btnrettax.Text = esther.DevMedioPagoSTR(8)
-        btninternacional.Text = esther.DevMedioPagoSTR(12)
+        btncash.Text = ListadosProd.DevMedioPagoSTR(1)
+        btnespecial.Text = ListadosProd.DevMedioPagoSTR(5)
+        btnothers.Text = ListadosProd.DevMedioPagoSTR(4)
+        btnpmovil.Text = ListadosProd.DevMedioPagoSTR(9)
+        btndebit.Text = ListadosProd.DevMedioPagoSTR(2)
+        btnvisa.Text = ListadosProd.DevMedioPagoSTR(3)
+        btncheque.Text = ListadosProd.DevMedioPagoSTR(6)
+        btnsaldo.Text = ListadosProd.DevMedioPagoSTR(7)
+        btnrettax.Text = ListadosProd.DevMedioPagoSTR(8)
+        btninternacional.Text = ListadosProd.DevMedioPagoSTR(12)
 
 
 
-        mnumedio1.Text = esther.DevMedioPagoSTR(0)
-        mnumedio2.Text = esther.DevMedioPagoSTR(1)
-        mnumedio3.Text = esther.DevMedioPagoSTR(5)
-        mnumedio4.Text = esther.DevMedioPagoSTR(4)
-        mnumedio5.Text = esther.DevMedioPagoSTR(9)
+        mnumedio1.Text = ListadosProd.DevMedioPagoSTR(0)
+        mnumedio2.Text = ListadosProd.DevMedioPagoSTR(1)
+        mnumedio3.Text = ListadosProd.DevMedioPagoSTR(5)
+        mnumedio4.Text = ListadosProd.DevMedioPagoSTR(4)
+        mnumedio5.Text = ListadosProd.DevMedioPagoSTR(9)
 
-        mnumedio6.Text = esther.DevMedioPagoSTR(2)
-        mnumedio7.Text = esther.DevMedioPagoSTR(3)
-        mnumedio8.Text = esther.DevMedioPagoSTR(6)
-        mnumedio9.Text = esther.DevMedioPagoSTR(7)
-        mnumedio10.Text = esther.DevMedioPagoSTR(8)
-        mnumedio11.Text = esther.DevMedioPagoSTR(12)
+        mnumedio6.Text = ListadosProd.DevMedioPagoSTR(2)
+        mnumedio7.Text = ListadosProd.DevMedioPagoSTR(3)
+        mnumedio8.Text = ListadosProd.DevMedioPagoSTR(6)
+        mnumedio9.Text = ListadosProd.DevMedioPagoSTR(7)
+        mnumedio10.Text = ListadosProd.DevMedioPagoSTR(8)
+        mnumedio11.Text = ListadosProd.DevMedioPagoSTR(12)
     End Sub
 
     Private Sub mnumedio1_Click(sender As Object, e As EventArgs) Handles mnumedio1.Click

@@ -6,12 +6,12 @@
 ''' </summary>
 Public Class SmsProfile
     Private ReadOnly Sms As New SmsSMsg
-    Private ReadOnly Esther As New Prod_listados
+    Private ReadOnly ListadosProd As New Prod_listados
 
     Private Sub SmsProfile_Load(sender As Object, e As EventArgs) Handles MyBase.Load
         lp1.BackColor = MyColorDordaBex
         cmbservicio.Items.Clear()
-        cmbservicio.Items.Add(Esther.DevSMSProvidersSTR(1))
+        cmbservicio.Items.Add(ListadosProd.DevSMSProvidersSTR(1))
         cmbservicio.SelectedIndex = 0
     End Sub
 

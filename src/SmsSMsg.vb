@@ -10,7 +10,7 @@ Imports System.Xml.Serialization
 ''' </summary>
 Public Class SmsSMsg
 
-    Private esther As New Global.Colegios.Prod_listados
+    Private ListadosProd As New Global.Colegios.Prod_listados
     Dim ns As New Global.Colegios.Correo
 
 
@@ -22,7 +22,7 @@ Public Class SmsSMsg
 
         ' Only the provider at index 1 of DevSMSProvidersSTR is handled; any other name returns
         ' False without sending.
-        If NpServiceName = esther.DevSMSProvidersSTR(1) Then
+        If NpServiceName = ListadosProd.DevSMSProvidersSTR(1) Then
             ElMensajeToSend = ReemP(ElMensajeToSend)
             Dim datosEnvio As New StringBuilder()
             datosEnvio.Clear()
