@@ -59,8 +59,8 @@ Partial Public Class Pago
         ' culture, not Val.
         Dim ax() As String = LblLineaSaldoaFavor.Text.Split("|"c)
         Dim pornde As Byte = Val(ax(1))
-        Dim mongo As Double = ax(2)
-        Dim mongoIGTF As Double = ax(3)
+        Dim monto As Double = ax(2)
+        Dim montoIGTF As Double = ax(3)
         Dim adicionalBS As Double = ax(4)
 
         Dim nDesc As Byte = 0
@@ -71,7 +71,7 @@ Partial Public Class Pago
         Dim whatsMediotype As Byte = 5
 
         Me.DbPagos.Rows.Add(Nothing, nom1, Mone.ToString _
-                     , simboloMone & My_Formati(mongo, DecTot, 1), simboloMone & My_Formati(mongo, DecTot, 1) _
+                     , simboloMone & My_Formati(monto, DecTot, 1), simboloMone & My_Formati(monto, DecTot, 1) _
                       , 1083, 0, nDesc, Val(LblPedidoE.Tag), ListadosProd.DevCategoriaMedioPagoSTR(whatsMediotype) _
                       , My_Formati(adicionalBS, DecTot, 1), Main.LblFecaja.Text, Main.lblhora.Text, 0, barra _
                       , False, False, Main.LblFecaja.Text, 0, "", Main.LblFecaja.Text, 0, 0, False, 0)

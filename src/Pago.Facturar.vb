@@ -2,7 +2,7 @@ Partial Public Class Pago
     Inherits System.Windows.Forms.Form
 
     Private Sub FacturarLegal(ByVal Nofacturo As Short)
-        Dim xmsg7634 As Short
+        Dim xmsgCorreo As Short
         If prohibirfact = False Then
             MsgBox("¡La Facturación desde este equipo esta Deshabilitada!", vbExclamation, "Revise la Configuración del Programa (Este Equipo)")
             Exit Sub
@@ -53,8 +53,8 @@ Partial Public Class Pago
             If UsingDigInvoice = True Then
                 If LblEmail.Text = "" Then
                     MsgBox("¡No se ha designado un correo válido para la facturación Digital!", vbExclamation, "Sin correo especificado")
-                    xmsg7634 = MsgBox("¿Desea continuar a pesar de la advertencia?", vbYesNo + vbQuestion, "Se realizará una Documento en fisico")
-                    If xmsg7634 = vbNo Then Exit Sub
+                    xmsgCorreo = MsgBox("¿Desea continuar a pesar de la advertencia?", vbYesNo + vbQuestion, "Se realizará una Documento en fisico")
+                    If xmsgCorreo = vbNo Then Exit Sub
                 End If
             End If
         ElseIf MyCodeCountry = 862 Then

@@ -22,10 +22,10 @@ Partial Public Class Pago
         If NegativeL Then colnegative = "-"
         Dim recibidoPor As Byte = 0
 
-        Dim f_emoji As String = Main.LblFecaja.Text
+        Dim f_fecha As String = Main.LblFecaja.Text
         Dim f_hora As String = PrepararFormatoTimeFree(Main.lblhora.Text)
         Dim fecha_pagox As String = Main.LblFecaja.Text
-        DbPagos.Rows.Add(Nothing, mpi, nMonedaStr, colnegative + My_Formati(nMontoPay, DecTot, 1), colnegative + My_Formati(nMontoPay, DecTot, 1), longreferencia, p, 0, Val(LblPedidoE.Tag), DevCategoriaMedioPagoSTR(recibidoPor), My_Formati(ValorCambio, DecTot, 1), f_emoji, f_hora, 0, NegativeL, False, False, fecha_pagox, 0, "", VencimientoStr, siigtf, 0, False, 0, 0, 0)
+        DbPagos.Rows.Add(Nothing, mpi, nMonedaStr, colnegative + My_Formati(nMontoPay, DecTot, 1), colnegative + My_Formati(nMontoPay, DecTot, 1), longreferencia, p, 0, Val(LblPedidoE.Tag), DevCategoriaMedioPagoSTR(recibidoPor), My_Formati(ValorCambio, DecTot, 1), f_fecha, f_hora, 0, NegativeL, False, False, fecha_pagox, 0, "", VencimientoStr, siigtf, 0, False, 0, 0, 0)
         ' Tall enough to show the method image in cell 0.
         DbPagos.Rows(DbPagos.RowCount - 1).Height = 60
         ' p is 0, so the icon looked for is always ppayp0.png. If that file is missing, the local
@@ -259,23 +259,23 @@ Partial Public Class Pago
         Dim itemISV As String = "EXENTO"
         ' Taxpayers get the IVA1 rate; everyone else gets an exempt item with no tax removed.
         If IsContribuyente Then itemISV = "IVA1"
-        Dim Potver As Double
+        Dim TasaIva As Double
         If itemISV = "IVA1" Then
-            Potver = Iva1
+            TasaIva = Iva1
         ElseIf itemISV = "IVA2" Then
-            Potver = Iva2
+            TasaIva = Iva2
         ElseIf itemISV = "IVA3" Then
-            Potver = Iva3
+            TasaIva = Iva3
         ElseIf itemISV = "0" Then
-            Potver = 0
+            TasaIva = 0
         Else
             itemISV = "EXENTO"
-            Potver = 0
+            TasaIva = 0
         End If
         ' Strips tax from an amount that includes it, reading the rate as two whole-percent digits
-        ' after "1.". With Potver 16 the divisor is 1.16, so 116 becomes 100. With Potver 8 the
+        ' after "1.". With TasaIva 16 the divisor is 1.16, so 116 becomes 100. With TasaIva 8 the
         ' divisor is 1.08, and with 0 it is 1.00, leaving the amount unchanged.
-        Dim SinIvaAjuste As Double = My_Formati(nmonto / Val("1." + Format(Potver, "00")), DecTot, 0)
+        Dim SinIvaAjuste As Double = My_Formati(nmonto / Val("1." + Format(TasaIva, "00")), DecTot, 0)
         AddItemInRows(1, "DIF", "DIFERENCIA POR AJUSTE MENSUALIDAD", SinIvaAjuste, SinIvaAjuste, itemISV, "UNI", "NO APLICA", "MENSUALIDAD", "", "", 0, 0, 1, Val(lblidcl.Text), Now_periodo.ToString, "", "", 0, 0, 0, Val(lblFacturacaTercerosPro.Text))
         Yosumoaqui()
         SumaPagos()
@@ -332,15 +332,15 @@ Partial Public Class Pago
             Dim ValueCobrado As Double = 0
             Dim TipoComprobante As String = DbPagos.Rows(i).Cells(1).Value
             Dim nnumcheck As String = DbPagos.Rows(i).Cells(5).Value
-            Dim esporUranio As String = DbPagos.Rows(i).Cells(20).Value
+            Dim detalle2 As String = DbPagos.Rows(i).Cells(20).Value
             Dim OtraMnda As String = DbPagos.Rows(i).Cells(2).Value
             If IsNumeric(DbPagos.Rows(i).Cells(4).Value) Then
                 ValueCobrado = DbPagos.Rows(i).Cells(4).Value
             End If
             ' Removes the voucher type from column 20 and adds a leading space. With type "X",
             ' number "7" and column 20 "X abc", the detail becomes "X 7  abc".
-            If esporUranio <> "" Then
-                esporUranio = " " & esporUranio.Replace(TipoComprobante, "")
+            If detalle2 <> "" Then
+                detalle2 = " " & detalle2.Replace(TipoComprobante, "")
             End If
             Dim CompararAlgo = True
             ' Rows with a negative amount are left out of every total. A non-numeric amount counts
@@ -356,48 +356,48 @@ Partial Public Class Pago
                             ElValorMontosDBL(0) += ValueCobrado
                         Else
                             ElValorMontosDBL(4) += ValueCobrado
-                            ElValorPagoDetallesSTR(4) = TipoComprobante & " " & nnumcheck & esporUranio
+                            ElValorPagoDetallesSTR(4) = TipoComprobante & " " & nnumcheck & detalle2
                         End If
                     Case 2
                         ElValorMontosDBL(1) += ValueCobrado
-                        ElValorPagoDetallesSTR(1) = TipoComprobante & " " & nnumcheck & esporUranio
+                        ElValorPagoDetallesSTR(1) = TipoComprobante & " " & nnumcheck & detalle2
                     Case 3
                         ElValorMontosDBL(2) += ValueCobrado
-                        ElValorPagoDetallesSTR(2) = TipoComprobante & " " & nnumcheck & esporUranio
+                        ElValorPagoDetallesSTR(2) = TipoComprobante & " " & nnumcheck & detalle2
                     Case 4
                         If OtraMnda = Mone.ToString Then
                             ElValorMontosDBL(3) += ValueCobrado
-                            ElValorPagoDetallesSTR(3) = TipoComprobante & " " & nnumcheck & esporUranio
+                            ElValorPagoDetallesSTR(3) = TipoComprobante & " " & nnumcheck & detalle2
                         Else
                             ElValorMontosDBL(10) += ValueCobrado
-                            ElValorPagoDetallesSTR(10) = TipoComprobante & " " & nnumcheck & esporUranio
+                            ElValorPagoDetallesSTR(10) = TipoComprobante & " " & nnumcheck & detalle2
                         End If
                     Case 5
                         ElValorMontosDBL(6) += ValueCobrado
-                        ElValorPagoDetallesSTR(6) = TipoComprobante & " " & nnumcheck & esporUranio
+                        ElValorPagoDetallesSTR(6) = TipoComprobante & " " & nnumcheck & detalle2
                     Case 6
                         ElValorMontosDBL(11) += ValueCobrado
-                        ElValorPagoDetallesSTR(11) = TipoComprobante & " " & nnumcheck & esporUranio
+                        ElValorPagoDetallesSTR(11) = TipoComprobante & " " & nnumcheck & detalle2
                     Case 7
                         ElValorMontosDBL(7) += ValueCobrado
-                        ElValorPagoDetallesSTR(7) = TipoComprobante & " " & nnumcheck & esporUranio
+                        ElValorPagoDetallesSTR(7) = TipoComprobante & " " & nnumcheck & detalle2
                     Case 8
                         ElValorMontosDBL(9) += ValueCobrado
-                        ElValorPagoDetallesSTR(9) = TipoComprobante & " " & nnumcheck & esporUranio
+                        ElValorPagoDetallesSTR(9) = TipoComprobante & " " & nnumcheck & detalle2
                     Case 9
                         If OtraMnda = Mone.ToString Then
                             ElValorMontosDBL(5) += ValueCobrado
-                            ElValorPagoDetallesSTR(5) = TipoComprobante & " " & nnumcheck & esporUranio
+                            ElValorPagoDetallesSTR(5) = TipoComprobante & " " & nnumcheck & detalle2
                         Else
                             ElValorMontosDBL(10) += ValueCobrado
-                            ElValorPagoDetallesSTR(10) = TipoComprobante & " " & nnumcheck & esporUranio
+                            ElValorPagoDetallesSTR(10) = TipoComprobante & " " & nnumcheck & detalle2
                         End If
                     Case Else 'efectivo
                         If OtraMnda = Mone.ToString Then
                             ElValorMontosDBL(0) += ValueCobrado
                         Else
                             ElValorMontosDBL(4) += ValueCobrado
-                            ElValorPagoDetallesSTR(4) = TipoComprobante & " " & nnumcheck & esporUranio
+                            ElValorPagoDetallesSTR(4) = TipoComprobante & " " & nnumcheck & detalle2
                         End If
                 End Select
             End If

@@ -8,7 +8,7 @@ Partial Public Class Pagos
     ''' </summary>
     Private Sub FacturarLegal(ByVal Nofacturo As Short)
         Dim quepaga As Boolean
-        Dim xmsg7634 As Short
+        Dim xmsgCorreo As Short
         ' Invoicing continues only when prohibirfact is True. Any other value stops here, before
         ' anything is charged or printed.
         If prohibirfact = False Then
@@ -68,8 +68,8 @@ Partial Public Class Pagos
             If UsingDigInvoice = True Then
                 If txtemail.Text = "" Then
                     MsgBox("¡No se ha designado un correo válido para la facturación Digital!", vbExclamation, "Sin correo especificado")
-                    xmsg7634 = MsgBox("¿Desea continuar a pesar de la advertencia?", vbYesNo + vbQuestion, "Se realizará una Documento en fisico")
-                    If xmsg7634 = vbNo Then Exit Sub
+                    xmsgCorreo = MsgBox("¿Desea continuar a pesar de la advertencia?", vbYesNo + vbQuestion, "Se realizará una Documento en fisico")
+                    If xmsgCorreo = vbNo Then Exit Sub
                 End If
             End If
         ElseIf MyCodeCountry = 862 Then
