@@ -322,22 +322,22 @@ Public Class MediosPagosAdd
         slrow = Db1.CurrentRow.Index
         ' This receives column 5, the digital flag, and not the method code.
         lblparametro.Text = Db1.Item(5, slrow).Value
-        Dim daea As Boolean = True
+        Dim cerrar As Boolean = True
         ' An action of "0" only shows the selected name. An action of "6" passes the selected
         ' method code to Rfinanciero as a filter. Any other action records a payment.
         If lblaction.Text = "0" Then
             MsgBox(Db1.Item(1, slrow).Value, vbInformation, "Medio de Pago Seleccionado")
         ElseIf lblaction.Text = "6" Then
             Rfinanciero.LblExplicaMedioFiltro.Tag = Val(Db1.Item(4, slrow).Value)
-            daea = True
+            cerrar = True
         Else
             InformarPago()
-            daea = True
+            cerrar = True
         End If
-        ' daea is True on every path, so the dialog closes even when InformarPago leaves early on
+        ' cerrar is True on every path, so the dialog closes even when InformarPago leaves early on
         ' a zero or rejected amount. In that case nothing is recorded and the caller has to open
         ' the dialog again.
-        If daea Then
+        If cerrar Then
             Me.Close()
             Me.Dispose()
         End If
@@ -372,19 +372,19 @@ Public Class MediosPagosAdd
     ''' and SobreGiroMax 5, the excess of 3 passes; with 106 paid, the excess of 6 is refused.
     ''' </summary>
     Private Function ValidarMontodePagado() As Boolean
-        Dim daea As Boolean = True
+        Dim valido As Boolean = True
         If NoPermiteMontoSuperior Then
             If MontoPagado > MontoaPagar Then
-                daea = False
+                valido = False
                 If PermitidoelSobreGiro Then
                     Dim montodeGiro As Double = MontoPagado - MontoaPagar
                     If montodeGiro <= SobreGiroMax Then
-                        daea = True
+                        valido = True
                     End If
                 End If
             End If
         End If
-        Return daea
+        Return valido
     End Function
     Private Sub InformarPago()
         Dim entodo As Boolean = False
@@ -639,35 +639,35 @@ Public Class MediosPagosAdd
     ''' -1. A label that is not numeric makes CDbl throw.
     ''' </summary>
     Public Function PreparaCalculosDocs(ByVal ndato As Byte, ByVal itoUbicaTax As Byte) As Double
-        Dim daea As Double = 0
+        Dim total As Double = 0
         If ndato = 1 Then
             Select Case itoUbicaTax
                 Case 1
                 Case 2
-                    daea = CDbl(Emisiones.lble1.Text) + CDbl(Emisiones.lble2.Text) + CDbl(Emisiones.lble3.Text)
+                    total = CDbl(Emisiones.lble1.Text) + CDbl(Emisiones.lble2.Text) + CDbl(Emisiones.lble3.Text)
                 Case 3
-                    daea = 0
+                    total = 0
                 Case 4
                 Case 5
-                    daea = CDbl(Gastos.lbli1.Text) + CDbl(Gastos.lbli2.Text) + CDbl(Gastos.lbli3.Text)
+                    total = CDbl(Gastos.lbli1.Text) + CDbl(Gastos.lbli2.Text) + CDbl(Gastos.lbli3.Text)
             End Select
         ElseIf ndato = 2 Then
             Select Case itoUbicaTax
                 Case 1
                 Case 2
-                    daea = CDbl(Emisiones.lbla1.Text) + CDbl(Emisiones.lbla2.Text) + CDbl(Emisiones.lbla3.Text) + CDbl(Emisiones.lbla4.Text)
+                    total = CDbl(Emisiones.lbla1.Text) + CDbl(Emisiones.lbla2.Text) + CDbl(Emisiones.lbla3.Text) + CDbl(Emisiones.lbla4.Text)
                 Case 3
-                    daea = 0
+                    total = 0
                 Case 4
                 Case 5
-                    daea = CDbl(Gastos.lblpcosto1.Text) + CDbl(Gastos.lblpcosto2.Text) + CDbl(Gastos.lblpcosto3.Text)
+                    total = CDbl(Gastos.lblpcosto1.Text) + CDbl(Gastos.lblpcosto2.Text) + CDbl(Gastos.lblpcosto3.Text)
             End Select
         ElseIf ndato = 3 Then
-            daea = -1
+            total = -1
         Else
-            daea = 0
+            total = 0
         End If
-        Return My_Formati(daea, DecTot, 0)
+        Return My_Formati(total, DecTot, 0)
     End Function
     Private Sub MediosPagosAdd_Shown(sender As Object, e As EventArgs) Handles Me.Shown
         ' In robot mode, the first cash row (category 1) is chosen and recorded without any click.
