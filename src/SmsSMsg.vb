@@ -18,7 +18,7 @@ Public Class SmsSMsg
                               NpassSms As String, PhoneNumber As String) As Boolean
 
         Dim lnktoGO As String = ""
-        Dim rfwl As Boolean = False
+        Dim enviado As Boolean = False
 
         ' Only the provider at index 1 of DevSMSProvidersSTR is handled; any other name returns
         ' False without sending.
@@ -33,34 +33,34 @@ Public Class SmsSMsg
             lnktoGO = UrlLinkSms & "?"
             ' PostComProcesar appends these parameters to the URL after "?" and also writes them
             ' as the form body.
-            rfwl = PostComProcesar(lnktoGO, datosEnvio.ToString())
+            enviado = PostComProcesar(lnktoGO, datosEnvio.ToString())
         End If
 
-        Return rfwl
+        Return enviado
     End Function
 
 
     Public Function OpenConfDatos(NpServiceName As String) As String
 
-        Dim tst As String
+        Dim ruta As String
         ' Blank lines are skipped and the rest are joined with no separator, so "a", "", "b" reads
         ' back as "ab". A missing file gives "".
-        tst = RutaMain.ToString() & EmpFolder & "Servicios\nskmls" & NpServiceName & ".dll"
+        ruta = RutaMain.ToString() & EmpFolder & "Servicios\nskmls" & NpServiceName & ".dll"
         Try
-            If Not My.Computer.FileSystem.FileExists(tst) Then
+            If Not My.Computer.FileSystem.FileExists(ruta) Then
                 Return ""
             End If
 
-            Dim truk As String = ""
-            Using lines As New StreamReader(tst, Encoding.UTF8)
+            Dim datos As String = ""
+            Using lines As New StreamReader(ruta, Encoding.UTF8)
                 Do While lines.Peek() >= 0
                     Dim rline As String = lines.ReadLine()
                     If Not String.IsNullOrWhiteSpace(rline) Then
-                        truk = truk + rline
+                        datos = datos + rline
                     End If
                 Loop
             End Using
-            Return truk
+            Return datos
         Catch ex As Exception
             Return ""
         End Try
@@ -68,13 +68,13 @@ Public Class SmsSMsg
 
     Public Function Save_ConfDatos(NpServiceName As String, toprint As String) As Boolean
 
-        Dim sdz As String
+        Dim ruta As String
 
-        sdz = RutaMain.ToString() & EmpFolder & "Servicios\nskmls" & NpServiceName & ".dll"
+        ruta = RutaMain.ToString() & EmpFolder & "Servicios\nskmls" & NpServiceName & ".dll"
 
         Try
             ' Overwrites the file with toprint rather than appending.
-            Using AddWriter As New StreamWriter(sdz, False, Encoding.UTF8)
+            Using AddWriter As New StreamWriter(ruta, False, Encoding.UTF8)
                 AddWriter.WriteLine(toprint)
             End Using
             Return True
@@ -86,28 +86,28 @@ Public Class SmsSMsg
 
     Private Function PostComProcesar(laadressStr As String, paramSTR As String) As Boolean
         Dim fvayStr As String = laadressStr
-        Dim loadreso As WebRequest = WebRequest.Create(fvayStr & paramSTR)
-        loadreso.Method = "POST"
-        loadreso.ContentType = "application/x-www-form-urlencoded"
-        Dim utfu As New UTF8Encoding
-        Dim poubuff As Byte() = utfu.GetBytes(paramSTR)
+        Dim solicitud As WebRequest = WebRequest.Create(fvayStr & paramSTR)
+        solicitud.Method = "POST"
+        solicitud.ContentType = "application/x-www-form-urlencoded"
+        Dim codificacion As New UTF8Encoding
+        Dim bytesDatos As Byte() = codificacion.GetBytes(paramSTR)
 
         Try
-            Using newstream As Stream = loadreso.GetRequestStream()
+            Using newstream As Stream = solicitud.GetRequestStream()
 
-                newstream.Write(poubuff, 0, poubuff.Length)
+                newstream.Write(bytesDatos, 0, bytesDatos.Length)
             End Using
-            Dim respons As WebResponse = loadreso.GetResponse()
+            Dim respons As WebResponse = solicitud.GetResponse()
             Dim resultwww As Boolean = False
             Dim estado_resp As Integer = DirectCast(respons, HttpWebResponse).StatusCode
-            Dim maIoSTR As New StreamReader(respons.GetResponseStream())
-            Dim respusXML As String = maIoSTR.ReadToEnd()
+            Dim lector As New StreamReader(respons.GetResponseStream())
+            Dim respuesta As String = lector.ReadToEnd()
             respons.Close()
 
             ' Success needs both status 200 and a body of exactly "200 / 1". Any other body, "401"
             ' included, gives False, as does any exception.
             If estado_resp = 200 Then
-                resultwww = AdmnistraResultado(respusXML)
+                resultwww = AdmnistraResultado(respuesta)
             End If
 
             Return resultwww
@@ -130,37 +130,37 @@ Public Class SmsSMsg
 
     Public Function OpenHIstoric(NpServiceName As String, objtt As Object) As Boolean
 
-        Dim tst As String
-        tst = RutaMain.ToString() & EmpFolder & "Servicios\nskmhis" & NpServiceName & ".dat"
+        Dim ruta As String
+        ruta = RutaMain.ToString() & EmpFolder & "Servicios\nskmhis" & NpServiceName & ".dat"
         Try
-            Dim bgtrue As Boolean = False
+            Dim cargado As Boolean = False
             Dim data1trans As DataGridView = CType(objtt, DataGridView)
             ' The grid is cleared before the file check, so a missing file leaves it empty.
             data1trans.Rows.Clear()
-            If Not My.Computer.FileSystem.FileExists(tst) Then
+            If Not My.Computer.FileSystem.FileExists(ruta) Then
                 Return False
             End If
 
 
-            Using lines As New StreamReader(tst, Encoding.UTF8)
+            Using lines As New StreamReader(ruta, Encoding.UTF8)
                 Do While lines.Peek() >= 0
                     Dim rline As String = lines.ReadLine()
                     If Not String.IsNullOrWhiteSpace(rline) Then
 
                         ' Each non-blank line becomes one row split on "|". For example, "a|b|c"
                         ' fills three cells.
-                        Dim item_arate() As String = Split(rline, "|")
+                        Dim campos() As String = Split(rline, "|")
 
-                        data1trans.Rows.Add(item_arate)
+                        data1trans.Rows.Add(campos)
 
                     End If
                 Loop
             End Using
             ' True only when at least one row was loaded.
             If CType(data1trans, DataGridView).RowCount > 0 Then
-                bgtrue = True
+                cargado = True
             End If
-            Return bgtrue
+            Return cargado
         Catch ex As Exception
             Return False
         End Try
@@ -169,13 +169,13 @@ Public Class SmsSMsg
 
     Public Function Save_Historic(NpServiceName As String, toprint As String) As Boolean
 
-        Dim sdz As String
+        Dim ruta As String
 
-        sdz = RutaMain.ToString() & EmpFolder & "Servicios\nskmhis" & NpServiceName & ".dat"
+        ruta = RutaMain.ToString() & EmpFolder & "Servicios\nskmhis" & NpServiceName & ".dat"
 
         Try
             ' Replaces the whole history, so the caller must pass all lines to keep.
-            Using AddWriter As New StreamWriter(sdz, False, Encoding.UTF8)
+            Using AddWriter As New StreamWriter(ruta, False, Encoding.UTF8)
                 AddWriter.WriteLine(toprint)
             End Using
             Return True
