@@ -85,8 +85,7 @@ Public Class SmsSMsg
 
 
     Private Function PostComProcesar(laadressStr As String, paramSTR As String) As Boolean
-        Dim fvayStr As String = laadressStr
-        Dim solicitud As WebRequest = WebRequest.Create(fvayStr & paramSTR)
+        Dim solicitud As WebRequest = WebRequest.Create(laadressStr & paramSTR)
         solicitud.Method = "POST"
         solicitud.ContentType = "application/x-www-form-urlencoded"
         Dim codificacion As New UTF8Encoding
@@ -157,7 +156,7 @@ Public Class SmsSMsg
                 Loop
             End Using
             ' True only when at least one row was loaded.
-            If CType(data1trans, DataGridView).RowCount > 0 Then
+            If data1trans.RowCount > 0 Then
                 cargado = True
             End If
             Return cargado

@@ -297,14 +297,13 @@ Public Class Vpos_msEnlace
     End Function
 
     Private Function SendCommVpos(ByVal ecmd As String, ByVal EPORT As String) As String
-        Dim LcMD As String = ecmd
         ' An empty port falls back to 8085.
         If EPORT = "" Then EPORT = 8085
         Dim solicitud As Net.WebRequest = Net.WebRequest.Create("http://localhost:" + EPORT + "/vpos/metodo")
         solicitud.Method = "POST"
         solicitud.ContentType = "application/json;charset=utf-8"
         ' Wraps the pairs in braces; an empty command gives "{}".
-        Dim str As String = New String(CType("{" + LcMD + "}", Char()))
+        Dim str As String = "{" + ecmd + "}"
         Dim codificacion As New Text.UTF8Encoding()
         Dim arregloBytes As Byte() = codificacion.GetBytes(str)
         Try
@@ -319,8 +318,7 @@ Public Class Vpos_msEnlace
 
                 If sc = 200 Then
                     Using sr As System.IO.StreamReader = New System.IO.StreamReader(respuesta.GetResponseStream())
-                        Dim cadena As String = sr.ReadToEnd
-                        answer = cadena
+                        answer = sr.ReadToEnd
                     End Using
                 ElseIf sc = 102 Then
                     PreparaErrorXY(3)
