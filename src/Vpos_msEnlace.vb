@@ -493,8 +493,7 @@ Public Class Vpos_msEnlace
             If Lokops > 0 Then
                 MsgBox("¡No se aprobó esta operación,sin embargo se aprobaron " & Lokops & " operaciones previamente!", MsgBoxStyle.Exclamation, "Llame al supervisor para finiquitar esta operación")
                 Dim Lopc As Short = MsgBox("¿Desea continuar con el proceso y gestionar el pago con el supervisor?", MsgBoxStyle.Question + MsgBoxStyle.YesNo, "Confirmar información")
-                ' 6 is the Yes result of MsgBox.
-                If Lopc = 6 Then 'yes
+                If Lopc = vbYes Then
                     Seguro(42, "Facturar sin recibir el pago completo")
                     ' The outcome of the supervisor check is read from HRespA after Seguro
                     ' returns.

@@ -151,7 +151,7 @@ Public Class iServicios
             If MyData.Rows.Count = 0 Then
                 bcod = MsgBox("¡El Código de Servicio (" & bfind.ToUpper & ") No Existe!" & vbNewLine & "¿Desea crear este Servicio?", MsgBoxStyle.Question + MsgBoxStyle.YesNo, "Crear Servicio ")
                 CN_Close(CoN)
-                If bcod = 7 Then Exit Sub
+                If bcod = vbNo Then Exit Sub
                 esnuevo = 1
                 toton = True
                 mi_carga(False)
@@ -306,7 +306,7 @@ Public Class iServicios
         If tlsalvar.Enabled = True Then Exit Sub
         If txtcode.Text = "" Then Exit Sub
         msgR = MsgBox("¿Desea Eliminar este Servicio?" & vbNewLine & "#" & txtcode.Text & "," & Strings.Left(txtdescribe.Text, 30) & "...", MsgBoxStyle.Question + MsgBoxStyle.YesNo, "Eliminar producto")
-        If msgR = 7 Then Exit Sub
+        If msgR = vbNo Then Exit Sub
         HRespA = False
         Seguro(35, "")
         If HRespA = True Then
@@ -413,7 +413,7 @@ Public Class iServicios
         If tlsalvar.Enabled = True Then Exit Sub
         If txtcode.Text = "" Then Exit Sub
         msgR = MsgBox("¿Desea Cambiar el codigo a este Servicio ?" & vbNewLine & "(" & txtcode.Text & ") ," & Strings.Left(txtdescribe.Text, 30) & "...", MsgBoxStyle.Question + MsgBoxStyle.YesNo, "Modificar Código")
-        If msgR = 7 Then Exit Sub
+        If msgR = vbNo Then Exit Sub
         HRespA = False
         Seguro(43, "")
         If HRespA = True Then
