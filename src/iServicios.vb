@@ -241,9 +241,9 @@ Public Class iServicios
         End If
         Return 0
     End Function
-    Dim chinflo As Integer = 0
+    Dim editaPrecio As Integer = 0
     Private Sub txtprecio1_GotFocus(ByVal sender As Object, ByVal e As System.EventArgs) Handles txtprecio1.GotFocus
-        chinflo = 1
+        editaPrecio = 1
         If txtprecio1.Text <> "" Then
             txtprecio1.SelectionStart = 0
             txtprecio1.SelectionLength = txtprecio1.Text.Length
@@ -273,7 +273,7 @@ Public Class iServicios
     End Sub
 
     Private Sub txtpr1_GotFocus(ByVal sender As Object, ByVal e As System.EventArgs) Handles txtpr1.GotFocus
-        chinflo = 0
+        editaPrecio = 0
         If txtpr1.Text <> "" Then
             txtpr1.SelectionStart = 0
             txtpr1.SelectionLength = txtpr1.Text.Length
@@ -609,7 +609,7 @@ Public Class iServicios
         If CDbl(txtcosto.Text) <= 0 Then Exit Sub
         llenarceldasIva()
         Dim eiva As Double = CDbl(txteiva1.Text)
-        If chinflo = 0 Then
+        If editaPrecio = 0 Then
 
             txtpr1.Text = Reemplazardecimales(txtpr1.Text)
             If IsNumeric(txtpr1.Text) = False Then
