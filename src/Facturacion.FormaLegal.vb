@@ -180,12 +180,12 @@ Partial Public Class Facturacion
             ' quantity, prices or tax column.
             If Objtt(0, ItemsImpresos).Value > 0 Then
 
-                Dim Larde As String = ""
+                Dim unidadMedida As String = ""
                 If Plt_Opciones(49) = 1 Then
-                    Larde = "  " & Objtt(6, ItemsImpresos).Value
+                    unidadMedida = "  " & Objtt(6, ItemsImpresos).Value
                 End If
 
-                ev.Graphics.DrawString(Objtt(0, ItemsImpresos).Value & Larde, fuenteItem, Brushes.Black, Plt_Opciones(33), Cory, stringFormat)
+                ev.Graphics.DrawString(Objtt(0, ItemsImpresos).Value & unidadMedida, fuenteItem, Brushes.Black, Plt_Opciones(33), Cory, stringFormat)
 
             End If
             If Plantillado.chk2.CheckState = CheckState.Checked Then ev.Graphics.DrawString(Microsoft.VisualBasic.Left(Objtt(1, ItemsImpresos).Value, Plt_Opciones(34)), fuenteItem, Brushes.Black, Plt_Opciones(34), Cory)

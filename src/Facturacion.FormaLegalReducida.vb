@@ -20,10 +20,10 @@ Partial Public Class Facturacion
         Dim saltoenc As Integer = Plt_Opciones(47) + 8
         Dim saltoinfent As Integer = 7 + Plt_Opciones(48)
         Dim saltoinpie As Integer = Plt_Opciones(53) + 7
-        ' gaja is used with layout rectangles: text wraps to the rectangle width and, with NoClip,
+        ' ajusteTexto is used with layout rectangles: text wraps to the rectangle width and, with NoClip,
         ' is not cut at its edges.
-        Dim gaja As New StringFormat(StringFormatFlags.NoClip)
-        gaja.Alignment = StringAlignment.Near
+        Dim ajusteTexto As New StringFormat(StringFormatFlags.NoClip)
+        ajusteTexto.Alignment = StringAlignment.Near
         ' centrado aligns Far, so text drawn with it ends at the given x. Labels end at x + 80 and
         ' the values beside them start at x + 85 or x + 90.
         centrado.Alignment = StringAlignment.Far
@@ -118,7 +118,7 @@ Partial Public Class Facturacion
             ' The address box runs from 90 units past the left column to Plt_Opciones(23) and is
             ' two font sizes tall. Cory then moves down two header lines to leave room for it.
             Dim noem As Rectangle = New Rectangle(Plt_Opciones(22) + 90 + CorX, Cory, CInt(Val(Plt_Opciones(23)) - Val(Plt_Opciones(22) + 90)), Val(Plt_Opciones(47)) * 2)
-            ev.Graphics.DrawString(diri1.ToString, New Font("Arial", CInt(Val(Plt_Opciones(47)))), Brushes.Black, noem, gaja)
+            ev.Graphics.DrawString(diri1.ToString, New Font("Arial", CInt(Val(Plt_Opciones(47)))), Brushes.Black, noem, ajusteTexto)
 
             Cory += 2 * saltoenc
             If OGrupo1 = False Then
@@ -163,9 +163,9 @@ Partial Public Class Facturacion
                 ' Rows with a quantity of 0 print only their code and description, with no
                 ' quantity, amounts or tax column.
                 If Objtt(0, ItemsImpresos).Value > 0 Then
-                    Dim voneda1 As String = ""
-                    If Plt_Opciones(49) = 1 Then voneda1 = "  " & Objtt(6, ItemsImpresos).Value
-                    ev.Graphics.DrawString(Objtt(0, ItemsImpresos).Value & voneda1, fuenteItem, Brushes.Black, Plt_Opciones(33) + CorX, Cory, centrado)
+                    Dim unidadMedida As String = ""
+                    If Plt_Opciones(49) = 1 Then unidadMedida = "  " & Objtt(6, ItemsImpresos).Value
+                    ev.Graphics.DrawString(Objtt(0, ItemsImpresos).Value & unidadMedida, fuenteItem, Brushes.Black, Plt_Opciones(33) + CorX, Cory, centrado)
                 End If
 
                 If Plantillado.chk2.CheckState = CheckState.Checked Then ev.Graphics.DrawString(Microsoft.VisualBasic.Left(Objtt(1, ItemsImpresos).Value, Plt_Opciones(34)), fuenteItem, Brushes.Black, Plt_Opciones(34) + CorX, Cory)
@@ -237,7 +237,7 @@ Partial Public Class Facturacion
                         Cory += saltoenc
                         Dim ata As Rectangle = New Rectangle(Plt_Opciones(24) + CorX, Cory, 800 - Val(Plt_Opciones(25)) + 100, 50)
                         Font8 = New Font("Arial", 6, FontStyle.Regular)
-                        ev.Graphics.DrawString("Forma de Pago/Cobro: " & MontosPagos1.ToString, Font8, Brushes.Black, ata, gaja)
+                        ev.Graphics.DrawString("Forma de Pago/Cobro: " & MontosPagos1.ToString, Font8, Brushes.Black, ata, ajusteTexto)
                         Cory += 22
 
                     End If
@@ -396,7 +396,7 @@ Partial Public Class Facturacion
                         ' (520 for a value of 380), but Cory moves on by only 20.
                         Dim ata As Rectangle = New Rectangle(Plt_Opciones(24) + CorX, Cory, 800 - Val(Plt_Opciones(25)) + 100, 40)
                         Font8 = New Font("Arial", 7, FontStyle.Regular)
-                        ev.Graphics.DrawString(ColetillaTasaCambio(montoApagar1, b1, i1, be, LocalTaxIGTF), Font8, Brushes.Black, ata, gaja)
+                        ev.Graphics.DrawString(ColetillaTasaCambio(montoApagar1, b1, i1, be, LocalTaxIGTF), Font8, Brushes.Black, ata, ajusteTexto)
                         Cory += 20
 
                     End If
@@ -445,7 +445,7 @@ Partial Public Class Facturacion
                     If MensajeEnFacturayNotas.ToString.Length > 100 Then tamano1 = CInt(Math.Ceiling(ev.Graphics.MeasureString(MensajeEnFacturayNotas.ToString, New Font("Arial", 7, FontStyle.Regular), 760).Height))
                     ' The message wraps at 760 units, and Cory advances only by the box height.
                     Dim mucho As Rectangle = New Rectangle(Plt_Opciones(24) + CorX, Cory, 760, tamano1)
-                    ev.Graphics.DrawString(MensajeEnFacturayNotas.ToString, New Font("Arial", 7, FontStyle.Regular), Brushes.Black, mucho, gaja)
+                    ev.Graphics.DrawString(MensajeEnFacturayNotas.ToString, New Font("Arial", 7, FontStyle.Regular), Brushes.Black, mucho, ajusteTexto)
                     Cory += tamano1
                 End If
 

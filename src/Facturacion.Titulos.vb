@@ -551,9 +551,9 @@ Partial Public Class Facturacion
     Private Function ColetillaTasaCambio(ByVal NmontoTotal As Double, ByVal NBasesA As Double, ByVal NtaxA As Double, ByVal Nexento As Double, ByVal Nigtf As Double) As String
         Dim Retorno As String = ""
         Dim LatextoOtrasMonedas As String = ""
-        Dim laExtinacion As String = ""
+        Dim laFuenteTasa As String = ""
         If MyCodeCountry = 862 Then
-            laExtinacion = "BCV "
+            laFuenteTasa = "BCV "
         End If
         ' When MonedaSe differs from Mone, the amounts are printed as passed, in Mone. Otherwise
         ' each amount goes through LTmonedaCH with the rate and is printed in Monex1.
@@ -573,7 +573,7 @@ Partial Public Class Facturacion
             End If
             ' The rate is joined with &, so it prints in the default Double format of the current
             ' culture, not rounded to DecTot like the amounts.
-            Retorno = "Total en " & Mone.ToString & " " & My_Formati(NmontoTotal, DecTot, 1) & LatextoOtrasMonedas & ", Calculado a Tasa " & laExtinacion & Mone.ToString & " " & NtasaSe & " Por " & MonedaSe.ToString
+            Retorno = "Total en " & Mone.ToString & " " & My_Formati(NmontoTotal, DecTot, 1) & LatextoOtrasMonedas & ", Calculado a Tasa " & laFuenteTasa & Mone.ToString & " " & NtasaSe & " Por " & MonedaSe.ToString
 
         Else
             ' LocalVmoneda1 is a field, so a nonzero rate left by an earlier call is reused here
@@ -592,7 +592,7 @@ Partial Public Class Facturacion
             End If
 
 
-            Retorno = "Total en " & Monex1.ToString & " " & My_Formati(LTmonedaCH(LocalVmoneda1, NmontoTotal, Monex1.ToString), DecTot, 1) & LatextoOtrasMonedas & ", Calculado a Tasa " & laExtinacion & Mone.ToString & " " & LocalVmoneda1 & " Por " & Monex1.ToString
+            Retorno = "Total en " & Monex1.ToString & " " & My_Formati(LTmonedaCH(LocalVmoneda1, NmontoTotal, Monex1.ToString), DecTot, 1) & LatextoOtrasMonedas & ", Calculado a Tasa " & laFuenteTasa & Mone.ToString & " " & LocalVmoneda1 & " Por " & Monex1.ToString
 
         End If
 
