@@ -84,7 +84,7 @@ Public Class NotaAjust
         ' and "1." is put in front, so Val gives the divisor. For example, a rate of 12 gives a
         ' divisor of 1.12, so a price of 112 becomes 100 net. This only works for rates from 0 to
         ' 99.99.
-        preciototal = My_Formati(preciototal / Val("1." & Replace(Replace(Format((CDbl(ptges)), "00.00"), ",", ""), ".", "")), DecTot, 0)
+        preciototal = My_Formati(preciototal / Val("1." & Replace(Replace(Format(ptges, "00.00"), ",", ""), ".", "")), DecTot, 0)
         total = My_Formati(preciototal * CDbl(TXTCANT.Text), DecTot, 0)
         ' These values are positional, so their order must follow the column order of
         ' Emisiones.Db2.

@@ -45,7 +45,7 @@ Partial Public Class Pagos
             ' total is above zero. Shorter text counts as no detail.
             If detbancos.Length > 5 And BsTotBancosNac > 0 Then ''*****BANCOS NACIONAL******
                 Add_TransBanking(detbancos, "+", strdescrizz)
-                PayOthersList_save(Main.LblFecaja.Text, Main.lblhora.Text, 12, vendedorzz, "+", detbancos.ToString, Consecutivo, strdescrizz)
+                PayOthersList_save(Main.LblFecaja.Text, Main.lblhora.Text, 12, vendedorzz, "+", detbancos, Consecutivo, strdescrizz)
             End If
 
             If detpagomil.Length > 5 And BsTotPagoMovil > 0 Then ''*****PAGO MOVIL******
@@ -56,12 +56,12 @@ Partial Public Class Pagos
 
             If detcheques.Length > 5 And BsTotCheque > 0 Then ''*****CHEQUES******
                 ADD_TransCheque(detcheques, 0, strdescrizz, Consecutivo, Main.LblFecaja.Text)
-                PayOthersList_save(Main.LblFecaja.Text, Main.lblhora.Text, 13, vendedorzz, "+", detcheques.ToString, Consecutivo, strdescrizz)
+                PayOthersList_save(Main.LblFecaja.Text, Main.lblhora.Text, 13, vendedorzz, "+", detcheques, Consecutivo, strdescrizz)
             End If
 
             If Detotrasmonedas.Length > 5 And BsTotoOtrasMonedas > 0 Then ''*****OTRAS MONEDAS******
                 ADD_OtherMoneyReport(Detotrasmonedas, "+", BsTotoOtrasMonedas, strdescrizz)
-                PayOthersList_save(Main.LblFecaja.Text, Main.lblhora.Text, 14, vendedorzz, "+", Detotrasmonedas.ToString, Consecutivo, strdescrizz)
+                PayOthersList_save(Main.LblFecaja.Text, Main.lblhora.Text, 14, vendedorzz, "+", Detotrasmonedas, Consecutivo, strdescrizz)
             End If
 
             If Detinternacional.Length > 5 And BsTotBancosInternac > 0 Then ''*****BANCOS INTERNACIONAL******
