@@ -81,8 +81,7 @@ Partial Public Class Facturacion
         ' Zero padding applies only to numeric document numbers. With Plt_Opciones(19) at 8,
         ' "1234" becomes "00001234". Non-numeric numbers print unchanged.
         If Plt_Opciones(19) > 0 And IsNumeric(NumeroDoc) Then
-            Dim x As String = Format(Val(NumeroDoc), StrDup(Plt_Opciones(19), "0"))
-            NumeroDoc = x
+            NumeroDoc = Format(Val(NumeroDoc), StrDup(Plt_Opciones(19), "0"))
         End If
         fnd = New Font("Arial", 12, FontStyle.Bold)
         If Plt_Opciones(8) = 1 Then ev.Graphics.DrawString(Ntipodoc + NumeroDoc, fnd, Brushes.Black, Plt_Opciones(23), Cory, stringFormat)

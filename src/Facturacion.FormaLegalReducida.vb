@@ -73,8 +73,7 @@ Partial Public Class Facturacion
             ' Pads a numeric document number with zeros to Plt_Opciones(19) digits, so 6 turns
             ' "123" into "000123". Non-numeric numbers print as they are.
             If Plt_Opciones(19) > 0 And IsNumeric(NumText) Then
-                Dim fun As String = Format(Val(NumText), StrDup(Plt_Opciones(19), "0"))
-                NumText = fun
+                NumText = Format(Val(NumText), StrDup(Plt_Opciones(19), "0"))
             End If
             Font8 = New Font("Arial", 12, FontStyle.Bold)
             If Plt_Opciones(8) = 1 Then ev.Graphics.DrawString(ActualText & NumText, Font8, Brushes.Black, Plt_Opciones(23) + CorX, Cory, centrado)

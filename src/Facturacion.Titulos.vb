@@ -66,8 +66,7 @@ Partial Public Class Facturacion
         ev.HasMorePages = False
     End Sub
     Private Function DevolverLeyendaformlIbreVzla() As String
-        Dim Ltxto0 As String = ""
-        Return Ltxto0
+        Return ""
     End Function
     ''' <summary>
     ''' Draws the invoice page header and returns the Y where the body should start.
