@@ -204,14 +204,14 @@ Partial Public Class Pago
         Dim Tunidad As String = "UNI"
         Dim namebenef As String = ""
         Dim ncodeBH As String = ""
-        Dim lblaquienfco As String = LblIDalumno.Text
+        Dim idAlumnoStr As String = LblIDalumno.Text
         ' New lines take the third-party flag that is current at the moment they are added.
-        Dim Lingreso As String = lblFacturacaTercerosPro.Text
+        Dim Lterceros As String = lblFacturacaTercerosPro.Text
 
         ' The "OTR" prefix on the code is what lets btnremove delete this line later.
         AddItemInRows(cant, "OTR" + codigoa, describe, N_Unitario, Format(N_Unitario * cant, "0.00"), TasaL, _
                       Tunidad, sdata, s_Labs, "", namebenef, 0, 0, 1, Val(Me.LblIDalumno.Text), ncodeBH, _
-                      lblaquienfco, lblgrado.Text, 0, 0, 0, Val(Lingreso))
+                      idAlumnoStr, lblgrado.Text, 0, 0, 0, Val(Lterceros))
 
         Yosumoaqui()
         SumaPagos()
