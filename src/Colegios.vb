@@ -541,8 +541,7 @@ Public Class Colegios
     Friend Function Set_CambiarPlan(ByVal periodoabuscar As String, ByVal IDgrado As Integer) As Boolean
         ' Puts every student of the grade in the period back on regime 0. Rows already on 0 are
         ' not touched.
-        Dim resp As Boolean = CrearVarios("Update pdeuda_per set mregimen=0 where pperiodo ='" & EscaparTexto(periodoabuscar) & "' and pidgrado=" & IDgrado & " and mregimen > 0;")
-        Return resp
+        Return CrearVarios("Update pdeuda_per set mregimen=0 where pperiodo ='" & EscaparTexto(periodoabuscar) & "' and pidgrado=" & IDgrado & " and mregimen > 0;")
     End Function
 
     Public Function Set_UpdateAjuste(ByVal laIdenti As String, ByVal elajuste As Double) As Boolean

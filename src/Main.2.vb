@@ -323,8 +323,7 @@ Partial Public Class Main
             RangeMail.PrepararCorreoaEnviar()
         End If
 
-        Dim prero As Boolean = StarDayInit(Today.Date)
-        If prero = False Then
+        If StarDayInit(Today.Date) = False Then
             MsgBox("Imposible Iniciar el dia", MsgBoxStyle.Exclamation, "Error al ejecutar el Inicio")
             Exit Sub
         End If
@@ -410,9 +409,8 @@ Partial Public Class Main
             ' 6 is the MsgBoxResult value for Yes.
             If quierecerrar = 6 Then
                 Dim CierreZ1 As New Fiscales
-                Dim VerifQ As Boolean = CierreZ1.Set_CierreZ(ImpFact.ToString)
                 ' A missing printer answer only warns; the day is still finalized below.
-                If Not VerifQ Then
+                If Not CierreZ1.Set_CierreZ(ImpFact.ToString) Then
                     MsgBox("¡No se ha recibido respuesta desde la Impresora fiscal!", MsgBoxStyle.Critical, "Imposible determinar la respuesta de la impresora")
                 End If
             End If

@@ -80,8 +80,7 @@ Partial Module ModMain
                             quinfue = CadFor(1)
                         End If
                         ' Describe goes in as the date argument and quinfue as the reference.
-                        Dim rp = Guardar_Bancos_Moving(Elbanco, tip, elMonto, Describe, quinfue, describelo, False, "")
-                        If rp Then
+                        If Guardar_Bancos_Moving(Elbanco, tip, elMonto, Describe, quinfue, describelo, False, "") Then
                             Sgd += 1
                         Else
                             fback += 1
@@ -116,8 +115,7 @@ Partial Module ModMain
 
                     ' Edatel is the date that picks the monthly file, and PedidoN is stored as the
                     ' reference.
-                    Dim rp = Guardar_Cheques_Moving(Chq(0), Chq(1), Chq(2), Tip, Edatel, PedidoN, Describelo)
-                    If rp Then
+                    If Guardar_Cheques_Moving(Chq(0), Chq(1), Chq(2), Tip, Edatel, PedidoN, Describelo) Then
                         Sgd += 1
                     Else
                         fback += 1
@@ -175,8 +173,7 @@ Partial Module ModMain
                     Dim tseD = Split(PlitOtherMoney(I), "*")
                     ' The date always comes from Main.LblFecaja, not from the caller. Fields are
                     ' currency, currency amount, exchange rate and total.
-                    Dim re = Guardar_OtherMoney_Moving(tip, tseD(0), tseD(1), tseD(2), tseD(3), Main.LblFecaja.Text, describelo)
-                    If re Then
+                    If Guardar_OtherMoney_Moving(tip, tseD(0), tseD(1), tseD(2), tseD(3), Main.LblFecaja.Text, describelo) Then
                         Sgd += 1
                     Else
                         Fba += 1

@@ -260,8 +260,7 @@ Partial Module ModMain
                 ' is used. The date goes back in display format, so FechaFormatedCustomFromYMD and
                 ' FechaFormatedYMD must round-trip. Totals are summed only when at least one line
                 ' loaded.
-                Dim etclva As Boolean = AbrirVentaNews(elpedidov, NDocAtrb, Emisiones.lfecha.Text, CDbl(Emisiones.lblvtasaCambioX.Text))
-                If etclva Then Emisiones.AutosumaEmisiones()
+                If AbrirVentaNews(elpedidov, NDocAtrb, Emisiones.lfecha.Text, CDbl(Emisiones.lblvtasaCambioX.Text)) Then Emisiones.AutosumaEmisiones()
             End If
             Return Elmsg
         Catch ex As Exception

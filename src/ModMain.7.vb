@@ -49,15 +49,13 @@ ByVal observacionesDetalle As String) As Boolean
             "',lfecha='" & FechaFormatedYMD(fechaEmite) & "',lfechavence='" & FechaFormatedYMD(fechaVence) & "',lmonedeuda=" & monedaDeuda & ",ltotaldeuda=" & PrepararMontosDBLparaDB(TotalDeuda) & ",ltotalpagado=" & PrepararMontosDBLparaDB(TotalPagado) & ",ltasacambio=" & PrepararMontosDBLparaDB(TasaCambioV) &
             ",lstatus=" & lstatus & ",lidvendedor=" & idvendedor & ",lfechapagoultima='" & FechaFormatedYMD(fechaUltimoPago) & "',lidcaja=" & idCaja & ",loperador='" & MySqlHelper.EscapeString(Microsoft.VisualBasic.Left(NombreOperador.Replace("'", ""), 50)) & "',lobservaciones='" & MySqlHelper.EscapeString(Microsoft.VisualBasic.Left(observacionesDetalle.Replace("'", ""), 30)) & "',lvinculo=" & CampoVacioINt & " WHERE lyo=" & idCuenta
         End If
-        Dim qcCheck As Boolean = CrearVarios(cSQL, 1)
-        Return qcCheck
+        Return CrearVarios(cSQL, 1)
     End Function
     Public Function Inst_AjustarSaldoDeudaClientexDocs(ByVal idCuenta As Integer, ByVal TotalDeuda As Double, ByVal TotalPagado As Double, ByVal TasaCambiov As Double, ByVal LmonedaDeuda As Byte) As Boolean
         ' This overwrites currency, totals and rate with absolute values and leaves lstatus and
         ' lfechapagoultima as they are, unlike the abono functions.
         Dim cSQL As String = "UPDATE deudacustomerlist Set lmonedeuda=" & LmonedaDeuda & ",ltotaldeuda=" & PrepararMontosDBLparaDB(TotalDeuda) & ",ltotalpagado=" & PrepararMontosDBLparaDB(TotalPagado) & ",ltasacambio=" & PrepararMontosDBLparaDB(TasaCambiov) & " WHERE lyo=" & idCuenta
-        Dim qcCheck As Boolean = CrearVarios(cSQL, 1)
-        Return qcCheck
+        Return CrearVarios(cSQL, 1)
     End Function
     Public Function Inst_AbonarDevolverDeudaClientexDocs(ByVal idCuenta As Integer, ByVal TotalAbonado As Double, ByVal fechaUltimoPago As String, ByVal nhacer As Boolean) As Boolean
         If fechaUltimoPago = "" Then
@@ -71,8 +69,7 @@ ByVal observacionesDetalle As String) As Boolean
         ' overwritten. Every payment or reversal also resets lstatus to 0. For example, 100.005
         ' stored plus an abono of 20 gives 120.01.
         Dim cSQL As String = "UPDATE deudacustomerlist Set ltotalpagado=round(ltotalpagado,2)" & signo & PrepararMontosDBLparaDB(TotalAbonado) & ",lfechapagoultima='" & FechaFormatedYMD(fechaUltimoPago) & "',lstatus=0 WHERE lyo=" & idCuenta
-        Dim qcCheck As Boolean = CrearVarios(cSQL, 1)
-        Return qcCheck
+        Return CrearVarios(cSQL, 1)
     End Function
     Friend Function DevDocumentoIDCreditoClientes(ByVal idcliente As Integer, ByVal ndoc As String, nfecha As String) As Integer
         If idcliente = 0 Then Return 0
@@ -143,14 +140,12 @@ ByVal fechaUltimoPago As String, ByVal idCaja As Integer, ByVal NombreOperador A
             "',lfecha='" & FechaFormatedYMD(fechaEmite) & "',lfechavence='" & FechaFormatedYMD(fechaVence) & "',lmonedeuda=" & monedaDeuda & ",ltotaldeuda=" & PrepararMontosDBLparaDB(TotalDeuda) & ",ltasacambio=" & PrepararMontosDBLparaDB(TasaCambioV) &
             ",lstatus=" & lstatus & ",lidreferencia=" & idReferenciaCompraVenta & ",lfechapagoultima='" & FechaFormatedYMD(fechaUltimoPago) & "',lidcaja=" & idCaja & ",loperador='" & MySqlHelper.EscapeString(Microsoft.VisualBasic.Left(NombreOperador.Replace("'", ""), 50)) & "',lobservaciones='" & MySqlHelper.EscapeString(Microsoft.VisualBasic.Left(observacionesDetalle.Replace("'", ""), 30)) & "',lvinculo=" & CampoVacioINt & " WHERE lyo=" & idCuenta
         End If
-        Dim qcCheck As Boolean = CrearVarios(cSQL, 1)
-        Return qcCheck
+        Return CrearVarios(cSQL, 1)
     End Function
 
     Public Function Inst_AjustarSaldoDeudaSupplierxDocs(ByVal idCuenta As Integer, ByVal TotalDeuda As Double, ByVal TotalPagado As Double, ByVal TasaCambiov As Double, ByVal LmonedaDeuda As Byte) As Boolean
         Dim cSQL As String = "UPDATE deudasupplierlist Set lmonedeuda=" & LmonedaDeuda & ",ltotaldeuda=" & PrepararMontosDBLparaDB(TotalDeuda) & ",ltotalpagado=" & PrepararMontosDBLparaDB(TotalPagado) & ",ltasacambio=" & PrepararMontosDBLparaDB(TasaCambiov) & " WHERE lyo=" & idCuenta
-        Dim qcCheck As Boolean = CrearVarios(cSQL, 1)
-        Return qcCheck
+        Return CrearVarios(cSQL, 1)
     End Function
     Public Function Inst_AbonarDevolverDeudaSupplierDocs(ByVal idCuenta As Integer, ByVal TotalAbonado As Double, ByVal fechaUltimoPago As String, ByVal TruePagaFalseResta As Boolean) As Boolean
         If fechaUltimoPago = "" Then
@@ -163,8 +158,7 @@ ByVal fechaUltimoPago As String, ByVal idCaja As Integer, ByVal NombreOperador A
         ' Same relative update as the customer version: True adds TotalAbonado to ltotalpagado,
         ' False subtracts it, and lstatus is always reset to 0.
         Dim cSQL As String = "UPDATE deudasupplierlist Set ltotalpagado=round(ltotalpagado,2)" & signo & PrepararMontosDBLparaDB(TotalAbonado) & ",lfechapagoultima='" & FechaFormatedYMD(fechaUltimoPago) & "',lstatus=0 WHERE lyo=" & idCuenta
-        Dim qcCheck As Boolean = CrearVarios(cSQL, 1)
-        Return qcCheck
+        Return CrearVarios(cSQL, 1)
     End Function
     Friend Function DevIDCreditoSupplierAndMoneda(ByVal idSupplier As Integer, ByVal NroReferencia As Integer) As Integer()
         Try
@@ -261,8 +255,7 @@ ByVal fechaUltimoPago As String, ByVal idCaja As Integer, ByVal NombreOperador A
         ' This deletes only the debt row. Rows in paysinvoice and the withholding tables are left
         ' as they are.
         Dim ncmdTrans = ("delete from deudasupplierlist where lyo=" & iddeudaRegitro)
-        Dim qcCheck As Boolean = CrearVarios(ncmdTrans, 1)
-        Return qcCheck
+        Return CrearVarios(ncmdTrans, 1)
     End Function
 
 

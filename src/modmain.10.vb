@@ -112,8 +112,7 @@ Partial Module ModMain
     Friend Function PriceInDifMoneyUPS(elprecio As Double, VTASA As Double) As Double
         If PvpEnOtraMOneda = False Then Return elprecio
         If VTASA > 0 Then
-            Dim ResVals As Double = elprecio * VTASA
-            Return My_Formati(ResVals, DecTot, 0)
+            Return My_Formati(elprecio * VTASA, DecTot, 0)
         End If
         Return elprecio
     End Function
@@ -121,8 +120,7 @@ Partial Module ModMain
     Friend Function PriceInDifMoneyDownS(elprecio As Double, VTASA As Double) As Double
         If PvpEnOtraMOneda = False Then Return elprecio
         If VTASA > 0 Then
-            Dim ResVals As Double = elprecio / VTASA
-            Return My_Formati(ResVals, DecTot, 0)
+            Return My_Formati(elprecio / VTASA, DecTot, 0)
         End If
         Return elprecio
     End Function
@@ -394,9 +392,7 @@ Partial Module ModMain
                     ' The fiscal branch waits two seconds before each receipt.
                     Thread.Sleep(2000)
                     Dim myfac As New Fiscales
-                    Dim RepRec As Boolean = myfac.Set_RecibosPOS(ImpFact.ToString, NetCharAdap)
-
-                    If RepRec = True Then paso += 1
+                    If myfac.Set_RecibosPOS(ImpFact.ToString, NetCharAdap) = True Then paso += 1
                 End If
 
             Next
