@@ -173,14 +173,13 @@ Partial Module ModMain
     ''' Ntime is in milliseconds. Any error from the tooltip is swallowed.
     ''' </summary>
     Friend Sub MensajeEmergenteTopText(Lmsg As String, Nobjet As Object, Ntime As Int32)
-        Dim ctr As Object = Nobjet
         Dim HelpAuto As New ToolTip
         If UltimoHelpAutoEmergente IsNot Nothing Then UltimoHelpAutoEmergente.Dispose()
         UltimoHelpAutoEmergente = HelpAuto
         Try
             HelpAuto.IsBalloon = True
             HelpAuto.ToolTipIcon = ToolTipIcon.Info
-            HelpAuto.Show(Lmsg, ctr, Ntime)
+            HelpAuto.Show(Lmsg, Nobjet, Ntime)
         Catch ex As Exception
         End Try
     End Sub

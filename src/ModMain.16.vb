@@ -159,10 +159,9 @@ Partial Module ModMain
             CN_Close(CoN)
         End Try
         If Not ConectaLe(Ser_localHost, UserD3xDRoot, PassD3xDRoot, DBGlobal) Then Exit Sub
-        Dim Wherefechus = "select * from dailydat where ddecovi=10"
         MyData = New DataTable
         MyCommand.Connection = CoN
-        MyCommand.CommandText = Wherefechus
+        MyCommand.CommandText = "select * from dailydat where ddecovi=10"
         Try
             'Siempre se debe usar
             MyAdapter.SelectCommand = MyCommand

@@ -97,12 +97,11 @@ Partial Module ModMain
         }
         Dim False_Ok As Boolean = False, JoVer As Integer = 0
         Dim jcant As Short = 0
-        Dim MysqlCOnfigAway = cs
 ' Target of the single retry: the first failure runs TestConecctions and jumps back here, and a
 ' second failure returns False without showing a message.
 Retry:
         Try
-            Using connection As MySqlConnection = New MySqlConnection(MysqlCOnfigAway.ToString())
+            Using connection As MySqlConnection = New MySqlConnection(cs.ToString())
                 connection.Open()
                 Dim sql As String = "select hdbmysqlversion from fijos where hdecov=10"
                 Dim cmd As MySqlCommand = New MySqlCommand(sql, connection)
@@ -170,11 +169,10 @@ Retry:
             .Password = PassD3xDRoot,
             .ConnectionTimeout = 240
         }
-        Dim MysqlCOnfigAway = cs
         Dim False_Ok As Boolean = False
         Dim DBVersion As String = ""
         Try
-            Using connection As MySqlConnection = New MySqlConnection(MysqlCOnfigAway.ToString())
+            Using connection As MySqlConnection = New MySqlConnection(cs.ToString())
                 connection.Open()
                 Dim sql As String = "select * from fijos where hdecov=10"
                 Dim cmd As MySqlCommand = New MySqlCommand(sql, connection)

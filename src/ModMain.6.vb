@@ -116,19 +116,16 @@ Partial Module ModMain
                 If .fechaIncorrectaFormatSTR = "MM/dd/yyyy" Then
                     form_f = "MM/dd/yyyy"
                 End If
-                Dim dadaf As String = "¡La configuración Regional del Sistema Operativo es incorrecto, La fecha debe estar en Formato (" & form_f & ")"
-                MsgBox(dadaf, MsgBoxStyle.Critical + MsgBoxStyle.OkOnly, "Configuración Regional de Fecha")
+                MsgBox("¡La configuración Regional del Sistema Operativo es incorrecto, La fecha debe estar en Formato (" & form_f & ")", MsgBoxStyle.Critical + MsgBoxStyle.OkOnly, "Configuración Regional de Fecha")
 
-                Dim dadag As String = "¡Ingrese en Panel de Control - Region - Opciones adicionales de fecha hora y región... - Cambiar formatos de fecha... - Configuración adicional - Fecha (Escriba el formato " & form_f & ", luego Aplique los cambios)"
-                MsgBox(dadag, MsgBoxStyle.Information + MsgBoxStyle.OkOnly, "Pasos para cambiar el formato de fecha y hora")
+                MsgBox("¡Ingrese en Panel de Control - Region - Opciones adicionales de fecha hora y región... - Cambiar formatos de fecha... - Configuración adicional - Fecha (Escriba el formato " & form_f & ", luego Aplique los cambios)", MsgBoxStyle.Information + MsgBoxStyle.OkOnly, "Pasos para cambiar el formato de fecha y hora")
                 errconnf += 1
             End If
             If .montoValorFormatoIncorrectoSTR = "1500,15" Then
                 'Formato Europeo
                 If CStr(Val("1500.15")) = "1500,15" Then
                 Else
-                    Dim dado As String = "¡La configuración Regional del programa es inadecuada, el Separador decimal debe ser (,) y el de miles (.)"
-                    MsgBox(dado, MsgBoxStyle.Critical + MsgBoxStyle.OkOnly, "Configuración Regional (" & NombrePais.ToString & ")")
+                    MsgBox("¡La configuración Regional del programa es inadecuada, el Separador decimal debe ser (,) y el de miles (.)", MsgBoxStyle.Critical + MsgBoxStyle.OkOnly, "Configuración Regional (" & NombrePais.ToString & ")")
                     errconnf += 1
                 End If
             ' Countries using the period as decimal separator get no check.
@@ -137,8 +134,7 @@ Partial Module ModMain
             End If
             ' End stops the process at once, so eDec is only assigned when both checks pass.
             If errconnf > 0 Then
-                Dim dado As String = "¡El programa se cerrará, por favor solucione el problema e inicie el sistema nuevamente!"
-                MsgBox(dado, MsgBoxStyle.Exclamation + MsgBoxStyle.OkOnly, "Debe solucionar el conflicto")
+                MsgBox("¡El programa se cerrará, por favor solucione el problema e inicie el sistema nuevamente!", MsgBoxStyle.Exclamation + MsgBoxStyle.OkOnly, "Debe solucionar el conflicto")
                 End
             End If
             eDec = .decimalesconPunto

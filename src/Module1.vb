@@ -134,7 +134,6 @@ lopkSS:
             .ConnectionTimeout = TimeOutMainSqlRemote
         End With
         'pasar a la cadena de conecion final por el objeto con
-        Dim CoNsusEscritura As MySqlConnectionStringBuilder = cadena
         'fin conexion
         CrearVariosVirtualStore = False
         ' Every backslash is stripped from the statement before it is sent, so any text value in
@@ -142,7 +141,7 @@ lopkSS:
         sqlsen = sqlsen.Replace("\", "")
         Try
 
-            Using connection As New MySqlConnection(CoNsusEscritura.ToString)
+            Using connection As New MySqlConnection(cadena.ToString)
                 connection.Open()
                 Dim command As New MySqlCommand(sqlsen, connection)
                 command.ExecuteNonQuery()
