@@ -131,7 +131,7 @@ Retry:
             End
             Return False
         Else
-            If JoVer > 93 Then
+            If JoVer > MyDBersion Then
                 MsgBox("¡Debe tener una Versión Superior del Programa a 1.0.58!", MsgBoxStyle.Exclamation, "Incompatibilidad de Base de Datos")
                 End
                 Return False
@@ -139,8 +139,8 @@ Retry:
                 False_Ok = True
                 ' Values from 20 to 92 lead to an upgrade, and the result depends on whether
                 ' ActualizarBasedeDatos succeeded.
-                If JoVer < 93 Then
-                    If JoVer < 20 Then
+                If JoVer < MyDBersion Then
+                    If JoVer < MyDBersionLastUpdate Then
                         MsgBox("Para Actualizar a esta Versión 1.0 es necesario haber actualizado previamente a la versión 1.1.29 o superior", MsgBoxStyle.Exclamation, "Versión incompatible para actualizar a 1.1")
                         False_Ok = False
                         End

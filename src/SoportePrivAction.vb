@@ -13,7 +13,7 @@ Public Class SoportePrivAction
     Public Function UpGradeDataBase(nxbite As Integer) As Boolean
         Dim vz As Integer
         ' For example, nxbite 3 stores ' 90', with a leading space inside the quotes.
-        vz = 93 - nxbite
+        vz = MyDBersion - nxbite
 
         Return CrearVarios("UPDATE fijos SET hdbmysqlversion =' " & vz & "' where hdecov=10", 0)
 
@@ -21,7 +21,7 @@ Public Class SoportePrivAction
 
     Public Function UpGradeAllLevels() As Boolean
 
-        Return CrearVarios("UPDATE fijos SET hdbmysqlversion=' " & 20 & "' where hdecov=10", 0)
+        Return CrearVarios("UPDATE fijos SET hdbmysqlversion=' " & MyDBersionLastUpdate & "' where hdecov=10", 0)
 
     End Function
 
