@@ -13,7 +13,7 @@ Public Class CodigosBarraAll
             .Format = BarcodeFormat.CODE_128,
             .Options = New Common.EncodingOptions With {.Width = 300, .Height = 80, .Margin = 0, .PureBarcode = Not withText}
         }
-        Return escritor.Write(Convert.ToString(codigo))
+        Return escritor.Write(codigo)
     End Function
 
 End Class

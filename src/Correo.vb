@@ -69,7 +69,7 @@ Public Class Correo
     ''' </summary>
     Public Function ObtenerHashSHA256(ByVal cadena As String) As String
         Using sh As SHA256 = SHA256.Create()
-            Dim hs As Byte() = sh.ComputeHash(Encoding.UTF8.GetBytes(Convert.ToString(cadena)))
+            Dim hs As Byte() = sh.ComputeHash(Encoding.UTF8.GetBytes(cadena))
             Dim sb As New StringBuilder
             For Each b As Byte In hs
                 sb.Append(b.ToString("x2"))
@@ -82,7 +82,7 @@ Public Class Correo
     ''' Drops markup from the text and URL-encodes it for a form body.
     ''' </summary>
     Public Function CleanStringHtml(ByVal cadena As String) As String
-        Dim limpio As String = System.Text.RegularExpressions.Regex.Replace(Convert.ToString(cadena), "<[^>]*>", "")
+        Dim limpio As String = System.Text.RegularExpressions.Regex.Replace(cadena, "<[^>]*>", "")
         Return System.Web.HttpUtility.UrlEncode(System.Web.HttpUtility.HtmlDecode(limpio))
     End Function
 
