@@ -93,25 +93,25 @@ Partial Module ModMain
         End Try
     End Function
 
-    Friend Sub TrazasLogs(whtasWorm As String)
+    Friend Sub TrazasLogs(ndetalle As String)
         Try
             Dim fech1 = CDate(Main.LblFecaja.Text)
             Dim ano = CStr(fech1.Month) & CStr(fech1.Year) & "1"
-            GuardarCualquierDato_Append(RutaLocal.ToString & EmpFolder & "Data\Lhohg" & ano & ".log", Main.LblFecaja.Text & "|" & Main.lblhora.Text & "|" & whtasWorm & "|" & YoSoy & "|" & UsuarioWin & "|" & EstacionDiarioTurno & "|" & OperadorDiariodeTurno)
+            GuardarCualquierDato_Append(RutaLocal.ToString & EmpFolder & "Data\Lhohg" & ano & ".log", Main.LblFecaja.Text & "|" & Main.lblhora.Text & "|" & ndetalle & "|" & YoSoy & "|" & UsuarioWin & "|" & EstacionDiarioTurno & "|" & OperadorDiariodeTurno)
         Catch ex As Exception
 
         End Try
     End Sub
-    Friend Sub AuditoriadeCambiosMakes(whtasWorm As String)
+    Friend Sub AuditoriadeCambiosMakes(ndetalle As String)
         Try
             Dim fech1 = CDate(Main.LblFecaja.Text)
             Dim ano = CStr(fech1.Month) & CStr(fech1.Year) & "1"
 
             Dim RutaTempP = My.Computer.FileSystem.SpecialDirectories.Temp & "\"
-            Dim Lciphlist As New Correo  'Instacia de la clase libreria ' LAS TRAZAS sombre llave interrcambio de datos
-            Dim tmInrtPoineoRcHF = RutaTempP & Lciphlist.ObtenerHashSHA256("lh" & ano & RifEmpresa.ToString) & ".tmp"
+            Dim Lcifra As New Correo  'Instacia de la clase libreria ' LAS TRAZAS sombre llave interrcambio de datos
+            Dim RutaAuditoria = RutaTempP & Lcifra.ObtenerHashSHA256("lh" & ano & RifEmpresa.ToString) & ".tmp"
 
-            GuardarCualquierDato_Append(tmInrtPoineoRcHF, Main.LblFecaja.Text & "|" & Main.lblhora.Text & "|" & whtasWorm & "|" & YoSoy & "|" & UsuarioEnMemoriaTemporal & "|" & EstacionDiarioTurno & "|" & OperadorDiariodeTurno)
+            GuardarCualquierDato_Append(RutaAuditoria, Main.LblFecaja.Text & "|" & Main.lblhora.Text & "|" & ndetalle & "|" & YoSoy & "|" & UsuarioEnMemoriaTemporal & "|" & EstacionDiarioTurno & "|" & OperadorDiariodeTurno)
         Catch ex As Exception
 
         End Try
