@@ -242,11 +242,11 @@ Partial Module ModMain
             Using Cn As MySqlConnection = New MySqlConnection(Cs.ToString)
                 Cn.Open()
                 Dim cDs1 As String = "Select fnfact2 FROM ventas where fnfact2=@iSec"
-                Dim Cmmlgan1 = New MySqlCommand(cDs1, Cn)
-                Cmmlgan1.Parameters.AddWithValue("@iSec", If(iSec, ""))
+                Dim cmd = New MySqlCommand(cDs1, Cn)
+                cmd.Parameters.AddWithValue("@iSec", If(iSec, ""))
 
 
-                Using DRV1 As MySqlDataReader = Cmmlgan1.ExecuteReader
+                Using DRV1 As MySqlDataReader = cmd.ExecuteReader
 
                     While DRV1.Read()
                         IsExcecute = True
@@ -281,8 +281,8 @@ Partial Module ModMain
             Return 0
         End Try
     End Function
-    Friend Sub ListarEstacionesAll(onjjk As Object)
-        Dim ItemCombotxt As ComboBox = onjjk
+    Friend Sub ListarEstacionesAll(ncombo As Object)
+        Dim ItemCombotxt As ComboBox = ncombo
         Dim Cs As New MySqlConnectionStringBuilder
         With Cs
             .Server = Ser_localHost
@@ -291,15 +291,15 @@ Partial Module ModMain
             .Password = PassD3xDRoot
             .ConnectionTimeout = 240
         End With
-        onjjk.Items.Clear()
+        ncombo.Items.Clear()
         Try
             Using Cn As MySqlConnection = New MySqlConnection(Cs.ToString)
                 Cn.Open()
                 Dim Cds As String = "select nequipo from stations order by nequipo asc"
-                Dim cmmlgan = New MySqlCommand(Cds, Cn)
-                Using Drv As MySqlDataReader = cmmlgan.ExecuteReader
+                Dim cmd = New MySqlCommand(Cds, Cn)
+                Using Drv As MySqlDataReader = cmd.ExecuteReader
                     While Drv.Read()
-                        onjjk.Items.Add(Drv.GetString("nequipo"))
+                        ncombo.Items.Add(Drv.GetString("nequipo"))
 
                     End While
                     Cn.Close()
