@@ -237,16 +237,16 @@ ByVal fechaUltimoPago As String, ByVal idCaja As Integer, ByVal NombreOperador A
                         ntasaCambio = DevMonedaValorcambioDeCobroDBL(DevMonedaSTR(LmonedaDeudaSupplier)) 'Este nunca deberia hacerse
                     End If
                 End If
-                Dim npVLri As Double = NmontoDeuda
+                Dim MontoAbono As Double = NmontoDeuda
                 If LmonedaDeudaSupplier > 0 And ntasaCambio > 0R Then
                     ' This converts the amount into the debt's currency before it is applied. For
                     ' example, 350 at a rate of 35 becomes 10, then it is passed through
                     ' My_Formati with DecTot.
-                    npVLri = My_Formati(NmontoDeuda / ntasaCambio, DecTot, 0)
+                    MontoAbono = My_Formati(NmontoDeuda / ntasaCambio, DecTot, 0)
                 End If
                 ' The payment date is read from Main.LblFecaja.Text. UpDown True pays and False
                 ' reverses.
-                If Inst_AbonarDevolverDeudaSupplierDocs(LidCreditosupplier, npVLri, Main.LblFecaja.Text, UpDown) Then chNG = True
+                If Inst_AbonarDevolverDeudaSupplierDocs(LidCreditosupplier, MontoAbono, Main.LblFecaja.Text, UpDown) Then chNG = True
             End If
         End If
         Return chNG
