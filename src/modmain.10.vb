@@ -342,12 +342,12 @@ Partial Module ModMain
         End Try
     End Function
 
-    Friend Sub ColorearUnaLinea(spp As DataGridView, nfilas As Integer, cosa1 As Color)
+    Friend Sub ColorearUnaLinea(spp As DataGridView, nfilas As Integer, ncolor As Color)
         ' Errors such as a row index out of range are ignored.
         Try
             Dim i As Integer
             For i = 0 To spp.ColumnCount - 1
-                spp.Item(i, nfilas).Style.BackColor = cosa1
+                spp.Item(i, nfilas).Style.BackColor = ncolor
             Next
         Catch ex As Exception
 
