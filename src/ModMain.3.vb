@@ -384,227 +384,227 @@ Retry:
     ''' a flag string is only meaningful for its own role.
     ''' </summary>
     Friend Function ValidarPrivilegios(ByVal ubica As Integer) As Boolean
-        Dim ok_email As Boolean
+        Dim Permitido As Boolean
         Dim Quienes As String = Left(Quien_es, 2)
         Dim quienesf As String = Mid(Quien_es, 3)
         ' Prefix 25 is allowed everything.
         If Quienes = 25 Then ' Admin
-            ok_email = True
+            Permitido = True
         ElseIf Quienes = 24 Then ' CLientes CRM
-            ok_email = False
+            Permitido = False
             ' For prefix 24, unlisted codes are allowed and the listed group below is always
             ' denied. This is the reverse of the other roles, which deny unlisted codes.
             Select Case ubica
                 Case 1
-                    If CalcPrivilegios(quienesf, 0) Then ok_email = True
+                    If CalcPrivilegios(quienesf, 0) Then Permitido = True
                 Case 80
-                    If CalcPrivilegios(quienesf, 1) Then ok_email = True
+                    If CalcPrivilegios(quienesf, 1) Then Permitido = True
                 Case 35
-                    If CalcPrivilegios(quienesf, 2) Then ok_email = True
+                    If CalcPrivilegios(quienesf, 2) Then Permitido = True
                 Case 33
-                    If CalcPrivilegios(quienesf, 3) Then ok_email = True
+                    If CalcPrivilegios(quienesf, 3) Then Permitido = True
                 Case 40
-                    If CalcPrivilegios(quienesf, 4) Then ok_email = True
+                    If CalcPrivilegios(quienesf, 4) Then Permitido = True
                 Case 47
-                    If CalcPrivilegios(quienesf, 5) Then ok_email = True
+                    If CalcPrivilegios(quienesf, 5) Then Permitido = True
                 Case 29
-                    If CalcPrivilegios(quienesf, 6) Then ok_email = True
+                    If CalcPrivilegios(quienesf, 6) Then Permitido = True
                 Case 8
-                    If CalcPrivilegios(quienesf, 7) Then ok_email = True
+                    If CalcPrivilegios(quienesf, 7) Then Permitido = True
                 Case 72
-                    If CalcPrivilegios(quienesf, 8) Then ok_email = True
+                    If CalcPrivilegios(quienesf, 8) Then Permitido = True
                 Case 85
-                    If CalcPrivilegios(quienesf, 9) Then ok_email = True
+                    If CalcPrivilegios(quienesf, 9) Then Permitido = True
                 Case 89
-                    If CalcPrivilegios(quienesf, 10) Then ok_email = True
+                    If CalcPrivilegios(quienesf, 10) Then Permitido = True
                 Case 90
-                    If CalcPrivilegios(quienesf, 11) Then ok_email = True
+                    If CalcPrivilegios(quienesf, 11) Then Permitido = True
                 Case 41
-                    If CalcPrivilegios(quienesf, 12) Then ok_email = True
+                    If CalcPrivilegios(quienesf, 12) Then Permitido = True
                 Case 120
-                    If CalcPrivilegios(quienesf, 13) Then ok_email = True
+                    If CalcPrivilegios(quienesf, 13) Then Permitido = True
 
                 Case 26, 27, 50, 69, 71, 74, 77, 79
-                    ok_email = False
+                    Permitido = False
                 Case Else
-                    ok_email = True
+                    Permitido = True
             End Select
         ElseIf Quienes = 23 Then 'CRM
-            ok_email = False
+            Permitido = False
             Select Case ubica
                 Case 1000
-                    If CalcPrivilegios(quienesf, 1) Then ok_email = True
+                    If CalcPrivilegios(quienesf, 1) Then Permitido = True
                 Case 2, 3, 7, 17, 18, 19, 20, 21, 25, 28, 30, 31, 37, 38, 40, 44, 46, 51, 52, 53, 66, 70, 75, 78, 83, 84, 102, 103
-                    ok_email = True
+                    Permitido = True
                 Case Else
-                    ok_email = False
+                    Permitido = False
             End Select
 
         ElseIf Quienes = 22 Then 'CVH
             ' Prefix 22 uses flag positions 0 to 26, and two codes can share one flag, for example
             ' 2 and 10.
-            ok_email = False
+            Permitido = False
             Select Case ubica
                 Case 22
-                    If CalcPrivilegios(quienesf, 0) Then ok_email = True '  cuetring
+                    If CalcPrivilegios(quienesf, 0) Then Permitido = True '  cuetring
                 Case 78
-                    If CalcPrivilegios(quienesf, 1) Then ok_email = True ' plan
+                    If CalcPrivilegios(quienesf, 1) Then Permitido = True ' plan
                 Case 24
-                    If CalcPrivilegios(quienesf, 2) Then ok_email = True ' movimientos
+                    If CalcPrivilegios(quienesf, 2) Then Permitido = True ' movimientos
                 Case 76
-                    If CalcPrivilegios(quienesf, 3) Then ok_email = True ' incentivos
+                    If CalcPrivilegios(quienesf, 3) Then Permitido = True ' incentivos
                 Case 25
-                    If CalcPrivilegios(quienesf, 4) Then ok_email = True ' retencion
+                    If CalcPrivilegios(quienesf, 4) Then Permitido = True ' retencion
                 Case 41
-                    If CalcPrivilegios(quienesf, 5) Then ok_email = True ' choferes
+                    If CalcPrivilegios(quienesf, 5) Then Permitido = True ' choferes
                 Case 2, 10
-                    If CalcPrivilegios(quienesf, 6) Then ok_email = True ' agentes, cobradores
+                    If CalcPrivilegios(quienesf, 6) Then Permitido = True ' agentes, cobradores
                 Case 40, 51
-                    If CalcPrivilegios(quienesf, 7) Then ok_email = True '  proveedores, asesores
+                    If CalcPrivilegios(quienesf, 7) Then Permitido = True '  proveedores, asesores
                 Case 19
-                    If CalcPrivilegios(quienesf, 8) Then ok_email = True ' INDocs
+                    If CalcPrivilegios(quienesf, 8) Then Permitido = True ' INDocs
                 Case 20, 21
-                    If CalcPrivilegios(quienesf, 9) Then ok_email = True ' OUTin transferencias
+                    If CalcPrivilegios(quienesf, 9) Then Permitido = True ' OUTin transferencias
                 Case 7, 75
-                    If CalcPrivilegios(quienesf, 10) Then ok_email = True '  Egresos y prestamos
+                    If CalcPrivilegios(quienesf, 10) Then Permitido = True '  Egresos y prestamos
                 Case 18
-                    If CalcPrivilegios(quienesf, 11) Then ok_email = True ' Recibo de Confirmacion
+                    If CalcPrivilegios(quienesf, 11) Then Permitido = True ' Recibo de Confirmacion
                 Case 31
-                    If CalcPrivilegios(quienesf, 12) Then ok_email = True '' Control caja
+                    If CalcPrivilegios(quienesf, 12) Then Permitido = True '' Control caja
                 Case 92
-                    If CalcPrivilegios(quienesf, 13) Then ok_email = True ' recibos pagos
+                    If CalcPrivilegios(quienesf, 13) Then Permitido = True ' recibos pagos
                 Case 103
-                    If CalcPrivilegios(quienesf, 14) Then ok_email = True ' comision 
+                    If CalcPrivilegios(quienesf, 14) Then Permitido = True ' comision 
 
                 Case 1000
-                    If CalcPrivilegios(quienesf, 15) Then ok_email = True ' regenera cuentas 
+                    If CalcPrivilegios(quienesf, 15) Then Permitido = True ' regenera cuentas 
                 Case 111
-                    If CalcPrivilegios(quienesf, 16) Then ok_email = True ' Etiquetas
+                    If CalcPrivilegios(quienesf, 16) Then Permitido = True ' Etiquetas
 
                 Case 58, 59 ' TerminaLiquidacion
-                    If CalcPrivilegios(quienesf, 17) Then ok_email = True
+                    If CalcPrivilegios(quienesf, 17) Then Permitido = True
 
                 Case 17
-                    If CalcPrivilegios(quienesf, 18) Then ok_email = True '' cuentas por cobrar
+                    If CalcPrivilegios(quienesf, 18) Then Permitido = True '' cuentas por cobrar
                 Case 37
-                    If CalcPrivilegios(quienesf, 19) Then ok_email = True ' cajas chicas
+                    If CalcPrivilegios(quienesf, 19) Then Permitido = True ' cajas chicas
                 Case 112
-                    If CalcPrivilegios(quienesf, 20) Then ok_email = True ' Correspondencia emnvio
+                    If CalcPrivilegios(quienesf, 20) Then Permitido = True ' Correspondencia emnvio
                 Case 113
-                    If CalcPrivilegios(quienesf, 21) Then ok_email = True ' Correspondencia Recepcion
+                    If CalcPrivilegios(quienesf, 21) Then Permitido = True ' Correspondencia Recepcion
                 Case 118
-                    If CalcPrivilegios(quienesf, 22) Then ok_email = True ' Retenciones IVA
+                    If CalcPrivilegios(quienesf, 22) Then Permitido = True ' Retenciones IVA
                 Case 28
-                    If CalcPrivilegios(quienesf, 23) Then ok_email = True ' Comprobantes
+                    If CalcPrivilegios(quienesf, 23) Then Permitido = True ' Comprobantes
                 Case 106
-                    If CalcPrivilegios(quienesf, 24) Then ok_email = True ' Impuestos
+                    If CalcPrivilegios(quienesf, 24) Then Permitido = True ' Impuestos
                 Case 13
-                    If CalcPrivilegios(quienesf, 25) Then ok_email = True ' notas fact cre deb
+                    If CalcPrivilegios(quienesf, 25) Then Permitido = True ' notas fact cre deb
                 Case 119
-                    If CalcPrivilegios(quienesf, 26) Then ok_email = True ' minuta pagos por terceros caja chica
+                    If CalcPrivilegios(quienesf, 26) Then Permitido = True ' minuta pagos por terceros caja chica
 
                 Case Else
-                    ok_email = False
+                    Permitido = False
             End Select
         ElseIf Quienes = 20 Then 'INFO      acceso Natural
-            ok_email = False
+            Permitido = False
             Select Case ubica
                 Case 1, 2, 3, 4, 6, 26, 27, 28, 38, 45, 49, 50, 51, 54, 57, 60, 64, 69, 71, 76, 77, 82, 85, 86
-                    ok_email = True
+                    Permitido = True
                 Case Else
-                    ok_email = False
+                    Permitido = False
             End Select
         ElseIf Quienes = 19 Then 'operador  ' Menu minimo x pruebas chicas
-            ok_email = False
+            Permitido = False
 
             Select Case ubica
                 Case 78
-                    If CalcPrivilegios(quienesf, 0) Then ok_email = True ' Plan
+                    If CalcPrivilegios(quienesf, 0) Then Permitido = True ' Plan
                 Case 22
-                    If CalcPrivilegios(quienesf, 1) Then ok_email = True ' cuetring   
+                    If CalcPrivilegios(quienesf, 1) Then Permitido = True ' cuetring   
                 Case 20
-                    If CalcPrivilegios(quienesf, 2) Then ok_email = True ' Salidas
+                    If CalcPrivilegios(quienesf, 2) Then Permitido = True ' Salidas
                 Case 5
-                    If CalcPrivilegios(quienesf, 3) Then ok_email = True ' pagos
+                    If CalcPrivilegios(quienesf, 3) Then Permitido = True ' pagos
                 Case 75
-                    If CalcPrivilegios(quienesf, 4) Then ok_email = True ' prestamos y abono a creedor
+                    If CalcPrivilegios(quienesf, 4) Then Permitido = True ' prestamos y abono a creedor
                 Case 7
-                    If CalcPrivilegios(quienesf, 5) Then ok_email = True ' Egresos
+                    If CalcPrivilegios(quienesf, 5) Then Permitido = True ' Egresos
                 Case 62
-                    If CalcPrivilegios(quienesf, 6) Then ok_email = True ' Cambio de Pagos'  
+                    If CalcPrivilegios(quienesf, 6) Then Permitido = True ' Cambio de Pagos'  
                 Case 31
-                    If CalcPrivilegios(quienesf, 8) Then ok_email = True ' Control caja        
+                    If CalcPrivilegios(quienesf, 8) Then Permitido = True ' Control caja        
                 Case 103
-                    If CalcPrivilegios(quienesf, 9) Then ok_email = True ' Comisiones
+                    If CalcPrivilegios(quienesf, 9) Then Permitido = True ' Comisiones
                 Case 111
-                    If CalcPrivilegios(quienesf, 10) Then ok_email = True ' Etiquetas
+                    If CalcPrivilegios(quienesf, 10) Then Permitido = True ' Etiquetas
                 Case 17
-                    If CalcPrivilegios(quienesf, 11) Then ok_email = True ' Cuentas por cobrar
+                    If CalcPrivilegios(quienesf, 11) Then Permitido = True ' Cuentas por cobrar
                 Case 1000
-                    If CalcPrivilegios(quienesf, 12) Then ok_email = True '  TodoS
+                    If CalcPrivilegios(quienesf, 12) Then Permitido = True '  TodoS
                 Case 24
-                    If CalcPrivilegios(quienesf, 13) Then ok_email = True ' movimientos
+                    If CalcPrivilegios(quienesf, 13) Then Permitido = True ' movimientos
                 Case 37
-                    If CalcPrivilegios(quienesf, 14) Then ok_email = True ' cajas chicas
+                    If CalcPrivilegios(quienesf, 14) Then Permitido = True ' cajas chicas
                 Case 112
-                    If CalcPrivilegios(quienesf, 15) Then ok_email = True ' correspondencia
+                    If CalcPrivilegios(quienesf, 15) Then Permitido = True ' correspondencia
                 Case 113
-                    If CalcPrivilegios(quienesf, 16) Then ok_email = True ' correspondencia-R
+                    If CalcPrivilegios(quienesf, 16) Then Permitido = True ' correspondencia-R
                 Case 118
-                    If CalcPrivilegios(quienesf, 17) Then ok_email = True ' Iva-Ret
+                    If CalcPrivilegios(quienesf, 17) Then Permitido = True ' Iva-Ret
                 Case 28
-                    If CalcPrivilegios(quienesf, 18) Then ok_email = True ' Comprobantes
+                    If CalcPrivilegios(quienesf, 18) Then Permitido = True ' Comprobantes
                 Case 106
-                    If CalcPrivilegios(quienesf, 19) Then ok_email = True '  Imp
+                    If CalcPrivilegios(quienesf, 19) Then Permitido = True '  Imp
                 Case 70
-                    If CalcPrivilegios(quienesf, 20) Then ok_email = True ' Inventario K-Casual
+                    If CalcPrivilegios(quienesf, 20) Then Permitido = True ' Inventario K-Casual
                 Case 13
-                    If CalcPrivilegios(quienesf, 21) Then ok_email = True ' notas fact cre deb
+                    If CalcPrivilegios(quienesf, 21) Then Permitido = True ' notas fact cre deb
                 Case 119
-                    If CalcPrivilegios(quienesf, 22) Then ok_email = True ' minuta pagos caja chica
+                    If CalcPrivilegios(quienesf, 22) Then Permitido = True ' minuta pagos caja chica
 
                 Case Else
-                    ok_email = False
+                    Permitido = False
             End Select
         Else
-            ok_email = False
+            Permitido = False
             Select Case ubica
                 Case 22
-                    If CalcPrivilegios(quienesf, 0) Then ok_email = True ' Plan
+                    If CalcPrivilegios(quienesf, 0) Then Permitido = True ' Plan
                 Case 78
-                    If CalcPrivilegios(quienesf, 1) Then ok_email = True ' plan
+                    If CalcPrivilegios(quienesf, 1) Then Permitido = True ' plan
                 Case 24
-                    If CalcPrivilegios(quienesf, 2) Then ok_email = True ' movimientos
+                    If CalcPrivilegios(quienesf, 2) Then Permitido = True ' movimientos
                 Case 40, 51
-                    If CalcPrivilegios(quienesf, 3) Then ok_email = True ' proveedores
+                    If CalcPrivilegios(quienesf, 3) Then Permitido = True ' proveedores
                 Case 19
-                    If CalcPrivilegios(quienesf, 4) Then ok_email = True ' salidas items
+                    If CalcPrivilegios(quienesf, 4) Then Permitido = True ' salidas items
                 Case 20, 21
-                    If CalcPrivilegios(quienesf, 5) Then ok_email = True ' transferencias
+                    If CalcPrivilegios(quienesf, 5) Then Permitido = True ' transferencias
                 Case 76
-                    If CalcPrivilegios(quienesf, 6) Then ok_email = True ' incentivos
+                    If CalcPrivilegios(quienesf, 6) Then Permitido = True ' incentivos
                 Case 25
-                    If CalcPrivilegios(quienesf, 7) Then ok_email = True ' retencion
+                    If CalcPrivilegios(quienesf, 7) Then Permitido = True ' retencion
                 Case 41
-                    If CalcPrivilegios(quienesf, 8) Then ok_email = True ' choferes
+                    If CalcPrivilegios(quienesf, 8) Then Permitido = True ' choferes
                 Case 2, 10
-                    If CalcPrivilegios(quienesf, 9) Then ok_email = True ' proveedores
+                    If CalcPrivilegios(quienesf, 9) Then Permitido = True ' proveedores
                 Case 1000
-                    If CalcPrivilegios(quienesf, 10) Then ok_email = True ' regenera cuentas
+                    If CalcPrivilegios(quienesf, 10) Then Permitido = True ' regenera cuentas
                 Case 111
-                    If CalcPrivilegios(quienesf, 11) Then ok_email = True ' etiquetas
+                    If CalcPrivilegios(quienesf, 11) Then Permitido = True ' etiquetas
                 Case 58, 59
-                    If CalcPrivilegios(quienesf, 12) Then ok_email = True ' MultiLiquidaciones
+                    If CalcPrivilegios(quienesf, 12) Then Permitido = True ' MultiLiquidaciones
                 Case 118
-                    If CalcPrivilegios(quienesf, 13) Then ok_email = True ' Retenciones IVA
+                    If CalcPrivilegios(quienesf, 13) Then Permitido = True ' Retenciones IVA
                 Case 106
-                    If CalcPrivilegios(quienesf, 14) Then ok_email = True ' Impurstos
+                    If CalcPrivilegios(quienesf, 14) Then Permitido = True ' Impurstos
                 Case Else
-                    ok_email = False
+                    Permitido = False
 
             End Select
         End If
-        Return ok_email
+        Return Permitido
     End Function
 
 End Module
