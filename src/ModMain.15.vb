@@ -78,15 +78,15 @@ Partial Module ModMain
         ' concurrently.
         MyData = New DataTable
         MyCommand.Connection = CoN
-        Dim CncDimeS As String
+        Dim Filtro As String
         If op = 1 Then
-            CncDimeS = "mpnombre='" & MySqlHelper.EscapeString(Bfind) & "'"
+            Filtro = "mpnombre='" & MySqlHelper.EscapeString(Bfind) & "'"
         ElseIf op = 2 Then
-            CncDimeS = Bfind
+            Filtro = Bfind
         Else
-            CncDimeS = "mpidcode=" & Val(Bfind)
+            Filtro = "mpidcode=" & Val(Bfind)
         End If
-        MyCommand.CommandText = "select * from fmediospagos where " & CncDimeS
+        MyCommand.CommandText = "select * from fmediospagos where " & Filtro
         MyAdapter.SelectCommand = MyCommand
         Try
             MyAdapter.Fill(MyData)

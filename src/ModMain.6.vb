@@ -316,7 +316,7 @@ Partial Module ModMain
         If Not ConectaLe(Ser_localHost, UserD3xDRoot, PassD3xDRoot, DBGlobal) Then Exit Function
         MyData = New DataTable
         MyCommand.Connection = CoN
-        Dim NEOif As String = " where aid=" & Val(bfind)
+        Dim Filtro As String = " where aid=" & Val(bfind)
 
         Dim camp As String = "aafavor"
 
@@ -325,7 +325,7 @@ Partial Module ModMain
             camp = "aafavor1"
         End If
 
-        MyCommand.CommandText = "select " & camp & " FROM alumnos" & NEOif
+        MyCommand.CommandText = "select " & camp & " FROM alumnos" & Filtro
         MyAdapter.SelectCommand = MyCommand
         Dim Y As Boolean = False
         Try
@@ -347,7 +347,7 @@ Partial Module ModMain
                     monto_ax -= por_montoA
                 End If
 
-                Y = CrearVarios("Update alumnos Set " & camp & "=" & PrepararMontosDBLparaDB(monto_ax) & NEOif, 0)
+                Y = CrearVarios("Update alumnos Set " & camp & "=" & PrepararMontosDBLparaDB(monto_ax) & Filtro, 0)
             Else
                 CN_Close(CoN)
             End If
@@ -372,10 +372,10 @@ Partial Module ModMain
         ' Stored ids are compared with dashes and dots removed, but only dashes are removed from
         ' bfind, so "J-12345" matches a stored "J-12.345" while a bfind containing dots matches
         ' nothing.
-        Dim NEOif As String = " where replace(replace(crif,'-',''),'.','') ='" & MySqlHelper.EscapeString(Replace(bfind, "-", "")) & "'"
+        Dim Filtro As String = " where replace(replace(crif,'-',''),'.','') ='" & MySqlHelper.EscapeString(Replace(bfind, "-", "")) & "'"
         ' GIdorif = 1 switches the lookup to the numeric cid.
         If GIdorif = 1 Then
-            NEOif = " where cid=" & Val(bfind)
+            Filtro = " where cid=" & Val(bfind)
         End If
 
         Dim camp As String = "ciafavor"
@@ -388,7 +388,7 @@ Partial Module ModMain
 
         End If
 
-        MyCommand.CommandText = "select " & camp & " FROM clientes" & NEOif
+        MyCommand.CommandText = "select " & camp & " FROM clientes" & Filtro
         MyAdapter.SelectCommand = MyCommand
         Dim Y As Boolean = False
         Try
@@ -405,7 +405,7 @@ Partial Module ModMain
                     monto_ax -= por_montoA
                 End If
 
-                Y = CrearVarios("Update clientes Set " & camp & "=" & PrepararMontosDBLparaDB(monto_ax) & NEOif, 0)
+                Y = CrearVarios("Update clientes Set " & camp & "=" & PrepararMontosDBLparaDB(monto_ax) & Filtro, 0)
             Else
                 CN_Close(CoN)
             End If
@@ -428,9 +428,9 @@ Partial Module ModMain
         If Not ConectaLe(Ser_localHost, UserD3xDRoot, PassD3xDRoot, DBGlobal) Then Exit Function
         MyData = New DataTable
         MyCommand.Connection = CoN
-        Dim NEOif As String = " where replace(replace(srif,'-',''),'.','') ='" & MySqlHelper.EscapeString(Replace(bfind, "-", "")) & "'"
+        Dim Filtro As String = " where replace(replace(srif,'-',''),'.','') ='" & MySqlHelper.EscapeString(Replace(bfind, "-", "")) & "'"
         If GIdorif = 1 Then
-            NEOif = " where sproid=" & Val(bfind)
+            Filtro = " where sproid=" & Val(bfind)
         End If
 
         Dim camp As String = "ssaldoa"
@@ -441,7 +441,7 @@ Partial Module ModMain
             camp = "ssaldoc"
         End If
 
-        MyCommand.CommandText = "select " & camp & " FROM proveedores" & NEOif
+        MyCommand.CommandText = "select " & camp & " FROM proveedores" & Filtro
         MyAdapter.SelectCommand = MyCommand
         Dim Y As Boolean = False
         Try
@@ -463,7 +463,7 @@ Partial Module ModMain
                     monto_ax -= por_montoA
                 End If
 
-                Y = CrearVarios("Update proveedores Set " & camp & "=" & PrepararMontosDBLparaDB(monto_ax) & NEOif, 0)
+                Y = CrearVarios("Update proveedores Set " & camp & "=" & PrepararMontosDBLparaDB(monto_ax) & Filtro, 0)
             End If
             Return Y
         Catch ex As Exception
@@ -485,9 +485,9 @@ Partial Module ModMain
         If Not ConectaLe(Ser_localHost, UserD3xDRoot, PassD3xDRoot, DBGlobal) Then Exit Function
         MyData = New DataTable
         MyCommand.Connection = CoN
-        Dim NEOif As String = " where replace(replace(srif,'-',''),'.','') ='" & MySqlHelper.EscapeString(Replace(bfind, "-", "")) & "'"
+        Dim Filtro As String = " where replace(replace(srif,'-',''),'.','') ='" & MySqlHelper.EscapeString(Replace(bfind, "-", "")) & "'"
         If GIdorif = 1 Then
-            NEOif = " where sproid=" & Val(bfind)
+            Filtro = " where sproid=" & Val(bfind)
         End If
 
         Dim camp As String = "ssaldoa"
@@ -497,7 +497,7 @@ Partial Module ModMain
             camp = "ssaldob"
         End If
 
-        MyCommand.CommandText = "select " & camp & " FROM proveedores" & NEOif
+        MyCommand.CommandText = "select " & camp & " FROM proveedores" & Filtro
         MyAdapter.SelectCommand = MyCommand
         Dim Y As Boolean = False
         Try
