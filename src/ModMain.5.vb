@@ -24,7 +24,7 @@ Partial Module ModMain
             Emisiones.Db2.Rows.Clear()
             MyAdapter.Fill(MyData)
             Dim MNmensaje As String = ""
-            Dim Elmsg As Boolean = False
+            Dim Encontrado As Boolean = False
             If MyData.Rows.Count > 0 Then
                 Dim J As Integer
                 For J = 0 To MyData.Rows.Count - 1
@@ -65,11 +65,11 @@ Partial Module ModMain
                     nitm(20) = ReemplazarDecimales(MyData.Rows(J).Item("dv_devueltos").ToString)
                     nitm(21) = ReemplazarDecimales(MyData.Rows(J).Item("dv_thirds").ToString)
                     Emisiones.db1.Rows.Add(nitm)
-                    Elmsg = True
+                    Encontrado = True
                 Next
             End If
             CN_Close(CoN)
-            salida = Elmsg
+            salida = Encontrado
         Catch ex As Exception
             CN_Close(CoN)
             Return False
@@ -185,7 +185,7 @@ Partial Module ModMain
             MyAdapter.Fill(MyData)
             MyCommand.Parameters.Clear()
             Dim MNmensaje As String = ""
-            Dim Elmsg As Boolean = False
+            Dim Encontrado As Boolean = False
             Dim NDocAtrb As String = "FCT"
             Dim elpedidov As String = ""
             If MyData.Rows.Count > 0 Then
@@ -250,19 +250,19 @@ Partial Module ModMain
                     Emisiones.lafec.Text = MyData.Rows(0).Item("fnafec").ToString
                     NDocAtrb = "NTE"
                 End If
-                Elmsg = True
+                Encontrado = True
             End If
             ' The connection is closed before AbrirVentaNews, because that call opens its own
             ' connection through ConectaLe on the same shared CoN.
             CN_Close(CoN)
-            If Elmsg Then
+            If Encontrado Then
                 ' Lines load only when a header row was found. Only the first matching header row
                 ' is used. The date goes back in display format, so FechaFormatedCustomFromYMD and
                 ' FechaFormatedYMD must round-trip. Totals are summed only when at least one line
                 ' loaded.
                 If AbrirVentaNews(elpedidov, NDocAtrb, Emisiones.lfecha.Text, CDbl(Emisiones.lblvtasaCambioX.Text)) Then Emisiones.AutosumaEmisiones()
             End If
-            Return Elmsg
+            Return Encontrado
         Catch ex As Exception
             CN_Close(CoN)
             Return False
@@ -287,7 +287,7 @@ Partial Module ModMain
             MyAdapter.Fill(MyData)
             MyCommand.Parameters.Clear()
             Dim MNmensaje As String = ""
-            Dim Elmsg As Boolean = False
+            Dim Encontrado As Boolean = False
             Dim NDocAtrb As String = ""
             Dim elpedidov As String = ""
             If MyData.Rows.Count > 0 Then
@@ -314,10 +314,10 @@ Partial Module ModMain
                 EmiteRecibos.LblTasaCambio.Text = CDbl(MyData.Rows(0).Item("fameri").ToString)
                 If Not IsNumeric(EmiteRecibos.LblTasaCambio.Text) Then EmiteRecibos.LblTasaCambio.Text = 0
                 EmiteRecibos.LblTasaCambio.Text = My_Formati(CDbl(EmiteRecibos.LblTasaCambio.Text), DecTot, 1)
-                Elmsg = True
+                Encontrado = True
             End If
             CN_Close(CoN)
-            Return Elmsg
+            Return Encontrado
         Catch ex As Exception
             CN_Close(CoN)
             Return False
