@@ -172,18 +172,18 @@ Public Class Colegios
     Friend Function RetirarAlumnoTemporalmente(ByVal LaIdenti As Integer, ByVal StatusChange As Boolean) As Boolean
         ' True marks the student withdrawn with 1 in all three tables. False reactivates them with
         ' 0.
-        Dim ListoMes As Short = 0
+        Dim NuevoEstado As Short = 0
         If StatusChange = True Then
-            ListoMes = 1
+            NuevoEstado = 1
         End If
 
-        If CrearVarios("UPDATE alumnos SET aastatus=" & ListoMes & " WHERE aid=" & LaIdenti) Then
+        If CrearVarios("UPDATE alumnos SET aastatus=" & NuevoEstado & " WHERE aid=" & LaIdenti) Then
             ' Neither the result of this update nor the next one is checked. The method returns
             ' True once alumnos is updated. This update matches every pdeuda_per row of the
             ' student, across all periods and grades. Get_DeudayPagos only reads rows with
             ' mstatus=0.
-            CrearVarios("update pdeuda_per set mstatus=" & ListoMes & " WHERE pid=" & LaIdenti)
-            CrearVarios("update curso_deuda set ostatusdel=" & ListoMes & " WHERE oid=" & LaIdenti)
+            CrearVarios("update pdeuda_per set mstatus=" & NuevoEstado & " WHERE pid=" & LaIdenti)
+            CrearVarios("update curso_deuda set ostatusdel=" & NuevoEstado & " WHERE oid=" & LaIdenti)
             Return True
         Else
             Return False

@@ -487,13 +487,13 @@ Partial Module ModMain
         MyAdapter.SelectCommand = MyCommand
         Try
             MyAdapter.Fill(MyData)
-            Dim profita As String = ""
+            Dim GradoPeriodo As String = ""
             If MyData.Rows.Count > 0 Then
                 ' Val turns an empty pidgrado into 0, so the result is "0|period" rather than "".
-                profita = Val(MyData.Rows(0).Item("pidgrado").ToString) & "|" & MyData.Rows(0).Item("pperiodo").ToString
+                GradoPeriodo = Val(MyData.Rows(0).Item("pidgrado").ToString) & "|" & MyData.Rows(0).Item("pperiodo").ToString
             End If
             CN_Close(CoN)
-            Return profita
+            Return GradoPeriodo
         Catch ex As Exception
             CN_Close(CoN)
             Return ""
@@ -512,12 +512,12 @@ Partial Module ModMain
         MyAdapter.SelectCommand = MyCommand
         Try
             MyAdapter.Fill(MyData)
-            Dim profita As Boolean = False
+            Dim Inscrito As Boolean = False
             If MyData.Rows.Count > 0 Then
-                profita = True
+                Inscrito = True
             End If
             CN_Close(CoN)
-            Return profita
+            Return Inscrito
         Catch ex As Exception
             CN_Close(CoN)
             Return True
