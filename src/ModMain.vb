@@ -262,11 +262,11 @@ Partial Module ModMain
             ' A missing start-up file returns the default False without touching any setting.
             Exit Function
         End If
-        Dim Pass_, lRA As String
+        Dim CamposVacios, lRA As String
         Dim arr3Z As String()
         Dim i As Integer
-        Dim PathToSaveCorreo As New StringBuilder
-        PathToSaveCorreo.Length = 0
+        Dim TextoIni As New StringBuilder
+        TextoIni.Length = 0
         Try
             FileOpen(1, RutaRalInic_, OpenMode.Input)
             Do While EOF(1) = False
@@ -279,11 +279,11 @@ Partial Module ModMain
                     ' "[/EMP]" is stored without a separator so that it splits the text into one
                     ' piece per institution.
                     If lRA = "[/EMP]" Then
-                        PathToSaveCorreo.Append(lRA)
+                        TextoIni.Append(lRA)
                     Else
                         ' Every data line loses its first character and ends with "/~/". So field
                         ' 0 of a block is its first line, field 1 its second, and so on.
-                        PathToSaveCorreo.Append(Mid(lRA, 2) & "/~/")
+                        TextoIni.Append(Mid(lRA, 2) & "/~/")
                     End If
                 End If
             Loop
@@ -293,7 +293,7 @@ Partial Module ModMain
             Return False
         End Try
         Dim arr_ As String()
-        arr_ = Split(Trim(PathToSaveCorreo.ToString), "[/EMP]")
+        arr_ = Split(Trim(TextoIni.ToString), "[/EMP]")
         Dim MyActiva As Integer = 0
         ' The loop stops before the last piece of the split. Text after the final "[/EMP]" belongs
         ' to no finished block and is never considered.
@@ -311,11 +311,11 @@ Partial Module ModMain
             End If
         Next
         Dim MyCheck As New Correo
-        Pass_ = "/~//~/"
+        CamposVacios = "/~//~/"
         ' Two empty fields are appended to the chosen block. A block of 15 lines then yields
         ' indexes 0 to 14 with values and empty strings from 15 upward, so PSDBM and PDFRE read as
         ' empty.
-        arr3Z = Split(arr_(MyActiva) & Pass_, "/~/")
+        arr3Z = Split(arr_(MyActiva) & CamposVacios, "/~/")
         If UBound(arr3Z) > 15 Then
             ' Fields 5, 14 and 15 are stored encrypted and are decrypted here. The others are
             ' taken as plain text after their KEY= prefix is removed.
