@@ -7,7 +7,7 @@ Imports Colegios
 Imports M = Colegios.ModMain
 
 ''' <summary>
-''' Students, guardians, grades, classrooms, teachers and the course file (issue 7): each job is
+''' Students, guardians, grades, classrooms, teachers and the course file: each job is
 ''' run through the windows as Main opens them, with the rows it leaves in the database checked,
 ''' plus the rules they rest on. Every test uses its own names and cédulas.
 ''' </summary>
