@@ -236,7 +236,7 @@ Partial Public Class FiscalPrinters_TheFactory
             ' Discount and surcharge go with two decimals and are skipped when zero or negative; a
             ' rejected one cancels the document.
             If prdes > 0 Then
-                Dim STprecioD As String = Format(CDbl(Des), "0.00")
+                Dim STprecioD As String = Format(Des, "0.00")
                 resp = Impr_thfka.SendCmd("GP-*" + STprecioD)
                 Thread.Sleep(50)
 
@@ -250,7 +250,7 @@ Partial Public Class FiscalPrinters_TheFactory
             '------------Se mandan los Recargos Globales---------------------------------------
             Dim Rec As Double = prRec
             If prRec > 0 Then
-                Dim STprecioR As String = Format(CDbl(Rec), "0.00")
+                Dim STprecioR As String = Format(Rec, "0.00")
                 resp = Impr_thfka.SendCmd("GP+*" + STprecioR)
                 Thread.Sleep(50)
                 If resp = False Then
@@ -520,7 +520,7 @@ Partial Public Class FiscalPrinters_TheFactory
             '------------Se mandan los Descuentos Globales---------------------------------------
             Dim Des As Double = prdes
             If prdes > 0 Then
-                Dim STprecioD As String = Format(CDbl(Des), "0.00")
+                Dim STprecioD As String = Format(Des, "0.00")
                 resp = Impr_thfka.SendCmd("GP-*" + STprecioD)
                 Thread.Sleep(50)
                 If resp = False Then
@@ -533,7 +533,7 @@ Partial Public Class FiscalPrinters_TheFactory
             '------------Se mandan los Recargos Globales---------------------------------------
             Dim Rec As Double = prRec
             If prRec > 0 Then
-                Dim STprecioR As String = Format(CDbl(Rec), "0.00")
+                Dim STprecioR As String = Format(Rec, "0.00")
                 resp = Impr_thfka.SendCmd("GP+*" + STprecioR)
                 Thread.Sleep(50)
                 If resp = False Then

@@ -197,7 +197,7 @@ Partial Public Class FiscalPrinters_TheFactory
             If prdes > 0 Then
                 ' The discount is a percentage formatted as "0.00". Example: 10 gives "GP-*10.00".
                 ' It is sent after the total command and before the surcharge.
-                Dim pcd As String = Format(CDbl(prdes), "0.00")
+                Dim pcd As String = Format(prdes, "0.00")
                 estado = Impr_thfka.SendCmd("GP-*" & pcd)
                 System.Threading.Thread.Sleep(50)
                 If Not estado Then BIO_CancelTR() : ACLPP9_LegNotaDebito = False : Exit Function
@@ -206,7 +206,7 @@ Partial Public Class FiscalPrinters_TheFactory
             'Recargo
             If prRec > 0 Then
                 ' The surcharge uses the same format with "GP+*". Example: 5 gives "GP+*5.00".
-                Dim pcd As String = Format(CDbl(prRec), "0.00")
+                Dim pcd As String = Format(prRec, "0.00")
                 estado = Impr_thfka.SendCmd("GP+*" & pcd)
                 System.Threading.Thread.Sleep(50)
                 If Not estado Then BIO_CancelTR() : ACLPP9_LegNotaDebito = False : Exit Function
@@ -433,7 +433,7 @@ Partial Public Class FiscalPrinters_TheFactory
             End If
             'Descuento
             If prdes > 0 Then
-                Dim pcd As String = Format(CDbl(prdes), "0.00")
+                Dim pcd As String = Format(prdes, "0.00")
                 estado = Impr_thfka.SendCmd("GP-*" & pcd)
                 System.Threading.Thread.Sleep(50)
                 If Not estado Then BIO_CancelTR() : BIO_Legal = False : Exit Function
@@ -441,7 +441,7 @@ Partial Public Class FiscalPrinters_TheFactory
 
             'Recargo
             If prRec > 0 Then
-                Dim pcd As String = Format(CDbl(prRec), "0.00")
+                Dim pcd As String = Format(prRec, "0.00")
                 estado = Impr_thfka.SendCmd("GP+*" & pcd)
                 System.Threading.Thread.Sleep(50)
                 If Not estado Then BIO_CancelTR() : BIO_Legal = False : Exit Function

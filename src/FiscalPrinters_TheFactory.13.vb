@@ -190,7 +190,7 @@ Partial Public Class FiscalPrinters_TheFactory
             ''Descuento o Recargo por Pie de Factura
             If prdes > 0 Then
                 ' The rate is sent with two decimals, so 10 becomes "10.00".
-                Dim prxdes As String = Format(CDbl(prdes), "0.00")
+                Dim prxdes As String = Format(prdes, "0.00")
                 resp = Impr_thfka.SendCmd(CStr(Chr(71)) & CStr(Chr(80)) & CStr(Chr(45)) & CStr(Chr(42)) & prxdes)
                 Thread.Sleep(50)
                 If resp = False Then
@@ -199,7 +199,7 @@ Partial Public Class FiscalPrinters_TheFactory
                 End If
             End If
             If prRec > 0 Then
-                Dim prxRec As String = Format(CDbl(prRec), "0.00")
+                Dim prxRec As String = Format(prRec, "0.00")
                 resp = Impr_thfka.SendCmd(CStr(Chr(71)) & CStr(Chr(80)) & CStr(Chr(43)) & CStr(Chr(42)) & prxRec)
                 Thread.Sleep(50)
                 If resp = False Then
@@ -453,7 +453,7 @@ Partial Public Class FiscalPrinters_TheFactory
 
             ''Descuento o Recargo por Pie de Factura
             If prdes > 0 Then
-                Dim prxdes As String = Format(CDbl(prdes), "0.00")
+                Dim prxdes As String = Format(prdes, "0.00")
                 resp = Impr_thfka.SendCmd(CStr(Chr(71)) & CStr(Chr(80)) & CStr(Chr(45)) & CStr(Chr(42)) & prxdes)
                 Thread.Sleep(50)
                 If resp = False Then
@@ -462,7 +462,7 @@ Partial Public Class FiscalPrinters_TheFactory
                 End If
             End If
             If prRec > 0 Then
-                Dim prxRec As String = Format(CDbl(prRec), "0.00")
+                Dim prxRec As String = Format(prRec, "0.00")
                 resp = Impr_thfka.SendCmd(CStr(Chr(71)) & CStr(Chr(80)) & CStr(Chr(43)) & CStr(Chr(42)) & prxRec)
                 Thread.Sleep(50)
                 If resp = False Then

@@ -173,14 +173,14 @@ Partial Public Class FiscalPrinters_TheFactory
             ''DESCUENTO ITEMS MONTOS
             If prdes > 0 Then
                 ' Only a positive amount is sent; 5 becomes "GP-*5.00".
-                Dim auxdesc As String = Format(CDbl(prdes), "0.00")
+                Dim auxdesc As String = Format(prdes, "0.00")
                 respuesta = Impr_thfka.SendCmd("GP" + "-" + "*" & auxdesc)
                 Threading.Thread.Sleep(50) 'para evitar que me imprima el Item
                 If Not respuesta Then BIO_CancelTR() : Pantum_LegNotaDebito = False : Exit Function
             End If
             'RECARGO ITEMS MONTOS
             If prRec > 0 Then
-                Dim auxrecItem As String = Format(CDbl(prRec), "0.00")
+                Dim auxrecItem As String = Format(prRec, "0.00")
                 ' A surcharge of 3 becomes "GP+*3.00".
                 respuesta = Impr_thfka.SendCmd("GP" + "+" + "*" & auxrecItem)
                 Threading.Thread.Sleep(50) 'para evitar que me imprima el Item
@@ -420,7 +420,7 @@ Partial Public Class FiscalPrinters_TheFactory
                 ' totalizing.
                 If AuxRetIVA > 0 Then
                     'Descuento General Q Afecta el Grabado
-                    Dim auxdesc As String = Format(CDbl(AuxRetIVA), "0.00")
+                    Dim auxdesc As String = Format(AuxRetIVA, "0.00")
                     respuesta = Impr_thfka.SendCmd("GP" + "-" + "*" & auxdesc)
                     Threading.Thread.Sleep(10) 'para evitar que me imprima el Item
                     If Not respuesta Then BIO_CancelTR() : Tas1140_Legal = False : Exit Function
@@ -455,14 +455,14 @@ Partial Public Class FiscalPrinters_TheFactory
             End If
             ''DESCUENTO ITEMS MONTOS
             If prdes > 0 Then
-                Dim auxdesc As String = Format(CDbl(prdes), "0.00")
+                Dim auxdesc As String = Format(prdes, "0.00")
                 respuesta = Impr_thfka.SendCmd("GP" + "-" + "*" & auxdesc)
                 Threading.Thread.Sleep(10) 'para evitar que me imprima el Item
                 If Not respuesta Then BIO_CancelTR() : Tas1140_Legal = False : Exit Function
             End If
             'RECARGO ITEMS MONTOS
             If prRec > 0 Then
-                Dim auxrecItem As String = Format(CDbl(prRec), "0.00")
+                Dim auxrecItem As String = Format(prRec, "0.00")
                 respuesta = Impr_thfka.SendCmd("GP" & "+" & "*" & auxrecItem)
                 Threading.Thread.Sleep(10) 'para evitar que me imprima el Item
                 If Not respuesta Then BIO_CancelTR() : Tas1140_Legal = False : Exit Function

@@ -217,7 +217,7 @@ Partial Public Class FiscalPrinters_TheFactory
             ' Only a positive value is sent, with 2 decimals. Example: prdes 5 gives "GP-*5.00".
             ' Tot_Desc and Tot_Recargo are not sent.
             If prdes > 0 Then
-                cprDe = Format(CDbl(prdes), "0.00")
+                cprDe = Format(prdes, "0.00")
                 Resultado = Impr_thfka.SendCmd("GP-*" & cprDe)
                 Thread.Sleep(50)
                 If Resultado = False Then
@@ -228,7 +228,7 @@ Partial Public Class FiscalPrinters_TheFactory
 
             'imprimir el recargo global si hubiera 
             If prRec > 0 Then
-                cprDe = Format(CDbl(prRec), "0.00")
+                cprDe = Format(prRec, "0.00")
                 Resultado = Impr_thfka.SendCmd("GP+*" & cprDe)
                 Thread.Sleep(50)
                 If Resultado = False Then
@@ -432,7 +432,7 @@ Partial Public Class FiscalPrinters_TheFactory
             'imprimir el descuento global si hubiera 
             Dim cprDe As String
             If prdes > 0 Then
-                cprDe = Format(CDbl(prdes), "0.00")
+                cprDe = Format(prdes, "0.00")
                 Resultado = Impr_thfka.SendCmd("GP-*" & cprDe)
                 Thread.Sleep(50)
                 If Resultado = False Then
@@ -443,7 +443,7 @@ Partial Public Class FiscalPrinters_TheFactory
 
             'imprimir el recargo global si hubiera 
             If prRec > 0 Then
-                cprDe = Format(CDbl(prRec), "0.00")
+                cprDe = Format(prRec, "0.00")
                 Resultado = Impr_thfka.SendCmd("GP+*" & cprDe)
                 Thread.Sleep(50)
                 If Resultado = False Then

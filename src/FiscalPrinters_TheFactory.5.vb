@@ -227,7 +227,7 @@ Partial Public Class FiscalPrinters_TheFactory
             If Tot_Desc > 0 Then
                 ' Only commas are removed here, unlike the item price and quantity, so a period
                 ' decimal separator stays in the amount; 15.5 formats as 0000015.50.
-                strdescuento = Format(CDbl(Tot_Desc), "0000000.00")
+                strdescuento = Format(Tot_Desc, "0000000.00")
                 t = Impr_thfka.SendCmd("q-" & Replace(strdescuento, ",", "", 1, -1, CompareMethod.Binary))
                 Threading.Thread.Sleep(50)
                 If t = False Then
@@ -238,7 +238,7 @@ Partial Public Class FiscalPrinters_TheFactory
             If prRec > 0 Then
                 ' The surcharge is sent from the percentage prRec, not from Tot_Recargo; 5 becomes
                 ' 05.00.
-                strrecargo = Format(CDbl(prRec), "00.00")
+                strrecargo = Format(prRec, "00.00")
                 t = Impr_thfka.SendCmd("p" & "+" & Replace(strrecargo, ",", "", 1, -1, CompareMethod.Binary))
                 Threading.Thread.Sleep(50)
                 If t = False Then
@@ -450,7 +450,7 @@ Partial Public Class FiscalPrinters_TheFactory
                 End If
             End If
             If Tot_Desc > 0 Then
-                strdescuento = Format(CDbl(Tot_Desc), "0000000.00")
+                strdescuento = Format(Tot_Desc, "0000000.00")
                 t = Impr_thfka.SendCmd("q-" & Replace(strdescuento, ",", "", 1, -1, CompareMethod.Binary))
                 Threading.Thread.Sleep(50)
                 If t = False Then
@@ -459,7 +459,7 @@ Partial Public Class FiscalPrinters_TheFactory
                 End If
             End If
             If prRec > 0 Then
-                strrecargo = Format(CDbl(prRec), "00.00")
+                strrecargo = Format(prRec, "00.00")
                 t = Impr_thfka.SendCmd("p" & "+" & Replace(strrecargo, ",", "", 1, -1, CompareMethod.Binary))
                 Threading.Thread.Sleep(50)
                 If t = False Then

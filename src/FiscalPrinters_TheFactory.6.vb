@@ -194,7 +194,7 @@ Partial Public Class FiscalPrinters_TheFactory
             If prdes > 0D Then '*********DESCUENTO******
                 ' The percentage is formatted "00.00" and only commas are stripped. Under a comma
                 ' decimal separator, 5 becomes "0500"; under a dot separator it stays "05.00".
-                Dim pr1 As String = Format(CDbl(prdes), "00.00")
+                Dim pr1 As String = Format(prdes, "00.00")
                 bw = Impr_thfka.SendCmd("p-" & Replace(pr1, ",", ""))
                 Threading.Thread.Sleep(50)
                 If bw = False Then
@@ -203,7 +203,7 @@ Partial Public Class FiscalPrinters_TheFactory
                 End If
             End If
             If prRec > 0D Then '********RECARGO****
-                Dim pr2 As String = Format(CDbl(prRec), "00.00")
+                Dim pr2 As String = Format(prRec, "00.00")
                 bw = Impr_thfka.SendCmd("p+" & Replace(pr2, ",", ""))
                 Threading.Thread.Sleep(50)
                 If bw = False Then
@@ -385,7 +385,7 @@ Partial Public Class FiscalPrinters_TheFactory
             '********DESCUENTO-RECARGO*********
             If prdes > 0D Then '*********DESCUENTO******
                 ' The discount and surcharge are formatted and sent the same way as on the sale.
-                Dim pr1 As String = Format(CDbl(prdes), "00.00")
+                Dim pr1 As String = Format(prdes, "00.00")
                 bw = Impr_thfka.SendCmd("p-" & Replace(pr1, ",", ""))
                 Threading.Thread.Sleep(50)
                 If bw = False Then
@@ -394,7 +394,7 @@ Partial Public Class FiscalPrinters_TheFactory
                 End If
             End If
             If prRec > 0D Then '********RECARGO****
-                Dim pr2 As String = Format(CDbl(prRec), "00.00")
+                Dim pr2 As String = Format(prRec, "00.00")
                 bw = Impr_thfka.SendCmd("p+" & Replace(pr2, ",", ""))
                 Threading.Thread.Sleep(50)
                 If bw = False Then

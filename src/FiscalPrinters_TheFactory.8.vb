@@ -149,7 +149,7 @@ Partial Public Class FiscalPrinters_TheFactory
                     ' Both separators are stripped, so the printer gets plain digits whatever the
                     ' culture. For example, 12.5 with "00000.000" gives "00012500". The digit
                     ' count of IdBsFormat fixes the price field width.
-                    Dim Mdespacho As String = Replace(Replace(Format(CDbl(iprec), IdBsFormat), ",", ""), ".", "")
+                    Dim Mdespacho As String = Replace(Replace(Format(iprec, IdBsFormat), ",", ""), ".", "")
                     Dim mcantidad As String = Replace(Replace(Format(CDbl(i.Item(0, k).Value), "00000.000"), ",", ""), ".", "")
                     Dim cms As String = s & Mdespacho & mcantidad & Microsoft.VisualBasic.Left(ReemP(mcoment), mlargo)
                     Dim qq As Integer = 0
@@ -199,7 +199,7 @@ Partial Public Class FiscalPrinters_TheFactory
             ' Only commas are removed, so with a comma decimal separator 150.5 becomes
             ' "000015050".
             If Tot_Desc > 0 Then
-                Dim cmsD As String = Format(CDbl(Tot_Desc), "0000000.00")
+                Dim cmsD As String = Format(Tot_Desc, "0000000.00")
                 u = Impr_thfka.SendCmd("q-" & Replace(cmsD, ",", ""))
                 Threading.Thread.Sleep(50)
                 If u = False Then
@@ -210,7 +210,7 @@ Partial Public Class FiscalPrinters_TheFactory
             ' The surcharge is taken from prRec with two integer digits. For example, 5 becomes
             ' "05,00" and then "0500" where the decimal separator is a comma.
             If prRec > 0 Then
-                Dim cmsd As String = Format(CDbl(prRec), "00.00")
+                Dim cmsd As String = Format(prRec, "00.00")
                 u = Impr_thfka.SendCmd("p+" & Replace(cmsd, ",", ""))
                 Threading.Thread.Sleep(50)
                 If u = False Then
@@ -363,7 +363,7 @@ Partial Public Class FiscalPrinters_TheFactory
                 If CDbl(i.Item(0, k).Value) <= 0 Then
                     u = Impr_thfka.SendCmd("@" & Microsoft.VisualBasic.Left(mcoment, largonota))
                 Else
-                    Dim Mdespacho As String = Replace(Replace(Format(CDbl(iprec), IdBsFormat), ",", ""), ".", "")
+                    Dim Mdespacho As String = Replace(Replace(Format(iprec, IdBsFormat), ",", ""), ".", "")
                     Dim mcantidad As String = Replace(Replace(Format(CDbl(i.Item(0, k).Value), "00000.000"), ",", ""), ".", "")
                     Dim cms As String = cms1 & s & Mdespacho & mcantidad & Microsoft.VisualBasic.Left(ReemP(mcoment), largonota)
                     Dim qq As Integer = 0
@@ -406,7 +406,7 @@ Partial Public Class FiscalPrinters_TheFactory
             End If
 
             If Tot_Desc > 0 Then
-                Dim cmsD As String = Format(CDbl(Tot_Desc), "0000000.00")
+                Dim cmsD As String = Format(Tot_Desc, "0000000.00")
                 u = Impr_thfka.SendCmd("q-" & Replace(cmsD, ",", ""))
                 Threading.Thread.Sleep(50)
                 If u = False Then
@@ -416,7 +416,7 @@ Partial Public Class FiscalPrinters_TheFactory
                 End If
             End If
             If prRec > 0 Then
-                Dim cmsd As String = Format(CDbl(prRec), "00.00")
+                Dim cmsd As String = Format(prRec, "00.00")
                 u = Impr_thfka.SendCmd("p+" & Replace(cmsd, ",", ""))
                 Threading.Thread.Sleep(50)
                 If u = False Then

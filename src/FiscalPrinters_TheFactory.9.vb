@@ -179,7 +179,7 @@ Partial Public Class FiscalPrinters_TheFactory
                 Dim Comd_Arg As String
                 ' Only the comma is removed. With a comma decimal separator, 5 becomes "05,00" and
                 ' then "p-0500".
-                Comd_Arg = Format(CDbl(prdes), "00.00")
+                Comd_Arg = Format(prdes, "00.00")
                 marca = Impr_thfka.SendCmd("p-" & Replace(Comd_Arg, ",", ""))
                 System.Threading.Thread.Sleep(50)
                 If Not marca Then
@@ -189,7 +189,7 @@ Partial Public Class FiscalPrinters_TheFactory
             End If
             If prRec > 0 Then
                 Dim Comd_Arg As String
-                Comd_Arg = Format(CDbl(prRec), "00.00")
+                Comd_Arg = Format(prRec, "00.00")
                 marca = Impr_thfka.SendCmd("p+" & Replace(Comd_Arg, ",", ""))
                 System.Threading.Thread.Sleep(50)
                 If Not marca Then
@@ -389,7 +389,7 @@ Partial Public Class FiscalPrinters_TheFactory
 
             If prdes > 0 Then
                 Dim Comd_Arg As String
-                Comd_Arg = Format(CDbl(prdes), "00.00")
+                Comd_Arg = Format(prdes, "00.00")
                 marca = Impr_thfka.SendCmd("p-" & Replace(Comd_Arg, ",", ""))
                 System.Threading.Thread.Sleep(50)
                 If Not marca Then
@@ -399,7 +399,7 @@ Partial Public Class FiscalPrinters_TheFactory
             End If
             If prRec > 0 Then
                 Dim Comd_Arg As String
-                Comd_Arg = Format(CDbl(prRec), "00.00")
+                Comd_Arg = Format(prRec, "00.00")
                 marca = Impr_thfka.SendCmd("p+" & Replace(Comd_Arg, ",", ""))
                 System.Threading.Thread.Sleep(50)
                 If Not marca Then

@@ -169,11 +169,11 @@ ByVal isizes As Short, ByVal itipo As Short, ByVal nota1 As String, ByVal nota2 
             i = RIGTextoNF(StrDup(isizes, "-"))
             If prdes > 0 Then
                 ' With this format a discount of 5 prints as "05.00".
-                Dim ds As String = Format(CDbl(prdes), "00.00")
+                Dim ds As String = Format(prdes, "00.00")
                 i = RIGTextoNF(Left("DESCUENTO " & ds & Space(isizes), isizes - 18) & " " & Right(Space(17) & Mone.ToString() & Format(Tot_Desc, "#,##0.00"), 17))
             End If
             If prRec > 0 Then
-                Dim ds As String = Format(CDbl(prRec), "00.00")
+                Dim ds As String = Format(prRec, "00.00")
                 i = RIGTextoNF(Left("RECARGO " & ds & Space(isizes), isizes - 18) & " " & Right(Space(17) & Mone.ToString() & Format(Tot_Recargo, "#,##0.00"), 17))
             End If
             ' Each base and tax pair prints only when its base is positive.
