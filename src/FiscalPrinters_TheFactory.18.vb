@@ -165,9 +165,9 @@ Partial Public Class FiscalPrinters_TheFactory
                         ' tax mark.
                         If CType(I.Item(0, y).Value, Double) = 1 Then
                             ' The widths add up to isizes: (isizes - 22) + 1 + 3 + 1 + 17.
-                            Impr_thfka.SendCmd("800" + Left(ivasr + Space(isizes), isizes - 22) & " " & ivasArt & " " & Right(Space(17) + CType(Mone.ToString + (Format(CDbl(I.Item(4, y).Value), "#,##0.00")), String), 17))
+                            Impr_thfka.SendCmd("800" + Left(ivasr + Space(isizes), isizes - 22) & " " & ivasArt & " " & Right(Space(17) + Mone.ToString + (Format(CDbl(I.Item(4, y).Value), "#,##0.00")), 17))
                         Else
-                            Impr_thfka.SendCmd("800" + My_Formati(I.Item(0, y).Value, 3, 0) + " " & "x " & CType(Mone.ToString + (Format(PRECIO_U, "#,##0.00")), String))
+                            Impr_thfka.SendCmd("800" + My_Formati(I.Item(0, y).Value, 3, 0) + " " & "x " & Mone.ToString + (Format(PRECIO_U, "#,##0.00")))
                             Impr_thfka.SendCmd("800" + Left(ivasr, isizes - 4) & " " & ivasArt)
                         End If
 
@@ -177,42 +177,42 @@ Partial Public Class FiscalPrinters_TheFactory
             Impr_thfka.SendCmd("800" + StrDup(isizes, "-"))
             ' Every total line uses a label of isizes - 18 columns, a space and a right-aligned
             ' 17-column amount. With isizes 40 that is 22 + 1 + 17.
-            Impr_thfka.SendCmd("800" + Left("SUBTTL " & Space(isizes), isizes - 18) & " " & Right(Space(17) + CType(Mone.ToString + (Format(SubTotal, "#,##0.00")), String), 17))
+            Impr_thfka.SendCmd("800" + Left("SUBTTL " & Space(isizes), isizes - 18) & " " & Right(Space(17) + Mone.ToString + (Format(SubTotal, "#,##0.00")), 17))
             Impr_thfka.SendCmd("800" + StrDup(isizes, "-"))
 
             If prdes > 0 Then
                 ' A rate of 5 prints as "05.00".
                 Dim PorD As String = Format(prdes, "00.00")
-                Impr_thfka.SendCmd("800" & Left("DESCUENTO " & PorD & Space(isizes), isizes - 18) & " " & Right(Space(17) + CType(Mone.ToString + (Format(Tot_Desc, "#,##0.00")), String), 17))
+                Impr_thfka.SendCmd("800" & Left("DESCUENTO " & PorD & Space(isizes), isizes - 18) & " " & Right(Space(17) + Mone.ToString + (Format(Tot_Desc, "#,##0.00")), 17))
             End If
             If prRec > 0 Then
                 Dim PorD As String = Format(prRec, "00.00")
-                Impr_thfka.SendCmd("800" & Left("RECARGO " & PorD & Space(isizes), isizes - 18) & " " & Right(Space(17) + CType(Mone.ToString + (Format(Tot_Recargo, "#,##0.00")), String), 17))
+                Impr_thfka.SendCmd("800" & Left("RECARGO " & PorD & Space(isizes), isizes - 18) & " " & Right(Space(17) + Mone.ToString + (Format(Tot_Recargo, "#,##0.00")), 17))
             End If
 
             ' The exempt total and each base/tax pair print only when their base is above zero.
             If be > 0 Then
-                Impr_thfka.SendCmd("800" & Left("TOTAL EXENTO " & Space(isizes), isizes - 18) & " " & Right(Space(17) + CType(Mone.ToString + (Format(be, "#,##0.00")), String), 17))
+                Impr_thfka.SendCmd("800" & Left("TOTAL EXENTO " & Space(isizes), isizes - 18) & " " & Right(Space(17) + Mone.ToString + (Format(be, "#,##0.00")), 17))
 
             End If
             If b1 > 0 Then ''Base Imponible IVA1
 
-                Impr_thfka.SendCmd("800" & Left("BI G (" & Format(Iva1, "00.00") & "%)" & Space(isizes), isizes - 18) & " " & Right(Space(17) + CType(Mone.ToString + (Format(b1, "#,##0.00")), String), 17))
-                Impr_thfka.SendCmd("800" & Left("IVA G (" & Format(Iva1, "00.00") & "%)" & Space(isizes), isizes - 18) & " " & Right(Space(17) + CType(Mone.ToString + (Format(i1, "#,##0.00")), String), 17))
+                Impr_thfka.SendCmd("800" & Left("BI G (" & Format(Iva1, "00.00") & "%)" & Space(isizes), isizes - 18) & " " & Right(Space(17) + Mone.ToString + (Format(b1, "#,##0.00")), 17))
+                Impr_thfka.SendCmd("800" & Left("IVA G (" & Format(Iva1, "00.00") & "%)" & Space(isizes), isizes - 18) & " " & Right(Space(17) + Mone.ToString + (Format(i1, "#,##0.00")), 17))
 
             End If
 
             If b2 > 0 Then ''Base Imponible IVA2
 
-                Impr_thfka.SendCmd("800" & Left("BI G (" & Format(Iva2, "00.00") & "%)" & Space(isizes), isizes - 18) & " " & Right(Space(17) + CType(Mone.ToString + (Format(b2, "#,##0.00")), String), 17))
-                Impr_thfka.SendCmd("800" & Left("IVA G (" & Format(Iva2, "00.00") & "%)" & Space(isizes), isizes - 18) & " " & Right(Space(17) + CType(Mone.ToString + (Format(i2, "#,##0.00")), String), 17))
+                Impr_thfka.SendCmd("800" & Left("BI G (" & Format(Iva2, "00.00") & "%)" & Space(isizes), isizes - 18) & " " & Right(Space(17) + Mone.ToString + (Format(b2, "#,##0.00")), 17))
+                Impr_thfka.SendCmd("800" & Left("IVA G (" & Format(Iva2, "00.00") & "%)" & Space(isizes), isizes - 18) & " " & Right(Space(17) + Mone.ToString + (Format(i2, "#,##0.00")), 17))
 
             End If
 
             If b3 > 0 Then ''Base Imponible IVA3
 
-                Impr_thfka.SendCmd("800" & Left("BI G (" & Format(Iva3, "00.00") & "%)" & Space(isizes), isizes - 18) & " " & Right(Space(17) + CType(Mone.ToString + (Format(b3, "#,##0.00")), String), 17))
-                Impr_thfka.SendCmd("800" & Left("IVA G (" & Format(Iva3, "00.00") & "%)" & Space(isizes), isizes - 18) & " " & Right(Space(17) + CType(Mone.ToString + (Format(i3, "#,##0.00")), String), 17))
+                Impr_thfka.SendCmd("800" & Left("BI G (" & Format(Iva3, "00.00") & "%)" & Space(isizes), isizes - 18) & " " & Right(Space(17) + Mone.ToString + (Format(b3, "#,##0.00")), 17))
+                Impr_thfka.SendCmd("800" & Left("IVA G (" & Format(Iva3, "00.00") & "%)" & Space(isizes), isizes - 18) & " " & Right(Space(17) + Mone.ToString + (Format(i3, "#,##0.00")), 17))
 
             End If
 
@@ -221,9 +221,9 @@ Partial Public Class FiscalPrinters_TheFactory
             ' This threshold is 78, not 77, so a 78-column printer uses the wide item layout above
             ' but takes the "80*" prefix here.
             If isizes > 78 Then
-                Impr_thfka.SendCmd("800" + Left("TOTAL " + Space(isizes), isizes - 18) & " " & Right(Space(17) + CType(Mone.ToString + (Format(MontoApagar, "#,##0.00")), String), 17))
+                Impr_thfka.SendCmd("800" + Left("TOTAL " + Space(isizes), isizes - 18) & " " & Right(Space(17) + Mone.ToString + (Format(MontoApagar, "#,##0.00")), 17))
             Else
-                Impr_thfka.SendCmd("80*" + Left("TOTAL " + Space(isizes), isizes - 18) & " " & Right(Space(17) + CType(Mone.ToString + (Format(MontoApagar, "#,##0.00")), String), 17))
+                Impr_thfka.SendCmd("80*" + Left("TOTAL " + Space(isizes), isizes - 18) & " " & Right(Space(17) + Mone.ToString + (Format(MontoApagar, "#,##0.00")), 17))
             End If
             Impr_thfka.SendCmd("800" + StrDup(isizes, "-"))
 
