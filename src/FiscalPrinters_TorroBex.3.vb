@@ -312,9 +312,7 @@ Partial Public Class FiscalPrinters_TorroBex
     End Function
     Private Function OpenPortWifi(NIP As String, Nremoteport As String) As String
 
-        Dim estado As String = "ER"
-
-        Return estado
+        Return "ER"
     End Function
 
     Private Function OpenPort(Nport As String) As String
