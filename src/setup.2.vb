@@ -6,7 +6,7 @@ Imports System.Xml.XPath
 Partial Public Class setup
     Inherits Form
 
-    Dim amar As New Prod_listados
+    Dim ListadosProd As New Prod_listados
     Dim comoestabaantes As Integer = 0
 
     Public Sub New()

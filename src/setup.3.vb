@@ -108,16 +108,16 @@ Partial Public Class setup
                 Next
 
                 lblidcountry.Text = MyCodeCountry
-                amar.Country_list_integred(cmbcountry)
+                ListadosProd.Country_list_integred(cmbcountry)
                 Dim ik As Integer = Val(lblidcountry.Text)
-                amar.Dev_printerInvoice_integred(cmfacturaaqui, Val(lblidcountry.Text))
-                amar.Dev_printerInvoice_integred(cmfacturaaquiAlterna, Val(lblidcountry.Text))
+                ListadosProd.Dev_printerInvoice_integred(cmfacturaaqui, Val(lblidcountry.Text))
+                ListadosProd.Dev_printerInvoice_integred(cmfacturaaquiAlterna, Val(lblidcountry.Text))
 
-                amar.Dev_HuellaDigitalIntegreted(CmbLectorHuellas)
+                ListadosProd.Dev_HuellaDigitalIntegreted(CmbLectorHuellas)
 
                 ListarMonedas(cmbmoneda, 0)
 
-                amar.MerchantServ_list_integred(cmbmercanht)
+                ListadosProd.MerchantServ_list_integred(cmbmercanht)
 
                 cmbmonedappal.Items.Clear()
                 cmbmonedappal.Items.Add(DevMonedaLocalSTR(0))

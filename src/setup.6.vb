@@ -56,7 +56,7 @@ Partial Public Class setup
             PrintLine(1, "Ü" & cmbrecip.Text) '36
             ' The provider is stored as the number from DevMerchanProvidersINT, and LOCAL_CONF
             ' turns it back into text with DevMerchanProvidersSTR. Both mappings must agree.
-            PrintLine(1, "Ü" & amar.DevMerchanProvidersINT(cmbmercanht.Text)) '37
+            PrintLine(1, "Ü" & ListadosProd.DevMerchanProvidersINT(cmbmercanht.Text)) '37
             PrintLine(1, "Ü" & chknomasclave.CheckState) '38
             PrintLine(1, "Ü" & chkstarptoprinter.CheckState) '39
             PrintLine(1, "Ü" & chkmnotifica.CheckState) '40
@@ -166,7 +166,7 @@ Partial Public Class setup
                 End If
             End If
 
-            cmbmercanht.Text = amar.DevMerchanProvidersSTR(Val(vline(37)))
+            cmbmercanht.Text = ListadosProd.DevMerchanProvidersSTR(Val(vline(37)))
 
             If Val(vline(38)) > 1 Then vline(38) = 0
             chknomasclave.CheckState = Val(vline(38))
@@ -217,7 +217,7 @@ Partial Public Class setup
         ' through.
         If cmbmercanht.Text = "No Determinado" Then Exit Sub
 
-        MerchantSettings.PrepararEspConf(amar.DevMerchanProvidersINT(cmbmercanht.Text))
+        MerchantSettings.PrepararEspConf(ListadosProd.DevMerchanProvidersINT(cmbmercanht.Text))
 
         MerchantSettings.ShowDialog()
     End Sub
