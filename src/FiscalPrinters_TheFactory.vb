@@ -470,38 +470,38 @@ Partial Public Class FiscalPrinters_TheFactory
 
 
     Public Function BIO_AsignarMediosDePago() As Boolean
-        Dim fline As New Prod_listados
+        Dim Prod_li As New Prod_listados
         BIO_Iniciopts()
         ' Only this first send decides the result. The later results are overwritten, and True is
         ' returned once this one succeeds.
-        Dim str As Boolean = SendCmdToLast("PE01" + fline.DevCategoriaMedioPagoSTR(1), 50)
+        Dim str As Boolean = SendCmdToLast("PE01" + Prod_li.DevCategoriaMedioPagoSTR(1), 50)
         If Not str Then
             BIO_Closeport()
             Return False
         End If
-        str = SendCmdToLast("PE02" + fline.DevCategoriaMedioPagoSTR(2), 50)
+        str = SendCmdToLast("PE02" + Prod_li.DevCategoriaMedioPagoSTR(2), 50)
         System.Threading.Thread.Sleep(50)
-        str = SendCmdToLast("PE03" + fline.DevCategoriaMedioPagoSTR(3), 50)
+        str = SendCmdToLast("PE03" + Prod_li.DevCategoriaMedioPagoSTR(3), 50)
         System.Threading.Thread.Sleep(50)
-        str = SendCmdToLast("PE04" + fline.DevCategoriaMedioPagoSTR(4), 50)
+        str = SendCmdToLast("PE04" + Prod_li.DevCategoriaMedioPagoSTR(4), 50)
         System.Threading.Thread.Sleep(50)
         ' Slots are not matched to categories in order. PE05 takes 10, PE06 takes 6, PE07 takes 5,
         ' and PE09 takes 0 with a 200 ms pause. Keep the pairs as they are when editing.
-        str = SendCmdToLast("PE05" + fline.DevCategoriaMedioPagoSTR(10), 50)
+        str = SendCmdToLast("PE05" + Prod_li.DevCategoriaMedioPagoSTR(10), 50)
         System.Threading.Thread.Sleep(50)
-        str = SendCmdToLast("PE06" + fline.DevCategoriaMedioPagoSTR(6), 50)
+        str = SendCmdToLast("PE06" + Prod_li.DevCategoriaMedioPagoSTR(6), 50)
         System.Threading.Thread.Sleep(50)
-        str = SendCmdToLast("PE07" + fline.DevCategoriaMedioPagoSTR(5), 50)
+        str = SendCmdToLast("PE07" + Prod_li.DevCategoriaMedioPagoSTR(5), 50)
         System.Threading.Thread.Sleep(50)
-        str = SendCmdToLast("PE08" + fline.DevCategoriaMedioPagoSTR(7), 50)
+        str = SendCmdToLast("PE08" + Prod_li.DevCategoriaMedioPagoSTR(7), 50)
         System.Threading.Thread.Sleep(50)
-        str = SendCmdToLast("PE09" + fline.DevCategoriaMedioPagoSTR(0), 50)
+        str = SendCmdToLast("PE09" + Prod_li.DevCategoriaMedioPagoSTR(0), 50)
         System.Threading.Thread.Sleep(200)
-        str = SendCmdToLast("PE10" + fline.DevCategoriaMedioPagoSTR(4), 50)
+        str = SendCmdToLast("PE10" + Prod_li.DevCategoriaMedioPagoSTR(4), 50)
         System.Threading.Thread.Sleep(50)
-        str = SendCmdToLast("PE11" + fline.DevCategoriaMedioPagoSTR(10), 50)
+        str = SendCmdToLast("PE11" + Prod_li.DevCategoriaMedioPagoSTR(10), 50)
         System.Threading.Thread.Sleep(50)
-        str = SendCmdToLast("PE20" + fline.DevCategoriaMedioPagoSTR(10), 50)
+        str = SendCmdToLast("PE20" + Prod_li.DevCategoriaMedioPagoSTR(10), 50)
         BIO_Closeport()
         Return True
     End Function
