@@ -181,7 +181,7 @@ Partial Public Class setup
         End If
 
 
-        Dim Garso4_Coreo As New Correo
+        Dim Lcifra As New Correo
 
         ' Only the text is rewritten. The stored contributor type comes from lblidcontribuye.
         If cmbuseriva.Text = "CONTRIBUYENTE ESPECIAL" Then cmbuseriva.Text = "CONTRIBUYENTE ORDINARIO Y AGT. DE RETENCION"
@@ -206,7 +206,7 @@ Partial Public Class setup
         ' by the Boolean that CrearVarios returns.
         Dim ColaActualizer = CrearVarios("UPDATE fijos SET " &
             "hempresaf='" & MySqlHelper.EscapeString(Replace(UCase(txtnameenpresa.Text), "'", "") & "") & "'," &
-            "hregistro='%" & MySqlHelper.EscapeString(Garso4_Coreo.EncriptarCadena(Replace(txtrifempresa.Text.ToUpper, "'", "") & "")) & "'," &
+            "hregistro='%" & MySqlHelper.EscapeString(Lcifra.EncriptarCadena(Replace(txtrifempresa.Text.ToUpper, "'", "") & "")) & "'," &
             "hdireccion='" & MySqlHelper.EscapeString(Replace(txtdireccione.Text, "'", "") & "") & "'," &
             "htelefono='" & MySqlHelper.EscapeString(Replace(txttelefonoe.Text, "'", "") & "") & "'," &
             "hotros='" & MySqlHelper.EscapeString(Replace(txtotrose.Text, "'", "") & "") & "'," &
