@@ -368,11 +368,11 @@ Partial Public Class FiscalPrinters_TheFactory
                     msize2 = MsizesDatos(i)
                     Dim col As Integer = MatricesDatos(i)
                     If msize2 = 0 Then msize2 = 1
-                    Dim GgfirsColummer As Double = (isizes / 100) 'Rangos de 30% asi da cols=3
+                    Dim UnoPorCiento As Double = (isizes / 100) 'Rangos de 30% asi da cols=3
                     ' Width is a percentage of isizes, rounded to an Integer. With isizes = 40, 30
                     ' gives 12 characters and 25 gives 10. A zero width is raised to 1 percent,
                     ' which at 40 still rounds to 0 characters.
-                    Dim tmsize As Integer = msize2 * GgfirsColummer
+                    Dim tmsize As Integer = msize2 * UnoPorCiento
                     Dim vaForizquierda As Boolean = True
                     ' Numeric cells are right-aligned and keep their rightmost characters when
                     ' cut. Other cells are left-aligned and keep their leftmost.

@@ -493,20 +493,20 @@ Partial Public Class FiscalPrinters_TorroBex
                     ' have at least as many entries as MatricesDatos, which holds the grid column
                     ' indexes.
                     Dim sizestr As Integer = MsizesDatos(st)
-                    Dim pometro As Integer = MatricesDatos(st)
+                    Dim col As Integer = MatricesDatos(st)
                     If sizestr = 0 Then sizestr = 1
-                    Dim ste99 As Double = isizes / 100
+                    Dim UnoPorCiento As Double = isizes / 100
                     ' For example, isizes 40 and 25% give a width of 10. CInt rounds, so 1% of 40
                     ' gives 0 and the cell prints empty.
-                    stsizeacumula = CInt(sizestr * ste99)
+                    stsizeacumula = CInt(sizestr * UnoPorCiento)
 
                     Dim UsaEmps As Boolean = True
                     ' Numbers are right-aligned and text is left-aligned. Both are cut to the
                     ' column width.
-                    If IsNumeric(D_Grid.Item(pometro, i).Value) Then
-                        strtaju(st) = Right(Space(stsizeacumula) & D_Grid.Item(pometro, i).Value, stsizeacumula)
+                    If IsNumeric(D_Grid.Item(col, i).Value) Then
+                        strtaju(st) = Right(Space(stsizeacumula) & D_Grid.Item(col, i).Value, stsizeacumula)
                     Else
-                        strtaju(st) = Left(D_Grid.Item(pometro, i).Value & Space(stsizeacumula), stsizeacumula)
+                        strtaju(st) = Left(D_Grid.Item(col, i).Value & Space(stsizeacumula), stsizeacumula)
                     End If
 
                     ' A separator space follows each column, so the widths plus one space per
