@@ -426,8 +426,8 @@ Partial Public Class setup
 
     Public Sub RellenarDataCountry_byCountryName(ByVal nnombreCountry As String)
         Dim impresoras As New Prod_listados
-        Dim iass As Integer = impresoras.Dev_Code_Countries_IntegratedINT(nnombreCountry)
-        RellenarDataCountry_ByID(iass)
+        Dim idcountry As Integer = impresoras.Dev_Code_Countries_IntegratedINT(nnombreCountry)
+        RellenarDataCountry_ByID(idcountry)
 
     End Sub
 
@@ -435,15 +435,15 @@ Partial Public Class setup
     ''' This fills the country labels, the country text and the contributor and invoice printer
     ''' lists for the given country id.
     ''' </summary>
-    Public Sub RellenarDataCountry_ByID(ByVal piasss As Integer)
+    Public Sub RellenarDataCountry_ByID(ByVal idcountry As Integer)
         Dim impresoras As New Prod_listados
-        Dim dataRedonded As DataCountryIntegred = impresoras.Dev_Data_Integrated_Countries(piasss)
+        Dim dataRedonded As DataCountryIntegred = impresoras.Dev_Data_Integrated_Countries(idcountry)
         lblelifisc.Text = dataRedonded.nombreIdentificaPaisRifNitSTR
         lbltaxname.Text = dataRedonded.nombreIMpuestoSTR
         lblmonesimbol1.Text = dataRedonded.monedaSimboloLargoPaisSTR & " " & dataRedonded.monedaSimboloCortoPaisSTR
 
         cmbcountry.Text = dataRedonded.nombrPaisSTR
-        lblidcountry.Text = piasss
+        lblidcountry.Text = idcountry
         cmbuseriva.Items.Clear()
         ' This tries contributor types 0 to 6 for the country in lblidcountry and skips empty
         ' names, so the list holds only types that exist for that country.
@@ -453,7 +453,7 @@ Partial Public Class setup
         Next u
 
         ' This refills the invoice printer choices for the country id passed in.
-        impresoras.Dev_printerInvoice_integred(cmfacturaaqui, piasss)
+        impresoras.Dev_printerInvoice_integred(cmfacturaaqui, idcountry)
     End Sub
 
     Private Sub LinkLabel3_LinkClicked(sender As Object, e As LinkLabelLinkClickedEventArgs) Handles LinkLabel3.LinkClicked
