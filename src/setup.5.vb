@@ -305,7 +305,7 @@ Partial Public Class setup
 
         Dim PFiscales As Byte = 0
         Dim Formales As Byte = 0
-        Dim Datacollect As Byte = 0
+        Dim Digitales As Byte = 0
 
         If zksel = zkselb Then
             MsgBox("¡El metodo de facturación principal está con conflicto con el secundario, No pueden ser iguales!",
@@ -323,10 +323,10 @@ Partial Public Class setup
             ' The trailing space makes this 16 characters, so it matches the prefix of "Factura
             ' Digital Dfacture".
             If zksel = "Factura Digital " Then
-                Datacollect += 1
+                Digitales += 1
             End If
             If zkselb = "Factura Digital " Then
-                Datacollect += 1
+                Digitales += 1
             End If
 
             If Microsoft.VisualBasic.Left(zksel, 11) = "Forma Libre" Then
@@ -339,7 +339,7 @@ Partial Public Class setup
 
             ' For example, main "Impresora Fiscal" with alternate "Forma Libre..." gives
             ' PFiscales=1 and Formales=1, which passes. Two free-form methods fail.
-            If Datacollect = 1 And PFiscales = 1 Then
+            If Digitales = 1 And PFiscales = 1 Then
                 Return False
             Else
                 If Formales = 1 And PFiscales = 1 Then
