@@ -136,8 +136,8 @@ Partial Public Class setup
         If ControloHibridFCTError() = True Then Exit Sub
 
 
-        Dim zksel = Microsoft.VisualBasic.Left(cmfacturaaqui.Text, 16)
-        If zksel = "Impresora Fiscal" Then
+        Dim MetodoPrincipal = Microsoft.VisualBasic.Left(cmfacturaaqui.Text, 16)
+        If MetodoPrincipal = "Impresora Fiscal" Then
             CONF_LOCAL_Close()
             Dim facturacion As New Fiscales
             ' The port flag is forced off only around the close call and then restored to its
@@ -296,44 +296,44 @@ Partial Public Class setup
     Private Function ControloHibridFCTError() As Boolean
         ' Starts as True so that every Exit Function path reports a conflict.
         ControloHibridFCTError = True
-        Dim zksel = Microsoft.VisualBasic.Left(cmfacturaaqui.Text, 16)
-        Dim zkselb = Microsoft.VisualBasic.Left(cmfacturaaquiAlterna.Text, 16)
+        Dim MetodoPrincipal = Microsoft.VisualBasic.Left(cmfacturaaqui.Text, 16)
+        Dim MetodoAlterno = Microsoft.VisualBasic.Left(cmfacturaaquiAlterna.Text, 16)
 
         ' If either the main or the alternate method is blank, no pairing rule applies and the
         ' save continues.
-        If zksel = "" Or zkselb = "" Then Return False
+        If MetodoPrincipal = "" Or MetodoAlterno = "" Then Return False
 
         Dim PFiscales As Byte = 0
         Dim Formales As Byte = 0
         Dim Digitales As Byte = 0
 
-        If zksel = zkselb Then
+        If MetodoPrincipal = MetodoAlterno Then
             MsgBox("¡El metodo de facturación principal está con conflicto con el secundario, No pueden ser iguales!",
                    MsgBoxStyle.Exclamation, "Error de configuración de metodos")
             Exit Function
         Else
-            If zksel = "Impresora Fiscal" Then
+            If MetodoPrincipal = "Impresora Fiscal" Then
                 PFiscales += 1
             End If
-            If zkselb = "Impresora Fiscal" Then
+            If MetodoAlterno = "Impresora Fiscal" Then
                 PFiscales += 1
             End If
 
 
             ' The trailing space makes this 16 characters, so it matches the prefix of "Factura
             ' Digital Dfacture".
-            If zksel = "Factura Digital " Then
+            If MetodoPrincipal = "Factura Digital " Then
                 Digitales += 1
             End If
-            If zkselb = "Factura Digital " Then
+            If MetodoAlterno = "Factura Digital " Then
                 Digitales += 1
             End If
 
-            If Microsoft.VisualBasic.Left(zksel, 11) = "Forma Libre" Then
+            If Microsoft.VisualBasic.Left(MetodoPrincipal, 11) = "Forma Libre" Then
                 Formales += 1
             End If
 
-            If Microsoft.VisualBasic.Left(zkselb, 11) = "Forma Libre" Then
+            If Microsoft.VisualBasic.Left(MetodoAlterno, 11) = "Forma Libre" Then
                 Formales += 1
             End If
 
