@@ -448,8 +448,8 @@ Partial Public Class setup
         ' This tries contributor types 0 to 6 for the country in lblidcountry and skips empty
         ' names, so the list holds only types that exist for that country.
         For u As Integer = 0 To 6
-            Dim seres As String = ElTipo_Contribuyente(u, Val(lblidcountry.Text))
-            If seres <> "" Then cmbuseriva.Items.Add(seres)
+            Dim TipoContribuyente As String = ElTipo_Contribuyente(u, Val(lblidcountry.Text))
+            If TipoContribuyente <> "" Then cmbuseriva.Items.Add(TipoContribuyente)
         Next u
 
         ' This refills the invoice printer choices for the country id passed in.
@@ -554,8 +554,8 @@ Partial Public Class setup
         tlmodif.Enabled = False
         ' When Pfiscal is set, the ports of ImpFact are closed before editing begins.
         If Pfiscal Then
-            Dim aca As New Fiscales
-            aca.Set_CerrarPuertos(ImpFact.ToString)
+            Dim ImpresoraFiscal As New Fiscales
+            ImpresoraFiscal.Set_CerrarPuertos(ImpFact.ToString)
             PuertoFiscalCerrado = True
         End If
     End Sub
