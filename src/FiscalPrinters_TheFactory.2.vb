@@ -569,10 +569,10 @@ Partial Public Class FiscalPrinters_TheFactory
         ' passed by value, so the caller's copy does not advance. Each text is cut to 48
         ' characters after the i plus a two-digit line number.
         For IP As Integer = 0 To UBound(MontosPagadosDet)
-            Dim Algo6 As String = MontosPagadosDet(IP)
-            If Algo6 <> "" Then
+            Dim DetallePago As String = MontosPagadosDet(IP)
+            If DetallePago <> "" Then
                 dondevoyenI = dondevoyenI + 1
-                Resp = SendCmdToLast("i" & Format(dondevoyenI, "00") & Left(Algo6, 48), 50)
+                Resp = SendCmdToLast("i" & Format(dondevoyenI, "00") & Left(DetallePago, 48), 50)
             End If
         Next
 
