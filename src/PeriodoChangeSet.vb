@@ -5,16 +5,16 @@ Public Class PeriodoChangeSet
         ' Now_periodo is read as "start-end": the first four characters give the start year and
         ' the last four the end year, e.g. 2021-2022 gives 2021 and 2022.
         Dim nap_inicioI As String = Strings.Left(Now_periodo.ToString, 4)
-        Dim nap_inicioa As String = Strings.Right(Now_periodo.ToString, 4)
-        Dim nezizixiix As Integer = Val(nap_inicioI)
-        Dim nezizixiixx As Integer = Val(nap_inicioa)
+        Dim nap_fin As String = Strings.Right(Now_periodo.ToString, 4)
+        Dim añoInicio As Integer = Val(nap_inicioI)
+        Dim añoFin As Integer = Val(nap_fin)
         Cmbperiodos.Items.Clear()
         ' Ten entries, newest first: 2021-2022 down to 2012-2013.
         For nap_px = 1 To 10
-            Dim nepados As String = nezizixiix.ToString + "-" + nezizixiixx.ToString
+            Dim nepados As String = añoInicio.ToString + "-" + añoFin.ToString
             Cmbperiodos.Items.Add(nepados)
-            nezizixiix = nezizixiix - 1
-            nezizixiixx = nezizixiixx - 1
+            añoInicio = añoInicio - 1
+            añoFin = añoFin - 1
         Next
         Cmbperiodos.Text = Now_periodo.ToString
         lblelperiodo1.Text = Cmbperiodos.Text
