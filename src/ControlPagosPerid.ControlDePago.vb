@@ -11,17 +11,17 @@ Partial Public Class ControlPagosPerid
         ' Exit Function here returns the default False, so callers cannot tell a connection
         ' failure from "no row found".
         If ConectaLe(Ser_localHost, UserD3xDRoot, PassD3xDRoot, DBGlobal) = False Then Exit Function
-        Dim otraranuri As String = ""
+        Dim filtroPeriodo As String = ""
         ' An empty otraFD drops the period filter. If the student then has rows for several
         ' periods, only Rows(0) is used below.
         If otraFD <> "" Then
-            otraranuri = " and pperiodo =@pperiodo"
+            filtroPeriodo = " and pperiodo =@pperiodo"
         End If
 
         MyData = New DataTable
         MyCommand.Connection = CoN
         MyCommand.Parameters.Clear()
-        MyCommand.CommandText = "select * from pdeuda_per where pid=@pid and pidgrado=" & IDgrado & otraranuri & ";"
+        MyCommand.CommandText = "select * from pdeuda_per where pid=@pid and pidgrado=" & IDgrado & filtroPeriodo & ";"
         MyCommand.Parameters.AddWithValue("@pid", varFD)
         If otraFD <> "" Then MyCommand.Parameters.AddWithValue("@pperiodo", otraFD)
         MyAdapter.SelectCommand = MyCommand
@@ -544,15 +544,15 @@ Partial Public Class ControlPagosPerid
     ''' </summary>
     Private Function BuscarAbonados() As Boolean
         Dim x1 As Integer = 1
-        Dim entoego As Integer
+        Dim nabonados As Integer
 
         Do Until x1 > 12
             If Nupud(x1).Tag = 4 And Nupud(x1).Enabled Then
-                entoego = entoego + 1
+                nabonados = nabonados + 1
             End If
             x1 = x1 + 1
         Loop
-        If entoego > 0 Then
+        If nabonados > 0 Then
             Return True
         Else
             Return False
