@@ -593,7 +593,7 @@ Partial Public Class ControlPagosPerid
         Estoy_abierto = False
     End Sub
 
-    Private Sub Cliente_Shown(sender As Object, e As EventArgs) Handles Me.Shown
+    Private Sub ControlPagosPerid_Shown(sender As Object, e As EventArgs) Handles Me.Shown
         ' Focus only takes effect once the form is visible, which is why this runs in Shown and
         ' not in Load.
         txtsearch.Focus()

@@ -113,7 +113,7 @@ Partial Public Class Cursos
         End Try
     End Sub
 
-    Private Sub Matricula_FormClosing(ByVal s As Object, ByVal e As System.Windows.Forms.FormClosingEventArgs) Handles Me.FormClosing
+    Private Sub Cursos_FormClosing(ByVal s As Object, ByVal e As System.Windows.Forms.FormClosingEventArgs) Handles Me.FormClosing
         ' Widths are saved before Dispose, while the grid still exists.
         Local_Cierra()
         Me.Dispose()
