@@ -329,7 +329,7 @@ Partial Public Class ControlPagoCursos
         End If
         pago.LblPedidoE.Text = "Pedido # " & Me.lblPedido.Text
         pago.LblPedidoE.Tag = Me.lblPedido.Text
-        DisplayLCD("Total a Pagar ", CStr(Mone.ToString & " " & Me.lbltotf.Text))
+        DisplayLCD("Total a Pagar ", Mone.ToString & " " & Me.lbltotf.Text)
         pago.ShowDialog()
     End Sub
     Friend Sub AddEnCuenta()

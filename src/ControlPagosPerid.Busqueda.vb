@@ -102,7 +102,7 @@ Partial Public Class ControlPagosPerid
             Dim ActualAfavor As Double = Replace(MyData.Rows(0)("aafavor").ToString, ".", ",")
             Dim ActualAfavor1 As Double = Replace(MyData.Rows(0)("aafavor1").ToString, ".", ",")
             ActualAfavor1 = PriceInDifMoneyDownS(ActualAfavor1, DevMonedaValorcambioInternaDBL(DevMonedaSTR(MonedaProcesos)))
-            Dim masabono = CDbl(ActualAfavor) + CDbl(ActualAfavor1)
+            Dim masabono = ActualAfavor + ActualAfavor1
             Dim d1 As Double = CDbl(Replace(MyData.Rows(0)("areserva").ToString, ".", ","))
             ' Only a positive reservation is converted. Zero or negative amounts are shown as
             ' stored.

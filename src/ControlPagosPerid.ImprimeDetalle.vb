@@ -341,7 +341,7 @@ Partial Public Class ControlPagosPerid
             ' Falta is clamped at zero, so an overpaid month (total 100, paid 120) prints 0
             ' instead of a negative balance.
             If montot > monPagado Then
-                diferencia = CDbl(montot - monPagado)
+                diferencia = montot - monPagado
             End If
             ev.Graphics.DrawString(My_Formati(diferencia, DecTot, 1), printFont7, System.Drawing.Brushes.Black, Left + 55, por1)
 

@@ -33,9 +33,9 @@ Partial Public Class ControlPagosPerid
             ' must stay numeric between calls. For example, two instalments of 150 give "150.00"
             ' and then "300.00".
             If IsNumeric(Lbltotf.Text) Then
-                Lbltotf.Text = Format(CDbl(Lbltotf.Text) + CDbl(Costomensual), "0.00")
+                Lbltotf.Text = Format(CDbl(Lbltotf.Text) + Costomensual, "0.00")
             Else
-                Lbltotf.Text = Format(CDbl(Costomensual), "0.00")
+                Lbltotf.Text = Format(Costomensual, "0.00")
             End If
             cmdfacturar.Enabled = True
             cmddel.Enabled = True

@@ -530,21 +530,21 @@ Public Class InscribirCurso
             TAmountAcostCero = My_Formati((CDbl(Me.TxtCostoIns.Text) / (Val("1." & Format(tasai, "00")))), DecTot, 0)
 
 #Enable Warning BC42016 ' Conversión entre "String" y "Double".
-            Pago.AddItemInRows(1, "MAT", "INSCRIPCION CURSO " & Microsoft.VisualBasic.Left(lblcurito.Text, 10), TAmountAcostCero, TAmountAcostCero, CADE, "UNI", "NO APLICA", "INSCRIPCION", "", "", 0, 0, 1, CInt(Me.lblidcl.Text), CStr(lblcursoid.Text), CStr(lblgalumno.Text), CStr(lblcurito.Text), 0, 0, 0, 0)
+            Pago.AddItemInRows(1, "MAT", "INSCRIPCION CURSO " & Microsoft.VisualBasic.Left(lblcurito.Text, 10), TAmountAcostCero, TAmountAcostCero, CADE, "UNI", "NO APLICA", "INSCRIPCION", "", "", 0, 0, 1, CInt(Me.lblidcl.Text), lblcursoid.Text, lblgalumno.Text, lblcurito.Text, 0, 0, 0, 0)
 
         End If
 
         If chksegescolar.Checked Then
             TAmountAcostCero = My_Formati((CDbl(Me.TxtSeguro.Text) / (Val("1." & Format(tasai, "00")))), DecTot, 0)
 
-            Pago.AddItemInRows(1, "SEG", "SEGURO ESCOLAR CURSO", TAmountAcostCero, TAmountAcostCero, CADE, "UNI", "NO APLICA", "SEGURO", "", "", 0, 0, 1, CInt(Me.lblidcl.Text), CStr(lblcursoid.Text), CStr(lblgalumno.Text), CStr(lblcurito.Text), 0, 0, 0, 0)
+            Pago.AddItemInRows(1, "SEG", "SEGURO ESCOLAR CURSO", TAmountAcostCero, TAmountAcostCero, CADE, "UNI", "NO APLICA", "SEGURO", "", "", 0, 0, 1, CInt(Me.lblidcl.Text), lblcursoid.Text, lblgalumno.Text, lblcurito.Text, 0, 0, 0, 0)
 
         End If
 
         If chkkit.Checked Then
             TAmountAcostCero = My_Formati((CDbl(Me.TxtKit.Text) / (Val("1." & Format(tasai, "00")))), DecTot, 0)
 
-            Pago.AddItemInRows(1, "KIT", "KIT ESTUDIANTE", TAmountAcostCero, TAmountAcostCero, CADE, "UNI", "NO APLICA", "KIT ESTUDIANTE", "", "", 0, 0, 1, CInt(Me.lblidcl.Text), CStr(lblcursoid.Text), CStr(lblgalumno.Text), CStr(lblcurito.Text), 0, 0, 0, 0)
+            Pago.AddItemInRows(1, "KIT", "KIT ESTUDIANTE", TAmountAcostCero, TAmountAcostCero, CADE, "UNI", "NO APLICA", "KIT ESTUDIANTE", "", "", 0, 0, 1, CInt(Me.lblidcl.Text), lblcursoid.Text, lblgalumno.Text, lblcurito.Text, 0, 0, 0, 0)
 
         End If
 
@@ -552,13 +552,13 @@ Public Class InscribirCurso
         If chkotrose.Checked Then
             TAmountAcostCero = My_Formati((CDbl(Me.txtotro.Text) / (Val("1." & Format(tasai, "00")))), DecTot, 0)
 
-            Pago.AddItemInRows(1, "OTR", Me.txtdescribe.Text, TAmountAcostCero, TAmountAcostCero, CADE, "UNI", "NO APLICA", "OTROS", "", "", 0, 0, 1, CInt(Me.lblidcl.Text), CStr(lblcursoid.Text), CStr(lblgalumno.Text), CStr(lblcurito.Text), 0, 0, 0, 0)
+            Pago.AddItemInRows(1, "OTR", Me.txtdescribe.Text, TAmountAcostCero, TAmountAcostCero, CADE, "UNI", "NO APLICA", "OTROS", "", "", 0, 0, 1, CInt(Me.lblidcl.Text), lblcursoid.Text, lblgalumno.Text, lblcurito.Text, 0, 0, 0, 0)
 
         End If
         If chkcuota.Checked Then
             TAmountAcostCero = My_Formati((CDbl(Me.TxtCuota.Text) / (Val("1." & Format(tasai, "00")))), DecTot, 0)
 
-            Pago.AddItemInRows(1, "PL1", "PAGO CUOTA # 1 DE " & Me.lblcuotastotal.Text, TAmountAcostCero, TAmountAcostCero, CADE, "UNI", "NO APLICA", "CUOTA", "", "", 0, 0, 1, CInt(Me.lblidcl.Text), CStr(lblcursoid.Text), CStr(lblgalumno.Text), CStr(lblcurito.Text), 0, 0, 0, 0)
+            Pago.AddItemInRows(1, "PL1", "PAGO CUOTA # 1 DE " & Me.lblcuotastotal.Text, TAmountAcostCero, TAmountAcostCero, CADE, "UNI", "NO APLICA", "CUOTA", "", "", 0, 0, 1, CInt(Me.lblidcl.Text), lblcursoid.Text, lblgalumno.Text, lblcurito.Text, 0, 0, 0, 0)
 
         End If
     End Sub
