@@ -402,8 +402,7 @@ Partial Public Class ControlPagosPerid
         ' the tax-inclusive price.
         For gg = 0 To dbpl1.Rows.Count - 1
             Dim Tipo_producto As String = dbpl1.Item(1, gg).Value
-            Dim priceventa As Double = My_Formati(dbpl1.Item(2, gg).Value, DecTot, 0)
-            Dim Items_price_Wtax As Double = priceventa
+            Dim Items_price_Wtax As Double = My_Formati(dbpl1.Item(2, gg).Value, DecTot, 0)
 
             Dim Items_price As Double
             ' Strips tax from a tax-inclusive price by building the divisor as text. A rate of 16

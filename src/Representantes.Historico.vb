@@ -224,8 +224,7 @@ Partial Public Class Representantes
 
     Private Sub dbg1_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles dbg1.Click
         If dbg1.Rows.Count < 1 Then Exit Sub
-        Dim xSl As Integer = dbg1.CurrentRow.Index
-        Slrow1 = xSl
+        Slrow1 = dbg1.CurrentRow.Index
     End Sub
     Private Sub dbg1_DoubleClick(ByVal sender As Object, ByVal e As System.EventArgs) Handles dbg1.DoubleClick
         If dbg1.Rows.Count < 1 Then Exit Sub
@@ -239,8 +238,7 @@ Partial Public Class Representantes
 
     Private Sub dbg1_KeyUp(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles dbg1.KeyUp
         If dbg1.Rows.Count < 1 Then Exit Sub
-        Dim xSlrow As Integer = dbg1.CurrentRow.Index
-        Slrow1 = xSlrow
+        Slrow1 = dbg1.CurrentRow.Index
     End Sub
     ''' <summary>
     ''' Acts on Slrow1, which is refreshed only by Click and KeyUp on the grid, not on CurrentRow.
