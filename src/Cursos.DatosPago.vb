@@ -27,13 +27,13 @@ Partial Public Class Cursos
 
     Dim slrow1 As Integer
     Dim scol As Integer
-    Dim oporia As Integer
+    Dim nmarcadas As Integer
     Friend Sub ProcesarDatosPago(bcurso As String)
         Dim ncuotas As Short = Val(nudur.Value)
         If ConectaLe(Ser_localHost, UserD3xDRoot, PassD3xDRoot, DBGlobal) = False Then
             Exit Sub
         End If
-        oporia = 0
+        nmarcadas = 0
         db2.Columns.Clear()
         db2.Columns.Add("0", "ID")
         db2.Columns.Add("1", "Nombre")
@@ -319,7 +319,7 @@ Partial Public Class Cursos
             Exit Sub
         End If
         ' Only installments paid by the student and not yet paid to the teacher can be marked. A
-        ' marked cell turns DarkGoldenrod, so it cannot be marked twice and oporia stays equal to
+        ' marked cell turns DarkGoldenrod, so it cannot be marked twice and nmarcadas stays equal to
         ' the number of marked cells.
         If db2.Item(scol, slrow1).Style.BackColor = Color.Lime Then
 
@@ -341,7 +341,7 @@ Partial Public Class Cursos
             db1.Enabled = True
             If Add_sumtf(db2.Item(0, slrow1).Value) = True Then
                 db2.Item(scol, slrow1).Style.BackColor = Color.DarkGoldenrod
-                TopText("Marcado para Pagar # " & oporia, lblselprpagar, 1000)
+                TopText("Marcado para Pagar # " & nmarcadas, lblselprpagar, 1000)
             End If
 
 
@@ -352,7 +352,7 @@ Partial Public Class Cursos
         btnborrar.Enabled = False
         db1.Enabled = True
         lblselprpagar.Text = 0
-        oporia = 0
+        nmarcadas = 0
         ' Reloading the grid recolours every cell from the database, which removes all
         ' DarkGoldenrod marks along with resetting the counter.
         ProcesarDatosPago(txtcod.Text)
@@ -361,8 +361,8 @@ Partial Public Class Cursos
         If codei = "" Then
             Exit Function
         End If
-        oporia += 1
-        lblselprpagar.Text = oporia
+        nmarcadas += 1
+        lblselprpagar.Text = nmarcadas
         ' The notice is shown only for the first installment marked in a preparation.
         If Val(lblselprpagar.Text) = 1 Then MsgBox("¡Se ha comenzado a preparar Pago de cuotas al Profesor:" & vbCrLf & txtprof.Text & "!", MsgBoxStyle.Information, "Preparando Pago de Cuotas")
 
