@@ -443,6 +443,8 @@ Partial Public Class Main
     End Sub
 
     Private Sub AuditoriaSeniatToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles AuditoriaSeniatToolStripMenuItem.Click
+        Seguro(37, "Auditoría por Deberes Formales")
+        If HRespA = False Then Exit Sub
         Dim bos As String = "seniat"
         Dim SENIATcod As String = InputBox("¡Introduzca su clave de Auditoria!", "Función de Soporte", "", -1, -1)
         Dim FechaServer As Date = CDate(Me.LblFecaja.Text)

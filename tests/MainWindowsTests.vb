@@ -489,5 +489,9 @@ Public Class MainWindowsTests
             Assert.True(Ui.WaitFor(Function() Application.OpenForms.Cast(Of Form).Any(Function(f) f.GetType() = caso.Item2 AndAlso f.Visible), 10), caso.Item2.Name)
             Ui.Run(Sub() Application.OpenForms.Cast(Of Form).First(Function(f) f.GetType() = caso.Item2).Close())
         Next
+        ' The fiscal audit window asks the user's password before its key: a wrong one opens nothing.
+        Ui.ResponderClave("x")
+        Ui.Run(Sub() Ui.F.Main.AuditoriaSeniatToolStripMenuItem.PerformClick())
+        Assert.False(Application.OpenForms.Cast(Of Form).Any(Function(f) TypeOf f Is AuditoriaFiscal AndAlso f.Visible))
     End Sub
 End Class
