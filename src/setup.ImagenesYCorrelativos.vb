@@ -67,7 +67,10 @@ Partial Public Class setup
             Dim Img As New Bitmap(ArchLogo)
             Img.Save(Ms, Drawing.Imaging.ImageFormat.Png)
 
-            pboxlogo.Image = Image.FromStream(Ms)
+            ' The box gets a copy, so the shown image does not rest on Ms, disposed below.
+            Using ImgMs As Image = Image.FromStream(Ms)
+                pboxlogo.Image = New Bitmap(ImgMs)
+            End Using
 
             '--Liberar
             Ms.Dispose()
