@@ -35,8 +35,10 @@ Partial Public Class Cursos
 
     Private Sub btnsave_Click(sender As System.Object, e As System.EventArgs) Handles btnsave.Click
         ' Unlocks the fields first, so every validation branch below can return focus to an
-        ' editable control.
+        ' editable control. In edit mode the code stays locked, as btneditar left it: it is the
+        ' UPDATE's key.
         bloqCtrl(False)
+        If Pcrea = 1 Then txtcod.ReadOnly = True
         If (txtcod.Text = "") Then
             MsgBox("¡Debe escribir un Código para el Curso!", MsgBoxStyle.Exclamation, "Cursos")
             txtcod.Focus()

@@ -609,6 +609,15 @@ Public Class StudentsTests
             ' A course without students, opened next, shows none enrolled.
             TestDb.Exec("INSERT INTO cursos (codcurso,ctitulo,cplanes,cperiodos,cstatus,cvence,ccupos,ccuota) VALUES ('FIS1','FISICA BASICA',0,4,0,5,20,50)")
             Assert.Equal("0", Ui.Run(Function() If(Ui.F.Cursos.FindCurso("FIS1"), Ui.F.Cursos.lblalumnos.Text, "")))
+            ' Editing it, a save refused for a missing title leaves the code (the key) locked.
+            Ui.Run(Sub()
+                       Dim c = Ui.F.Cursos
+                       c.btneditar.PerformClick()
+                       c.txttitulo.Text = ""
+                       c.btnsave.PerformClick()
+                       Assert.True(c.txtcod.ReadOnly)
+                       c.btncancel.PerformClick()
+                   End Sub)
         Finally
             Cerrar(Of Cursos)()
         End Try
