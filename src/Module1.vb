@@ -136,9 +136,8 @@ lopkSS:
         'pasar a la cadena de conecion final por el objeto con
         'fin conexion
         CrearVariosVirtualStore = False
-        ' Every backslash is stripped from the statement before it is sent, so any text value in
-        ' it reaches the server without backslashes.
-        sqlsen = sqlsen.Replace("\", "")
+        ' The statement is sent as given, as CrearVarios does, so its text values keep the
+        ' backslashes and the escapes the caller wrote.
         Try
 
             Using connection As New MySqlConnection(cadena.ToString)

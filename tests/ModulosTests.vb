@@ -393,6 +393,15 @@ Public Class ModulosTests
     End Sub
 
     <Fact>
+    Public Sub EscrituraEnOtroServidorConservaLasBarras()
+        Programa.Iniciar()
+        ' A value escaped with MySqlHelper reaches the table as written.
+        Dim nombre = "C:\Datos\O'Brien"
+        Assert.True(Global.Colegios.Module1.CrearVariosVirtualStore(TestDb.Server, TestDb.User, "3306", TestDb.Password, TestDb.Name, "INSERT INTO banco (bnombre) VALUES ('" & MySql.Data.MySqlClient.MySqlHelper.EscapeString(nombre) & "')"))
+        Assert.Equal(1L, CLng(TestDb.Exec("DELETE FROM banco WHERE bnombre=@p0", nombre)))
+    End Sub
+
+    <Fact>
     Public Sub BaseAntiguaSeActualizaAlEsquemaDelPrograma()
         Programa.Iniciar()
         Dim vieja = TestDb.Name & "_v50"
