@@ -28,8 +28,8 @@ Public Class SmsSMsg
             datosEnvio.Clear()
 
             ' Commas and semicolons are removed from the number, and commas and CRLF from the
-            ' text, before the pairs are joined with "&".
-            datosEnvio.Append("phonenumber=" & PhoneNumber.Replace(",", "").Replace(";", "") & "&Text=" & ns.CleanStringHtml(ElMensajeToSend.Replace(",", "").Replace(vbCrLf, " ")) & "&user=" & NuserSms & "&password=" & NpassSms)
+            ' text; each value is URL-encoded before the pairs are joined with "&".
+            datosEnvio.Append("phonenumber=" & HttpUtility.UrlEncode(PhoneNumber.Replace(",", "").Replace(";", "")) & "&Text=" & ns.CleanStringHtml(ElMensajeToSend.Replace(",", "").Replace(vbCrLf, " ")) & "&user=" & HttpUtility.UrlEncode(NuserSms) & "&password=" & HttpUtility.UrlEncode(NpassSms))
             lnktoGO = UrlLinkSms & "?"
             ' PostComProcesar appends these parameters to the URL after "?" and also writes them
             ' as the form body.

@@ -336,7 +336,7 @@ Public Class MainWindowsTests
         Programa.Iniciar()
         Dim puerto = PuertoLibre()
         Dim bandeja = Path.Combine(Path.GetTempPath(), "sms-mw-" & puerto & ".txt")
-        Using gw = Process.Start(New ProcessStartInfo("mono", """" & Path.Combine(TestDb.ProgramFolder, "SmsGateway.exe") & """ " & puerto & " escuela clave-sms """ & bandeja & """") With {.UseShellExecute = False, .RedirectStandardOutput = True})
+        Using gw = Process.Start(New ProcessStartInfo("mono", """" & Path.Combine(TestDb.ProgramFolder, "SmsGateway.exe") & """ " & puerto & " escuela c&l+a=ve """ & bandeja & """") With {.UseShellExecute = False, .RedirectStandardOutput = True})
             Try
                 gw.StandardOutput.ReadLine()
                 Dim s = Ui.Run(Function()
@@ -347,7 +347,7 @@ Public Class MainWindowsTests
                                End Function)
                 Ui.Run(Sub()
                            s.txtusuario.Text = "escuela"
-                           s.txtclave.Text = "clave-sms"
+                           s.txtclave.Text = "c&l+a=ve"
                            s.txturl.Text = "http://127.0.0.1:" & puerto & "/sms/"
                            s.btnguardarconf.PerformClick()
                            s.txtnumeros.Text = "04141234567" & vbCrLf & "04247654321"
@@ -375,6 +375,13 @@ Public Class MainWindowsTests
                                     Return f
                                 End Function)
                 Assert.Equal({"escuela", "3"}, Ui.Run(Function() {s2.txtusuario.Text, CStr(s2.db1.Rows.Count)}))
+                ' A number with its "+" reaches the gateway as typed.
+                Ui.Run(Sub()
+                           s2.txtnumeros.Text = "+584141112233"
+                           s2.txtmensaje.Text = "Pago recibido"
+                           s2.btnenviar.PerformClick()
+                       End Sub)
+                Assert.Equal("+584141112233", File.ReadAllLines(bandeja).Last().Split(vbTab(0))(1))
                 Ui.Run(Sub() s2.Close())
             Finally
                 gw.Kill()
