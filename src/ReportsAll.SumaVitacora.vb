@@ -6,15 +6,14 @@ Partial Public Class ReportsAll
     ''' writes them under captions naming each currency.
     ''' </summary>
     Private Sub SumaRepMoneyVitacora()
-        ' An empty grid returns before BorrarAqui, so the labels keep whatever they showed before.
+        ' Clearing happens before the empty-grid return and before the totals are written, so the
+        ' labels only ever show this run's sums, or nothing.
+        Lreports.BorrarAqui()
         If Lreports.Dbh.RowCount = 0 Then Exit Sub
         Dim r As Integer
         ' Bucket n holds column n + 2 for columns 2 through 21 and column n + 3 for columns 23
         ' through 25. Column 22 is the sign, not an amount.
         Dim sum(23) As Double
-        ' Clearing happens before the totals are written, so the labels below only ever show this
-        ' run's sums.
-        Lreports.BorrarAqui()
         For r = 0 To Lreports.Dbh.Rows.Count - 1
             ' Only an exact "+" adds. Any other sign value, including an empty one, subtracts that
             ' row's amounts.

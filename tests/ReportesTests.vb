@@ -254,6 +254,12 @@ Public Class ReportesTests
         Correr("Día", d, 8, 83)
         Assert.Equal(2, Filas())
         Assert.Equal({"Cobro", Fm(100), Fm(0)}, {Celda(1, 0), Celda(2, 0), Celda(23, 0)})
+        Assert.NotEqual("", Etiqueta("lblp1"))
+        ' The next day's file has no line: no totals are left from the day before.
+        File.WriteAllText(Carpeta("Servicios") & "rpfullallxf10_10-09-2031.Res", "")
+        Correr("Día", d.AddDays(1), 8, 83)
+        Assert.Equal(0, Filas())
+        Assert.Equal("", Etiqueta("lblp1"))
     End Sub
 
     <Fact>
