@@ -4,13 +4,12 @@ Partial Public Class ReportsAll
 
 
     Private Sub Suma_DIGTF(Nmoneda As String)
-        ' An empty grid exits before BorrarAqui runs, so the labels keep whatever they showed
-        ' before.
+        ' BorrarAqui runs before the empty-grid exit, so no label keeps what it showed before.
+        Lreports.BorrarAqui()
         If Lreports.Dbh.RowCount = 0 Then Exit Sub
         Dim s, r As Double
         Dim I As Integer
         Dim Mdo(3) As Double
-        Lreports.BorrarAqui()
         For I = 0 To Lreports.Dbh.Rows.Count - 1
             s = 0
             r = 0
@@ -40,11 +39,11 @@ Partial Public Class ReportsAll
         Lreports.lblp5.Text = My_Formati(Mdo(1) * 0.03, DecTot, 1)
     End Sub
     Private Sub Suma_Especial()
+        Lreports.BorrarAqui()
         If Lreports.Dbh.RowCount = 0 Then Exit Sub
         Dim s, r As Double
         Dim I As Integer
         Dim Mdo(7) As Double
-        Lreports.BorrarAqui()
         Dim promJ As Double
         For I = 0 To Lreports.Dbh.Rows.Count - 1
             s = 0
@@ -101,8 +100,8 @@ Partial Public Class ReportsAll
         Lreports.lblp13.Text = My_Formati(promJ, DecTot, 1)
     End Sub
     Private Sub sumaInformeServicios()
-        If Lreports.Dbh.RowCount = 0 Then Exit Sub
         Lreports.BorrarAqui()
+        If Lreports.Dbh.RowCount = 0 Then Exit Sub
         Dim Mdo(18) As Double
         Dim I As Integer
         For I = 0 To Lreports.Dbh.Rows.Count - 1
@@ -130,9 +129,9 @@ Partial Public Class ReportsAll
         Lreports.lblp5.Text = My_Formati(Mdo(2) + Mdo(3), DecTot, 1)
     End Sub
     Private Sub SumaInformeRemovidosVenta()
+        Lreports.BorrarAqui()
         If Lreports.Dbh.RowCount = 0 Then Exit Sub
         Dim I As Integer, Mdo(18) As Double
-        Lreports.BorrarAqui()
         For I = 0 To Lreports.Dbh.Rows.Count - 1
             If IsNumeric(Lreports.Dbh(2, I).Value) Then
                 Mdo(0) += CDbl(Lreports.Dbh(2, I).Value)
@@ -147,9 +146,9 @@ Partial Public Class ReportsAll
         Lreports.lblp2.Text = My_Formati(Mdo(1), DecTot, 1)
     End Sub
     Private Sub SumaServiciosCTRLS()
+        Lreports.BorrarAqui()
         If Lreports.Dbh.RowCount = 0 Then Exit Sub
         Dim I As Integer, Mdo(7) As Double
-        Lreports.BorrarAqui()
         For I = 0 To Lreports.Dbh.Rows.Count - 1
             ' A row whose column 7 evaluates to 1 is a return. Any other value, including text
             ' that Val reads as 0, is an output.
@@ -201,9 +200,9 @@ Partial Public Class ReportsAll
         Lreports.lblp18.Text = My_Formati(Mdo(2) - Mdo(5), DecTot, 1)
     End Sub
     Private Sub Suma_Report_deudasPerio()
+        Lreports.BorrarAqui()
         If Lreports.Dbh.RowCount = 0 Then Exit Sub
         Dim I As Integer, Msuma(18) As Double
-        Lreports.BorrarAqui()
         For I = 0 To Lreports.Dbh.Rows.Count - 1
             ' Every row counts as a student, even when its amount cells are not numeric.
             Msuma(0) += 1
@@ -228,9 +227,9 @@ Partial Public Class ReportsAll
         Lreports.lblp4.Text = My_Formati(Msuma(3), DecTot, 1)
     End Sub
     Private Sub Suma_Report_Reservas()
+        Lreports.BorrarAqui()
         If Lreports.Dbh.RowCount = 0 Then Exit Sub
         Dim I As Integer, Msuma(2) As Double
-        Lreports.BorrarAqui()
         For I = 0 To Lreports.Dbh.Rows.Count - 1
             Msuma(0) += 1
             If IsNumeric(Lreports.Dbh(4, I).Value) Then
@@ -245,9 +244,9 @@ Partial Public Class ReportsAll
 
     End Sub
     Private Sub Suma_Report_PagosPerio()
+        Lreports.BorrarAqui()
         If Lreports.Dbh.RowCount = 0 Then Exit Sub
         Dim I As Integer, Msuma(5) As Double
-        Lreports.BorrarAqui()
         For I = 0 To Lreports.Dbh.Rows.Count - 1
             Msuma(0) += 1
             ' This report reads its amounts from columns 30 to 32, not the columns used by the
@@ -274,9 +273,9 @@ Partial Public Class ReportsAll
         Lreports.lblp4.Text = My_Formati(Msuma(3), DecTot, 1)
     End Sub
     Private Sub Suma_AlumnosTodos()
+        Lreports.BorrarAqui()
         If Lreports.Dbh.RowCount = 0 Then Exit Sub
         Dim I As Integer, Msuma(2) As Double
-        Lreports.BorrarAqui()
         For I = 0 To Lreports.Dbh.Rows.Count - 1
             Msuma(0) += 1
             ' The guardian name is looked up only when column 9 is empty and column 10 has a

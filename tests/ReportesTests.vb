@@ -229,6 +229,11 @@ Public Class ReportesTests
         Assert.Equal("38", Etiqueta("Label1"))
         ' The credit note is taken off the base, and the tax is 3 % of it.
         Assert.Equal({"2", Fm(800), Fm(24)}, {Etiqueta("lblp1"), Etiqueta("lblp4"), Etiqueta("lblp5")})
+        ' The next day's only document is annulled: no totals are left from the day before.
+        InsertarVenta(9404, "FCT", d.AddDays(1), "Anulado", "V1001", 300, igtf:=300)
+        Correr("Día", d.AddDays(1), 7, 95)
+        Assert.Equal(0, Filas())
+        Assert.Equal("", Etiqueta("lblp1"))
     End Sub
 
     <Fact>
