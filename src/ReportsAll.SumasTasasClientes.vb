@@ -11,6 +11,7 @@ Partial Public Class ReportsAll
     ''' </summary>
     Private Sub SumaRepTasasChangue()
 
+        Lreports.BorrarAqui()
         ' This guard keeps Num at 1 or more below, so the averages never divide by zero.
         If Lreports.Dbh.RowCount = 0 Then Exit Sub
 
@@ -18,7 +19,6 @@ Partial Public Class ReportsAll
         Dim Num As Integer
 
         Dim SumArray(12) As Double
-        Lreports.BorrarAqui()
 
         ' After the loop Num equals the row count. The label and the averages below rely on that,
         ' so Num must not be reused or changed in between.
@@ -101,13 +101,13 @@ Partial Public Class ReportsAll
     ''' 11 is the surcharges.
     ''' </summary>
     Private Sub Suma_DctsGral()
+        Lreports.BorrarAqui()
         If Lreports.Dbh.RowCount = 0 Then Exit Sub
 
 
         Dim Num As Integer
 
         Dim SumArray(10) As Double
-        Lreports.BorrarAqui()
         For Num = 0 To Lreports.Dbh.Rows.Count - 1
 
             If IsNumeric(Lreports.Dbh.Item(7, Num).Value) Then
@@ -140,8 +140,8 @@ Partial Public Class ReportsAll
     ''' Splits cash movements into income and expense, and subtotals the amounts by currency.
     ''' </summary>
     Private Sub SumaRepPayListUser()
-        If Lreports.Dbh.RowCount = 0 Then Exit Sub
         Lreports.BorrarAqui()
+        If Lreports.Dbh.RowCount = 0 Then Exit Sub
 
         Dim IngresosDS As Double = 0
         Dim EgresosDS As Double = 0
@@ -239,12 +239,12 @@ Partial Public Class ReportsAll
     ''' one converted into the secondary currencies.
     ''' </summary>
     Private Sub SumaRepClientesAll()
+        Lreports.BorrarAqui()
         If Lreports.Dbh.RowCount = 0 Then Exit Sub
 
         Dim Num As Integer
 
         Dim SumArray(4) As Double
-        Lreports.BorrarAqui()
         For Num = 0 To Lreports.Dbh.Rows.Count - 1
 
             If IsNumeric(Lreports.Dbh.Item(5, Num).Value) Then
@@ -285,12 +285,12 @@ Partial Public Class ReportsAll
     ''' </summary>
     Friend Sub Suma_Inf_ProdVendidosEnRangoX2(ByVal Nmoneda As String)
 
+        Lreports.BorrarAqui()
         If Lreports.Dbh.RowCount = 0 Then Exit Sub
 
         Dim Num As Integer
 
         Dim SumArray(8) As Double
-        Lreports.BorrarAqui()
 
         Dim total As Double = 0
         Dim Dctoi As Double = 0
