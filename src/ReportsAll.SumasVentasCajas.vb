@@ -7,10 +7,10 @@ Partial Public Class ReportsAll
     Private Sub SumaProductosvendidos()
         Dim VecT(18) As Double
         Dim jj As Integer
-        ' An empty grid exits before BorrarAqui is called, so none of the summary labels are
-        ' rewritten.
-        If Lreports.Dbh.RowCount = 0 Then Exit Sub
+        ' BorrarAqui is called before the empty-grid exit, so an empty grid leaves the summary
+        ' labels blank rather than showing the previous report's.
         Lreports.BorrarAqui()
+        If Lreports.Dbh.RowCount = 0 Then Exit Sub
         For jj = 0 To Lreports.Dbh.Rows.Count - 1
             ' Cells that are blank or not numeric are skipped and count as zero, so CDbl never
             ' sees them. This applies to every column read here.
@@ -59,8 +59,8 @@ Partial Public Class ReportsAll
     Private Sub SumaRepTrMoney()
         Dim VecT(23) As Double
         Dim jj As Integer
-        If Lreports.Dbh.RowCount = 0 Then Exit Sub
         Lreports.BorrarAqui()
+        If Lreports.Dbh.RowCount = 0 Then Exit Sub
         ' Blank or non-numeric cells are skipped here too, so a partly filled row still adds its
         ' numeric cells.
         For jj = 0 To Lreports.Dbh.Rows.Count - 1
