@@ -1448,7 +1448,7 @@ Public Class Reportes
             LvReportes.Items.Item(iongMayor).SubItems.Add("0")
             iongMayor += 1
             LvReportes.Items.Add("Reporte de Tasas de Cambio", privi)
-            LvReportes.Items.Item(iongMayor).SubItems.Add(87)
+            LvReportes.Items.Item(iongMayor).SubItems.Add(86)
             LvReportes.Items.Item(iongMayor).SubItems.Add("Muestra un Reporte de todas las tasas de cambio modificadas")
             LvReportes.Items.Item(iongMayor).SubItems.Add("0")
 
@@ -1506,7 +1506,7 @@ Public Class Reportes
             iongMayor += 1
 
             LvReportes.Items.Add("Reporte de Tasas de Cambio", privi)
-            LvReportes.Items.Item(iongMayor).SubItems.Add(86)
+            LvReportes.Items.Item(iongMayor).SubItems.Add(87)
             LvReportes.Items.Item(iongMayor).SubItems.Add("Muestra un Reporte de todas las tasas de cambio modificadas")
             LvReportes.Items.Item(iongMayor).SubItems.Add("0")
             iongMayor += 1

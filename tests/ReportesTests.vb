@@ -218,6 +218,18 @@ Public Class ReportesTests
     End Sub
 
     <Fact>
+    Public Sub TasasDeCambioDelMesYDelDia()
+        Programa.Iniciar()
+        Dim tasas = String.Join("|", Enumerable.Repeat("1", 15))
+        File.WriteAllLines(Carpeta("Servicios") & "ftch_602-2031.dat", {"X01/02/2031|08:00|" & tasas & "|admin", "X15/02/2031|09:00|" & tasas & "|admin"})
+        ' The monthly list gives the whole month; the daily list, the chosen day.
+        Correr("Mes", New Date(2031, 2, 1), 7, 86)
+        Assert.Equal(2, Filas())
+        Correr("Día", New Date(2031, 2, 15), 7, 87)
+        Assert.Equal({"1", "15/02/2031"}, {CStr(Filas()), Celda(0, 0)})
+    End Sub
+
+    <Fact>
     Public Sub DocumentosConIGTF()
         Programa.Iniciar()
         Dim d As New Date(2031, 4, 8)
