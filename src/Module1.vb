@@ -88,8 +88,9 @@ LoopCAtch:
 
     Friend Const TimeOutMainSqlRemote As Integer = 100
     Friend Function ConectaLeVirtualStore(ByVal cServer As String, ByVal cuser As String, ByVal cport As String, ByVal cpassword As String, ByVal cDataBase As String) As Boolean
-        ' An already open shared CoNsus is reused as is. Otherwise a new connection replaces it.
-        If CoNsus.State = ConnectionState.Open Then
+        ' An already open shared CoNsus is reused as is. Otherwise (none yet, or closed) a new
+        ' connection replaces it.
+        If CoNsus IsNot Nothing AndAlso CoNsus.State = ConnectionState.Open Then
             ConectaLeVirtualStore = True
         Else
             Dim cadena As MySqlConnectionStringBuilder

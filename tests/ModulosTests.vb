@@ -399,6 +399,9 @@ Public Class ModulosTests
         Dim nombre = "C:\Datos\O'Brien"
         Assert.True(Global.Colegios.Module1.CrearVariosVirtualStore(TestDb.Server, TestDb.User, "3306", TestDb.Password, TestDb.Name, "INSERT INTO banco (bnombre) VALUES ('" & MySql.Data.MySqlClient.MySqlHelper.EscapeString(nombre) & "')"))
         Assert.Equal(1L, CLng(TestDb.Exec("DELETE FROM banco WHERE bnombre=@p0", nombre)))
+        ' The first check, with no connection opened before, answers "not found" (2).
+        Global.Colegios.Module1.CoNsus = Nothing
+        Assert.Equal(2S, Global.Colegios.Module1.VerificarALGO_en_VirtualStore(TestDb.Server, TestDb.User, "3306", TestDb.Password, TestDb.Name, "banco", "bnombre", nombre))
     End Sub
 
     <Fact>
