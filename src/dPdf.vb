@@ -324,7 +324,7 @@ Public Class dPdf
                             presuvez = My_Formati(LTmonedaCH(MoneTCambio, preci - montoD, moned), DecTot, 0)
                             Dim ObTxt As String = My_Formati(gr.Item(16, Fila).Value, DecTot, 1) & "%   " & My_Formati(presuvez, DecTot, 1)
                             cb.SetFontAndSize(baseFont, 5)
-                            cToti = My_Formati(presuvez * CDbl(gr.Item(0, Fila).Value), DecTot, 0)
+                            cToti = My_Formati((preci - montoD) * CDbl(gr.Item(0, Fila).Value), DecTot, 0)
                             cb.ShowTextAligned(PdfContentByte.ALIGN_LEFT, ObTxt, calcularmed(k_Opciones.Plt_Opciones(51)), Nps, 0)
                             cb.SetFontAndSize(baseFont, 7)
                         End If

@@ -153,6 +153,14 @@ Public Class CheckoutTests
         Return Path.Combine(TestDb.DataFolder, "Base1", "Clientes", prefijo & numero & ".pdf")
     End Function
 
+    ''' <summary>The texts a PDF's first page draws, in order.</summary>
+    Private Shared Function TextosPdf(archivo As String) As List(Of String)
+        Dim r As New iTextSharp.text.pdf.PdfReader(archivo)
+        Dim textos = Text.RegularExpressions.Regex.Matches(Text.Encoding.Default.GetString(r.GetPageContent(1)), "\((.*?)\)\s*Tj").Cast(Of Text.RegularExpressions.Match).Select(Function(m) m.Groups(1).Value).ToList()
+        r.Close()
+        Return textos
+    End Function
+
     ''' <summary>A cash sale of other concepts, invoiced; returns the order number.</summary>
     Private Shared Function VentaFacturada(codigo As String, cantidad As Integer, monto As Double) As Integer
         Dim p = AbrirOtrosConceptos()
@@ -403,6 +411,38 @@ Public Class CheckoutTests
         Assert.Contains("Total 100,00", textos)
         Assert.Contains("Total por cuenta de Terceros 80,00", textos)
         Assert.Equal("180,00", textos(textos.FindIndex(Function(x) x.StartsWith("TOTAL GENERAL")) + 1))
+    End Sub
+
+    <Fact>
+    Public Sub PdfEnOtraMonedaConDescuentoEnLaLinea()
+        Preparar()
+        ' The invoice template with the line discount column on (line 52, option 50).
+        Dim plantilla = Ui.Run(Function()
+                                   Dim f = Ui.F.Plantillado
+                                   f.PreparaEntornoPlantilla("Factura", M.ImpFact.ToString)
+                                   For r = 0 To f.db1.RowCount - 1
+                                       If CInt(f.db1(0, r).Value) = 52 Then f.db1(2, r).Value = "1"
+                                   Next
+                                   Assert.True(f.GuardarPlantilla())
+                                   Dim a = f.lblarchivo.Text
+                                   f.Dispose()
+                                   Return a
+                               End Function)
+        Try
+            ' Two units at 100 with 10 % off, printed in USD at a rate of 10: 9,00 each, 18,00 the line.
+            Ui.Run(Sub()
+                       Dim g As New DataGridView With {.AllowUserToAddRows = False}
+                       For c = 0 To 21 : g.Columns.Add("c" & c, "") : Next
+                       g.Rows.Add(2, "D1", "UNIFORME", 100, 200, "EXENTO")
+                       g(16, 0).Value = 10
+                       Assert.True(New Global.Colegios.dPdf().PDFDocFiscal(Pdf("DESC1"), "DESC1", "", 0, g, 180, 180, 0, 0, 0, 0, 0, False, "CLIENTE", "V1", "", "", "01/01/2030", "01/01/2030", "", "", "",
+                                   New Double(12) {}, New String(12) {}, 180, "", 1, New Double(4) {}, New Double(2) {}, New Double(4) {}, New Double(2) {}, "USD", 10, 0, 0, "", "", 0))
+                   End Sub)
+            Dim textos = TextosPdf(Pdf("DESC1"))
+            Assert.Equal("18,00", textos(textos.IndexOf("10,00%   9,00") + 1))
+        Finally
+            File.Delete(plantilla)
+        End Try
     End Sub
 
     <Fact>
