@@ -384,11 +384,14 @@ Partial Public Class Facturacion
                         MsgBox("Documento PDF Satisfactorio en Ruta (" & RutaMain.ToString & EmpFolder & "Clientes\", MsgBoxStyle.Information, "Documento satisfactorio")
                         Return True
                     Else
+                        If nrft = "0" Then
+                            DisminuirNumbers("b")
+                        End If
                         Return False
                     End If
                 Catch ex As Exception
-                    ' Only an exception reaches this rollback. When PDFDocFiscal returns False,
-                    ' the method returns through the Else branch above.
+                    ' The Else branch above gives the number back the same way when PDFDocFiscal
+                    ' returns False.
                     If nrft = "0" Then
                         DisminuirNumbers("b")
                     End If

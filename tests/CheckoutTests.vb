@@ -153,6 +153,17 @@ Public Class CheckoutTests
         Return Path.Combine(TestDb.DataFolder, "Base1", "Clientes", prefijo & numero & ".pdf")
     End Function
 
+    ''' <summary>A new credit note of one line, against invoice F-77 of fechaAfecta, saved as PDF by NCDMake.</summary>
+    Private Shared Function NotaPdf(fechaVence As String, fechaAfecta As String) As Boolean
+        Return Ui.Run(Function()
+                          Dim g As New DataGridView With {.AllowUserToAddRows = False}
+                          For c = 0 To 21 : g.Columns.Add("c" & c, "") : Next
+                          g.Rows.Add(1, "D1", "UNIFORME", 10, 10, "EXENTO")
+                          Return New Global.Colegios.Facturacion().NCDMake("0", "Documento Virtual en PDF", "", "", "", g, 10, 10, 0, 0, 0, 0, 0, False, "CLIENTE", "V1", "", "", "", "", "", "", "", "", "01/01/2031", fechaVence,
+                                 "", "", "", New Double(12) {}, New String(12) {}, 10, "", 1, New Double(4) {}, New Double(2) {}, New Double(4) {}, New Double(2) {}, M.Mone.ToString, 1, 0, 0, "", "F-77", fechaAfecta, "DEVOLUCION", "", 0, "", False)
+                      End Function)
+    End Function
+
     ''' <summary>The texts a PDF's first page draws, in order.</summary>
     Private Shared Function TextosPdf(archivo As String) As List(Of String)
         Dim r As New iTextSharp.text.pdf.PdfReader(archivo)
@@ -587,6 +598,21 @@ Public Class CheckoutTests
         Assert.Equal(2, CInt(TestDb.Scalar("select count(*) from docventas where dv_idpedido=@p0", nc.Rows(0)("fpedid"))))
         Assert.True(File.Exists(Pdf(CStr(nc.Rows(0)("fnumero")), "NCD")), Ui.Mensajes())
         Ui.Run(Sub() d.Close())
+    End Sub
+
+    <Fact>
+    Public Sub NotaDeCreditoEnPdfFallidaDevuelveSuNumero()
+        Preparar()
+        Dim numero = CInt(TestDb.Scalar("select corre2 from correlos"))
+        ' Without the Clientes folder the PDF cannot be written.
+        Dim carpeta = Path.GetDirectoryName(Pdf("X"))
+        Directory.Move(carpeta, carpeta & ".off")
+        Try
+            Assert.False(NotaPdf("01/01/2031", "20/12/2030"))
+        Finally
+            Directory.Move(carpeta & ".off", carpeta)
+        End Try
+        Assert.Equal(numero, CInt(TestDb.Scalar("select corre2 from correlos")))
     End Sub
 
     <Fact>
