@@ -578,8 +578,11 @@ Partial Public Class Facturacion
                             MsgBox("Documento PDF Satisfactorio en Ruta (" & RutaMain.ToString & EmpFolder & "Clientes\", MsgBoxStyle.Information, "Documento satisfactorio")
                             Return True
                         Else
-                            ' When PDFDocFiscal returns False without throwing, the method returns
-                            ' False and the number taken above is kept.
+                            ' When PDFDocFiscal returns False without throwing, the number taken
+                            ' above is given back as in the Catch below.
+                            If nrft = "0" Then
+                                DisminuirNumbers("a")
+                            End If
                             Return False
                         End If
                     Catch ex As Exception

@@ -393,6 +393,9 @@ Partial Public Class Facturacion
                         MsgBox("Documento PDF Satisfactorio en Ruta (" + ModMain.RutaMain.ToString + ModMain.EmpFolder + "Clientes\", MsgBoxStyle.Information, "Documento satisfactorio")
                         Return True
                     Else
+                        If nrft = "0" Then ' la nota debito es generada local
+                            DisminuirNumbers("c"c)
+                        End If
                         Return False
                     End If
                 Catch ex As Exception

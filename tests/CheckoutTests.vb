@@ -616,6 +616,30 @@ Public Class CheckoutTests
     End Sub
 
     <Fact>
+    Public Sub FacturaYNotaDeDebitoEnPdfFallidasDevuelvenSuNumero()
+        Preparar()
+        Dim contadores = Function() CStr(TestDb.Scalar("select concat(corre1,'/',corre3) from correlos"))
+        Dim antes = contadores()
+        Dim carpeta = Path.GetDirectoryName(Pdf("X"))
+        Directory.Move(carpeta, carpeta & ".off")
+        Try
+            Ui.Run(Sub()
+                       Dim g As New DataGridView With {.AllowUserToAddRows = False}
+                       For c = 0 To 21 : g.Columns.Add("c" & c, "") : Next
+                       g.Rows.Add(1, "D1", "UNIFORME", 10, 10, "EXENTO")
+                       Dim f As New Global.Colegios.Facturacion
+                       Assert.False(f.FCTMake("0", "Documento Virtual en PDF", "", "", "", g, 10, 10, 0, 0, 0, 0, 0, False, "CLIENTE", "V1", "", "", "", "", "", "", "", "", "01/01/2031", "01/01/2031",
+                                    "", "", "", New Double(12) {}, New String(12) {}, 10, "", 1, New Double(4) {}, New Double(2) {}, New Double(4) {}, New Double(2) {}, M.Mone.ToString, 1, 0, 0, "", False, "", 0, "", False))
+                       Assert.False(f.NDBMake("0", "Documento Virtual en PDF", "", "", "", g, 10, 10, 0, 0, 0, 0, 0, False, "CLIENTE", "V1", "", "", "", "", "", "", "", "", "01/01/2031", "01/01/2031",
+                                    "", "", "", New Double(12) {}, New String(12) {}, 10, "", 1, New Double(4) {}, New Double(2) {}, New Double(4) {}, New Double(2) {}, M.Mone.ToString, 1, 0, 0, "", "F-77", "20/12/2030", "AJUSTE", "", 0, "", False))
+                   End Sub)
+        Finally
+            Directory.Move(carpeta & ".off", carpeta)
+        End Try
+        Assert.Equal(antes, contadores())
+    End Sub
+
+    <Fact>
     Public Sub ReciboPorSaldoAFavorAgregadoAlAlumno()
         Preparar()
         TestDb.Exec("insert into alumnos(anombre,arif,aafavor) values('ALUMNO CON SALDO','V-30999111',0)")
