@@ -379,7 +379,7 @@ Partial Public Class Facturacion
                                         Tot_Recargo1, Cond_pago1.ToString, clinti1.ToString, cii1.ToString, diri1.ToString, tili1.ToString,
                                         FechaEmite1.ToString, FechaVence1.ToString, Alumno1.ToString, DetAlumno1.ToString, GradoSecc1.ToString, MontosPagados, MontosPagadosDet, Mipago1, mensajeNuevo1.ToString, PedNum1, BasesImpo, _
                                         TaxAmount, BasesImpoThrids, TaxAmountThirds, MonedaSe.ToString, MoneTCambio,
-                                        retencionIva, retencionislr, OtroLoco1.ToString, FechaVence1.ToString,
+                                        retencionIva, retencionislr, OtroLoco1.ToString, Fechafecta,
                                         NmontoIGTF) = True Then
                         MsgBox("Documento PDF Satisfactorio en Ruta (" & RutaMain.ToString & EmpFolder & "Clientes\", MsgBoxStyle.Information, "Documento satisfactorio")
                         Return True

@@ -601,6 +601,13 @@ Public Class CheckoutTests
     End Sub
 
     <Fact>
+    Public Sub NotaDeCreditoEnPdfLlevaLaFechaDeLaFacturaAfectada()
+        Preparar()
+        Assert.True(NotaPdf("15/01/2031", "20/12/2030"))
+        Assert.Contains(TextosPdf(Pdf(M.NCreditoGeneral, "NCD")), Function(t) t.EndsWith("Vinculada a la Factura F-77, de Fecha: 20/12/2030"))
+    End Sub
+
+    <Fact>
     Public Sub NotaDeCreditoEnPdfFallidaDevuelveSuNumero()
         Preparar()
         Dim numero = CInt(TestDb.Scalar("select corre2 from correlos"))
