@@ -608,6 +608,19 @@ Public Class CheckoutTests
     End Sub
 
     <Fact>
+    Public Sub NotaDeDebitoEnPdfLlevaLaFechaDeLaFacturaAfectada()
+        Preparar()
+        Ui.Run(Sub()
+                   Dim g As New DataGridView With {.AllowUserToAddRows = False}
+                   For c = 0 To 21 : g.Columns.Add("c" & c, "") : Next
+                   g.Rows.Add(1, "D1", "RECARGO", 10, 10, "EXENTO")
+                   Assert.True(New Global.Colegios.Facturacion().NDBMake("0", "Documento Virtual en PDF", "", "", "", g, 10, 10, 0, 0, 0, 0, 0, False, "CLIENTE", "V1", "", "", "", "", "", "", "", "", "01/01/2031", "15/01/2031",
+                               "", "", "", New Double(12) {}, New String(12) {}, 10, "", 1, New Double(4) {}, New Double(2) {}, New Double(4) {}, New Double(2) {}, M.Mone.ToString, 1, 0, 0, "", "F-77", "20/12/2030", "AJUSTE", "", 0, "", False))
+               End Sub)
+        Assert.Contains(TextosPdf(Pdf(M.NDebitogeneral, "NDB")), Function(t) t.EndsWith("Vinculada a la Factura F-77, de Fecha: 20/12/2030"))
+    End Sub
+
+    <Fact>
     Public Sub NotaDeCreditoEnPdfFallidaDevuelveSuNumero()
         Preparar()
         Dim numero = CInt(TestDb.Scalar("select corre2 from correlos"))
