@@ -353,11 +353,6 @@ Partial Public Class Facturacion
                 ev.Graphics.DrawString(Strings.Left(mensajeNuevo1.ToString, tamñobarra), printFont, Brushes.Black, 0, Cory)
             End If
 
-            If MensajeEnFacturayNotas.ToString <> Nothing Then
-                Cory += incsum
-                ev.Graphics.DrawString(Strings.Left(MensajeEnFacturayNotas.ToString, tamñobarra), printFont, Brushes.Black, 0, Cory)
-            End If
-
             If Plt_Opciones(16) = 1 Then
 
                 ' If building or drawing the barcode throws, the barcode is left out and the rest

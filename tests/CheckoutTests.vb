@@ -164,6 +164,29 @@ Public Class CheckoutTests
                       End Function)
     End Function
 
+    ''' <summary>
+    ''' A new credit note of one line against invoice F-77 of 20/12/2030 on the "Ticket Extendido SF 40 Car"
+    ''' model (no printer here: NCDMake fails at Print, its fields set), its ticket page drawn on a bitmap.
+    ''' </summary>
+    Private Shared Function TicketDeNota(fechaVence As String) As Drawing.Bitmap
+        Return Ui.Run(Function()
+                          Dim g As New DataGridView With {.AllowUserToAddRows = False}
+                          For c = 0 To 21 : g.Columns.Add("c" & c, "") : Next
+                          g.Rows.Add(1, "D1", "UNIFORME", 10, 10, "EXENTO")
+                          Dim f As New Global.Colegios.Facturacion
+                          f.NCDMake("0", "Ticket Extendido SF 40 Car", "", "", "", g, 10, 10, 0, 0, 0, 0, 0, False, "CLIENTE", "V1", "", "", "", "", "", "", "", "", "01/01/2031", fechaVence,
+                                    "", "", "", New Double(12) {}, New String(12) {}, 10, "", 1, New Double(4) {}, New Double(2) {}, New Double(4) {}, New Double(2) {}, M.Mone.ToString, 1, 0, 0, "", "F-77", "20/12/2030", "DEVOLUCION", "", 0, "", False)
+                          Dim b As New Drawing.Bitmap(400, 1400)
+                          Using gr = Drawing.Graphics.FromImage(b)
+                              gr.Clear(Drawing.Color.White)
+                              Dim ev As New Drawing.Printing.PrintPageEventArgs(gr, New Drawing.Rectangle(0, 0, 400, 1400), New Drawing.Rectangle(0, 0, 400, 1400), Nothing)
+                              GetType(Global.Colegios.Facturacion).GetMethod("FlegalTicketSF", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(f, {Nothing, ev})
+                          End Using
+                          Ui.F.Plantillado.Dispose()
+                          Return b
+                      End Function)
+    End Function
+
     ''' <summary>The texts a PDF's first page draws, in order.</summary>
     Private Shared Function TextosPdf(archivo As String) As List(Of String)
         Dim r As New iTextSharp.text.pdf.PdfReader(archivo)
@@ -618,6 +641,25 @@ Public Class CheckoutTests
                                "", "", "", New Double(12) {}, New String(12) {}, 10, "", 1, New Double(4) {}, New Double(2) {}, New Double(4) {}, New Double(2) {}, M.Mone.ToString, 1, 0, 0, "", "F-77", "20/12/2030", "AJUSTE", "", 0, "", False))
                End Sub)
         Assert.Contains(TextosPdf(Pdf(M.NDebitogeneral, "NDB")), Function(t) t.EndsWith("Vinculada a la Factura F-77, de Fecha: 20/12/2030"))
+    End Sub
+
+    <Fact>
+    Public Sub TicketExtendidoImprimeElMensajeDeFacturasUnaVez()
+        Preparar()
+        ' The lines of text a ticket shows: the bands of rows with ink.
+        Dim lineas = Function(b As Drawing.Bitmap)
+                         Dim tinta = Enumerable.Range(0, b.Height).Select(Function(y) Enumerable.Range(0, b.Width).Any(Function(x) b.GetPixel(x, y).R < 128)).ToArray()
+                         Return Enumerable.Range(1, b.Height - 1).Count(Function(y) tinta(y) AndAlso Not tinta(y - 1))
+                     End Function
+        Dim mensaje = M.MensajeEnFacturayNotas.ToString
+        Try
+            M.MensajeEnFacturayNotas.Clear()
+            Dim sinMensaje = lineas(TicketDeNota("15/01/2031"))
+            M.MensajeEnFacturayNotas.Append("GRACIAS POR SU PREFERENCIA")
+            Assert.Equal(sinMensaje + 1, lineas(TicketDeNota("15/01/2031")))
+        Finally
+            M.MensajeEnFacturayNotas.Clear().Append(mensaje)
+        End Try
     End Sub
 
     <Fact>
