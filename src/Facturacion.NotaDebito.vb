@@ -52,7 +52,8 @@ Partial Public Class Facturacion
         FechaEmite1.Length = 0
         FechaEmite1.Append(FechaEmite)
         FechaVence1.Length = 0
-        FechaVence1.Append(FechaVence)
+        ' On a note the printed layouts show FechaVence1 as the date of the linked document.
+        FechaVence1.Append(Fechafecta)
         Alumno1.Length = 0
         Alumno1.Append(Alumno)
         DetAlumno1.Length = 0

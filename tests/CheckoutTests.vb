@@ -165,16 +165,17 @@ Public Class CheckoutTests
     End Function
 
     ''' <summary>
-    ''' A new credit note of one line against invoice F-77 of 20/12/2030 on the "Ticket Extendido SF 40 Car"
-    ''' model (no printer here: NCDMake fails at Print, its fields set), its ticket page drawn on a bitmap.
+    ''' A new credit note (metodo NCDMake) or debit note (NDBMake) of one line against invoice F-77 of
+    ''' 20/12/2030 on the "Ticket Extendido SF 40 Car" model (no printer here: it fails at Print, its
+    ''' fields set), its ticket page drawn on a bitmap.
     ''' </summary>
-    Private Shared Function TicketDeNota(fechaVence As String) As Drawing.Bitmap
+    Private Shared Function TicketDeNota(fechaVence As String, Optional metodo As String = "NCDMake") As Drawing.Bitmap
         Return Ui.Run(Function()
                           Dim g As New DataGridView With {.AllowUserToAddRows = False}
                           For c = 0 To 21 : g.Columns.Add("c" & c, "") : Next
                           g.Rows.Add(1, "D1", "UNIFORME", 10, 10, "EXENTO")
                           Dim f As New Global.Colegios.Facturacion
-                          f.NCDMake("0", "Ticket Extendido SF 40 Car", "", "", "", g, 10, 10, 0, 0, 0, 0, 0, False, "CLIENTE", "V1", "", "", "", "", "", "", "", "", "01/01/2031", fechaVence,
+                          CallByName(f, metodo, CallType.Method, "0", "Ticket Extendido SF 40 Car", "", "", "", g, 10, 10, 0, 0, 0, 0, 0, False, "CLIENTE", "V1", "", "", "", "", "", "", "", "", "01/01/2031", fechaVence,
                                     "", "", "", New Double(12) {}, New String(12) {}, 10, "", 1, New Double(4) {}, New Double(2) {}, New Double(4) {}, New Double(2) {}, M.Mone.ToString, 1, 0, 0, "", "F-77", "20/12/2030", "DEVOLUCION", "", 0, "", False)
                           Dim b As New Drawing.Bitmap(400, 1400)
                           Using gr = Drawing.Graphics.FromImage(b)
@@ -660,6 +661,21 @@ Public Class CheckoutTests
         Finally
             M.MensajeEnFacturayNotas.Clear().Append(mensaje)
         End Try
+    End Sub
+
+    <Fact>
+    Public Sub TicketDeNotaLlevaLaFechaDeLaFacturaAfectada()
+        Preparar()
+        Dim png = Function(b As Drawing.Bitmap)
+                      Using m As New MemoryStream
+                          b.Save(m, Drawing.Imaging.ImageFormat.Png)
+                          Return Convert.ToBase64String(m.ToArray())
+                      End Using
+                  End Function
+        ' A note due on another day shows the same ticket as one due on the invoice's date, 20/12/2030.
+        For Each metodo In {"NCDMake", "NDBMake"}
+            Assert.Equal(png(TicketDeNota("20/12/2030", metodo)), png(TicketDeNota("15/01/2031", metodo)))
+        Next
     End Sub
 
     <Fact>
