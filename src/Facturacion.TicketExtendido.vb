@@ -48,12 +48,12 @@ Partial Public Class Facturacion
             ev.Graphics.DrawString("  " & "Serie " & NserieLocal.ToString, printFont, Brushes.Black, 0, Cory)
         End If
 
-        ' Credit notes print NFacturaGeneral as their number, while debit notes print
+        ' Credit notes print NCreditoGeneral as their number, while debit notes print
         ' NDebitogeneral.
         If tipoTicket = 2 Or tipoTicket = 3 Then
             If Plt_Opciones(8) = 1 Then
                 Cory += incsum
-                ev.Graphics.DrawString(Strings.Left("  " & "Nota de Crédito # " & NFacturaGeneral, tamñobarra), printFont, Brushes.Black, 0, Cory)
+                ev.Graphics.DrawString(Strings.Left("  " & "Nota de Crédito # " & NCreditoGeneral, tamñobarra), printFont, Brushes.Black, 0, Cory)
             End If
         ElseIf tipoTicket = 4 Or tipoTicket = 5 Then
             If Plt_Opciones(8) = 1 Then

@@ -679,6 +679,22 @@ Public Class CheckoutTests
     End Sub
 
     <Fact>
+    Public Sub TicketDeNotaDeCreditoLlevaSuNumero()
+        Preparar()
+        Dim factura = M.NFacturaGeneral
+        Try
+            ' The number of the last invoice does not show on the note.
+            M.NFacturaGeneral = "1"
+            Dim uno = TicketDeNota("15/01/2031")
+            M.NFacturaGeneral = "987654"
+            Dim otro = TicketDeNota("15/01/2031")
+            Assert.True(Enumerable.Range(0, uno.Height).All(Function(y) Enumerable.Range(0, uno.Width).All(Function(x) uno.GetPixel(x, y) = otro.GetPixel(x, y))))
+        Finally
+            M.NFacturaGeneral = factura
+        End Try
+    End Sub
+
+    <Fact>
     Public Sub NotaDeCreditoEnPdfFallidaDevuelveSuNumero()
         Preparar()
         Dim numero = CInt(TestDb.Scalar("select corre2 from correlos"))
