@@ -153,14 +153,17 @@ Public Class CheckoutTests
         Return Path.Combine(TestDb.DataFolder, "Base1", "Clientes", prefijo & numero & ".pdf")
     End Function
 
-    ''' <summary>A new credit note of one line, against invoice F-77 of fechaAfecta, saved as PDF by NCDMake.</summary>
-    Private Shared Function NotaPdf(fechaVence As String, fechaAfecta As String) As Boolean
+    ''' <summary>
+    ''' A new credit note (metodo NCDMake) or debit note (NDBMake) of one line, due on 15/01/2031, against
+    ''' invoice F-77 of 20/12/2030, saved as PDF.
+    ''' </summary>
+    Private Shared Function NotaPdf(metodo As String) As Boolean
         Return Ui.Run(Function()
                           Dim g As New DataGridView With {.AllowUserToAddRows = False}
                           For c = 0 To 21 : g.Columns.Add("c" & c, "") : Next
                           g.Rows.Add(1, "D1", "UNIFORME", 10, 10, "EXENTO")
-                          Return New Global.Colegios.Facturacion().NCDMake("0", "Documento Virtual en PDF", "", "", "", g, 10, 10, 0, 0, 0, 0, 0, False, "CLIENTE", "V1", "", "", "", "", "", "", "", "", "01/01/2031", fechaVence,
-                                 "", "", "", New Double(12) {}, New String(12) {}, 10, "", 1, New Double(4) {}, New Double(2) {}, New Double(4) {}, New Double(2) {}, M.Mone.ToString, 1, 0, 0, "", "F-77", fechaAfecta, "DEVOLUCION", "", 0, "", False)
+                          Return CBool(CallByName(New Global.Colegios.Facturacion, metodo, CallType.Method, "0", "Documento Virtual en PDF", "", "", "", g, 10, 10, 0, 0, 0, 0, 0, False, "CLIENTE", "V1", "", "", "", "", "", "", "", "", "01/01/2031", "15/01/2031",
+                                 "", "", "", New Double(12) {}, New String(12) {}, 10, "", 1, New Double(4) {}, New Double(2) {}, New Double(4) {}, New Double(2) {}, M.Mone.ToString, 1, 0, 0, "", "F-77", "20/12/2030", "DEVOLUCION", "", 0, "", False))
                       End Function)
     End Function
 
@@ -625,46 +628,36 @@ Public Class CheckoutTests
     End Sub
 
     <Fact>
-    Public Sub NotaDeCreditoEnPdfLlevaLaFechaDeLaFacturaAfectada()
+    Public Sub NotasEnPdfLlevanLaFechaAfectadaYDevuelvenSuNumero()
         Preparar()
-        Assert.True(NotaPdf("15/01/2031", "20/12/2030"))
+        ' Each note links to the invoice's date, not to its own due date.
+        Assert.True(NotaPdf("NCDMake"))
         Assert.Contains(TextosPdf(Pdf(M.NCreditoGeneral, "NCD")), Function(t) t.EndsWith("Vinculada a la Factura F-77, de Fecha: 20/12/2030"))
-    End Sub
-
-    <Fact>
-    Public Sub NotaDeDebitoEnPdfLlevaLaFechaDeLaFacturaAfectada()
-        Preparar()
-        Ui.Run(Sub()
-                   Dim g As New DataGridView With {.AllowUserToAddRows = False}
-                   For c = 0 To 21 : g.Columns.Add("c" & c, "") : Next
-                   g.Rows.Add(1, "D1", "RECARGO", 10, 10, "EXENTO")
-                   Assert.True(New Global.Colegios.Facturacion().NDBMake("0", "Documento Virtual en PDF", "", "", "", g, 10, 10, 0, 0, 0, 0, 0, False, "CLIENTE", "V1", "", "", "", "", "", "", "", "", "01/01/2031", "15/01/2031",
-                               "", "", "", New Double(12) {}, New String(12) {}, 10, "", 1, New Double(4) {}, New Double(2) {}, New Double(4) {}, New Double(2) {}, M.Mone.ToString, 1, 0, 0, "", "F-77", "20/12/2030", "AJUSTE", "", 0, "", False))
-               End Sub)
+        Assert.True(NotaPdf("NDBMake"))
         Assert.Contains(TextosPdf(Pdf(M.NDebitogeneral, "NDB")), Function(t) t.EndsWith("Vinculada a la Factura F-77, de Fecha: 20/12/2030"))
-    End Sub
-
-    <Fact>
-    Public Sub TicketExtendidoImprimeElMensajeDeFacturasUnaVez()
-        Preparar()
-        ' The lines of text a ticket shows: the bands of rows with ink.
-        Dim lineas = Function(b As Drawing.Bitmap)
-                         Dim tinta = Enumerable.Range(0, b.Height).Select(Function(y) Enumerable.Range(0, b.Width).Any(Function(x) b.GetPixel(x, y).R < 128)).ToArray()
-                         Return Enumerable.Range(1, b.Height - 1).Count(Function(y) tinta(y) AndAlso Not tinta(y - 1))
-                     End Function
-        Dim mensaje = M.MensajeEnFacturayNotas.ToString
+        ' Without the Clientes folder no PDF can be written: invoice, credit and debit note give their numbers back.
+        Dim contadores = Function() CStr(TestDb.Scalar("select concat(corre1,'/',corre2,'/',corre3) from correlos"))
+        Dim antes = contadores()
+        Dim carpeta = Path.GetDirectoryName(Pdf("X"))
+        Directory.Move(carpeta, carpeta & ".off")
         Try
-            M.MensajeEnFacturayNotas.Clear()
-            Dim sinMensaje = lineas(TicketDeNota("15/01/2031"))
-            M.MensajeEnFacturayNotas.Append("GRACIAS POR SU PREFERENCIA")
-            Assert.Equal(sinMensaje + 1, lineas(TicketDeNota("15/01/2031")))
+            Assert.False(Ui.Run(Function()
+                                    Dim g As New DataGridView With {.AllowUserToAddRows = False}
+                                    For c = 0 To 21 : g.Columns.Add("c" & c, "") : Next
+                                    g.Rows.Add(1, "D1", "UNIFORME", 10, 10, "EXENTO")
+                                    Return New Global.Colegios.Facturacion().FCTMake("0", "Documento Virtual en PDF", "", "", "", g, 10, 10, 0, 0, 0, 0, 0, False, "CLIENTE", "V1", "", "", "", "", "", "", "", "", "01/01/2031", "01/01/2031",
+                                           "", "", "", New Double(12) {}, New String(12) {}, 10, "", 1, New Double(4) {}, New Double(2) {}, New Double(4) {}, New Double(2) {}, M.Mone.ToString, 1, 0, 0, "", False, "", 0, "", False)
+                                End Function))
+            Assert.False(NotaPdf("NCDMake"))
+            Assert.False(NotaPdf("NDBMake"))
         Finally
-            M.MensajeEnFacturayNotas.Clear().Append(mensaje)
+            Directory.Move(carpeta & ".off", carpeta)
         End Try
+        Assert.Equal(antes, contadores())
     End Sub
 
     <Fact>
-    Public Sub TicketDeNotaLlevaLaFechaDeLaFacturaAfectada()
+    Public Sub TicketExtendidoDeNotas()
         Preparar()
         Dim png = Function(b As Drawing.Bitmap)
                       Using m As New MemoryStream
@@ -672,65 +665,32 @@ Public Class CheckoutTests
                           Return Convert.ToBase64String(m.ToArray())
                       End Using
                   End Function
-        ' A note due on another day shows the same ticket as one due on the invoice's date, 20/12/2030.
-        For Each metodo In {"NCDMake", "NDBMake"}
-            Assert.Equal(png(TicketDeNota("20/12/2030", metodo)), png(TicketDeNota("15/01/2031", metodo)))
-        Next
-    End Sub
-
-    <Fact>
-    Public Sub TicketDeNotaDeCreditoLlevaSuNumero()
-        Preparar()
+        ' The lines of text a ticket shows: the bands of rows with ink.
+        Dim lineas = Function(b As Drawing.Bitmap)
+                         Dim tinta = Enumerable.Range(0, b.Height).Select(Function(y) Enumerable.Range(0, b.Width).Any(Function(x) b.GetPixel(x, y).R < 128)).ToArray()
+                         Return Enumerable.Range(1, b.Height - 1).Count(Function(y) tinta(y) AndAlso Not tinta(y - 1))
+                     End Function
+        Dim mensaje = M.MensajeEnFacturayNotas.ToString
         Dim factura = M.NFacturaGeneral
         Try
-            ' The number of the last invoice does not show on the note.
-            M.NFacturaGeneral = "1"
-            Dim uno = TicketDeNota("15/01/2031")
-            M.NFacturaGeneral = "987654"
-            Dim otro = TicketDeNota("15/01/2031")
-            Assert.True(Enumerable.Range(0, uno.Height).All(Function(y) Enumerable.Range(0, uno.Width).All(Function(x) uno.GetPixel(x, y) = otro.GetPixel(x, y))))
+            M.MensajeEnFacturayNotas.Clear()
+            ' A note due on another day, after another invoice, shows the same ticket: it carries the
+            ' invoice's date, 20/12/2030, and the note's own number. The credit note goes last.
+            Dim nota As Drawing.Bitmap = Nothing
+            For Each metodo In {"NDBMake", "NCDMake"}
+                M.NFacturaGeneral = "1"
+                Dim otra = png(TicketDeNota("20/12/2030", metodo))
+                M.NFacturaGeneral = "987654"
+                nota = TicketDeNota("15/01/2031", metodo)
+                Assert.Equal(otra, png(nota))
+            Next
+            ' The invoice message adds one line to the credit note's ticket.
+            M.MensajeEnFacturayNotas.Append("GRACIAS POR SU PREFERENCIA")
+            Assert.Equal(lineas(nota) + 1, lineas(TicketDeNota("15/01/2031")))
         Finally
+            M.MensajeEnFacturayNotas.Clear().Append(mensaje)
             M.NFacturaGeneral = factura
         End Try
-    End Sub
-
-    <Fact>
-    Public Sub NotaDeCreditoEnPdfFallidaDevuelveSuNumero()
-        Preparar()
-        Dim numero = CInt(TestDb.Scalar("select corre2 from correlos"))
-        ' Without the Clientes folder the PDF cannot be written.
-        Dim carpeta = Path.GetDirectoryName(Pdf("X"))
-        Directory.Move(carpeta, carpeta & ".off")
-        Try
-            Assert.False(NotaPdf("01/01/2031", "20/12/2030"))
-        Finally
-            Directory.Move(carpeta & ".off", carpeta)
-        End Try
-        Assert.Equal(numero, CInt(TestDb.Scalar("select corre2 from correlos")))
-    End Sub
-
-    <Fact>
-    Public Sub FacturaYNotaDeDebitoEnPdfFallidasDevuelvenSuNumero()
-        Preparar()
-        Dim contadores = Function() CStr(TestDb.Scalar("select concat(corre1,'/',corre3) from correlos"))
-        Dim antes = contadores()
-        Dim carpeta = Path.GetDirectoryName(Pdf("X"))
-        Directory.Move(carpeta, carpeta & ".off")
-        Try
-            Ui.Run(Sub()
-                       Dim g As New DataGridView With {.AllowUserToAddRows = False}
-                       For c = 0 To 21 : g.Columns.Add("c" & c, "") : Next
-                       g.Rows.Add(1, "D1", "UNIFORME", 10, 10, "EXENTO")
-                       Dim f As New Global.Colegios.Facturacion
-                       Assert.False(f.FCTMake("0", "Documento Virtual en PDF", "", "", "", g, 10, 10, 0, 0, 0, 0, 0, False, "CLIENTE", "V1", "", "", "", "", "", "", "", "", "01/01/2031", "01/01/2031",
-                                    "", "", "", New Double(12) {}, New String(12) {}, 10, "", 1, New Double(4) {}, New Double(2) {}, New Double(4) {}, New Double(2) {}, M.Mone.ToString, 1, 0, 0, "", False, "", 0, "", False))
-                       Assert.False(f.NDBMake("0", "Documento Virtual en PDF", "", "", "", g, 10, 10, 0, 0, 0, 0, 0, False, "CLIENTE", "V1", "", "", "", "", "", "", "", "", "01/01/2031", "01/01/2031",
-                                    "", "", "", New Double(12) {}, New String(12) {}, 10, "", 1, New Double(4) {}, New Double(2) {}, New Double(4) {}, New Double(2) {}, M.Mone.ToString, 1, 0, 0, "", "F-77", "20/12/2030", "AJUSTE", "", 0, "", False))
-                   End Sub)
-        Finally
-            Directory.Move(carpeta & ".off", carpeta)
-        End Try
-        Assert.Equal(antes, contadores())
     End Sub
 
     <Fact>
