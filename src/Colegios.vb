@@ -20,8 +20,9 @@ Public Class Colegios
                 Return True
             Else
                 ' Undoes the insert above when the student update fails, so no debt row stays
-                ' behind without the matching alumnos data.
-                CrearVarios("delete from pdeuda_per WHERE pid='" & EscaparTexto(laIdenti) & "' and pidgrado='" & IDGrado & "';")
+                ' behind without the matching alumnos data. Only the row of this period goes; the
+                ' student's rows of other periods for the same grade stay.
+                CrearVariosParam("delete from pdeuda_per WHERE pid='" & EscaparTexto(laIdenti) & "' and pidgrado='" & IDGrado & "' and pperiodo=@pperiodo;", "@pperiodo", laperioda)
                 Return False
             End If
         Else
