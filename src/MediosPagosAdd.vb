@@ -676,6 +676,8 @@ Public Class MediosPagosAdd
                 For i As Integer = 0 To Db1.RowCount - 1
                     If Db1.Item(3, i).Value = ListadosProd.DevCategoriaMedioPagoSTR(1) Then
                         Db1.Rows(i).Selected = True
+                        ' Selecc reads the row from CurrentRow, so the cash row is made current.
+                        Db1.CurrentCell = Db1.Item(1, i)
                         slrow = i
                         Me.Refresh()
                         Selecc()
