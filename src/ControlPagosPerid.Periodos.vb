@@ -67,6 +67,9 @@ Partial Public Class ControlPagosPerid
             RellenarGradosyAulas()
         Catch ex As Exception
             CN_Close(CoN)
+            ' A debt that could not be read is not shown as zero: the screen is cleared and locked
+            ' as after a failed search, so no enrolment goes on from it.
+            LockandPrint(True, "¡No se pudo consultar la deuda de los Periodos!") : Mi_cargaAlumnos(False)
         End Try
     End Function
 
