@@ -153,15 +153,21 @@ Public Class CheckoutTests
         Return Path.Combine(TestDb.DataFolder, "Base1", "Clientes", prefijo & numero & ".pdf")
     End Function
 
+    ''' <summary>The checkout grid with one exempt line: quantity, code D1, UNIFORME, unit price and line total.</summary>
+    Private Shared Function UnRenglon(cantidad As Integer, precio As Double) As DataGridView
+        Dim g As New DataGridView With {.AllowUserToAddRows = False}
+        For c = 0 To 21 : g.Columns.Add("c" & c, "") : Next
+        g.Rows.Add(cantidad, "D1", "UNIFORME", precio, cantidad * precio, "EXENTO")
+        Return g
+    End Function
+
     ''' <summary>
     ''' A new credit note (metodo NCDMake) or debit note (NDBMake) of one line, due on 15/01/2031, against
     ''' invoice F-77 of 20/12/2030, saved as PDF.
     ''' </summary>
     Private Shared Function NotaPdf(metodo As String) As Boolean
         Return Ui.Run(Function()
-                          Dim g As New DataGridView With {.AllowUserToAddRows = False}
-                          For c = 0 To 21 : g.Columns.Add("c" & c, "") : Next
-                          g.Rows.Add(1, "D1", "UNIFORME", 10, 10, "EXENTO")
+                          Dim g = UnRenglon(1, 10)
                           Return CBool(CallByName(New Global.Colegios.Facturacion, metodo, CallType.Method, "0", "Documento Virtual en PDF", "", "", "", g, 10, 10, 0, 0, 0, 0, 0, False, "CLIENTE", "V1", "", "", "", "", "", "", "", "", "01/01/2031", "15/01/2031",
                                  "", "", "", New Double(12) {}, New String(12) {}, 10, "", 1, New Double(4) {}, New Double(2) {}, New Double(4) {}, New Double(2) {}, M.Mone.ToString, 1, 0, 0, "", "F-77", "20/12/2030", "DEVOLUCION", "", 0, "", False))
                       End Function)
@@ -174,9 +180,7 @@ Public Class CheckoutTests
     ''' </summary>
     Private Shared Function TicketDeNota(fechaVence As String, Optional metodo As String = "NCDMake") As Drawing.Bitmap
         Return Ui.Run(Function()
-                          Dim g As New DataGridView With {.AllowUserToAddRows = False}
-                          For c = 0 To 21 : g.Columns.Add("c" & c, "") : Next
-                          g.Rows.Add(1, "D1", "UNIFORME", 10, 10, "EXENTO")
+                          Dim g = UnRenglon(1, 10)
                           Dim f As New Global.Colegios.Facturacion
                           CallByName(f, metodo, CallType.Method, "0", "Ticket Extendido SF 40 Car", "", "", "", g, 10, 10, 0, 0, 0, 0, 0, False, "CLIENTE", "V1", "", "", "", "", "", "", "", "", "01/01/2031", fechaVence,
                                     "", "", "", New Double(12) {}, New String(12) {}, 10, "", 1, New Double(4) {}, New Double(2) {}, New Double(4) {}, New Double(2) {}, M.Mone.ToString, 1, 0, 0, "", "F-77", "20/12/2030", "DEVOLUCION", "", 0, "", False)
@@ -469,9 +473,7 @@ Public Class CheckoutTests
         Try
             ' Two units at 100 with 10 % off, printed in USD at a rate of 10: 9,00 each, 18,00 the line.
             Ui.Run(Sub()
-                       Dim g As New DataGridView With {.AllowUserToAddRows = False}
-                       For c = 0 To 21 : g.Columns.Add("c" & c, "") : Next
-                       g.Rows.Add(2, "D1", "UNIFORME", 100, 200, "EXENTO")
+                       Dim g = UnRenglon(2, 100)
                        g(16, 0).Value = 10
                        Assert.True(New Global.Colegios.dPdf().PDFDocFiscal(Pdf("DESC1"), "DESC1", "", 0, g, 180, 180, 0, 0, 0, 0, 0, False, "CLIENTE", "V1", "", "", "01/01/2030", "01/01/2030", "", "", "",
                                    New Double(12) {}, New String(12) {}, 180, "", 1, New Double(4) {}, New Double(2) {}, New Double(4) {}, New Double(2) {}, "USD", 10, 0, 0, "", "", 0))
@@ -642,10 +644,7 @@ Public Class CheckoutTests
         Directory.Move(carpeta, carpeta & ".off")
         Try
             Assert.False(Ui.Run(Function()
-                                    Dim g As New DataGridView With {.AllowUserToAddRows = False}
-                                    For c = 0 To 21 : g.Columns.Add("c" & c, "") : Next
-                                    g.Rows.Add(1, "D1", "UNIFORME", 10, 10, "EXENTO")
-                                    Return New Global.Colegios.Facturacion().FCTMake("0", "Documento Virtual en PDF", "", "", "", g, 10, 10, 0, 0, 0, 0, 0, False, "CLIENTE", "V1", "", "", "", "", "", "", "", "", "01/01/2031", "01/01/2031",
+                                    Return New Global.Colegios.Facturacion().FCTMake("0", "Documento Virtual en PDF", "", "", "", UnRenglon(1, 10), 10, 10, 0, 0, 0, 0, 0, False, "CLIENTE", "V1", "", "", "", "", "", "", "", "", "01/01/2031", "01/01/2031",
                                            "", "", "", New Double(12) {}, New String(12) {}, 10, "", 1, New Double(4) {}, New Double(2) {}, New Double(4) {}, New Double(2) {}, M.Mone.ToString, 1, 0, 0, "", False, "", 0, "", False)
                                 End Function))
             Assert.False(NotaPdf("NCDMake"))
