@@ -22,8 +22,8 @@ Partial Public Class ControlPagoCursos
 
             ' The converted amounts are recomputed from the whole total each time rather than
             ' accumulated, so they follow lbltotf.
-            Label22.Text = My_Formati(PriceInDifMoneyDownS(lbltotf.Text, DevMonedaValorcambioInternaDBL(DevMonedaSTR(MonedaProcesos))), DecTot, 1)
-            Label26.Text = My_Formati(PriceInDifMoneyDownS(lbltotf.Text, DevMonedaValorcambioInternaDBL(DevMonedaSTR(MonedaProcesos))), DecTot, 1)
+            Label22.Text = My_Formati(PriceInDifMoneyDownS(lbltotf.Text, DevMonedaValorcambioInternaDBL(Monex1.ToString)), DecTot, 1)
+            Label26.Text = My_Formati(PriceInDifMoneyDownS(lbltotf.Text, DevMonedaValorcambioInternaDBL(Monex2.ToString)), DecTot, 1)
             cmdfact.Enabled = True
             cmddel.Enabled = True
         Else

@@ -140,6 +140,21 @@ Public Class CursosPagoTests
         Escoger(c, 0)
         Assert.Equal(1, Ui.Run(Function() c.lb1.Items.Count))
         Ui.Run(Sub() c.Close())
+        ' With prices in other currencies, each converted total uses its own currency's rate.
+        TestDb.Exec("UPDATE otrmoney SET vnomb1='USD',vcambiob1=4,vnomb2='EUR',vcambiob2=5 WHERE vdecov=10")
+        Dim pvp = M.PvpEnOtraMOneda
+        M.PvpEnOtraMOneda = True
+        Try
+            c = AbrirPlan(aid)
+            Escoger(c, 0)
+            Dim total = Ui.Run(Function() CDbl(c.lbltotf.Text))
+            Assert.Equal({total / 4, total / 5}, Ui.Run(Function() {CDbl(c.Label22.Text), CDbl(c.Label26.Text)}))
+            Ui.Run(Sub() c.Close())
+        Finally
+            M.PvpEnOtraMOneda = pvp
+            TestDb.Exec("UPDATE otrmoney SET vnomb1='',vcambiob1=0,vnomb2='',vcambiob2=0 WHERE vdecov=10")
+            Ui.Run(Sub() M.ReCargarTasasdeCambio())
+        End Try
     End Sub
 
     <Fact>
