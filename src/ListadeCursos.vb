@@ -116,7 +116,7 @@ Public Class ListadeCursos
         ' does nothing while it is disabled.
         BTNACCION.PerformClick()
     End Sub
-    Private Sub db1_KeyDown(sender As Object, e As KeyEventArgs) Handles db1.KeyDown
+    Private Sub db1_KeyDown(sender As Object, e As KeyEventArgs) Handles db1.KeyDown, db1.KeyUp
         If db1.Rows.Count = 0 Then Exit Sub
         i = db1.CurrentRow.Index
         accionar()

@@ -110,6 +110,22 @@ Public Class CursosPagoTests
         Dim c = AbrirPlan(aid)
         Post(Sub() c.InsToolStripMenuItem.PerformClick())
         Dim ic = Inscripciones.Esperar(Of Global.Colegios.InscribirCurso)()
+        ' In the course list, the row reached with the arrow key is the one chosen.
+        Post(Sub() ic.btnrepresenta.PerformClick())
+        Dim lc = Inscripciones.Esperar(Of Global.Colegios.ListadeCursos)()
+        Ui.Run(Sub()
+                   lc.db1.Focus()
+                   lc.db1.CurrentCell = lc.db1.Item(0, 0)
+                   ' The key's down and up messages, as the window receives them.
+                   For Each msg In {&H100, &H101}
+                       GetType(Control).GetMethod("WndProc", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance) _
+                           .Invoke(lc.db1, {Message.Create(lc.db1.Handle, msg, New IntPtr(Keys.Down), IntPtr.Zero)})
+                   Next
+               End Sub)
+        Dim segundo = Ui.Run(Function() CStr(lc.db1.Item(0, 1).Value))
+        Post(Sub() lc.BTNACCION.PerformClick())
+        Inscripciones.EsperarCierre(Of Global.Colegios.ListadeCursos)()
+        Assert.Equal(segundo, Ui.Run(Function() ic.txtcod.Text))
         Ui.Run(Sub()
                    ic.txtcod.Text = Curso1
                    ic.FindCurso(ic.txtcod.Text)
