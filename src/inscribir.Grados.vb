@@ -183,7 +183,7 @@ Partial Public Class inscribir
 
     End Sub
 
-    Private Sub db1_KeyDown(sender As Object, e As KeyEventArgs) Handles db1.KeyDown
+    Private Sub db1_KeyDown(sender As Object, e As KeyEventArgs) Handles db1.KeyDown, db1.KeyUp
         If db1.Rows.Count = 0 Then Exit Sub
         lbli.Text = db1.CurrentRow.Index
     End Sub
