@@ -396,12 +396,12 @@ Partial Public Class Cursos
             nucupos.Value = (MyData.Rows(0).Item("ccupos").ToString)
             txtidprof.Text = MyData.Rows(0).Item("cprofid").ToString
             txtprof.Text = MyData.Rows(0).Item("cprofesor").ToString
-            ' The decimal dot from the database is shown as a comma, matching the separator used
-            ' when entering amounts. Saving turns it back into a dot.
-            txtinscribe.Text = Replace(MyData.Rows(0).Item("ccuotains").ToString, ".", ",")
-            txtcuota.Text = Replace(MyData.Rows(0).Item("ccuota").ToString, ".", ",")
-            txtcuotaregi.Text = Replace(MyData.Rows(0).Item("ccuotareg").ToString, ".", ",")
-            txtprforf.Text = Replace(MyData.Rows(0).Item("cporcent").ToString, ".", ",")
+            ' The decimal dot from the database is shown with the current culture's decimal
+            ' separator, which CDbl reads when saving. Saving turns it back into a dot.
+            txtinscribe.Text = Reemplazardecimales(MyData.Rows(0).Item("ccuotains").ToString)
+            txtcuota.Text = Reemplazardecimales(MyData.Rows(0).Item("ccuota").ToString)
+            txtcuotaregi.Text = Reemplazardecimales(MyData.Rows(0).Item("ccuotareg").ToString)
+            txtprforf.Text = Reemplazardecimales(MyData.Rows(0).Item("cporcent").ToString)
 
             lbldates.Text = FechaFormatedCustomFromYMD(MyData.Rows(0).Item("cfecha").ToString)
 

@@ -618,6 +618,22 @@ Public Class StudentsTests
                        Assert.True(c.txtcod.ReadOnly)
                        c.btncancel.PerformClick()
                    End Sub)
+            ' Edited where the decimal separator is a dot, a fee with decimals is saved as it was.
+            TestDb.Exec("UPDATE cursos SET ccuota=12.5 WHERE codcurso='MAT1'")
+            Ui.Run(Sub()
+                       Dim cultura = Threading.Thread.CurrentThread.CurrentCulture
+                       Threading.Thread.CurrentThread.CurrentCulture = New Globalization.CultureInfo("en-GB")
+                       Try
+                           Dim c = Ui.F.Cursos
+                           c.FindCurso("MAT1")
+                           c.btneditar.PerformClick()
+                           c.btnsave.PerformClick()
+                       Finally
+                           Threading.Thread.CurrentThread.CurrentCulture = cultura
+                       End Try
+                   End Sub)
+            Assert.Contains("Curso Modificado satisfactoriamente", Ui.Mensajes())
+            Assert.Equal(12.5, CDbl(TestDb.Scalar("SELECT ccuota FROM cursos WHERE codcurso='MAT1'")))
         Finally
             Cerrar(Of Cursos)()
         End Try
