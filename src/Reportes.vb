@@ -1121,6 +1121,7 @@ Public Class Reportes
             date2.Enabled = True
         Else
             lblinformate.Text = "Del " & cmbramgo.Text & " (" & date1.Value & ")"
+            date2.Value = fecha1
         End If
         date1.Focus()
         ' An empty lbldondel.Text marks the top level, the category list. Otherwise lbldondel.Tag

@@ -249,6 +249,33 @@ Public Class ReportesTests
     End Sub
 
     <Fact>
+    Public Sub DiaTrasMesCubreSoloElDia()
+        Programa.Iniciar()
+        Dim d As New Date(2031, 10, 14)
+        InsertarVenta(9601, "FCT", d, "ANA PEREZ", "V1001", 116, 100, 16)
+        InsertarVenta(9602, "FCT", d.AddDays(3), "ANA PEREZ", "V1001", 58, 50, 8)
+        ' Mes, then Día and a day picked, as the change handlers run SiSeleccionar.
+        Ui.Run(Sub()
+                   Dim r = Ui.F.Reportes
+                   r.MdiParent = Ui.F.Main
+                   r.Show()
+                   Dim sel = r.GetType().GetMethod("SiSeleccionar", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance)
+                   r.date1.Value = d
+                   r.cmbramgo.Text = "Mes"
+                   r.AReportes_List("Mes", 7)
+                   sel.Invoke(r, Nothing)
+                   r.cmbramgo.Text = "Día"
+                   r.date1.Value = d
+                   sel.Invoke(r, Nothing)
+                   Assert.Equal(d, r.date2.Value.Date)
+                   r.LvReportes.FocusedItem = r.LvReportes.Items.Cast(Of ListViewItem).First(Function(it) it.SubItems(1).Text = "8")
+                   r.PrimeraMuestra()
+                   r.SegundaMuestra()
+                   Assert.Equal(1, Ui.F.RventasNew.Db1.Rows.Count)
+               End Sub)
+    End Sub
+
+    <Fact>
     Public Sub ChequesRecibidosYEmitidos()
         Programa.Iniciar()
         Dim d As New Date(2031, 8, 5)
