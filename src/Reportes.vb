@@ -157,6 +157,9 @@ Public Class Reportes
         ElseIf worepor = 3 Then
             lbldondel.Text = "Alumnos"
             Rep_Alumnos(sel_cmd)
+        ElseIf worepor = 4 Then
+            lbldondel.Text = "Servicios"
+            Rep_Servicios(sel_cmd)
         ElseIf worepor = 5 Then
             lbldondel.Text = "Libros"
             Rep_Libros(sel_cmd)
@@ -527,7 +530,7 @@ Public Class Reportes
                 Return True
             End If
             Return False
-        ElseIf key1 = 44 Then ' Servicios de Transporte Todos del mes
+        ElseIf key1 = 44 Then ' Servicios de Transporte Todos del día
             ' Passes the month as MM-yyyy plus the full dd/MM/yyyy date; key 53 passes an empty
             ' date instead.
             searchquery = Format(fecha1.Month, "00") & "-" & fecha1.Year
@@ -540,7 +543,7 @@ Public Class Reportes
             Lreports.Label1.Text = "14"
             Lreports.Show()
             Return True
-        ElseIf key1 = 51 Then ' Servicios de Transporte Cerrados solo del mes
+        ElseIf key1 = 51 Then ' Servicios de Transporte Cerrados solo del día
             searchquery = Format(fecha1.Month, "00") & "-" & fecha1.Year
             Dim fecha1or = Format(fecha1.Day, "00") & "/" & Format(fecha1.Month, "00") & "/" & fecha1.Year
             If Not Informes.Inf_de_ServiciosCTRLS(searchquery, fecha1or, 2) Then
@@ -1278,6 +1281,43 @@ Public Class Reportes
             End If
             Text = "Reportes diarios" ' Cambia el titulo a un General
             iongMayor = 0
+        End If
+    End Sub
+    Public Sub Rep_Servicios(ByVal sel_cmd As String)
+        Dim iongMayor As Integer = 0 ' conteo
+        Istodaymismo = False ' SI ES HOY IGUAL A HOY
+        Dim fecha1 As Date
+        fecha1 = date1.Value ' el SUPER DATE1
+        Dim fechaLim As Date
+        fechaLim = Main.LblFecaja.Text ' el SUPER DATE2
+        If sel_cmd = "Mes" Then
+            If fecha1.Month = fechaLim.Month And fecha1.Year = fechaLim.Year Then
+                Istodaymismo = True
+            End If
+            Text = "Reportes Mensuales" ' Cambia el titulo a un General
+            LvReportes.Items.Add("Servicios de Transporte del Mes", 1)
+            LvReportes.Items.Item(iongMayor).SubItems.Add(53)
+            LvReportes.Items.Item(iongMayor).SubItems.Add("Muestra todos los servicios de transporte del mes seleccionado")
+            LvReportes.Items.Item(iongMayor).SubItems.Add("1")
+            iongMayor += 1
+        ElseIf sel_cmd = "Rango" Then
+            Text = "Reportes por Rango" ' Cambia el titulo a un General
+            iongMayor = 0
+        Else
+            If fecha1.Day = fechaLim.Day And fecha1.Month = fechaLim.Month And fecha1.Year = fechaLim.Year Then
+                Istodaymismo = True
+            End If
+            Text = "Reportes diarios" ' Cambia el titulo a un General
+            LvReportes.Items.Add("Servicios de Transporte", 1)
+            LvReportes.Items.Item(iongMayor).SubItems.Add(44)
+            LvReportes.Items.Item(iongMayor).SubItems.Add("Muestra todos los servicios de transporte del día seleccionado")
+            LvReportes.Items.Item(iongMayor).SubItems.Add("1")
+            iongMayor += 1
+            LvReportes.Items.Add("Servicios de Transporte Cerrados", 1)
+            LvReportes.Items.Item(iongMayor).SubItems.Add(51)
+            LvReportes.Items.Item(iongMayor).SubItems.Add("Muestra los servicios de transporte cerrados del día seleccionado")
+            LvReportes.Items.Item(iongMayor).SubItems.Add("1")
+            iongMayor += 1
         End If
     End Sub
     Public Sub Rep_Libros(ByVal sel_cmd As String)

@@ -276,6 +276,24 @@ Public Class ReportesTests
     End Sub
 
     <Fact>
+    Public Sub ServiciosDeTransporteDelDiaYDelMes()
+        Programa.Iniciar()
+        Dim d As New Date(2031, 11, 4)
+        ' Date, (unused), description, origin, document, three amounts, 1 = closed.
+        File.WriteAllLines(Carpeta("Data") & "fSCTRLS-IN11-2031.Res", {"04/11/2031" & vbTab & "1" & vbTab & "RUTA NORTE" & vbTab & "CAJA1" & vbTab & "F-1" & vbTab & "2" & vbTab & "20" & vbTab & "0" & vbTab & "1",
+                                                                      "04/11/2031" & vbTab & "2" & vbTab & "RUTA SUR" & vbTab & "CAJA1" & vbTab & "F-2" & vbTab & "1" & vbTab & "10" & vbTab & "0" & vbTab & "0",
+                                                                      "05/11/2031" & vbTab & "3" & vbTab & "RUTA ESTE" & vbTab & "CAJA1" & vbTab & "F-3" & vbTab & "1" & vbTab & "10" & vbTab & "0" & vbTab & "0"})
+        ' The daily list has all of the day and the closed ones; the monthly list, all of the month.
+        Correr("Día", d, 4, 44)
+        Assert.Equal(2, Filas())
+        Assert.Equal("14", Etiqueta("Label1"))
+        Correr("Día", d, 4, 51)
+        Assert.Equal({"1", "RUTA NORTE"}, {CStr(Filas()), Celda(1, 0)})
+        Correr("Mes", d, 4, 53)
+        Assert.Equal(3, Filas())
+    End Sub
+
+    <Fact>
     Public Sub ChequesRecibidosYEmitidos()
         Programa.Iniciar()
         Dim d As New Date(2031, 8, 5)
