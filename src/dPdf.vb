@@ -774,10 +774,15 @@ Public Class dPdf
 
         Catch ex As Exception
             ' The writer keeps the file open with FileShare.None, so the document is closed before
-            ' the half-written file is deleted. A failed delete is swallowed, so the function
-            ' still returns False.
+            ' the half-written file is deleted. A close that fails (an exception inside the open
+            ' text block leaves it unbalanced) releases the file instead. A failed delete is
+            ' swallowed, so the function still returns False.
             If File.Exists(NombreArchivo) Then
-                If doc.IsOpen Then doc.Close()
+                Try
+                    If doc.IsOpen Then doc.Close()
+                Catch exx As Exception
+                    CerrarArchivoPdf()
+                End Try
                 Try
                     File.Delete(NombreArchivo)
                 Catch exx As Exception

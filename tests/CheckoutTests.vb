@@ -486,6 +486,19 @@ Public Class CheckoutTests
     End Sub
 
     <Fact>
+    Public Sub PdfConCantidadNoNumericaDevuelveFalsoSinArchivo()
+        Preparar()
+        ' CDbl of the quantity fails with the text block open.
+        Assert.False(Ui.Run(Function()
+                                Dim g = UnRenglon(1, 10)
+                                g(0, 0).Value = "X"
+                                Return New Global.Colegios.dPdf().PDFDocFiscal(Pdf("MALA1"), "MALA1", "", 0, g, 10, 10, 0, 0, 0, 0, 0, False, "CLIENTE", "V1", "", "", "01/01/2030", "01/01/2030", "", "", "",
+                                       New Double(12) {}, New String(12) {}, 10, "", 1, New Double(4) {}, New Double(2) {}, New Double(4) {}, New Double(2) {}, M.Mone.ToString, 1, 0, 0, "", "", 0)
+                            End Function))
+        Assert.False(File.Exists(Pdf("MALA1")))
+    End Sub
+
+    <Fact>
     Public Sub FacturaManualNoImprimeYGuardaSuNumero()
         Preparar()
         Dim p = AbrirOtrosConceptos()
