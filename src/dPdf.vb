@@ -1012,11 +1012,18 @@ Public Class dPdf
 
             ListadosFiles = True
         Catch ex As Exception
+            ' As in PDFDocFiscal: a close that fails on the open text block releases the file, and
+            ' a failed delete is swallowed, so the function still returns False.
             If File.Exists(NombreArchivo) Then
-                If doc.IsOpen Then doc.Close()
-                ' This delete is not wrapped in its own Try. An exception here leaves the function
-                ' instead of returning False.
-                File.Delete(NombreArchivo)
+                Try
+                    If doc.IsOpen Then doc.Close()
+                Catch exx As Exception
+                    CerrarArchivoPdf()
+                End Try
+                Try
+                    File.Delete(NombreArchivo)
+                Catch exx As Exception
+                End Try
             End If
             ListadosFiles = False
         Finally

@@ -353,6 +353,22 @@ Public Class ReportesTests
     End Sub
 
     <Fact>
+    Public Sub ListadoEnPdfConCeldaNulaDevuelveFalsoSinArchivo()
+        Programa.Iniciar()
+        Dim archivo = Path.Combine(Path.GetTempPath(), "listado-nulo.pdf")
+        ' Left of a DBNull cell fails with the text block open.
+        Assert.False(Ui.Run(Function()
+                                Dim l = Ui.F.Lreports
+                                l.Dbh.Columns.Clear()
+                                l.Dbh.Rows.Clear()
+                                l.Dbh.Columns.Add("0", "Descripción")
+                                l.Dbh.Rows.Add(DBNull.Value)
+                                Return l.ExportarPdf(archivo)
+                            End Function))
+        Assert.False(File.Exists(archivo))
+    End Sub
+
+    <Fact>
     Public Sub PaginaDeNotificaciones()
         Programa.Iniciar()
         Ui.Run(Sub() Call New Global.Colegios.Espreports().RepNoticiasfind())
