@@ -313,8 +313,9 @@ Partial Public Class FiscalPrinters_TheFactory
             End If
         End If
         If Bs1pag = 0 Then
-            ' Select Case takes the first matching case, so a method listed twice always gets its
-            ' earlier code. Unmatched methods get 104.
+            ' Apps (8) take slot 10 and Pasarela de Pago (9) slot 11, the slots the split branch
+            ' below sends them in (210; 211 for a gateway in foreign currency). Unmatched methods
+            ' get 104.
             Select Case MedioP
                 Case Prod_li.DevCategoriaMedioPagoSTR(0) : Indicador = "109"
                 Case Prod_li.DevCategoriaMedioPagoSTR(1) : Indicador = "101"
@@ -325,8 +326,8 @@ Partial Public Class FiscalPrinters_TheFactory
                 Case Prod_li.DevCategoriaMedioPagoSTR(6) : Indicador = "106"
                 Case Prod_li.DevCategoriaMedioPagoSTR(5) : Indicador = "107"
                 Case Prod_li.DevCategoriaMedioPagoSTR(7) : Indicador = "108"
-                Case Prod_li.DevCategoriaMedioPagoSTR(4) : Indicador = "110"
-                Case Prod_li.DevCategoriaMedioPagoSTR(10) : Indicador = "111"
+                Case Prod_li.DevCategoriaMedioPagoSTR(8) : Indicador = "110"
+                Case Prod_li.DevCategoriaMedioPagoSTR(9) : Indicador = "111"
                 Case Else : Indicador = "104"
             End Select
             Resp = SendCmdToLast(Indicador, 50)
