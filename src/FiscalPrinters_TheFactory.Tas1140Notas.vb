@@ -445,6 +445,7 @@ Partial Public Class FiscalPrinters_TheFactory
                 Resp = BIO_MediosdePagos(det_Pago, MontosPagados, MontosPagadosDet, Mipago1, MontoApagar, NmontoIGTF)
                 Threading.Thread.Sleep(50)
             End If
+            If Resp = False Then PFNerror = True
             If VlFlag50 = 1 Then
                 Resp = Impr_thfka.SendCmd("199")
             End If
