@@ -293,6 +293,7 @@ Partial Public Class FiscalPrinters_TheFactory
 
 
             '-------------------
+            If resp = False Then PFNerror = True
             If VlFlag50 = 1 Then
                 'Cierre y Validar el Documento (subtotal + forma de pago)
                 resp = Impr_thfka.SendCmd("199")
@@ -569,6 +570,7 @@ Partial Public Class FiscalPrinters_TheFactory
 
             '-------------------
 
+            If resp = False Then PFNerror = True
             If VlFlag50 = 1 Then
                 'Cierre y Validar el Documento (subtotal + forma de pago)
                 resp = Impr_thfka.SendCmd("199")
