@@ -253,6 +253,7 @@ Partial Public Class FiscalPrinters_TheFactory
                 resp = BIO_MediosdePagos(det_Pago, MontosPagados, MontosPagadosDet, Mipago1, MontoApagar, NmontoIGTF)
                 Thread.Sleep(50)
             End If
+            If resp = False Then PFNerror = True
 
             ''Cerrar Documento: TOTAL 
             If VlFlag50 = 1 Then
@@ -509,6 +510,7 @@ Partial Public Class FiscalPrinters_TheFactory
                 resp = BIO_MediosdePagos(det_Pago, MontosPagados, MontosPagadosDet, Mipago1, MontoApagar, NmontoIGTF)
                 Thread.Sleep(50)
             End If
+            If resp = False Then PFNerror = True
 
             ''Cerrar Documento: TOTAL 
             If VlFlag50 = 1 Then
