@@ -222,6 +222,7 @@ Partial Public Class FiscalPrinters_TheFactory
                 respuesta = BIO_MediosdePagos(det_Pago, MontosPagados, MontosPagadosDet, Mipago1, MontoApagar, NmontoIGTF)
                 Threading.Thread.Sleep(50)
             End If
+            If respuesta = False Then PFNerror = True
 
             ' VlFlag50 is only read in this file; when it is 1, "199" is sent after the payments.
             If VlFlag50 = 1 Then
@@ -500,6 +501,7 @@ Partial Public Class FiscalPrinters_TheFactory
                 respuesta = BIO_MediosdePagos(det_Pago, MontosPagados, MontosPagadosDet, Mipago1, MontoApagar, NmontoIGTF)
                 Threading.Thread.Sleep(50)
             End If
+            If respuesta = False Then PFNerror = True
 
             If VlFlag50 = 1 Then
                 respuesta = Impr_thfka.SendCmd("199") 'Cerrar_Recibo
