@@ -226,10 +226,10 @@ Partial Public Class FiscalPrinters_TheFactory
 
             If prdes > 0 Then
                 Dim Pdes As String = Format(prdes, "00.00")
-                ' Only the comma is removed, so the percentage reaches the printer without a
-                ' separator only where the decimal mark is a comma: 5 becomes "05,00", sent as
-                ' "p-0500". A value of 100 or more gives one more integer digit.
-                Respuesta = Impr_thfka.SendCmd("p-" + Replace(Pdes, ",", ""))
+                ' Both separators are removed, so the percentage reaches the printer with two
+                ' implied decimals: 5 becomes "05,00" or "05.00", sent as "p-0500". A value of 100
+                ' or more gives one more integer digit.
+                Respuesta = Impr_thfka.SendCmd("p-" + Replace(Replace(Pdes, ",", ""), ".", ""))
                 System.Threading.Thread.Sleep(50) 'pause 0,050 segundo   ----------------------------------------------------------
                 If Not Respuesta Then
                     BIO_CancelTR()
@@ -238,7 +238,7 @@ Partial Public Class FiscalPrinters_TheFactory
             End If
             If prRec > 0 Then
                 Dim Prec As String = Format(prRec, "00.00")
-                Respuesta = Impr_thfka.SendCmd("p+" + Replace(Prec, ",", ""))
+                Respuesta = Impr_thfka.SendCmd("p+" + Replace(Replace(Prec, ",", ""), ".", ""))
                 System.Threading.Thread.Sleep(50) 'pause 0,050 segundo   ----------------------------------------------------------
                 If Not Respuesta Then
                     BIO_CancelTR()
@@ -455,7 +455,7 @@ Partial Public Class FiscalPrinters_TheFactory
 
             If prdes > 0 Then
                 Dim Pdes As String = Format(prdes, "00.00")
-                Respuesta = Impr_thfka.SendCmd("p-" + Replace(Pdes, ",", ""))
+                Respuesta = Impr_thfka.SendCmd("p-" + Replace(Replace(Pdes, ",", ""), ".", ""))
                 System.Threading.Thread.Sleep(50) 'pause 0,050 segundo   ----------------------------------------------------------
                 If Not Respuesta Then
                     BIO_CancelTR()
@@ -464,7 +464,7 @@ Partial Public Class FiscalPrinters_TheFactory
             End If
             If prRec > 0 Then
                 Dim Prec As String = Format(prRec, "00.00")
-                Respuesta = Impr_thfka.SendCmd("p+" + Replace(Prec, ",", ""))
+                Respuesta = Impr_thfka.SendCmd("p+" + Replace(Replace(Prec, ",", ""), ".", ""))
                 System.Threading.Thread.Sleep(50) 'pause 0,050 segundo   ----------------------------------------------------------
                 If Not Respuesta Then
                     BIO_CancelTR()
