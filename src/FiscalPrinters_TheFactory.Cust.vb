@@ -192,10 +192,10 @@ Partial Public Class FiscalPrinters_TheFactory
             End If
             '********DESCUENTO-RECARGO*********
             If prdes > 0D Then '*********DESCUENTO******
-                ' The percentage is formatted "00.00" and only commas are stripped. Under a comma
-                ' decimal separator, 5 becomes "0500"; under a dot separator it stays "05.00".
+                ' The percentage is formatted "00.00" and both separators are stripped, so 5 becomes
+                ' "0500" under either decimal separator.
                 Dim pr1 As String = Format(prdes, "00.00")
-                bw = Impr_thfka.SendCmd("p-" & Replace(pr1, ",", ""))
+                bw = Impr_thfka.SendCmd("p-" & Replace(Replace(pr1, ",", ""), ".", ""))
                 Threading.Thread.Sleep(50)
                 If bw = False Then
                     Call BIO_CancelTR()
@@ -204,7 +204,7 @@ Partial Public Class FiscalPrinters_TheFactory
             End If
             If prRec > 0D Then '********RECARGO****
                 Dim pr2 As String = Format(prRec, "00.00")
-                bw = Impr_thfka.SendCmd("p+" & Replace(pr2, ",", ""))
+                bw = Impr_thfka.SendCmd("p+" & Replace(Replace(pr2, ",", ""), ".", ""))
                 Threading.Thread.Sleep(50)
                 If bw = False Then
                     Call BIO_CancelTR()
@@ -386,7 +386,7 @@ Partial Public Class FiscalPrinters_TheFactory
             If prdes > 0D Then '*********DESCUENTO******
                 ' The discount and surcharge are formatted and sent the same way as on the sale.
                 Dim pr1 As String = Format(prdes, "00.00")
-                bw = Impr_thfka.SendCmd("p-" & Replace(pr1, ",", ""))
+                bw = Impr_thfka.SendCmd("p-" & Replace(Replace(pr1, ",", ""), ".", ""))
                 Threading.Thread.Sleep(50)
                 If bw = False Then
                     Call BIO_CancelTR()
@@ -395,7 +395,7 @@ Partial Public Class FiscalPrinters_TheFactory
             End If
             If prRec > 0D Then '********RECARGO****
                 Dim pr2 As String = Format(prRec, "00.00")
-                bw = Impr_thfka.SendCmd("p+" & Replace(pr2, ",", ""))
+                bw = Impr_thfka.SendCmd("p+" & Replace(Replace(pr2, ",", ""), ".", ""))
                 Threading.Thread.Sleep(50)
                 If bw = False Then
                     Call BIO_CancelTR()
