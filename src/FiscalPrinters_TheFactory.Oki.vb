@@ -177,10 +177,9 @@ Partial Public Class FiscalPrinters_TheFactory
             End If
             If prdes > 0 Then
                 Dim Comd_Arg As String
-                ' Only the comma is removed. With a comma decimal separator, 5 becomes "05,00" and
-                ' then "p-0500".
+                ' Both separators are removed, so 5 becomes "05,00" or "05.00" and then "p-0500".
                 Comd_Arg = Format(prdes, "00.00")
-                marca = Impr_thfka.SendCmd("p-" & Replace(Comd_Arg, ",", ""))
+                marca = Impr_thfka.SendCmd("p-" & Replace(Replace(Comd_Arg, ",", ""), ".", ""))
                 System.Threading.Thread.Sleep(50)
                 If Not marca Then
                     BIO_CancelTR()
@@ -190,7 +189,7 @@ Partial Public Class FiscalPrinters_TheFactory
             If prRec > 0 Then
                 Dim Comd_Arg As String
                 Comd_Arg = Format(prRec, "00.00")
-                marca = Impr_thfka.SendCmd("p+" & Replace(Comd_Arg, ",", ""))
+                marca = Impr_thfka.SendCmd("p+" & Replace(Replace(Comd_Arg, ",", ""), ".", ""))
                 System.Threading.Thread.Sleep(50)
                 If Not marca Then
                     BIO_CancelTR()
@@ -390,7 +389,7 @@ Partial Public Class FiscalPrinters_TheFactory
             If prdes > 0 Then
                 Dim Comd_Arg As String
                 Comd_Arg = Format(prdes, "00.00")
-                marca = Impr_thfka.SendCmd("p-" & Replace(Comd_Arg, ",", ""))
+                marca = Impr_thfka.SendCmd("p-" & Replace(Replace(Comd_Arg, ",", ""), ".", ""))
                 System.Threading.Thread.Sleep(50)
                 If Not marca Then
                     BIO_CancelTR()
@@ -400,7 +399,7 @@ Partial Public Class FiscalPrinters_TheFactory
             If prRec > 0 Then
                 Dim Comd_Arg As String
                 Comd_Arg = Format(prRec, "00.00")
-                marca = Impr_thfka.SendCmd("p+" & Replace(Comd_Arg, ",", ""))
+                marca = Impr_thfka.SendCmd("p+" & Replace(Replace(Comd_Arg, ",", ""), ".", ""))
                 System.Threading.Thread.Sleep(50)
                 If Not marca Then
                     BIO_CancelTR()
