@@ -225,10 +225,10 @@ Partial Public Class FiscalPrinters_TheFactory
             End If
             ' The discount is a total amount, not a percentage, and is sent before the surcharge.
             If Tot_Desc > 0 Then
-                ' Only commas are removed here, unlike the item price and quantity, so a period
-                ' decimal separator stays in the amount; 15.5 formats as 0000015.50.
+                ' Both separators are removed, as for the item price and quantity; 15.5 formats as
+                ' 0000015.50 and is sent as 000001550.
                 strdescuento = Format(Tot_Desc, "0000000.00")
-                t = Impr_thfka.SendCmd("q-" & Replace(strdescuento, ",", "", 1, -1, CompareMethod.Binary))
+                t = Impr_thfka.SendCmd("q-" & Replace(Replace(strdescuento, ",", "", 1, -1, CompareMethod.Binary), ".", "", 1, -1, CompareMethod.Binary))
                 Threading.Thread.Sleep(50)
                 If t = False Then
                     BIO_CancelTR()
@@ -237,9 +237,9 @@ Partial Public Class FiscalPrinters_TheFactory
             End If
             If prRec > 0 Then
                 ' The surcharge is sent from the percentage prRec, not from Tot_Recargo; 5 becomes
-                ' 05.00.
+                ' 05.00, sent as 0500.
                 strrecargo = Format(prRec, "00.00")
-                t = Impr_thfka.SendCmd("p" & "+" & Replace(strrecargo, ",", "", 1, -1, CompareMethod.Binary))
+                t = Impr_thfka.SendCmd("p" & "+" & Replace(Replace(strrecargo, ",", "", 1, -1, CompareMethod.Binary), ".", "", 1, -1, CompareMethod.Binary))
                 Threading.Thread.Sleep(50)
                 If t = False Then
                     BIO_CancelTR()
@@ -451,7 +451,7 @@ Partial Public Class FiscalPrinters_TheFactory
             End If
             If Tot_Desc > 0 Then
                 strdescuento = Format(Tot_Desc, "0000000.00")
-                t = Impr_thfka.SendCmd("q-" & Replace(strdescuento, ",", "", 1, -1, CompareMethod.Binary))
+                t = Impr_thfka.SendCmd("q-" & Replace(Replace(strdescuento, ",", "", 1, -1, CompareMethod.Binary), ".", "", 1, -1, CompareMethod.Binary))
                 Threading.Thread.Sleep(50)
                 If t = False Then
                     BIO_CancelTR()
@@ -460,7 +460,7 @@ Partial Public Class FiscalPrinters_TheFactory
             End If
             If prRec > 0 Then
                 strrecargo = Format(prRec, "00.00")
-                t = Impr_thfka.SendCmd("p" & "+" & Replace(strrecargo, ",", "", 1, -1, CompareMethod.Binary))
+                t = Impr_thfka.SendCmd("p" & "+" & Replace(Replace(strrecargo, ",", "", 1, -1, CompareMethod.Binary), ".", "", 1, -1, CompareMethod.Binary))
                 Threading.Thread.Sleep(50)
                 If t = False Then
                     BIO_CancelTR()
