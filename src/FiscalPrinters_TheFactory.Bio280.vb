@@ -196,11 +196,10 @@ Partial Public Class FiscalPrinters_TheFactory
             End If
 
             ' The discount is sent as the amount Tot_Desc; prdes and Tot_Recargo are never sent.
-            ' Only commas are removed, so with a comma decimal separator 150.5 becomes
-            ' "000015050".
+            ' Both separators are removed, so 150.5 becomes "000015050".
             If Tot_Desc > 0 Then
                 Dim cmsD As String = Format(Tot_Desc, "0000000.00")
-                u = Impr_thfka.SendCmd("q-" & Replace(cmsD, ",", ""))
+                u = Impr_thfka.SendCmd("q-" & Replace(Replace(cmsD, ",", ""), ".", ""))
                 Threading.Thread.Sleep(50)
                 If u = False Then
                     BIO_CancelTR()
@@ -208,10 +207,10 @@ Partial Public Class FiscalPrinters_TheFactory
                 End If
             End If
             ' The surcharge is taken from prRec with two integer digits. For example, 5 becomes
-            ' "05,00" and then "0500" where the decimal separator is a comma.
+            ' "05,00" or "05.00" and then "0500".
             If prRec > 0 Then
                 Dim cmsd As String = Format(prRec, "00.00")
-                u = Impr_thfka.SendCmd("p+" & Replace(cmsd, ",", ""))
+                u = Impr_thfka.SendCmd("p+" & Replace(Replace(cmsd, ",", ""), ".", ""))
                 Threading.Thread.Sleep(50)
                 If u = False Then
                     BIO_CancelTR()
@@ -407,7 +406,7 @@ Partial Public Class FiscalPrinters_TheFactory
 
             If Tot_Desc > 0 Then
                 Dim cmsD As String = Format(Tot_Desc, "0000000.00")
-                u = Impr_thfka.SendCmd("q-" & Replace(cmsD, ",", ""))
+                u = Impr_thfka.SendCmd("q-" & Replace(Replace(cmsD, ",", ""), ".", ""))
                 Threading.Thread.Sleep(50)
                 If u = False Then
                     BIO_CancelTR()
@@ -417,7 +416,7 @@ Partial Public Class FiscalPrinters_TheFactory
             End If
             If prRec > 0 Then
                 Dim cmsd As String = Format(prRec, "00.00")
-                u = Impr_thfka.SendCmd("p+" & Replace(cmsd, ",", ""))
+                u = Impr_thfka.SendCmd("p+" & Replace(Replace(cmsd, ",", ""), ".", ""))
                 Threading.Thread.Sleep(50)
                 If u = False Then
                     BIO_CancelTR()
