@@ -616,11 +616,11 @@ Partial Public Class FiscalPrinters_TheFactory
                 Return False
             End If
 
-            ' The amount uses IdBsFormat with commas removed, followed by client and date, each
-            ' padded or cut to exactly 50 characters.
+            ' The amount uses IdBsFormat with both separators removed, followed by client and date,
+            ' each padded or cut to exactly 50 characters.
             ForG = Format(etotalcheque, Me.IdBsFormat)
 
-            Resp = SendCmdToLast("<" & 0 & 2 & 1 & 1 & 3 & Replace(ForG, ",", "") & Left(ecliente & Space(50), 50) & Left(lafecha & Space(50), 50), 50)
+            Resp = SendCmdToLast("<" & 0 & 2 & 1 & 1 & 3 & Replace(Replace(ForG, ",", ""), ".", "") & Left(ecliente & Space(50), 50) & Left(lafecha & Space(50), 50), 50)
             System.Threading.Thread.Sleep(50)
             consmlet = Resp
 
