@@ -1285,15 +1285,7 @@ Public Class Reportes
     End Sub
     Public Sub Rep_Servicios(ByVal sel_cmd As String)
         Dim iongMayor As Integer = 0 ' conteo
-        Istodaymismo = False ' SI ES HOY IGUAL A HOY
-        Dim fecha1 As Date
-        fecha1 = date1.Value ' el SUPER DATE1
-        Dim fechaLim As Date
-        fechaLim = Main.LblFecaja.Text ' el SUPER DATE2
         If sel_cmd = "Mes" Then
-            If fecha1.Month = fechaLim.Month And fecha1.Year = fechaLim.Year Then
-                Istodaymismo = True
-            End If
             Text = "Reportes Mensuales" ' Cambia el titulo a un General
             LvReportes.Items.Add("Servicios de Transporte del Mes", 1)
             LvReportes.Items.Item(iongMayor).SubItems.Add(53)
@@ -1302,11 +1294,7 @@ Public Class Reportes
             iongMayor += 1
         ElseIf sel_cmd = "Rango" Then
             Text = "Reportes por Rango" ' Cambia el titulo a un General
-            iongMayor = 0
         Else
-            If fecha1.Day = fechaLim.Day And fecha1.Month = fechaLim.Month And fecha1.Year = fechaLim.Year Then
-                Istodaymismo = True
-            End If
             Text = "Reportes diarios" ' Cambia el titulo a un General
             LvReportes.Items.Add("Servicios de Transporte", 1)
             LvReportes.Items.Item(iongMayor).SubItems.Add(44)
